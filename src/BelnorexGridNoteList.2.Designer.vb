@@ -1,0 +1,53 @@
+Partial Class BelnorexGridNoteList
+    Inherits Belnorex.xUi.BaseDetailCollectionControl
+
+    Friend WithEvents NoteMenu As DevExpress.XtraBars.PopupMenu
+    Friend WithEvents SpellChecker1 As DevExpress.XtraSpellChecker.SpellChecker
+    Friend WithEvents RadialMenu1 As DevExpress.XtraBars.Ribbon.RadialMenu
+    Friend WithEvents BarManager1 As DevExpress.XtraBars.BarManager
+    Friend WithEvents Bar1 As DevExpress.XtraBars.Bar
+    Friend WithEvents barDockControlTop As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlBottom As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlLeft As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlRight As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents gcNote As DevExpress.XtraGrid.GridControl
+    Friend WithEvents colNotesMemoEdit As DevExpress.XtraEditors.Repository.RepositoryItemMemoEdit
+    Friend WithEvents colRespondedCheckEdit As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents UserLookup As Belnorex.xUi.RepositoryItemBelnorexLookupEdit
+    Friend WithEvents colResponseDateDateEdit As DevExpress.XtraEditors.Repository.RepositoryItemDateEdit
+    Friend WithEvents colResponseActionMemoExEdit As DevExpress.XtraEditors.Repository.RepositoryItemMemoExEdit
+    Friend WithEvents colDateDisplayButtonEdit As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents rtxtDone As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents gvNote As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents colNoteBy As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colNoteDate As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colReminderDue As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colReminderNote As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colDone As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colReminderFor As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colNotifications As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents scMain As DevExpress.XtraEditors.SplitContainerControl
+    Friend WithEvents LayoutControl1 As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents txtReminderNote As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents dteReminderDue As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents chkDone As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents luReminderFor As Belnorex.xUi.BelnorexLookupEdit
+    Friend WithEvents txtNoteDate As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtNoteBy As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LayoutControlGroup1 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents lciCreatedOn As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lciCreatedBy As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lcgReminder As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents lciReminderNote As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lciDone As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lciReminderDue As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lciReminderFor As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents txtNote As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents tgNote As DevExpress.XtraLayout.TabbedControlGroup
+    Friend WithEvents tpNote As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents lciNote As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents BarButtonItem1 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem4 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem5 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents chkInternalManagement As DevExpress.XtraEditors.CheckEdit
+End Class

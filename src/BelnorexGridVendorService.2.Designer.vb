@@ -1,0 +1,52 @@
+Partial Class BelnorexGridVendorService
+    Inherits xUi.BaseDetailCollectionControl
+
+    Friend WithEvents gcService As DevExpress.XtraGrid.GridControl
+    Friend WithEvents BarManager1 As DevExpress.XtraBars.BarManager
+    Friend WithEvents barMain As DevExpress.XtraBars.Bar
+    Friend WithEvents barDockControlTop As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlBottom As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlLeft As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlRight As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents BarButtonItem1 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem2 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem3 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents gvCommission As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents BarButtonItem4 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem7 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem5 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnubSetSuperceded As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuAdd As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents mnubNewServices As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnubImportDPT As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuUpdate As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents mnuSelect As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents mnubSelectOrder As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnubSelectProduct As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnubSelectAll As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnubSetOrdered As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnubSetCancelled As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnubDelete As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents SplitContainerControl1 As DevExpress.XtraEditors.SplitContainerControl
+    Friend WithEvents pnlUpdateOrder As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents FlyoutPanelControl1 As DevExpress.Utils.FlyoutPanelControl
+    Friend WithEvents LayoutControl1 As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents dteOrderSubmissionDate As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents LayoutControlGroup1 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem3 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents txtOrderNumber As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LayoutControlItem4 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents gvServiceBand As DevExpress.XtraGrid.Views.BandedGrid.AdvBandedGridView
+    Friend WithEvents colBandIcon As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandQuantity As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandCode As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandProduct As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandDescription As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandGroup As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandCategory As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandAnnualRevenue As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandSite As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandSiteAddress As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandServiceNumber As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandUpgrade As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+End Class

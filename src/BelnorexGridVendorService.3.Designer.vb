@@ -1,0 +1,64 @@
+Partial Class BelnorexGridVendorService
+    Inherits xUi.BaseDetailCollectionControl
+
+    Friend WithEvents colBandOrderNumber As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandOrderLineNumber As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandIsComplete As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandIsReadyForProcessing As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandIsSubmitted As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandSubmittedOn As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandSubmittedBy As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandIsCancelled As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandCancelledOn As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandIsSuperceded As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandCancelledBy As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandSaleRevision As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandAssignedStock As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandProposedDevice As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandProposedSerialNumber As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandMroProduct As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandMultiplier As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandTotalSalesCommission As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandTotalVendorCommission As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents Bar1 As DevExpress.XtraBars.Bar
+    Friend WithEvents BarCheckItem1 As DevExpress.XtraBars.BarCheckItem
+    Friend WithEvents rbteChangeSite As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents chkObsolete As DevExpress.XtraBars.BarCheckItem
+    Friend WithEvents BarCheckItem2 As DevExpress.XtraBars.BarCheckItem
+    Friend WithEvents RepositoryItemCheckEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents rluSites As xUi.RepositoryItemBelnorexLookupEdit
+    Friend WithEvents colBandManualCommission As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandReferenceNumber As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandSubmissionDate As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandProvisionedDate As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandIsSinglePayment As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents chkShowCancelled As DevExpress.XtraBars.BarCheckItem
+    Friend WithEvents chkShowSuperceded As DevExpress.XtraBars.BarCheckItem
+    Friend WithEvents txtOrderReferenceNumber As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LayoutControlItem5 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents mnuAddColumn As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents mnuViews As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents colBandOnceOffRevenue As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandAttachment As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents gridProduct As BelnorexGridVendorServiceProduct2
+    Friend WithEvents mnuUpdateMultiplier As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents FlyoutPanel1 As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents FlyoutPanelControl3 As DevExpress.Utils.FlyoutPanelControl
+    Friend WithEvents LayoutControl2 As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents TextEdit5 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TextEdit4 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TextEdit3 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TextEdit2 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents TextEdit1 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LayoutControlGroup2 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem1 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmptySpaceItem1 As DevExpress.XtraLayout.EmptySpaceItem
+    Friend WithEvents LayoutControlItem2 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem6 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem7 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem8 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents colBandAroProduct As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandInstallationProduct As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents colBandAssignedDevice As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+
+End Class

@@ -1,0 +1,106 @@
+Option Explicit On
+Option Infer Off
+Option Strict On
+Imports System.Resources
+
+Namespace Resources
+Public Module ImageModule
+    Public Enum BmsImageEnum
+        AccountsSvg = 0
+        AddSvg = 1
+        AddColumnSvg = 2
+        AnnouncementSvg = 3
+        AnnouncementGeneralTypeSvg = 4
+        ApproveSvg = 5
+        AttachmentSvg = 6
+        BMSIconSvg = 7
+        BMSTextSvg = 8
+        CalendarSvg = 9
+        CancelSvg = 10
+        CheckAllSvg = 11
+        ChevronDividerSvg = 12
+        ChevronRightSvg = 13
+        ColumnAutoWidthClearSvg = 14
+        ColumnAutoWidthSetSvg = 15
+        CopySvg = 16
+        DealerSvg = 17
+        DealerGroupSvg = 18
+        DealerPaymentSvg = 19
+        DealerRCTISvg = 20
+        DesignSvg = 21
+        DiagnoseSvg = 22
+        DocumentCSVSvg = 23
+        DocumentHTMSvg = 24
+        DocumentPDFSvg = 25
+        DocumentTXTSvg = 26
+        DocumentXLSSvg = 27
+        DocumentXLSXSvg = 28
+        EditSvg = 29
+        EntitySvg = 30
+        ExitSvg = 31
+        FavoriteSvg = 32
+        FavoriteAddSvg = 33
+        InfoSvg = 34
+        LockSvg = 35
+        LogoutSvg = 36
+        MaterialSvg = 37
+        MenuSvg = 38
+        MobileSvg = 39
+        MonitorSvg = 40
+        MultiplierSvg = 41
+        CALTENIALogoSvg = 42
+        CALTENIASmallFullLogoSvg = 43
+        CALTENIATextLogoSvg = 44
+        NoteSvg = 45
+        NoteSendSvg = 46
+        OkSvg = 47
+        OverlayAddSvg = 48
+        OverlayCircleSvg = 49
+        OverlayEditSvg = 50
+        OverlayLockSvg = 51
+        OverlayMonitorSvg = 52
+        OverlayRemoveSvg = 53
+        OverlaySearchSvg = 54
+        OverlayUnlockSvg = 55
+        PartnerHubSvg = 56
+        PasswordSvg = 57
+        PasswordResetSvg = 58
+        PasswordShowSvg = 59
+        ProjectSvg = 60
+        ReferencesSvg = 61
+        RefreshSvg = 62
+        ReminderSvg = 63
+        RemoveSvg = 64
+        ReplySvg = 65
+        ReportsSvg = 66
+        SaleSvg = 67
+        SaleChartSvg = 68
+        SaleDealerAssignmentStatusAuthSvg = 69
+        SaleDealerAssignmentStatusPriSvg = 70
+        SaleDealerAssignmentStatusRefSvg = 71
+        SaleDealerAssignmentStatusSconSvg = 72
+        SaleDealerAssignmentStatusSdelSvg = 73
+        SaleOpportunitySvg = 74
+        SaveSvg = 75
+        SaveCloseSvg = 76
+        SearchSvg = 77
+        SettingsSvg = 78
+        SupplierSvg = 79
+        SupportTicketSvg = 80
+        TaskSvg = 81
+        BraledorLogoSvg = 82
+        Tbsdp2pSvg = 83
+        TeamViewerSvg = 84
+        ElteraLogoSvg = 85
+        UICustomisationSvg = 86
+        UnapproveSvg = 87
+        UnlockSvg = 88
+        UserSvg = 89
+        UserHardwareSvg = 90
+        VendorServiceSvg = 91
+        VendorServiceQualificationSvg = 92
+        WarningSvg = 93
+    End Enum
+
+End Module
+End Namespace
