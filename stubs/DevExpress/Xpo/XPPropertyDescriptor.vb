@@ -1,0 +1,161 @@
+' Stand-in for XPO's XPPropertyDescriptor: a bindable property path (A.B, Ref!, Ref!Key) on a persistent class.
+Imports DevExpress.Data.Filtering
+Imports DevExpress.Xpo.Metadata
+Imports DevExpress.Xpo.Metadata.Helpers
+
+Namespace DevExpress.Xpo
+
+    Public Class XPPropertyDescriptor
+        Inherits PropertyDescriptor
+
+        Private ReadOnly fSession As Session
+        Private ReadOnly fClassInfo As XPClassInfo
+        Private ReadOnly fType As Type
+        Private ReadOnly fHandlers As New Dictionary(Of Object, PropertyChangedEventHandler)(RefComparer.Instance)
+
+        Public Sub New(session As Session, classInfo As XPClassInfo, propertyName As String)
+            MyBase.New(propertyName, Nothing)
+            fSession = session
+            fClassInfo = classInfo
+            Dim path = MemberInfoCollection.TryParsePath(classInfo, propertyName)
+            If path IsNot Nothing AndAlso path.Count > 0 Then MemberInfo = path(path.Count - 1)
+            fType = If(PathType(classInfo, propertyName), GetType(Object))
+        End Sub
+
+        ''' <summary>The last member of the path (Nothing for This).</summary>
+        Public ReadOnly Property MemberInfo As XPMemberInfo
+
+        ''' <summary>The type a path yields: the member's type, the referenced key's type for Ref!Key, the class for This.</summary>
+        Public Shared Function PathType(ci As XPClassInfo, path As String) As Type
+            If path = "This" Then Return ci.ClassType
+            Dim members = MemberInfoCollection.TryParsePath(ci, path)
+            If members Is Nothing OrElse members.Count = 0 Then Return Nothing
+            Dim last = members(members.Count - 1)
+            If path.EndsWith("!Key") AndAlso last.ReferenceType IsNot Nothing AndAlso last.ReferenceType.KeyProperty IsNot Nothing Then Return last.ReferenceType.KeyProperty.MemberType
+            Return last.MemberType
+        End Function
+
+        Public Overrides ReadOnly Property DisplayName As String
+            Get
+                Return If(MemberInfo Is Nothing OrElse Name.Contains("."c) OrElse Name.Contains("!"c), Name, MemberInfo.DisplayName)
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property IsBrowsable As Boolean
+            Get
+                Dim b = If(MemberInfo Is Nothing, Nothing, TryCast(MemberInfo.FindAttributeInfo(GetType(BrowsableAttribute)), BrowsableAttribute))
+                Return b Is Nothing OrElse b.Browsable
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property ComponentType As Type
+            Get
+                Return fClassInfo.ClassType
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property IsReadOnly As Boolean
+            Get
+                Return Name = "This" OrElse MemberInfo Is Nothing OrElse MemberInfo.IsReadOnly OrElse MemberInfo.IsCollection
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property PropertyType As Type
+            Get
+                Return fType
+            End Get
+        End Property
+
+        Public Overrides Function GetValue(component As Object) As Object
+            Try
+                Return ExpressionEvaluator.GetPathValue(component, Name)
+            Catch ex As InvalidPropertyPathException
+                Return Nothing
+            End Try
+        End Function
+
+        ''' <summary>Sets the last member of the path; Ref!Key looks the object up by key in the component's session.</summary>
+        Public Overrides Sub SetValue(component As Object, value As Object)
+            If IsReadOnly Then Return
+            Dim target = component
+            Dim dot = Name.LastIndexOf("."c)
+            If dot > 0 Then target = ExpressionEvaluator.GetPathValue(component, Name.Substring(0, dot))
+            If target Is Nothing Then Return
+            If TypeOf value Is DBNull Then value = Nothing
+            If Name.EndsWith("!Key") AndAlso MemberInfo.ReferenceType IsNot Nothing Then
+                Dim session = If(TryCast(target, PersistentBase)?.Session, fSession)
+                value = If(value Is Nothing, Nothing, session.GetObjectByKey(MemberInfo.ReferenceType, value))
+            End If
+            MemberInfo.SetValue(target, value)
+            OnValueChanged(component, EventArgs.Empty)
+        End Sub
+
+        Public Overrides ReadOnly Property SupportsChangeEvents As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
+        Public Overrides Sub AddValueChanged(component As Object, handler As EventHandler)
+            MyBase.AddValueChanged(component, handler)
+            Dim npc = TryCast(component, INotifyPropertyChanged)
+            If npc Is Nothing OrElse fHandlers.ContainsKey(component) Then Return
+            Dim first = Name.Split("."c, "!"c)(0)
+            Dim h As PropertyChangedEventHandler = Sub(s, e) If String.IsNullOrEmpty(e.PropertyName) OrElse e.PropertyName = first Then OnValueChanged(s, EventArgs.Empty)
+            fHandlers(component) = h
+            AddHandler npc.PropertyChanged, h
+        End Sub
+
+        Public Overrides Sub RemoveValueChanged(component As Object, handler As EventHandler)
+            MyBase.RemoveValueChanged(component, handler)
+            Dim h As PropertyChangedEventHandler = Nothing
+            If fHandlers.TryGetValue(component, h) AndAlso GetValueChangedHandler(component) Is Nothing Then
+                RemoveHandler DirectCast(component, INotifyPropertyChanged).PropertyChanged, h
+                fHandlers.Remove(component)
+            End If
+        End Sub
+
+        Public Overrides Function CanResetValue(component As Object) As Boolean
+            Return False
+        End Function
+
+        Public Overrides Sub ResetValue(component As Object)
+        End Sub
+
+        Public Overrides Function ShouldSerializeValue(component As Object) As Boolean
+            Return False
+        End Function
+    End Class
+
+    ''' <summary>The properties of a class for a grid; Find also answers any valid path that is not in the list.</summary>
+    Public Class XPPropertyDescriptorCollection
+        Inherits PropertyDescriptorCollection
+
+        Private ReadOnly fSession As Session
+        Private ReadOnly fClassInfo As XPClassInfo
+
+        Private Sub New(session As Session, ci As XPClassInfo, items As PropertyDescriptor())
+            MyBase.New(items)
+            fSession = session
+            fClassInfo = ci
+        End Sub
+
+        Public Shared Function Create(session As Session, ci As XPClassInfo, displayable As String) As XPPropertyDescriptorCollection
+            If ci Is Nothing Then Return New XPPropertyDescriptorCollection(session, Nothing, New PropertyDescriptor() {})
+            Dim names = If(String.IsNullOrEmpty(displayable), XPBaseCollection.DefaultPropertyNames(ci), displayable.Split(";"c).Where(Function(n) n <> "").ToList())
+            Dim list As New List(Of PropertyDescriptor)
+            For Each n In names.Distinct()
+                If n = "This" OrElse MemberInfoCollection.TryParsePath(ci, n) IsNot Nothing Then list.Add(New XPPropertyDescriptor(session, ci, n))
+            Next
+            Return New XPPropertyDescriptorCollection(session, ci, list.ToArray())
+        End Function
+
+        Public Overrides Function Find(name As String, ignoreCase As Boolean) As PropertyDescriptor
+            Dim found = MyBase.Find(name, ignoreCase)
+            If found IsNot Nothing OrElse fClassInfo Is Nothing OrElse String.IsNullOrEmpty(name) Then Return found
+            If MemberInfoCollection.TryParsePath(fClassInfo, name) Is Nothing Then Return Nothing
+            Return New XPPropertyDescriptor(fSession, fClassInfo, name)
+        End Function
+    End Class
+
+End Namespace
