@@ -186,6 +186,24 @@ Namespace DevExpress.Data.Filtering
         Public Shared Operator >=(left As CriteriaOperator, right As CriteriaOperator) As CriteriaOperator
             Return New BinaryOperator(left, right, BinaryOperatorType.GreaterOrEqual)
         End Operator
+        Public Shared Operator =(left As CriteriaOperator, right As Object) As CriteriaOperator
+            Return New BinaryOperator(left, BinaryOperator.AsOperand(right), BinaryOperatorType.Equal)
+        End Operator
+        Public Shared Operator <>(left As CriteriaOperator, right As Object) As CriteriaOperator
+            Return New BinaryOperator(left, BinaryOperator.AsOperand(right), BinaryOperatorType.NotEqual)
+        End Operator
+        Public Shared Operator <(left As CriteriaOperator, right As Object) As CriteriaOperator
+            Return New BinaryOperator(left, BinaryOperator.AsOperand(right), BinaryOperatorType.Less)
+        End Operator
+        Public Shared Operator >(left As CriteriaOperator, right As Object) As CriteriaOperator
+            Return New BinaryOperator(left, BinaryOperator.AsOperand(right), BinaryOperatorType.Greater)
+        End Operator
+        Public Shared Operator <=(left As CriteriaOperator, right As Object) As CriteriaOperator
+            Return New BinaryOperator(left, BinaryOperator.AsOperand(right), BinaryOperatorType.LessOrEqual)
+        End Operator
+        Public Shared Operator >=(left As CriteriaOperator, right As Object) As CriteriaOperator
+            Return New BinaryOperator(left, BinaryOperator.AsOperand(right), BinaryOperatorType.GreaterOrEqual)
+        End Operator
         Public Shared Operator +(left As CriteriaOperator, right As CriteriaOperator) As CriteriaOperator
             Return New BinaryOperator(left, right, BinaryOperatorType.Plus)
         End Operator
@@ -214,9 +232,6 @@ Namespace DevExpress.Data.Filtering
         Public Shared Widening Operator CType(value As Long) As CriteriaOperator
             Return New OperandValue(value)
         End Operator
-        Public Shared Widening Operator CType(value As String) As CriteriaOperator
-            Return New OperandValue(value)
-        End Operator
         Public Shared Widening Operator CType(value As Boolean) As CriteriaOperator
             Return New OperandValue(value)
         End Operator
@@ -232,18 +247,37 @@ Namespace DevExpress.Data.Filtering
         Public Shared Widening Operator CType(value As Guid) As CriteriaOperator
             Return New OperandValue(value)
         End Operator
-        Public Shared Widening Operator CType(value As [Enum]) As CriteriaOperator
-            Return New OperandValue(value)
-        End Operator
 
         Friend Shared Function Text(op As CriteriaOperator) As String
             Return If(op Is Nothing, "Null", op.ToString())
         End Function
 
-        ''' <summary>Text of an operand inside a binary expression: groups get parentheses.</summary>
-        Friend Shared Function Inner(op As CriteriaOperator) As String
-            If TypeOf op Is GroupOperator OrElse TypeOf op Is BinaryOperator OrElse TypeOf op Is BetweenOperator OrElse TypeOf op Is InOperator OrElse
-               (TypeOf op Is UnaryOperator AndAlso DirectCast(op, UnaryOperator).OperatorType <> UnaryOperatorType.Minus) Then Return "(" & op.ToString() & ")"
+        ''' <summary>Binding strength of an operator in the text form (Or lowest).</summary>
+        Friend Shared Function Precedence(op As CriteriaOperator) As Integer
+            Select Case True
+                Case TypeOf op Is GroupOperator
+                    Return If(DirectCast(op, GroupOperator).OperatorType = GroupOperatorType.Or, 1, 2)
+                Case TypeOf op Is UnaryOperator
+                    Dim u = DirectCast(op, UnaryOperator)
+                    Select Case u.OperatorType
+                        Case UnaryOperatorType.Not : Return If(TypeOf u.Operand Is UnaryOperator AndAlso DirectCast(u.Operand, UnaryOperator).OperatorType = UnaryOperatorType.IsNull, 4, 3)
+                        Case UnaryOperatorType.IsNull : Return 4
+                        Case Else : Return 7
+                    End Select
+                Case TypeOf op Is InOperator, TypeOf op Is BetweenOperator : Return 4
+                Case TypeOf op Is BinaryOperator
+                    Select Case DirectCast(op, BinaryOperator).OperatorType
+                        Case BinaryOperatorType.Plus, BinaryOperatorType.Minus, BinaryOperatorType.BitwiseAnd, BinaryOperatorType.BitwiseOr, BinaryOperatorType.BitwiseXor : Return 5
+                        Case BinaryOperatorType.Multiply, BinaryOperatorType.Divide, BinaryOperatorType.Modulo : Return 6
+                        Case Else : Return 4
+                    End Select
+                Case Else : Return 8
+            End Select
+        End Function
+
+        ''' <summary>Text of an operand, in parentheses when it binds more loosely than its place needs.</summary>
+        Friend Shared Function Inner(op As CriteriaOperator, minPrecedence As Integer) As String
+            If op IsNot Nothing AndAlso Precedence(op) < minPrecedence Then Return "(" & op.ToString() & ")"
             Return Text(op)
         End Function
     End Class
@@ -331,9 +365,6 @@ Namespace DevExpress.Data.Filtering
         Public Shared Widening Operator CType(value As Guid) As OperandValue
             Return New OperandValue(value)
         End Operator
-        Public Shared Widening Operator CType(value As [Enum]) As OperandValue
-            Return New OperandValue(value)
-        End Operator
     End Class
 
     Public Class ConstantValue
@@ -378,6 +409,14 @@ Namespace DevExpress.Data.Filtering
             Me.New(leftOperand, rightOperand, BinaryOperatorType.Equal)
         End Sub
 
+        Public Sub New(leftOperand As CriteriaOperator, value As Object, type As BinaryOperatorType)
+            Me.New(leftOperand, AsOperand(value), type)
+        End Sub
+
+        Public Sub New(leftOperand As CriteriaOperator, value As Object)
+            Me.New(leftOperand, AsOperand(value), BinaryOperatorType.Equal)
+        End Sub
+
         Public Sub New(propertyName As String, value As Object, type As BinaryOperatorType)
             Me.New(New OperandProperty(propertyName), AsOperand(value), type)
         End Sub
@@ -415,7 +454,8 @@ Namespace DevExpress.Data.Filtering
         End Function
 
         Public Overrides Function ToString() As String
-            Return Inner(LeftOperand) & " " & Symbol(OperatorType) & " " & Inner(RightOperand)
+            Dim p = Precedence(Me)
+            Return Inner(LeftOperand, If(p = 4, 5, p)) & " " & Symbol(OperatorType) & " " & Inner(RightOperand, If(p = 4, 5, p + 1))
         End Function
     End Class
 
@@ -462,7 +502,7 @@ Namespace DevExpress.Data.Filtering
 
         Public Overrides Function ToString() As String
             If Operands.Count = 0 Then Return "True"
-            Return String.Join(If(OperatorType = GroupOperatorType.And, " And ", " Or "), Operands.Select(Function(o) Inner(o)))
+            Return String.Join(If(OperatorType = GroupOperatorType.And, " And ", " Or "), Operands.Select(Function(o) Inner(o, If(OperatorType = GroupOperatorType.And, 3, 2))))
         End Function
     End Class
 
@@ -490,15 +530,15 @@ Namespace DevExpress.Data.Filtering
 
         Public Overrides Function ToString() As String
             Select Case OperatorType
-                Case UnaryOperatorType.IsNull : Return Inner(Operand) & " Is Null"
+                Case UnaryOperatorType.IsNull : Return Inner(Operand, 5) & " Is Null"
                 Case UnaryOperatorType.Not
                     If TypeOf Operand Is UnaryOperator AndAlso DirectCast(Operand, UnaryOperator).OperatorType = UnaryOperatorType.IsNull Then
-                        Return Inner(DirectCast(Operand, UnaryOperator).Operand) & " Is Not Null"
+                        Return Inner(DirectCast(Operand, UnaryOperator).Operand, 5) & " Is Not Null"
                     End If
-                    Return "Not " & Inner(Operand)
-                Case UnaryOperatorType.Minus : Return "-" & Inner(Operand)
-                Case UnaryOperatorType.Plus : Return "+" & Inner(Operand)
-                Case Else : Return "~" & Inner(Operand)
+                    Return "Not " & Inner(Operand, 3)
+                Case UnaryOperatorType.Minus : Return "-" & Inner(Operand, 7)
+                Case UnaryOperatorType.Plus : Return "+" & Inner(Operand, 7)
+                Case Else : Return "~" & Inner(Operand, 7)
             End Select
         End Function
     End Class
@@ -529,7 +569,7 @@ Namespace DevExpress.Data.Filtering
         Public ReadOnly Property Operands As New CriteriaOperatorCollection()
 
         Public Overrides Function ToString() As String
-            Return Inner(LeftOperand) & " In (" & String.Join(", ", Operands.Select(Function(o) Text(o))) & ")"
+            Return Inner(LeftOperand, 5) & " In (" & String.Join(", ", Operands.Select(Function(o) Text(o))) & ")"
         End Function
     End Class
 
@@ -554,7 +594,7 @@ Namespace DevExpress.Data.Filtering
         Public Property EndExpression As CriteriaOperator
 
         Public Overrides Function ToString() As String
-            Return Inner(TestExpression) & " Between(" & Text(BeginExpression) & ", " & Text(EndExpression) & ")"
+            Return Inner(TestExpression, 5) & " Between(" & Text(BeginExpression) & ", " & Text(EndExpression) & ")"
         End Function
     End Class
 

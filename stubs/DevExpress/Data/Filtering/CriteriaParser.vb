@@ -47,11 +47,17 @@ Namespace DevExpress.Data.Filtering
             Return result
         End Function
 
+        Private Shared ReadOnly Keywords As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {"And", "Or", "Not", "Like", "In", "Is", "Between", "Null", "True", "False"}
+
         Private Sub Tokenize(s As String)
             Dim i = 0
             While i < s.Length
                 Dim c = s(i)
                 If Char.IsWhiteSpace(c) Then
+                    i += 1
+                ElseIf c = "["c AndAlso tokens.Count > 0 AndAlso (tokens(tokens.Count - 1).Kind = Kind.Prop OrElse (tokens(tokens.Count - 1).Kind = Kind.Ident AndAlso Not Keywords.Contains(tokens(tokens.Count - 1).Text))) Then
+                    ' A [ right after a property opens a collection condition.
+                    Add(Kind.Sym, "[")
                     i += 1
                 ElseIf c = "["c Then
                     Dim j = s.IndexOf("]"c, i + 1)
@@ -404,7 +410,6 @@ Namespace DevExpress.Data.Filtering
                         Case "false" : Return New OperandValue(False)
                         Case "null" : Return New OperandValue(Nothing)
                     End Select
-                    If IsSym("(") Then Return ParseFunction(t.Text)
                     Dim lastDot = t.Text.LastIndexOf("."c)
                     Dim agg As Aggregate
                     If lastDot > 0 AndAlso AggregateOf(t.Text.Substring(lastDot + 1), agg) AndAlso IsSym("(") Then
@@ -412,6 +417,7 @@ Namespace DevExpress.Data.Filtering
                         ParseAggregateArgs(agg, expr)
                         Return New AggregateOperand(New OperandProperty(t.Text.Substring(0, lastDot)), expr, agg, Nothing)
                     End If
+                    If IsSym("(") Then Return ParseFunction(t.Text)
                     Return ParseCollectionSuffix(New OperandProperty(t.Text))
             End Select
             Throw New CriteriaParserException("Unexpected end of criteria")
