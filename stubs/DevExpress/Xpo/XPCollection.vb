@@ -549,6 +549,10 @@ Namespace DevExpress.Xpo
             End Get
         End Property
 
+        Public Function [Object](index As Integer) As Object
+            Return Item(index)
+        End Function
+
         Public Function Add(newObject As Object) As Integer
             Return AddObject(newObject)
         End Function
@@ -630,6 +634,11 @@ Namespace DevExpress.Xpo
                 Throw New NotSupportedException()
             End Set
         End Property
+
+        ''' <summary>The object at a list index.</summary>
+        Public Function [Object](index As Integer) As T
+            Return Item(index)
+        End Function
 
         Public Sub Add(newObject As T) Implements ICollection(Of T).Add
             AddObject(newObject)

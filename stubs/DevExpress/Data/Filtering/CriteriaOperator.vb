@@ -163,10 +163,6 @@ Namespace DevExpress.Data.Filtering
 
         Public MustOverride Overloads Overrides Function ToString() As String
 
-        Public Shared Function IsNull(operand As CriteriaOperator) As Boolean
-            Return operand Is Nothing
-        End Function
-
         ' VB operators build the tree.
         Public Shared Operator =(left As CriteriaOperator, right As CriteriaOperator) As CriteriaOperator
             Return New BinaryOperator(left, right, BinaryOperatorType.Equal)
