@@ -373,8 +373,11 @@ Namespace DevExpress.Xpo
             If objects Is Nothing Then Return
             For Each o In objects
                 For Each p In propertyPaths
-                    Dim v = ExpressionEvaluator.GetPathValue(o, p)
-                    If TypeOf v Is XPBaseCollection Then DirectCast(v, XPBaseCollection).Load()
+                    Try
+                        Dim v = ExpressionEvaluator.GetPathValue(o, p)
+                        If TypeOf v Is XPBaseCollection Then DirectCast(v, XPBaseCollection).Load()
+                    Catch ex As InvalidPropertyPathException
+                    End Try
                 Next
             Next
         End Sub

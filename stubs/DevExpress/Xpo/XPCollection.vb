@@ -40,7 +40,7 @@ Namespace DevExpress.Xpo
             End Get
             Set(value As Session)
                 fSession = value
-                Invalidate()
+                Reload()
             End Set
         End Property
 
@@ -68,7 +68,7 @@ Namespace DevExpress.Xpo
             End Get
             Set(value As CriteriaOperator)
                 fCriteria = value
-                Invalidate()
+                Reload()
             End Set
         End Property
 
@@ -174,10 +174,10 @@ Namespace DevExpress.Xpo
         End Sub
 
         Public Sub Reload()
-            Invalidate()
-            OnListChanged(New ListChangedEventArgs(ListChangedType.Reset, -1))
+            If fLoaded Then Invalidate() Else OnListChanged(New ListChangedEventArgs(ListChangedType.Reset, -1))
         End Sub
 
+        ''' <summary>Drops the loaded objects so the next read loads again; a bound list hears a reset.</summary>
         Friend Sub Invalidate()
             If Not fLoaded Then Return
             For Each o In fObjects
@@ -186,6 +186,7 @@ Namespace DevExpress.Xpo
             fObjects.Clear()
             fLoaded = False
             fVisible = Nothing
+            OnListChanged(New ListChangedEventArgs(ListChangedType.Reset, -1))
         End Sub
 
         Private Sub Hook(o As Object)
@@ -478,6 +479,7 @@ Namespace DevExpress.Xpo
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
             fInitializing = False
+            OnListChanged(New ListChangedEventArgs(ListChangedType.Reset, -1))
         End Sub
 #End Region
 
@@ -539,7 +541,7 @@ Namespace DevExpress.Xpo
             End Get
             Set(value As Type)
                 fClassInfo = If(value Is Nothing, Nothing, XPDictionary.Default.GetClassInfo(value))
-                Invalidate()
+                Reload()
             End Set
         End Property
 
