@@ -4,7 +4,7 @@ Imports DevExpress.Xpo.Metadata
 
 Namespace DevExpress.Xpo
 
-    <NonPersistent>
+    <NonPersistent, TypeDescriptionProvider(GetType(Helpers.XPTypeDescriptionProvider))>
     Public MustInherit Class PersistentBase
         Implements INotifyPropertyChanged, IXPClassInfoProvider, ISessionProvider, IEvaluatorSource
 

@@ -159,3 +159,204 @@ Namespace DevExpress.Xpo
     End Class
 
 End Namespace
+
+Namespace DevExpress.Xpo.Helpers
+
+    ''' <summary>Adds Ref! and Ref!Key properties to persistent objects, so simple bindings can use them.</summary>
+    Public Class XPTypeDescriptionProvider
+        Inherits TypeDescriptionProvider
+
+        Private Shared ReadOnly cache As New Dictionary(Of Type, PropertyDescriptorCollection)
+
+        Public Sub New()
+            MyBase.New(TypeDescriptor.GetProvider(GetType(Object)))
+        End Sub
+
+        Public Overrides Function GetTypeDescriptor(objectType As Type, instance As Object) As ICustomTypeDescriptor
+            Return New XPTypeDescriptor(MyBase.GetTypeDescriptor(objectType, instance), objectType)
+        End Function
+
+        ''' <summary>A reflected property that reports changes through the object's PropertyChanged event.</summary>
+        Private Class NotifyingPropertyDescriptor
+            Inherits PropertyDescriptor
+
+            Private ReadOnly fInner As PropertyDescriptor
+            Private ReadOnly fHandlers As New Dictionary(Of Object, PropertyChangedEventHandler)(RefComparer.Instance)
+
+            Public Sub New(inner As PropertyDescriptor)
+                MyBase.New(inner)
+                fInner = inner
+            End Sub
+
+            Public Overrides ReadOnly Property ComponentType As Type
+                Get
+                    Return fInner.ComponentType
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property IsReadOnly As Boolean
+                Get
+                    Return fInner.IsReadOnly
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property PropertyType As Type
+                Get
+                    Return fInner.PropertyType
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property SupportsChangeEvents As Boolean
+                Get
+                    Return True
+                End Get
+            End Property
+
+            Public Overrides Function GetValue(component As Object) As Object
+                Return fInner.GetValue(component)
+            End Function
+
+            Public Overrides Sub SetValue(component As Object, value As Object)
+                fInner.SetValue(component, value)
+            End Sub
+
+            Public Overrides Function CanResetValue(component As Object) As Boolean
+                Return fInner.CanResetValue(component)
+            End Function
+
+            Public Overrides Sub ResetValue(component As Object)
+                fInner.ResetValue(component)
+            End Sub
+
+            Public Overrides Function ShouldSerializeValue(component As Object) As Boolean
+                Return fInner.ShouldSerializeValue(component)
+            End Function
+
+            Public Overrides Sub AddValueChanged(component As Object, handler As EventHandler)
+                MyBase.AddValueChanged(component, handler)
+                Dim npc = TryCast(component, INotifyPropertyChanged)
+                If npc Is Nothing OrElse fHandlers.ContainsKey(component) Then Return
+                Dim h As PropertyChangedEventHandler = Sub(sender, e) If String.IsNullOrEmpty(e.PropertyName) OrElse e.PropertyName = Name Then OnValueChanged(sender, EventArgs.Empty)
+                fHandlers(component) = h
+                AddHandler npc.PropertyChanged, h
+            End Sub
+
+            Public Overrides Sub RemoveValueChanged(component As Object, handler As EventHandler)
+                MyBase.RemoveValueChanged(component, handler)
+                Dim h As PropertyChangedEventHandler = Nothing
+                If fHandlers.TryGetValue(component, h) AndAlso GetValueChangedHandler(component) Is Nothing Then
+                    RemoveHandler DirectCast(component, INotifyPropertyChanged).PropertyChanged, h
+                    fHandlers.Remove(component)
+                End If
+            End Sub
+        End Class
+
+        Private Class MemberChangedEventDescriptor
+            Inherits EventDescriptor
+
+            Private ReadOnly fType As Type
+            Private ReadOnly fMember As String
+            Private ReadOnly fHandlers As New Dictionary(Of Tuple(Of Object, [Delegate]), PropertyChangedEventHandler)
+
+            Public Sub New(componentType As Type, member As String)
+                MyBase.New(member & "Changed", Nothing)
+                fType = componentType
+                fMember = member
+            End Sub
+
+            Public Overrides ReadOnly Property ComponentType As Type
+                Get
+                    Return fType
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property EventType As Type
+                Get
+                    Return GetType(EventHandler)
+                End Get
+            End Property
+
+            Public Overrides ReadOnly Property IsMulticast As Boolean
+                Get
+                    Return True
+                End Get
+            End Property
+
+            Public Overrides Sub AddEventHandler(component As Object, value As [Delegate])
+                Dim npc = TryCast(component, INotifyPropertyChanged)
+                If npc Is Nothing OrElse value Is Nothing Then Return
+                Dim h As PropertyChangedEventHandler = Sub(sender, e) If String.IsNullOrEmpty(e.PropertyName) OrElse e.PropertyName = fMember Then value.DynamicInvoke(sender, EventArgs.Empty)
+                SyncLock fHandlers
+                    fHandlers(Tuple.Create(component, value)) = h
+                End SyncLock
+                AddHandler npc.PropertyChanged, h
+            End Sub
+
+            Public Overrides Sub RemoveEventHandler(component As Object, value As [Delegate])
+                Dim h As PropertyChangedEventHandler = Nothing
+                Dim key = Tuple.Create(component, value)
+                SyncLock fHandlers
+                    If Not fHandlers.TryGetValue(key, h) Then Return
+                    fHandlers.Remove(key)
+                End SyncLock
+                RemoveHandler DirectCast(component, INotifyPropertyChanged).PropertyChanged, h
+            End Sub
+        End Class
+
+        Private Class XPTypeDescriptor
+            Inherits CustomTypeDescriptor
+
+            Private ReadOnly fType As Type
+
+            Public Sub New(parent As ICustomTypeDescriptor, objectType As Type)
+                MyBase.New(parent)
+                fType = objectType
+            End Sub
+
+            Public Overrides Function GetProperties() As PropertyDescriptorCollection
+                Return Extend(MyBase.GetProperties(), True)
+            End Function
+
+            ''' <summary>A MemberChanged event per member, raised from PropertyChanged (bindings that listen for such events refresh).</summary>
+            Public Overrides Function GetEvents() As EventDescriptorCollection
+                Return ExtendEvents(MyBase.GetEvents())
+            End Function
+
+            Public Overrides Function GetEvents(attributes() As Attribute) As EventDescriptorCollection
+                Return ExtendEvents(MyBase.GetEvents(attributes))
+            End Function
+
+            Private Function ExtendEvents(events As EventDescriptorCollection) As EventDescriptorCollection
+                If fType Is Nothing OrElse Not GetType(PersistentBase).IsAssignableFrom(fType) Then Return events
+                Dim list = events.Cast(Of EventDescriptor)().ToList()
+                For Each m In Metadata.XPDictionary.Default.GetClassInfo(fType).Members
+                    If events.Find(m.Name & "Changed", False) Is Nothing Then list.Add(New MemberChangedEventDescriptor(fType, m.Name))
+                Next
+                Return New EventDescriptorCollection(list.ToArray(), True)
+            End Function
+
+            Public Overrides Function GetProperties(attributes() As Attribute) As PropertyDescriptorCollection
+                Return Extend(MyBase.GetProperties(attributes), attributes Is Nothing OrElse attributes.Length = 0)
+            End Function
+
+            Private Function Extend(props As PropertyDescriptorCollection, useCache As Boolean) As PropertyDescriptorCollection
+                If fType Is Nothing OrElse Not GetType(PersistentBase).IsAssignableFrom(fType) Then Return props
+                SyncLock cache
+                    Dim result As PropertyDescriptorCollection = Nothing
+                    If useCache AndAlso cache.TryGetValue(fType, result) Then Return result
+                    Dim ci = Metadata.XPDictionary.Default.GetClassInfo(fType)
+                    Dim list = props.Cast(Of PropertyDescriptor)().Select(Function(pd) If(ci.FindMember(pd.Name) Is Nothing, pd, New NotifyingPropertyDescriptor(pd))).ToList()
+                    For Each m In ci.Members
+                        If m.ReferenceType Is Nothing Then Continue For
+                        list.Add(New XPPropertyDescriptor(Nothing, ci, m.Name & "!"))
+                        list.Add(New XPPropertyDescriptor(Nothing, ci, m.Name & "!Key"))
+                    Next
+                    result = New PropertyDescriptorCollection(list.ToArray(), True)
+                    If useCache Then cache(fType) = result
+                    Return result
+                End SyncLock
+            End Function
+        End Class
+    End Class
+
+End Namespace
