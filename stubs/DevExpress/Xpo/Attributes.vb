@@ -105,6 +105,16 @@ Namespace DevExpress.Xpo
         Public Property Name As String
     End Class
 
+    ''' <summary>The caption of a member; read wherever System.ComponentModel.DisplayNameAttribute is.</summary>
+    <AttributeUsage(AttributeTargets.Property Or AttributeTargets.Field Or AttributeTargets.Class)>
+    Public NotInheritable Class DisplayNameAttribute
+        Inherits System.ComponentModel.DisplayNameAttribute
+
+        Public Sub New(displayName As String)
+            MyBase.New(displayName)
+        End Sub
+    End Class
+
     <AttributeUsage(AttributeTargets.Property Or AttributeTargets.Field)>
     Public NotInheritable Class MemberDesignTimeVisibilityAttribute
         Inherits Attribute

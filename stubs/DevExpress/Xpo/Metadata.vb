@@ -306,7 +306,7 @@ Namespace DevExpress.Xpo.Metadata
 
         Public ReadOnly Property DisplayName As String
             Get
-                Dim d = TryCast(FindAttributeInfo(GetType(DisplayNameAttribute)), DisplayNameAttribute)
+                Dim d = TryCast(FindAttributeInfo(GetType(System.ComponentModel.DisplayNameAttribute)), System.ComponentModel.DisplayNameAttribute)
                 Return If(d IsNot Nothing AndAlso Not String.IsNullOrEmpty(d.DisplayName), d.DisplayName, Name)
             End Get
         End Property
