@@ -319,6 +319,7 @@ Namespace DevExpress.Data.Filtering
 
         Friend Shared Function FormatValue(v As Object) As String
             If v Is Nothing OrElse TypeOf v Is DBNull Then Return "Null"
+            If TypeOf v Is IEvaluatorSource Then Return FormatValue(DirectCast(v, IEvaluatorSource).KeyValue())
             Select Case True
                 Case TypeOf v Is String : Return "'" & CStr(v).Replace("'", "''") & "'"
                 Case TypeOf v Is Char : Return "'" & CStr(v).Replace("'", "''") & "'c"
