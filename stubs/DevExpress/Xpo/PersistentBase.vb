@@ -163,10 +163,15 @@ Namespace DevExpress.Xpo
         Protected Function GetCollection(Of T)(propertyName As String) As XPCollection(Of T)
             Dim c As XPBaseCollection = Nothing
             If Not fCollections.TryGetValue(propertyName, c) Then
-                c = New XPCollection(Of T)(fSession, Me, ClassInfo.GetMember(propertyName))
+                c = CreateCollection(Of T)(ClassInfo.GetMember(propertyName))
                 fCollections(propertyName) = c
             End If
             Return DirectCast(c, XPCollection(Of T))
+        End Function
+
+        ''' <summary>Makes the collection GetCollection hands out; override to use a subclass of XPCollection(Of T).</summary>
+        Protected Overridable Function CreateCollection(Of T)([property] As XPMemberInfo) As XPCollection(Of T)
+            Return New XPCollection(Of T)(fSession, Me, [property])
         End Function
 
         Protected Function GetCollection(propertyName As String) As XPCollection

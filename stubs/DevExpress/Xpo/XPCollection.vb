@@ -526,8 +526,10 @@ Namespace DevExpress.Xpo
             CriteriaEvaluationBehavior = behavior
         End Sub
 
-        Friend Sub New(session As Session, owner As PersistentBase, member As XPMemberInfo)
+        Public Sub New(session As Session, theOwner As Object, refProperty As XPMemberInfo)
             Me.Session = session
+            Dim member = refProperty
+            Dim owner = DirectCast(theOwner, PersistentBase)
             fClassInfo = member.CollectionElementType
             Me.Owner = owner
             OwnerMember = member
@@ -615,11 +617,12 @@ Namespace DevExpress.Xpo
             Next
         End Sub
 
-        Friend Sub New(session As Session, owner As PersistentBase, member As XPMemberInfo)
+        ''' <summary>The collection end of an association of the owner object (what GetCollection makes).</summary>
+        Public Sub New(session As Session, theOwner As Object, refProperty As XPMemberInfo)
             Me.Session = session
-            Me.Owner = owner
-            OwnerMember = member
-            RefMember = member.GetAssociatedMember()
+            Me.Owner = DirectCast(theOwner, PersistentBase)
+            OwnerMember = refProperty
+            RefMember = refProperty.GetAssociatedMember()
         End Sub
 
         Public Overrides ReadOnly Property ObjectClassInfo As XPClassInfo
