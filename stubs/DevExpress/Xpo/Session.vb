@@ -24,7 +24,7 @@ Namespace DevExpress.Xpo
         Inherits Component
 
         Friend ConstructingForLoad As Boolean
-        Private ReadOnly identity As New Dictionary(Of String, PersistentBase)
+        Private ReadOnly identity As New Dictionary(Of String, List(Of PersistentBase))
         Private ReadOnly toSave As New List(Of PersistentBase)
         Private ReadOnly toDelete As New List(Of PersistentBase)
         Private ReadOnly newObjects As New HashSet(Of Object)(RefComparer.Instance)
@@ -100,8 +100,19 @@ Namespace DevExpress.Xpo
 #End Region
 
 #Region "Identity and loading"
-        Private Shared Function IdKey(ci As XPClassInfo, key As Object) As String
-            Return ci.KeyRoot.FullName & "|" & ObjectStore.ToText(key)
+        Private Shared Function IdKey(key As Object) As String
+            Return ObjectStore.ToText(key)
+        End Function
+
+        ''' <summary>The loaded object of the class (or a descendant) with the key; classes may reuse each other's keys.</summary>
+        Private Function FindLoaded(classType As Type, key As Object) As PersistentBase
+            Dim list As List(Of PersistentBase) = Nothing
+            If identity.TryGetValue(IdKey(key), list) Then
+                For Each o In list
+                    If classType.IsInstanceOfType(o) Then Return o
+                Next
+            End If
+            Return Nothing
         End Function
 
         Private Shared Function IsEmptyKey(key As Object) As Boolean
@@ -119,15 +130,21 @@ Namespace DevExpress.Xpo
             Dim ci = obj.ClassInfo
             If ci.KeyProperty Is Nothing Then Return
             Dim key = ci.GetId(obj)
-            If Not IsEmptyKey(key) Then identity(IdKey(ci, key)) = obj
+            If IsEmptyKey(key) Then Return
+            Dim list As List(Of PersistentBase) = Nothing
+            If Not identity.TryGetValue(IdKey(key), list) Then
+                list = New List(Of PersistentBase)
+                identity(IdKey(key)) = list
+            End If
+            list.RemoveAll(Function(o) o.GetType() Is obj.GetType())
+            list.Add(obj)
         End Sub
 
         Private Sub UnregisterIdentity(obj As PersistentBase)
             Dim ci = obj.ClassInfo
             If ci.KeyProperty Is Nothing Then Return
-            Dim k = IdKey(ci, ci.GetId(obj))
-            Dim found As PersistentBase = Nothing
-            If identity.TryGetValue(k, found) AndAlso found Is obj Then identity.Remove(k)
+            Dim list As List(Of PersistentBase) = Nothing
+            If identity.TryGetValue(IdKey(ci.GetId(obj)), list) Then list.Remove(obj)
         End Sub
 
         ''' <summary>Makes an object for loading: no AfterConstruction, not counted as new.</summary>
@@ -193,8 +210,8 @@ Namespace DevExpress.Xpo
         Friend Function LoadFromRecord(concreteType As Type, record As Dictionary(Of String, Object)) As PersistentBase
             Dim ci = Dictionary.GetClassInfo(concreteType)
             Dim key = record(ci.KeyProperty.Name)
-            Dim existing As PersistentBase = Nothing
-            If identity.TryGetValue(IdKey(ci, key), existing) Then Return existing
+            Dim existing = FindLoaded(concreteType, key)
+            If existing IsNot Nothing Then Return existing
             Dim obj = CreateForLoad(concreteType)
             obj.fLoading += 1
             ci.KeyProperty.SetValue(obj, key)
@@ -242,8 +259,8 @@ Namespace DevExpress.Xpo
             Catch ex As FormatException
                 Return Nothing
             End Try
-            Dim found As PersistentBase = Nothing
-            If identity.TryGetValue(IdKey(classInfo, key), found) AndAlso classInfo.ClassType.IsInstanceOfType(found) Then Return found
+            Dim found = FindLoaded(classInfo.ClassType, key)
+            If found IsNot Nothing Then Return found
             Return FetchByKey(classInfo, key)
         End Function
 
@@ -648,7 +665,7 @@ Namespace DevExpress.Xpo
         End Sub
 
         Friend Sub ResetCollections()
-            For Each o In identity.Values.ToList()
+            For Each o In identity.Values.SelectMany(Function(l) l).ToList()
                 o.ResetCollections()
             Next
             For Each o In newObjects
@@ -661,7 +678,7 @@ Namespace DevExpress.Xpo
         End Sub
 
         Public Function GetLoadedObjects(classInfo As XPClassInfo) As ICollection
-            Return identity.Values.Where(Function(o) classInfo.ClassType.IsInstanceOfType(o)).ToList()
+            Return identity.Values.SelectMany(Function(l) l).Where(Function(o) classInfo.ClassType.IsInstanceOfType(o)).ToList()
         End Function
 
         Public Function BeginNestedUnitOfWork() As NestedUnitOfWork
