@@ -365,6 +365,23 @@ Namespace DevExpress.Xpo.Metadata
             End Get
         End Property
 
+        Public ReadOnly Property IsManyToMany As Boolean
+            Get
+                If Not IsAssociationList Then Return False
+                Dim other = GetAssociatedMember()
+                Return other IsNot Nothing AndAlso other.IsCollection
+            End Get
+        End Property
+
+        ''' <summary>Which end of a many-to-many association this is (the store keeps links as A-B pairs).</summary>
+        Friend ReadOnly Property IsSideA As Boolean
+            Get
+                Dim other = GetAssociatedMember()
+                Dim mine = PropertyInfo.DeclaringType.FullName & "." & Name
+                Return other Is Nothing OrElse String.CompareOrdinal(mine, other.PropertyInfo.DeclaringType.FullName & "." & other.Name) <= 0
+            End Get
+        End Property
+
         Public ReadOnly Property IsAggregated As Boolean
             Get
                 Return HasAttribute(GetType(AggregatedAttribute))

@@ -59,12 +59,15 @@ Namespace DevExpress.Xpo
         Private ReadOnly tables As New Dictionary(Of Type, Dictionary(Of Object, Dictionary(Of String, Object)))
         Private ReadOnly unknown As New List(Of XElement)
         Private ReadOnly counters As New Dictionary(Of Type, Long)
+        Private ReadOnly links As New Dictionary(Of String, HashSet(Of Tuple(Of String, String)))
+        Private Const LinkElement As String = "XpoAssociationLink"
 
         Public Property FilePath As String
 
         Public Sub Open(dataFile As String, seedFile As String)
             SyncLock Lock
                 tables.Clear()
+                links.Clear()
                 unknown.Clear()
                 counters.Clear()
                 FilePath = dataFile
@@ -81,6 +84,10 @@ Namespace DevExpress.Xpo
             SyncLock Lock
                 Dim pending As New List(Of Tuple(Of XPClassInfo, Dictionary(Of String, Object)))
                 For Each el In doc.Root.Elements()
+                    If el.Name.LocalName = LinkElement Then
+                        LinkSet(CStr(el.Attribute("Name"))).Add(Tuple.Create(CStr(el.Attribute("A")), CStr(el.Attribute("B"))))
+                        Continue For
+                    End If
                     Dim ci = XPDictionary.Default.QueryClassInfo(el.Name.LocalName)
                     If ci Is Nothing OrElse ci.KeyProperty Is Nothing Then
                         unknown.Add(el)
@@ -132,6 +139,11 @@ Namespace DevExpress.Xpo
                 Next
                 For Each el In unknown
                     root.Add(el)
+                Next
+                For Each pair In links
+                    For Each l In pair.Value
+                        root.Add(New XElement(LinkElement, New XAttribute("Name", pair.Key), New XAttribute("A", l.Item1), New XAttribute("B", l.Item2)))
+                    Next
                 Next
                 Dim dir = Path.GetDirectoryName(Path.GetFullPath(FilePath))
                 If Not Directory.Exists(dir) Then Directory.CreateDirectory(dir)
@@ -229,6 +241,32 @@ Namespace DevExpress.Xpo
         Public Sub Remove(concreteType As Type, key As Object)
             SyncLock Lock
                 Table(concreteType).Remove(key)
+            End SyncLock
+        End Sub
+
+        Private Function LinkSet(association As String) As HashSet(Of Tuple(Of String, String))
+            Dim result As HashSet(Of Tuple(Of String, String)) = Nothing
+            If Not links.TryGetValue(association, result) Then
+                result = New HashSet(Of Tuple(Of String, String))
+                links(association) = result
+            End If
+            Return result
+        End Function
+
+        ''' <summary>Keys linked to the owner key in a many-to-many association (ownerIsA: the owner is on side A).</summary>
+        Public Function LinkedKeys(association As String, ownerIsA As Boolean, ownerKey As String) As List(Of String)
+            SyncLock Lock
+                Return LinkSet(association).Where(Function(l) If(ownerIsA, l.Item1, l.Item2) = ownerKey).Select(Function(l) If(ownerIsA, l.Item2, l.Item1)).ToList()
+            End SyncLock
+        End Function
+
+        Public Sub SetLinks(association As String, ownerIsA As Boolean, ownerKey As String, otherKeys As IEnumerable(Of String))
+            SyncLock Lock
+                Dim setOf = LinkSet(association)
+                setOf.RemoveWhere(Function(l) If(ownerIsA, l.Item1, l.Item2) = ownerKey)
+                For Each k In otherKeys
+                    setOf.Add(If(ownerIsA, Tuple.Create(ownerKey, k), Tuple.Create(k, ownerKey)))
+                Next
             End SyncLock
         End Sub
 

@@ -241,6 +241,17 @@ Namespace DevExpress.Xpo
             Return result
         End Function
 
+        ''' <summary>The objects on the other end of a many-to-many association of the owner.</summary>
+        Friend Overridable Function LoadManyToMany(owner As PersistentBase, member As XPMemberInfo) As List(Of Object)
+            Dim result As New List(Of Object)
+            If IsNewObject(owner) Then Return result
+            For Each k In ObjectStore.Instance.LinkedKeys(member.AssociationName, member.IsSideA, ObjectStore.ToText(owner.ClassInfo.GetId(owner)))
+                Dim o = TryCast(GetObjectByKey(member.CollectionElementType, k), PersistentBase)
+                If o IsNot Nothing AndAlso Not o.IsDeleted Then result.Add(o)
+            Next
+            Return result
+        End Function
+
         Friend Overridable Sub ReloadFromSource(obj As PersistentBase)
             Dim ci = obj.ClassInfo
             Dim concrete As Type = Nothing
@@ -499,6 +510,9 @@ Namespace DevExpress.Xpo
                             Delete(item)
                         ElseIf other IsNot Nothing AndAlso Not other.IsCollection AndAlso other.GetValue(item) Is obj Then
                             other.SetValue(item, Nothing)
+                        ElseIf other IsNot Nothing AndAlso other.IsCollection Then
+                            DirectCast(other.GetValue(item), XPBaseCollection).BaseRemove(obj)
+                            MarkChanged(DirectCast(item, PersistentBase))
                         End If
                     Next
                 ElseIf m.IsAssociation AndAlso m.ReferenceType IsNot Nothing Then
@@ -598,8 +612,19 @@ Namespace DevExpress.Xpo
                     store.Write(o.GetType(), ci.GetId(o), record)
                     RegisterIdentity(o)
                 Next
+                For Each o In saved
+                    For Each m In o.ClassInfo.Members
+                        Dim c As XPBaseCollection = Nothing
+                        If Not m.IsManyToMany OrElse Not o.fCollections.TryGetValue(m.Name, c) OrElse c.LoadedObjects Is Nothing Then Continue For
+                        Dim keys = c.LoadedObjects.OfType(Of PersistentBase)().Where(Function(x) Not x.IsDeleted AndAlso Not IsEmptyKey(x.ClassInfo.GetId(x))).Select(Function(x) ObjectStore.ToText(x.ClassInfo.GetId(x)))
+                        store.SetLinks(m.AssociationName, m.IsSideA, ObjectStore.ToText(o.ClassInfo.GetId(o)), keys.ToList())
+                    Next
+                Next
                 For Each o In toDelete
                     store.Remove(o.GetType(), o.ClassInfo.GetId(o))
+                    For Each m In o.ClassInfo.Members
+                        If m.IsManyToMany Then store.SetLinks(m.AssociationName, m.IsSideA, ObjectStore.ToText(o.ClassInfo.GetId(o)), New String() {})
+                    Next
                     UnregisterIdentity(o)
                 Next
             End SyncLock
@@ -783,6 +808,12 @@ Namespace DevExpress.Xpo
             End Try
         End Sub
 
+        Friend Overrides Function LoadManyToMany(owner As PersistentBase, member As XPMemberInfo) As List(Of Object)
+            Dim p As PersistentBase = Nothing
+            If Not toParent.TryGetValue(owner, p) Then Return New List(Of Object)
+            Return DirectCast(member.GetValue(p), IEnumerable).Cast(Of Object)().Select(Function(o) GetNestedObject(o)).ToList()
+        End Function
+
         Public Overrides Function IsNewObject(theObject As Object) As Boolean
             If MyBase.IsNewObject(theObject) Then Return True
             Dim p As PersistentBase = Nothing
@@ -803,6 +834,14 @@ Namespace DevExpress.Xpo
                 Dim p = toParent(n)
                 CopyValues(n, p, AddressOf GetParentObject)
                 Parent.MarkChanged(p)
+            Next
+            For Each n In saved
+                For Each m In n.ClassInfo.Members
+                    Dim c As XPBaseCollection = Nothing
+                    If Not m.IsManyToMany OrElse Not n.fCollections.TryGetValue(m.Name, c) OrElse c.LoadedObjects Is Nothing Then Continue For
+                    Dim items = c.LoadedObjects.Where(Function(x) Not DirectCast(x, PersistentBase).IsDeleted).Select(Function(x) GetParentObject(x)).Where(Function(x) x IsNot Nothing).ToList()
+                    DirectCast(m.GetValue(toParent(n)), XPBaseCollection).SetLinkedObjects(items)
+                Next
             Next
             For Each n In PendingDeletes.ToList()
                 Dim p As PersistentBase = Nothing

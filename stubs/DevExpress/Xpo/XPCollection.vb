@@ -144,8 +144,10 @@ Namespace DevExpress.Xpo
             If Not LoadingEnabled OrElse ci Is Nothing Then
                 list = New List(Of Object)
             ElseIf IsAssociation Then
-                If RefMember Is Nothing OrElse RefMember.IsCollection Then
+                If RefMember Is Nothing Then
                     list = New List(Of Object)
+                ElseIf RefMember.IsCollection Then
+                    list = Owner.Session.LoadManyToMany(Owner, OwnerMember)
                 Else
                     list = Owner.Session.QueryObjects(ci, Nothing, True).Where(Function(o) RefMember.GetValue(o) Is Owner).ToList()
                     If fCriteria IsNot Nothing Then
@@ -283,7 +285,7 @@ Namespace DevExpress.Xpo
 
         ''' <summary>Removes from the list only.</summary>
         Public Function BaseRemove(theObject As Object) As Boolean
-            If Not fLoaded Then Return False
+            Load()
             Dim index = Visible.IndexOf(theObject)
             If Not fObjects.Contains(theObject) Then Return False
             OnCollectionChanged(New XPCollectionChangedEventArgs(XPCollectionChangedType.BeforeRemove, theObject, index))
@@ -299,15 +301,47 @@ Namespace DevExpress.Xpo
         Protected Function AddObject(newObject As Object) As Integer
             Dim index = BaseAdd(newObject)
             If IsAssociation AndAlso RefMember IsNot Nothing AndAlso Not RefMember.IsCollection AndAlso RefMember.GetValue(newObject) IsNot Owner Then RefMember.SetValue(newObject, Owner)
+            If IsAssociation AndAlso RefMember IsNot Nothing AndAlso RefMember.IsCollection Then LinkChanged(newObject, True)
             Return Visible.IndexOf(newObject)
         End Function
 
         Protected Function RemoveObject(theObject As Object) As Boolean
             Dim removed = BaseRemove(theObject)
             If IsAssociation AndAlso RefMember IsNot Nothing AndAlso Not RefMember.IsCollection AndAlso RefMember.GetValue(theObject) Is Owner Then RefMember.SetValue(theObject, Nothing)
+            If IsAssociation AndAlso RefMember IsNot Nothing AndAlso RefMember.IsCollection Then LinkChanged(theObject, False)
             If DeleteObjectOnRemove Then Session.Delete(theObject)
             Return removed
         End Function
+
+        ''' <summary>Many-to-many: the other object's collection follows, and both objects count as changed.</summary>
+        Private Sub LinkChanged(other As Object, added As Boolean)
+            Dim p = TryCast(other, PersistentBase)
+            If p Is Nothing Then Return
+            Dim oc = TryCast(RefMember.GetValue(p), XPBaseCollection)
+            If oc IsNot Nothing Then
+                If added AndAlso oc.BaseIndexOf(Owner) < 0 Then oc.BaseAdd(Owner)
+                If Not added Then oc.BaseRemove(Owner)
+            End If
+            Owner.Session.MarkChanged(Owner)
+            Owner.Session.MarkChanged(p)
+        End Sub
+
+        ''' <summary>Makes the loaded objects equal to the given ones (nested commit of a many-to-many end).</summary>
+        Friend Sub SetLinkedObjects(objects As List(Of Object))
+            Load()
+            For Each o In fObjects.Where(Function(x) Not objects.Contains(x)).ToList()
+                RemoveObject(o)
+            Next
+            For Each o In objects
+                If Not fObjects.Contains(o) Then AddObject(o)
+            Next
+        End Sub
+
+        Friend ReadOnly Property LoadedObjects As List(Of Object)
+            Get
+                Return If(fLoaded, fObjects, Nothing)
+            End Get
+        End Property
 
         Private Function IListAdd(value As Object) As Integer Implements IList.Add
             Return AddObject(value)
