@@ -351,8 +351,12 @@ Namespace DevExpress.Xpo
         Public Property SkipReturnedRecords As Integer
         Public Property CriteriaEvaluationBehavior As PersistentCriteriaEvaluationBehavior
 
-        ''' <summary>Not used by the in-memory store; kept so callers can set it.</summary>
-        Public Property TargetCollection As Object
+        ''' <summary>The loaded rows as a bindable list (the view itself).</summary>
+        Public ReadOnly Property TargetCollection As IList
+            Get
+                Return Me
+            End Get
+        End Property
 
         Public ReadOnly Property IsLoaded As Boolean
             Get
