@@ -38,7 +38,6 @@ Namespace DevExpress.Data
     ''' <summary>An item of a tree a user picks from (filter editor columns).</summary>
     Public Interface ITreeSelectableItem
         ReadOnly Property Parent As ITreeSelectableItem
-        ReadOnly Property Children As IList
     End Interface
 
 End Namespace
