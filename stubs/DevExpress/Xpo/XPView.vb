@@ -384,6 +384,10 @@ Namespace DevExpress.Xpo
             Return AddProperty(name, [property], group, True, SortDirection.None)
         End Function
 
+        Public Function AddProperty(name As String, [property] As CriteriaOperator, group As Boolean, fetch As Boolean) As ViewProperty
+            Return AddProperty(name, [property], group, fetch, SortDirection.None)
+        End Function
+
         Public Function AddProperty(name As String, [property] As CriteriaOperator, group As Boolean, fetch As Boolean, sorting As SortDirection) As ViewProperty
             Dim p As New ViewProperty(name, sorting, [property], group, fetch)
             Properties.Add(p)

@@ -122,7 +122,7 @@ Namespace DevExpress.Data.Filtering
         Public Shared Function TryParse(criteria As String, ParamArray parameters As Object()) As CriteriaOperator
             Try
                 Return CriteriaParser.Parse(criteria, parameters)
-            Catch ex As CriteriaParserException
+            Catch ex As Exception
                 Return Nothing
             End Try
         End Function
