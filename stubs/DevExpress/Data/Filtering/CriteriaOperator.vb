@@ -644,15 +644,20 @@ Namespace DevExpress.Data.Filtering
         End Sub
 
         Public Sub New(collectionProperty As String, aggregatedExpression As String, type As Aggregate, condition As CriteriaOperator)
-            Me.New(If(collectionProperty Is Nothing, Nothing, New OperandProperty(collectionProperty)), If(aggregatedExpression Is Nothing, Nothing, New OperandProperty(aggregatedExpression)), type, condition)
+            Me.New(If(String.IsNullOrEmpty(collectionProperty), Nothing, New OperandProperty(collectionProperty)), aggregatedExpression, type, condition)
+        End Sub
+
+        ''' <summary>The expression is given as text; an empty text means none (as for Count and Exists).</summary>
+        Public Sub New(collectionProperty As OperandProperty, aggregatedExpression As String, type As Aggregate, condition As CriteriaOperator)
+            Me.New(collectionProperty, If(String.IsNullOrEmpty(aggregatedExpression), CType(Nothing, CriteriaOperator), CriteriaOperator.Parse(aggregatedExpression)), type, condition)
         End Sub
 
         Public Sub New(collectionProperty As OperandProperty, type As Aggregate, condition As CriteriaOperator)
-            Me.New(collectionProperty, Nothing, type, condition)
+            Me.New(collectionProperty, CType(Nothing, CriteriaOperator), type, condition)
         End Sub
 
         Public Sub New(collectionProperty As String, type As Aggregate)
-            Me.New(New OperandProperty(collectionProperty), Nothing, type, Nothing)
+            Me.New(New OperandProperty(collectionProperty), CType(Nothing, CriteriaOperator), type, Nothing)
         End Sub
 
         Public Property CollectionProperty As OperandProperty
@@ -685,7 +690,7 @@ Namespace DevExpress.Data.Filtering
         End Sub
 
         Public Sub New(collectionProperty As OperandProperty, condition As CriteriaOperator)
-            MyBase.New(collectionProperty, Nothing, Aggregate.Exists, condition)
+            MyBase.New(collectionProperty, CType(Nothing, CriteriaOperator), Aggregate.Exists, condition)
         End Sub
 
         Public Sub New(collectionProperty As String, condition As CriteriaOperator)
