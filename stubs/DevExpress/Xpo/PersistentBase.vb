@@ -18,6 +18,8 @@ Namespace DevExpress.Xpo
         Public Sub New(session As Session)
             fSession = If(session, XpoDefault.Session)
             If fSession.ConstructingForLoad Then
+                ' Consumed here, so objects the constructor itself creates are new objects.
+                fSession.ConstructingForLoad = False
                 fLoading = 1
             Else
                 fSession.RegisterNewObject(Me)
