@@ -78,8 +78,6 @@ Namespace DevExpress.Xpo
             End Get
         End Property
 
-        Public Property LockingOption As Integer
-        Public Property OptimisticLockingReadBehavior As Integer
 
 #Region "Class info"
         Public Function GetClassInfo(Of T)() As XPClassInfo

@@ -89,10 +89,7 @@ Namespace DevExpress.Xpo
         Public Property DeleteObjectOnRemove As Boolean
         Public Property TopReturnedObjects As Integer
         Public Property SkipReturnedObjects As Integer
-        Public Property SelectDeleted As Boolean
-        Public Property CaseSensitive As Boolean
         Public Property CriteriaEvaluationBehavior As PersistentCriteriaEvaluationBehavior = PersistentCriteriaEvaluationBehavior.BeforeTransaction
-        Public Property BindingBehavior As Integer
         Public Property AllowNew As Boolean = True Implements IBindingList.AllowNew
         Public Property AllowEdit As Boolean = True Implements IBindingList.AllowEdit
         Public Property AllowRemove As Boolean = True Implements IBindingList.AllowRemove
