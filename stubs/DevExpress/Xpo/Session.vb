@@ -239,6 +239,11 @@ Namespace DevExpress.Xpo
             Return result
         End Function
 
+        ''' <summary>The objects whose reference (refMember) points to the owner: the collection end of a one-to-many association.</summary>
+        Friend Overridable Function LoadAssociation(owner As PersistentBase, member As XPMemberInfo, refMember As XPMemberInfo) As List(Of Object)
+            Return QueryObjects(member.CollectionElementType, Nothing, True).Where(Function(o) refMember.GetValue(o) Is owner).ToList()
+        End Function
+
         ''' <summary>The objects on the other end of a many-to-many association of the owner.</summary>
         Friend Overridable Function LoadManyToMany(owner As PersistentBase, member As XPMemberInfo) As List(Of Object)
             Dim result As New List(Of Object)
@@ -805,6 +810,20 @@ Namespace DevExpress.Xpo
                 obj.fLoading -= 1
             End Try
         End Sub
+
+        ''' <summary>The parent's collection mapped into this unit, then adjusted by the references changed here.</summary>
+        Friend Overrides Function LoadAssociation(owner As PersistentBase, member As XPMemberInfo, refMember As XPMemberInfo) As List(Of Object)
+            Dim p As PersistentBase = Nothing
+            Dim result As New List(Of Object)
+            If toParent.TryGetValue(owner, p) Then
+                result.AddRange(DirectCast(member.GetValue(p), IEnumerable).Cast(Of Object)().Select(Function(o) GetNestedObject(o)))
+            End If
+            Dim ci = member.CollectionElementType
+            For Each o In toParent.Keys.Concat(PendingNew).ToList()
+                If ci.ClassType.IsInstanceOfType(o) AndAlso Not result.Contains(o) Then result.Add(o)
+            Next
+            Return result.Where(Function(o) Not DirectCast(o, PersistentBase).IsDeleted AndAlso refMember.GetValue(o) Is owner).ToList()
+        End Function
 
         Friend Overrides Function LoadManyToMany(owner As PersistentBase, member As XPMemberInfo) As List(Of Object)
             Dim p As PersistentBase = Nothing

@@ -146,7 +146,7 @@ Namespace DevExpress.Xpo
                 ElseIf RefMember.IsCollection Then
                     list = Owner.Session.LoadManyToMany(Owner, OwnerMember)
                 Else
-                    list = Owner.Session.QueryObjects(ci, Nothing, True).Where(Function(o) RefMember.GetValue(o) Is Owner).ToList()
+                    list = Owner.Session.LoadAssociation(Owner, OwnerMember, RefMember)
                     If fCriteria IsNot Nothing Then
                         Dim ev As New ExpressionEvaluator(fCriteria)
                         list = list.Where(Function(o) ev.Fit(o)).ToList()
