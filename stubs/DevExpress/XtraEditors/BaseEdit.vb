@@ -1,51 +1,124 @@
-' Stand-in for DevExpress.XtraEditors editors: real WinForms controls that show and edit EditValue.
+' Stand-in for DevExpress.XtraEditors editors: real WinForms controls that show and edit EditValue; settings and events live on Properties.
+Imports DevExpress.Utils
 Imports DevExpress.XtraEditors.Controls
+Imports DevExpress.XtraEditors.Registrator
 Imports DevExpress.XtraEditors.Repository
-
-Namespace DevExpress.XtraEditors.Controls
-
-    Public Class ChangingEventArgs
-        Inherits CancelEventArgs
-
-        Public Sub New(oldValue As Object, newValue As Object)
-            Me.OldValue = oldValue
-            Me.NewValue = newValue
-        End Sub
-
-        Public ReadOnly Property OldValue As Object
-        Public Property NewValue As Object
-    End Class
-
-    Public Delegate Sub ChangingEventHandler(sender As Object, e As ChangingEventArgs)
-
-End Namespace
+Imports DevExpress.XtraEditors.ViewInfo
 
 Namespace DevExpress.XtraEditors
 
-    ''' <summary>An editor: holds EditValue, raises EditValueChanging (cancelable) and EditValueChanged.</summary>
+    ''' <summary>An editor: holds EditValue, raises EditValueChanging (cancelable) and EditValueChanged; its settings are Properties.</summary>
     Public Class BaseEdit
         Inherits BaseControl
 
+        Private Shared ReadOnly fErrorProvider As New ErrorProvider With {.BlinkStyle = ErrorBlinkStyle.NeverBlink}
         Private fEditValue As Object
-        Private fProperties As RepositoryItem
-
-        Public Event EditValueChanged As EventHandler
-        Public Event EditValueChanging As ChangingEventHandler
+        Private ReadOnly fProperties As RepositoryItem
+        Private fErrorText As String = String.Empty
+        Private fViewInfo As BaseEditViewInfo
+        Protected fLockUpdate As Integer
 
         Public Sub New()
             fProperties = CreateRepositoryItem()
             fProperties.SetOwnerEdit(Me)
+            SetStyle(ControlStyles.ResizeRedraw, True)
         End Sub
 
+        ''' <summary>The settings object for EditorTypeName (a registered custom item for a custom editor).</summary>
         Protected Overridable Function CreateRepositoryItem() As RepositoryItem
-            Return New RepositoryItem
+            Dim info = EditorRegistrationInfo.Default.Editors(EditorTypeName)
+            If info Is Nothing Then info = EditorRegistrationInfo.Default.FindByEditorType(Me.GetType())
+            Return If(info Is Nothing, New RepositoryItem(), info.CreateRepositoryItem())
         End Function
 
+        Public Overridable ReadOnly Property EditorTypeName As String
+            Get
+                Return "BaseEdit"
+            End Get
+        End Property
+
+        <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)>
         Public ReadOnly Property Properties As RepositoryItem
             Get
                 Return fProperties
             End Get
         End Property
+
+        Public Property MenuManager As Object
+        Public Property InplaceType As Integer
+        Public Property EnterMoveNextControl As Boolean
+        Public Property AutoSizeInLayoutControl As Boolean
+
+        Public Custom Event EditValueChanged As EventHandler
+            AddHandler(value As EventHandler)
+                AddHandler Properties.EditValueChanged, value
+            End AddHandler
+            RemoveHandler(value As EventHandler)
+                RemoveHandler Properties.EditValueChanged, value
+            End RemoveHandler
+            RaiseEvent(sender As Object, e As EventArgs)
+            End RaiseEvent
+        End Event
+        Public Custom Event EditValueChanging As ChangingEventHandler
+            AddHandler(value As ChangingEventHandler)
+                AddHandler Properties.EditValueChanging, value
+            End AddHandler
+            RemoveHandler(value As ChangingEventHandler)
+                RemoveHandler Properties.EditValueChanging, value
+            End RemoveHandler
+            RaiseEvent(sender As Object, e As ChangingEventArgs)
+            End RaiseEvent
+        End Event
+        Public Custom Event CustomDisplayText As CustomDisplayTextEventHandler
+            AddHandler(value As CustomDisplayTextEventHandler)
+                AddHandler Properties.CustomDisplayText, value
+            End AddHandler
+            RemoveHandler(value As CustomDisplayTextEventHandler)
+                RemoveHandler Properties.CustomDisplayText, value
+            End RemoveHandler
+            RaiseEvent(sender As Object, e As CustomDisplayTextEventArgs)
+            End RaiseEvent
+        End Event
+        Public Custom Event ParseEditValue As ConvertEditValueEventHandler
+            AddHandler(value As ConvertEditValueEventHandler)
+                AddHandler Properties.ParseEditValue, value
+            End AddHandler
+            RemoveHandler(value As ConvertEditValueEventHandler)
+                RemoveHandler Properties.ParseEditValue, value
+            End RemoveHandler
+            RaiseEvent(sender As Object, e As ConvertEditValueEventArgs)
+            End RaiseEvent
+        End Event
+        Public Custom Event FormatEditValue As ConvertEditValueEventHandler
+            AddHandler(value As ConvertEditValueEventHandler)
+                AddHandler Properties.FormatEditValue, value
+            End AddHandler
+            RemoveHandler(value As ConvertEditValueEventHandler)
+                RemoveHandler Properties.FormatEditValue, value
+            End RemoveHandler
+            RaiseEvent(sender As Object, e As ConvertEditValueEventArgs)
+            End RaiseEvent
+        End Event
+        Public Custom Event Modified As EventHandler
+            AddHandler(value As EventHandler)
+                AddHandler Properties.Modified, value
+            End AddHandler
+            RemoveHandler(value As EventHandler)
+                RemoveHandler Properties.Modified, value
+            End RemoveHandler
+            RaiseEvent(sender As Object, e As EventArgs)
+            End RaiseEvent
+        End Event
+        Public Custom Event PropertiesChanged As EventHandler
+            AddHandler(value As EventHandler)
+                AddHandler Properties.PropertiesChanged, value
+            End AddHandler
+            RemoveHandler(value As EventHandler)
+                RemoveHandler Properties.PropertiesChanged, value
+            End RemoveHandler
+            RaiseEvent(sender As Object, e As EventArgs)
+            End RaiseEvent
+        End Event
 
         <Bindable(True)>
         Public Overridable Property EditValue As Object
@@ -53,29 +126,57 @@ Namespace DevExpress.XtraEditors
                 Return fEditValue
             End Get
             Set(value As Object)
-                If Object.Equals(fEditValue, value) Then Return
-                Dim e As New ChangingEventArgs(fEditValue, value)
-                OnEditValueChanging(e)
-                If e.Cancel Then
-                    OnEditValueRejected(fEditValue)
-                    Return
-                End If
-                fEditValue = e.NewValue
-                OnEditValueChanged()
+                SetEditValue(value, False)
             End Set
         End Property
 
+        ''' <summary>Sets the value; fromUser marks the editor modified.</summary>
+        Protected Friend Function SetEditValue(value As Object, fromUser As Boolean) As Boolean
+            If Object.Equals(fEditValue, value) Then Return True
+            Dim e As New ChangingEventArgs(fEditValue, value)
+            OnEditValueChanging(e)
+            If e.Cancel Then
+                OnEditValueRejected(fEditValue)
+                Return False
+            End If
+            fEditValue = e.NewValue
+            If fromUser Then
+                IsModified = True
+                fProperties.RaiseModified(EventArgs.Empty)
+            End If
+            OnEditValueChanged()
+            Return True
+        End Function
+
         Protected Overridable Sub OnEditValueChanging(e As ChangingEventArgs)
-            RaiseEvent EditValueChanging(Me, e)
+            fProperties.RaiseEditValueChanging(e)
         End Sub
 
         ''' <summary>Called when EditValueChanging cancels a change, so the control shows the kept value again.</summary>
         Protected Overridable Sub OnEditValueRejected(kept As Object)
+            UpdateDisplay()
         End Sub
 
         Protected Overridable Sub OnEditValueChanged()
-            RaiseEvent EditValueChanged(Me, EventArgs.Empty)
+            UpdateDisplay()
+            If fViewInfo IsNot Nothing Then fViewInfo.EditValue = fEditValue
+            fProperties.RaiseEditValueChanged(EventArgs.Empty)
+            Invalidate()
         End Sub
+
+        ''' <summary>Shows the current value (DisplayText) in the control.</summary>
+        Protected Overridable Sub UpdateDisplay()
+            Invalidate()
+        End Sub
+
+        Public Overridable ReadOnly Property DisplayText As String
+            Get
+                Return fProperties.GetDisplayText(fEditValue)
+            End Get
+        End Property
+
+        Public Property OldEditValue As Object
+        Public Property IsModified As Boolean
 
         Public Property [ReadOnly] As Boolean
             Get
@@ -86,58 +187,236 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
 
+        ''' <summary>An error shown beside the editor (empty clears it).</summary>
+        Public Property ErrorText As String
+            Get
+                Return fErrorText
+            End Get
+            Set(value As String)
+                fErrorText = If(value, String.Empty)
+                fErrorProvider.SetError(Me, fErrorText)
+            End Set
+        End Property
+
+        Public Property ErrorImageOptions As New DevExpress.XtraEditors.Controls.EditorButtonImageOptions
+        Public Property ErrorIcon As Image
+
+        ''' <summary>Runs validation now; False when a Validating handler cancelled.</summary>
+        Public Overridable Function DoValidate() As Boolean
+            Return DoValidate(PopupCloseMode.Normal)
+        End Function
+
+        Public Overridable Function DoValidate(closeMode As PopupCloseMode) As Boolean
+            Dim e As New CancelEventArgs
+            OnValidating(e)
+            If e.Cancel Then Return False
+            OnValidated(EventArgs.Empty)
+            IsModified = False
+            Return True
+        End Function
+
+        Protected Overrides Sub OnValidating(e As CancelEventArgs)
+            MyBase.OnValidating(e)
+            fProperties.RaiseValidating(e)
+        End Sub
+
+        Public Overridable Sub Reset()
+            EditValue = Nothing
+        End Sub
+
+        Public Sub SendKey(e As KeyEventArgs)
+            OnKeyDown(e)
+        End Sub
+
         ''' <summary>Called by the repository item when a setting that the control shows changes.</summary>
         Protected Friend Overridable Sub OnPropertiesChanged()
+            fViewInfo = Nothing
+            UpdateDisplay()
+        End Sub
+
+        ''' <summary>The editor's layout (buttons and their bounds for a button editor).</summary>
+        Public Function GetViewInfo() As BaseEditViewInfo
+            If fViewInfo Is Nothing Then fViewInfo = fProperties.CreateViewInfo()
+            fViewInfo.OwnerEdit = Me
+            fViewInfo.EditValue = fEditValue
+            fViewInfo.Bounds = ClientRectangle
+            fViewInfo.CalcViewInfo(DevExpress.Utils.Drawing.GraphicsInfo.Default.Graphics)
+            Return fViewInfo
+        End Function
+
+        Public Overridable Function CalcBestSize() As Size
+            Using vi = fProperties.CreateViewInfo()
+                vi.EditValue = fEditValue
+                vi.Bounds = ClientRectangle
+                Return vi.CalcBestFit(DevExpress.Utils.Drawing.GraphicsInfo.Default.Graphics)
+            End Using
+        End Function
+
+        Public Function CreateViewInfo() As BaseEditViewInfo
+            Return fProperties.CreateViewInfo()
+        End Function
+
+        Public Function CreatePainter() As DevExpress.XtraEditors.Drawing.BaseEditPainter
+            Return fProperties.CreatePainter()
+        End Function
+
+        Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+            MyBase.OnKeyDown(e)
+            fProperties.RaiseKeyDown(e)
+        End Sub
+        Protected Overrides Sub OnKeyUp(e As KeyEventArgs)
+            MyBase.OnKeyUp(e)
+            fProperties.RaiseKeyUp(e)
+        End Sub
+        Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
+            MyBase.OnKeyPress(e)
+            fProperties.RaiseKeyPress(e)
+        End Sub
+        Protected Overrides Sub OnClick(e As EventArgs)
+            MyBase.OnClick(e)
+            fProperties.RaiseClick(e)
+        End Sub
+        Protected Overrides Sub OnDoubleClick(e As EventArgs)
+            MyBase.OnDoubleClick(e)
+            fProperties.RaiseDoubleClick(e)
+        End Sub
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            MyBase.OnMouseDown(e)
+            fProperties.RaiseMouseDown(e)
+        End Sub
+        Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
+            MyBase.OnMouseUp(e)
+            fProperties.RaiseMouseUp(e)
+        End Sub
+        Protected Overrides Sub OnEnter(e As EventArgs)
+            MyBase.OnEnter(e)
+            OldEditValue = fEditValue
+            fProperties.RaiseEnter(e)
+        End Sub
+        Protected Overrides Sub OnLeave(e As EventArgs)
+            MyBase.OnLeave(e)
+            fProperties.RaiseLeave(e)
+        End Sub
+
+        ''' <summary>Hooks a child control's input events to this editor's.</summary>
+        Protected Sub ForwardEvents(c As Control)
+            AddHandler c.KeyDown, Sub(s, e) OnKeyDown(e)
+            AddHandler c.KeyUp, Sub(s, e) OnKeyUp(e)
+            AddHandler c.KeyPress, Sub(s, e) OnKeyPress(e)
+            AddHandler c.Click, Sub(s, e) OnClick(e)
+            AddHandler c.DoubleClick, Sub(s, e) OnDoubleClick(e)
+            AddHandler c.MouseDown, Sub(s, e) OnMouseDown(New MouseEventArgs(e.Button, e.Clicks, e.X + c.Left, e.Y + c.Top, e.Delta))
+            AddHandler c.MouseUp, Sub(s, e) OnMouseUp(New MouseEventArgs(e.Button, e.Clicks, e.X + c.Left, e.Y + c.Top, e.Delta))
+            AddHandler c.MouseMove, Sub(s, e) OnMouseMove(New MouseEventArgs(e.Button, e.Clicks, e.X + c.Left, e.Y + c.Top, e.Delta))
+            AddHandler c.MouseWheel, Sub(s, e) OnMouseWheel(e)
+        End Sub
+
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then fErrorProvider.SetError(Me, String.Empty)
+            MyBase.Dispose(disposing)
         End Sub
     End Class
 
-    ''' <summary>A single-line text editor hosting a TextBox.</summary>
+    ''' <summary>The TextBox inside a text editor.</summary>
+    Public Class TextBoxMaskBox
+        Inherits TextBox
+        Public Sub New(owner As TextEdit)
+            OwnerEdit = owner
+        End Sub
+        Public ReadOnly Property OwnerEdit As TextEdit
+        Public Property MaskBoxText As String
+            Get
+                Return Text
+            End Get
+            Set(value As String)
+                Text = value
+            End Set
+        End Property
+        Protected Overrides Function IsInputKey(keyData As Keys) As Boolean
+            If (keyData = Keys.Down OrElse keyData = (Keys.Alt Or Keys.Down)) AndAlso TypeOf OwnerEdit Is PopupBaseEdit Then Return True
+            Return MyBase.IsInputKey(keyData)
+        End Function
+    End Class
+
+    ''' <summary>A text editor hosting a TextBox; typed text becomes EditValue (parsed to the value's type).</summary>
     Public Class TextEdit
         Inherits BaseEdit
 
-        Protected ReadOnly fBox As New TextBox With {.Dock = DockStyle.Fill, .BorderStyle = BorderStyle.FixedSingle}
+        Protected ReadOnly fBox As TextBoxMaskBox
         Private fUpdating As Boolean
+        Private fTyping As Boolean
 
         Public Sub New()
             MyBase.New()
+            fBox = New TextBoxMaskBox(Me) With {.Dock = DockStyle.Fill, .BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle}
+            SetStyle(ControlStyles.Selectable, False)
             Controls.Add(fBox)
             Height = 20
             AddHandler fBox.TextChanged, AddressOf Box_TextChanged
-            AddHandler fBox.KeyDown, Sub(s, e) OnKeyDown(e)
-            AddHandler fBox.KeyPress, Sub(s, e) OnKeyPress(e)
-            AddHandler fBox.KeyUp, Sub(s, e) OnKeyUp(e)
-            AddHandler fBox.Validating, Sub(s, e) OnValidating(e)
-            AddHandler fBox.GotFocus, Sub(s, e) OnGotFocus(e)
-            AddHandler fBox.LostFocus, Sub(s, e) OnLostFocus(e)
+            ForwardEvents(fBox)
+            AddHandler fBox.Leave, Sub() If Not ContainsFocus Then UpdateDisplay()
+            ApplyProperties()
         End Sub
 
-        Protected Overrides Function CreateRepositoryItem() As RepositoryItem
-            Return New RepositoryItemTextEdit
-        End Function
+        Public Overrides ReadOnly Property EditorTypeName As String
+            Get
+                Return "TextEdit"
+            End Get
+        End Property
 
+        <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)>
         Public Shadows ReadOnly Property Properties As RepositoryItemTextEdit
             Get
                 Return DirectCast(MyBase.Properties, RepositoryItemTextEdit)
             End Get
         End Property
 
+        Public ReadOnly Property MaskBox As TextBoxMaskBox
+            Get
+                Return fBox
+            End Get
+        End Property
+
         Private Sub Box_TextChanged(sender As Object, e As EventArgs)
             If fUpdating Then Return
-            Dim typed As Object = If(fBox.Text = String.Empty AndAlso EditValue Is Nothing, Nothing, fBox.Text)
-            EditValue = typed
+            fTyping = True
+            Try
+                OnBoxTextChanged(fBox.Text)
+            Finally
+                fTyping = False
+            End Try
+            OnTextChanged(EventArgs.Empty)
         End Sub
 
-        Protected Overrides Sub OnEditValueChanged()
-            ShowValue(EditValue)
-            MyBase.OnEditValueChanged()
+        ''' <summary>Typed text: ParseEditValue may convert it, otherwise the text is parsed to the value type.</summary>
+        Protected Overridable Sub OnBoxTextChanged(text As String)
+            Dim pe As New ConvertEditValueEventArgs(text)
+            Properties.RaiseParseEditValue(pe)
+            Dim value = If(pe.Handled, pe.Value, Properties.ParseText(text, EditValue))
+            If Not pe.Handled AndAlso text = String.Empty AndAlso (EditValue Is Nothing OrElse TypeOf EditValue Is DBNull) Then Return
+            SetEditValue(value, True)
         End Sub
 
-        Protected Overrides Sub OnEditValueRejected(kept As Object)
-            ShowValue(kept)
+        ''' <summary>True while the user's typing is being turned into EditValue.</summary>
+        Protected ReadOnly Property IsTyping As Boolean
+            Get
+                Return fTyping
+            End Get
+        End Property
+
+        Protected Overrides Sub UpdateDisplay()
+            If fBox Is Nothing OrElse fTyping Then Return
+            SetBoxText(If(fBox.Focused AndAlso Not Properties.ReadOnly, GetEditText(), DisplayText))
         End Sub
 
-        Private Sub ShowValue(value As Object)
-            Dim shown = If(value Is Nothing OrElse TypeOf value Is DBNull, String.Empty, value.ToString())
+        ''' <summary>The text shown while editing.</summary>
+        Protected Overridable Function GetEditText() As String
+            If EditValue Is Nothing OrElse TypeOf EditValue Is DBNull Then Return String.Empty
+            If Not Properties.EditFormat.IsEmpty() Then Return Properties.EditFormat.GetDisplayText(EditValue)
+            Return DisplayText
+        End Function
+
+        Protected Sub SetBoxText(shown As String)
             If fBox.Text = shown Then Return
             fUpdating = True
             Try
@@ -149,27 +428,434 @@ Namespace DevExpress.XtraEditors
 
         Public Overrides Property Text As String
             Get
-                Return fBox.Text
+                Return If(fBox Is Nothing, String.Empty, fBox.Text)
             End Get
             Set(value As String)
-                fBox.Text = value
+                If fBox IsNot Nothing Then fBox.Text = value
+            End Set
+        End Property
+
+        Public Shadows Property TabStop As Boolean
+            Get
+                Return fBox.TabStop
+            End Get
+            Set(value As Boolean)
+                fBox.TabStop = value
             End Set
         End Property
 
         Protected Friend Overrides Sub OnPropertiesChanged()
-            fBox.UseSystemPasswordChar = Properties.UseSystemPasswordChar
-            fBox.ReadOnly = Properties.ReadOnly
-            If Properties.MaxLength > 0 Then fBox.MaxLength = Properties.MaxLength
+            MyBase.OnPropertiesChanged()
+            ApplyProperties()
         End Sub
+
+        Protected Overridable Sub ApplyProperties()
+            If fBox Is Nothing Then Return
+            fBox.UseSystemPasswordChar = Properties.UseSystemPasswordChar
+            If Properties.PasswordChar <> Nothing Then fBox.PasswordChar = Properties.PasswordChar
+            fBox.ReadOnly = Properties.ReadOnly OrElse IsTextReadOnly
+            fBox.Visible = Not IsTextHidden
+            fBox.MaxLength = If(Properties.MaxLength > 0, Properties.MaxLength, 32767)
+            fBox.CharacterCasing = Properties.CharacterCasing
+            fBox.BorderStyle = If(Properties.BorderStyle = BorderStyles.NoBorder, System.Windows.Forms.BorderStyle.None, System.Windows.Forms.BorderStyle.FixedSingle)
+            Dim a = Properties.Appearance
+            If Not a.GetBackColor().IsEmpty Then fBox.BackColor = a.GetBackColor()
+            If Not a.ForeColor.IsEmpty Then fBox.ForeColor = a.ForeColor
+            If a.Options.UseFont Then fBox.Font = a.Font
+            fBox.TextAlign = If(a.TextOptions.HAlignment = HorzAlignment.Far, HorizontalAlignment.Right, If(a.TextOptions.HAlignment = HorzAlignment.Center, HorizontalAlignment.Center, HorizontalAlignment.Left))
+            If Properties.ReadOnly AndAlso Properties.UseReadOnlyAppearance AndAlso Not Properties.AppearanceReadOnly.GetBackColor().IsEmpty Then fBox.BackColor = Properties.AppearanceReadOnly.GetBackColor()
+        End Sub
+
+        Protected Overridable ReadOnly Property IsTextReadOnly As Boolean
+            Get
+                Return False
+            End Get
+        End Property
+
+        Protected Overridable ReadOnly Property IsTextHidden As Boolean
+            Get
+                Return False
+            End Get
+        End Property
 
         Protected Overrides Sub OnGotFocus(e As EventArgs)
             MyBase.OnGotFocus(e)
-            If Not fBox.Focused Then fBox.Focus()
+            If fBox.Visible AndAlso Not fBox.Focused Then fBox.Focus()
+        End Sub
+
+        Protected Overrides Sub [Select](directed As Boolean, forward As Boolean)
+            If fBox.Visible Then fBox.Select() Else MyBase.Select(directed, forward)
+        End Sub
+
+        Protected Overrides Sub OnEnter(e As EventArgs)
+            MyBase.OnEnter(e)
+            If Not Properties.ReadOnly Then SetBoxText(GetEditText())
         End Sub
 
         Public Sub SelectAll()
             fBox.SelectAll()
         End Sub
+
+        Public Sub DeselectAll()
+            fBox.DeselectAll()
+        End Sub
+
+        Public Overloads Sub [Select](start As Integer, length As Integer)
+            fBox.Select(start, length)
+        End Sub
+
+        Public Property SelectionStart As Integer
+            Get
+                Return fBox.SelectionStart
+            End Get
+            Set(value As Integer)
+                fBox.SelectionStart = value
+            End Set
+        End Property
+
+        Public Property SelectionLength As Integer
+            Get
+                Return fBox.SelectionLength
+            End Get
+            Set(value As Integer)
+                fBox.SelectionLength = value
+            End Set
+        End Property
+
+        Public Property SelectedText As String
+            Get
+                Return fBox.SelectedText
+            End Get
+            Set(value As String)
+                fBox.SelectedText = value
+            End Set
+        End Property
+
+        Public Sub ScrollToCaret()
+            fBox.ScrollToCaret()
+        End Sub
+
+        Public Sub Copy()
+            fBox.Copy()
+        End Sub
+
+        Public Sub Paste()
+            fBox.Paste()
+        End Sub
+
+        Public Sub Cut()
+            fBox.Cut()
+        End Sub
+
+        Public Sub Undo()
+            fBox.Undo()
+        End Sub
+    End Class
+
+    ''' <summary>A multi-line text editor.</summary>
+    Public Class MemoEdit
+        Inherits TextEdit
+        Public Sub New()
+            fBox.Multiline = True
+            fBox.AcceptsReturn = True
+            fBox.ScrollBars = ScrollBars.Vertical
+            fBox.WordWrap = True
+            Height = 96
+        End Sub
+        Public Overrides ReadOnly Property EditorTypeName As String
+            Get
+                Return "MemoEdit"
+            End Get
+        End Property
+        <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)>
+        Public Shadows ReadOnly Property Properties As RepositoryItemMemoEdit
+            Get
+                Return DirectCast(MyBase.Properties, RepositoryItemMemoEdit)
+            End Get
+        End Property
+        Public ReadOnly Property Lines As String()
+            Get
+                Return fBox.Lines
+            End Get
+        End Property
+        Protected Overrides Sub ApplyProperties()
+            MyBase.ApplyProperties()
+            If fBox Is Nothing OrElse Not TypeOf MyBase.Properties Is RepositoryItemMemoEdit Then Return
+            fBox.ScrollBars = Properties.ScrollBars
+            fBox.WordWrap = Properties.WordWrap
+            fBox.AcceptsTab = Properties.AcceptsTab
+        End Sub
+    End Class
+
+    ''' <summary>A small button of a ButtonEdit.</summary>
+    Friend Class EditorButtonControl
+        Inherits Button
+        Public Sub New(button As EditorButton)
+            Me.EditorButton = button
+            TabStop = False
+            FlatStyle = FlatStyle.Standard
+            Margin = Padding.Empty
+            Padding = Padding.Empty
+            Refresh(button)
+        End Sub
+        Public ReadOnly Property EditorButton As EditorButton
+        Public Overloads Sub Refresh(b As EditorButton)
+            Text = b.GetDisplayText()
+            Image = b.ImageOptions.GetImage()
+            TextImageRelation = If(Image IsNot Nothing AndAlso Text <> String.Empty, TextImageRelation.ImageBeforeText, TextImageRelation.Overlay)
+            Enabled = b.Enabled
+            Width = If(b.Width > 0, b.Width, DevExpress.XtraEditors.Drawing.EditorButtonPainter.CalcObjectMinBounds(New DevExpress.XtraEditors.Drawing.EditorButtonObjectInfoArgs(b, Nothing)).Width + 4)
+            Dock = If(b.IsLeft, DockStyle.Left, DockStyle.Right)
+        End Sub
+        Protected Overrides Sub OnGotFocus(e As EventArgs)
+            MyBase.OnGotFocus(e)
+        End Sub
+    End Class
+
+    ''' <summary>A text editor with buttons (Properties.Buttons); a click raises ButtonPressed and ButtonClick.</summary>
+    Public Class ButtonEdit
+        Inherits TextEdit
+
+        Private ReadOnly fButtonControls As New List(Of EditorButtonControl)
+        Private fBuilding As Boolean
+
+        Public Sub New()
+            MyBase.New()
+            RebuildButtons()
+        End Sub
+
+        Public Overrides ReadOnly Property EditorTypeName As String
+            Get
+                Return "ButtonEdit"
+            End Get
+        End Property
+
+        <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)>
+        Public Shadows ReadOnly Property Properties As RepositoryItemButtonEdit
+            Get
+                Return DirectCast(MyBase.Properties, RepositoryItemButtonEdit)
+            End Get
+        End Property
+
+        Public Custom Event ButtonClick As ButtonPressedEventHandler
+            AddHandler(value As ButtonPressedEventHandler)
+                AddHandler Properties.ButtonClick, value
+            End AddHandler
+            RemoveHandler(value As ButtonPressedEventHandler)
+                RemoveHandler Properties.ButtonClick, value
+            End RemoveHandler
+            RaiseEvent(sender As Object, e As ButtonPressedEventArgs)
+            End RaiseEvent
+        End Event
+        Public Custom Event ButtonPressed As ButtonPressedEventHandler
+            AddHandler(value As ButtonPressedEventHandler)
+                AddHandler Properties.ButtonPressed, value
+            End AddHandler
+            RemoveHandler(value As ButtonPressedEventHandler)
+                RemoveHandler Properties.ButtonPressed, value
+            End RemoveHandler
+            RaiseEvent(sender As Object, e As ButtonPressedEventArgs)
+            End RaiseEvent
+        End Event
+
+        Protected Overrides ReadOnly Property IsTextReadOnly As Boolean
+            Get
+                Return Properties.TextEditStyle = TextEditStyles.DisableTextEditor
+            End Get
+        End Property
+
+        Protected Overrides ReadOnly Property IsTextHidden As Boolean
+            Get
+                Return Properties.TextEditStyle = TextEditStyles.HideTextEditor
+            End Get
+        End Property
+
+        Protected Friend Overrides Sub OnPropertiesChanged()
+            MyBase.OnPropertiesChanged()
+            RebuildButtons()
+        End Sub
+
+        ''' <summary>Makes one child button per visible EditorButton.</summary>
+        Private Sub RebuildButtons()
+            If fBox Is Nothing OrElse fBuilding OrElse Not TypeOf MyBase.Properties Is RepositoryItemButtonEdit Then Return
+            fBuilding = True
+            Try
+                Dim wanted = Properties.Buttons.Where(Function(b) b.Visible).ToList()
+                If wanted.Count = fButtonControls.Count AndAlso wanted.Select(Function(b, i) fButtonControls(i).EditorButton Is b).All(Function(x) x) Then
+                    For Each c In fButtonControls : c.Refresh(c.EditorButton) : Next
+                    Return
+                End If
+                SuspendLayout()
+                For Each c In fButtonControls
+                    Controls.Remove(c)
+                    c.Dispose()
+                Next
+                fButtonControls.Clear()
+                For Each b In Enumerable.Reverse(wanted)
+                    Dim c As New EditorButtonControl(b)
+                    AddHandler c.MouseDown, Sub(s, e) If e.Button = MouseButtons.Left Then Properties.RaiseButtonPressed(New ButtonPressedEventArgs(b))
+                    AddHandler c.Click, Sub() PerformButtonClick(b)
+                    fButtonControls.Insert(0, c)
+                    Controls.Add(c)
+                Next
+                fBox.BringToFront()
+                ResumeLayout()
+            Finally
+                fBuilding = False
+            End Try
+        End Sub
+
+        ''' <summary>Raises ButtonClick for button (as a click on it would).</summary>
+        Public Sub PerformClick(button As EditorButton)
+            If button Is Nothing Then Return
+            Properties.RaiseButtonPressed(New ButtonPressedEventArgs(button))
+            PerformButtonClick(button)
+        End Sub
+
+        Protected Overridable Sub PerformButtonClick(button As EditorButton)
+            If Not button.Enabled Then Return
+            OnButtonClick(New ButtonPressedEventArgs(button))
+        End Sub
+
+        Protected Overridable Sub OnButtonClick(e As ButtonPressedEventArgs)
+            Properties.RaiseButtonClick(e)
+        End Sub
+
+        ''' <summary>Bounds of the child button that shows button (editor coordinates).</summary>
+        Friend Function GetButtonBounds(button As EditorButton) As Rectangle
+            Dim c = fButtonControls.FirstOrDefault(Function(x) x.EditorButton Is button)
+            Return If(c Is Nothing, Rectangle.Empty, c.Bounds)
+        End Function
+    End Class
+
+    Public Class HyperLinkEdit
+        Inherits ButtonEdit
+        Public Sub New()
+            fBox.ForeColor = Color.Blue
+            fBox.Font = New Font(fBox.Font, FontStyle.Underline)
+            fBox.Cursor = Cursors.Hand
+            AddHandler fBox.DoubleClick, Sub() ShowBrowser()
+        End Sub
+        Public Overrides ReadOnly Property EditorTypeName As String
+            Get
+                Return "HyperLinkEdit"
+            End Get
+        End Property
+        <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)>
+        Public Shadows ReadOnly Property Properties As RepositoryItemHyperLinkEdit
+            Get
+                Return DirectCast(MyBase.Properties, RepositoryItemHyperLinkEdit)
+            End Get
+        End Property
+        Public Custom Event OpenLink As OpenLinkEventHandler
+            AddHandler(value As OpenLinkEventHandler)
+                AddHandler Properties.OpenLink, value
+            End AddHandler
+            RemoveHandler(value As OpenLinkEventHandler)
+                RemoveHandler Properties.OpenLink, value
+            End RemoveHandler
+            RaiseEvent(sender As Object, e As OpenLinkEventArgs)
+            End RaiseEvent
+        End Event
+        ''' <summary>Raises OpenLink and, unless handled, opens the link.</summary>
+        Public Sub ShowBrowser()
+            Dim e As New OpenLinkEventArgs(EditValue)
+            Properties.RaiseOpenLink(e)
+            If e.Handled OrElse e.EditValue Is Nothing Then Return
+            Try
+                Process.Start(Convert.ToString(e.EditValue))
+            Catch ex As Exception
+            End Try
+        End Sub
+    End Class
+
+    Public Class BaseSpinEdit
+        Inherits ButtonEdit
+        <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)>
+        Public Shadows ReadOnly Property Properties As RepositoryItemBaseSpinEdit
+            Get
+                Return DirectCast(MyBase.Properties, RepositoryItemBaseSpinEdit)
+            End Get
+        End Property
+        Public Custom Event Spin As SpinEventHandler
+            AddHandler(value As SpinEventHandler)
+                AddHandler Properties.Spin, value
+            End AddHandler
+            RemoveHandler(value As SpinEventHandler)
+                RemoveHandler Properties.Spin, value
+            End RemoveHandler
+            RaiseEvent(sender As Object, e As SpinEventArgs)
+            End RaiseEvent
+        End Event
+        Protected Overrides Sub PerformButtonClick(button As EditorButton)
+            If button.Kind = ButtonPredefines.SpinUp OrElse button.Kind = ButtonPredefines.SpinDown Then
+                Dim e As New SpinEventArgs(button.Kind = ButtonPredefines.SpinUp)
+                Properties.RaiseSpin(e)
+                If Not e.Handled Then OnSpin(e.IsSpinUp)
+                Return
+            End If
+            MyBase.PerformButtonClick(button)
+        End Sub
+        Protected Overridable Sub OnSpin(up As Boolean)
+        End Sub
+    End Class
+
+    ''' <summary>A numeric editor with up/down buttons; EditValue is a Decimal.</summary>
+    Public Class SpinEdit
+        Inherits BaseSpinEdit
+        Public Sub New()
+            MyBase.EditValue = 0D
+        End Sub
+        Public Overrides ReadOnly Property EditorTypeName As String
+            Get
+                Return "SpinEdit"
+            End Get
+        End Property
+        <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)>
+        Public Shadows ReadOnly Property Properties As RepositoryItemSpinEdit
+            Get
+                Return DirectCast(MyBase.Properties, RepositoryItemSpinEdit)
+            End Get
+        End Property
+        Public Property Value As Decimal
+            Get
+                Return If(EditValue Is Nothing OrElse TypeOf EditValue Is DBNull, 0D, Convert.ToDecimal(EditValue))
+            End Get
+            Set(value As Decimal)
+                EditValue = value
+            End Set
+        End Property
+        Protected Overrides Sub OnBoxTextChanged(text As String)
+            Dim d As Decimal
+            If Decimal.TryParse(text, d) Then SetEditValue(Clamp(d), True) Else If text = String.Empty Then SetEditValue(Nothing, True)
+        End Sub
+        Private Function Clamp(d As Decimal) As Decimal
+            If Properties.MaxValue > Properties.MinValue Then d = Math.Max(Properties.MinValue, Math.Min(Properties.MaxValue, d))
+            If Not Properties.IsFloatValue Then d = Math.Round(d)
+            Return d
+        End Function
+        Protected Overrides Sub OnSpin(up As Boolean)
+            If Properties.ReadOnly Then Return
+            SetEditValue(Clamp(Value + If(up, Properties.Increment, -Properties.Increment)), True)
+        End Sub
+    End Class
+
+    ''' <summary>A time editor (text plus spin button); EditValue is a DateTime.</summary>
+    Public Class TimeEdit
+        Inherits ButtonEdit
+        Public Overrides ReadOnly Property EditorTypeName As String
+            Get
+                Return "TimeEdit"
+            End Get
+        End Property
+        Public Property Time As Date
+            Get
+                Return If(TypeOf EditValue Is Date, CDate(EditValue), Date.MinValue)
+            End Get
+            Set(value As Date)
+                EditValue = value
+            End Set
+        End Property
     End Class
 
 End Namespace

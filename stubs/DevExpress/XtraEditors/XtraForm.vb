@@ -1,8 +1,72 @@
-' Stand-in for DevExpress.XtraEditors.XtraForm: a plain WinForms form.
+' Stand-in for DevExpress.XtraEditors.XtraForm, XtraUserControl and XtraScrollableControl: plain WinForms containers with look-and-feel settings kept.
+Imports DevExpress.LookAndFeel
+Imports DevExpress.Utils
+
 Namespace DevExpress.XtraEditors
+
+    Public Class FormIconOptions
+        Private ReadOnly fForm As Form
+        Public Sub New(form As Form)
+            fForm = form
+        End Sub
+        Public Property Icon As Icon
+            Get
+                Return fForm.Icon
+            End Get
+            Set(value As Icon)
+                fForm.Icon = value
+            End Set
+        End Property
+        Public Property Image As Image
+        Public Property SvgImage As DevExpress.Utils.Svg.SvgImage
+        Public Property ShowIcon As Boolean = True
+    End Class
 
     Public Class XtraForm
         Inherits Form
+
+        Public Sub New()
+            LookAndFeel = New UserLookAndFeel(Me)
+            IconOptions = New FormIconOptions(Me)
+            AddHandler LookAndFeel.StyleChanged, Sub() OnLookAndFeelChanged()
+        End Sub
+
+        Public ReadOnly Property LookAndFeel As UserLookAndFeel
+        Public ReadOnly Property IconOptions As FormIconOptions
+        Public ReadOnly Property Appearance As New AppearanceObject
+        Public Property AllowFormGlass As DefaultBoolean
+        Public Property FormBorderEffect As Integer
+        Public Property HtmlText As String
+
+        Protected Overridable Sub OnLookAndFeelChanged()
+        End Sub
+    End Class
+
+    Public Class XtraUserControl
+        Inherits UserControl
+
+        Public Sub New()
+            LookAndFeel = New UserLookAndFeel(Me)
+            AddHandler LookAndFeel.StyleChanged, Sub() OnLookAndFeelChanged()
+        End Sub
+
+        Public ReadOnly Property LookAndFeel As UserLookAndFeel
+        Public ReadOnly Property Appearance As New AppearanceObject
+
+        Protected Overridable Sub OnLookAndFeelChanged()
+        End Sub
+    End Class
+
+    Public Class XtraScrollableControl
+        Inherits ScrollableControl
+
+        Public Sub New()
+            AutoScroll = True
+            LookAndFeel = New UserLookAndFeel(Me)
+        End Sub
+
+        Public ReadOnly Property LookAndFeel As UserLookAndFeel
+        Public ReadOnly Property Appearance As New AppearanceObject
     End Class
 
 End Namespace

@@ -1,0 +1,121 @@
+' Stand-in for DevExpress.XtraEditors.DXErrorProvider: an ErrorProvider that remembers which controls have errors.
+Namespace DevExpress.XtraEditors.DXErrorProvider
+
+    Public Enum ErrorType
+        None = 0
+        [Default]
+        Information
+        Warning
+        Critical
+        User1
+    End Enum
+
+    Public Class ErrorInfo
+        Public Sub New()
+        End Sub
+        Public Sub New(errorText As String, errorType As ErrorType)
+            Me.ErrorText = errorText : Me.ErrorType = errorType
+        End Sub
+        Public Property ErrorText As String
+        Public Property ErrorType As ErrorType
+    End Class
+
+    ''' <summary>Shows an error icon beside controls; HasErrors says whether any is set.</summary>
+    Public Class DXErrorProvider
+        Inherits Component
+        Implements ISupportInitialize
+
+        Private ReadOnly fProvider As New ErrorProvider With {.BlinkStyle = ErrorBlinkStyle.NeverBlink}
+        Private ReadOnly fErrors As New Dictionary(Of Control, ErrorInfo)
+
+        Public Sub New()
+        End Sub
+        Public Sub New(container As IContainer)
+            container?.Add(Me)
+        End Sub
+        Public Sub New(parentControl As ContainerControl)
+            ContainerControl = parentControl
+        End Sub
+
+        Public Property ContainerControl As ContainerControl
+            Get
+                Return fProvider.ContainerControl
+            End Get
+            Set(value As ContainerControl)
+                fProvider.ContainerControl = value
+            End Set
+        End Property
+
+        Public Property DataSource As Object
+            Get
+                Return fProvider.DataSource
+            End Get
+            Set(value As Object)
+                fProvider.DataSource = value
+            End Set
+        End Property
+
+        Public Property DataMember As String
+            Get
+                Return fProvider.DataMember
+            End Get
+            Set(value As String)
+                fProvider.DataMember = value
+            End Set
+        End Property
+
+        Public Sub SetError(control As Control, errorText As String)
+            SetError(control, errorText, ErrorType.Default)
+        End Sub
+
+        Public Sub SetError(control As Control, errorText As String, errorType As ErrorType)
+            If control Is Nothing Then Return
+            If String.IsNullOrEmpty(errorText) Then
+                fErrors.Remove(control)
+            Else
+                fErrors(control) = New ErrorInfo(errorText, errorType)
+            End If
+            fProvider.SetError(control, If(errorText, String.Empty))
+        End Sub
+
+        Public Function GetError(control As Control) As String
+            Dim i As ErrorInfo = Nothing
+            Return If(fErrors.TryGetValue(control, i), i.ErrorText, String.Empty)
+        End Function
+
+        Public Function GetErrorType(control As Control) As ErrorType
+            Dim i As ErrorInfo = Nothing
+            Return If(fErrors.TryGetValue(control, i), i.ErrorType, ErrorType.None)
+        End Function
+
+        Public Sub ClearErrors()
+            For Each c In fErrors.Keys.ToList() : fProvider.SetError(c, String.Empty) : Next
+            fErrors.Clear()
+        End Sub
+
+        Public ReadOnly Property HasErrors As Boolean
+            Get
+                Return fErrors.Count > 0
+            End Get
+        End Property
+
+        Public Function GetControlsWithError() As IList(Of Control)
+            Return fErrors.Keys.ToList()
+        End Function
+
+        Public Sub UpdateBinding()
+            fProvider.UpdateBinding()
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
+
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then fProvider.Dispose()
+            MyBase.Dispose(disposing)
+        End Sub
+    End Class
+
+End Namespace
