@@ -222,12 +222,22 @@ Namespace DevExpress.XtraRichEdit.API.Native
             Return New DocumentRange(start, Length - start)
         End Function
 
+        ''' <summary>Appends formatted text as new paragraphs.</summary>
         Public Function AppendRtfText(rtf As String) As DocumentRange
+            If Length > 0 AndAlso Not fBox.Text.EndsWith(vbLf) Then AppendText(vbLf)
             Dim start = Length
             fBox.Select(start, 0)
             fBox.SelectedRtf = rtf
+            Relayout()
             Return New DocumentRange(start, Length - start)
         End Function
+
+        ''' <summary>Reloads the text so every line is laid out again after formatted text was inserted.</summary>
+        Private Sub Relayout()
+            Dim caret = fBox.SelectionStart
+            fBox.Rtf = fBox.Rtf
+            fBox.Select(Math.Min(caret, Length), 0)
+        End Sub
 
         Public Function InsertText(position As DocumentPosition, text As String) As DocumentRange
             Dim before = Length
@@ -241,7 +251,12 @@ Namespace DevExpress.XtraRichEdit.API.Native
         Public Sub Replace(range As DocumentRange, text As String)
             Dim before = Length
             fBox.Select(range.Start.Position, range.Length)
-            If text IsNot Nothing AndAlso text.StartsWith("{\rtf") Then fBox.SelectedRtf = text Else fBox.SelectedText = FromDocumentText(text)
+            If text IsNot Nothing AndAlso text.StartsWith("{\rtf") Then
+                fBox.SelectedRtf = text
+                Relayout()
+            Else
+                fBox.SelectedText = FromDocumentText(text)
+            End If
             Bookmarks.Shift(range.End.Position, Length - before)
         End Sub
 

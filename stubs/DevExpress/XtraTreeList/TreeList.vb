@@ -44,7 +44,8 @@ Namespace DevExpress.XtraTreeList
         Private fDataSource As Object
         Private fHandler As TreeListHandler
         Private fNodes As TreeListNodes
-        Private fAllNodes As New List(Of TreeListNode)
+        Private fAllNodes As New Dictionary(Of Integer, TreeListNode)
+        Private fNextId As Integer
         Private fRootRecords As IList = New List(Of Object)
         Private fByParent As Dictionary(Of String, List(Of Object))
         Private fWatched As New List(Of IBindingList)
@@ -53,6 +54,7 @@ Namespace DevExpress.XtraTreeList
         Private fUpdateLock As Integer
         Private fInitializing As Boolean
         Private fBuilt As Boolean
+        Private fRefreshQueued As Boolean
         Private fRows As New List(Of TreeListNode)
         Private fTopRow As Integer
         Private ReadOnly fScroll As New VScrollBar With {.Dock = DockStyle.Right, .Visible = False}
@@ -163,7 +165,7 @@ Namespace DevExpress.XtraTreeList
             For Each n In fNodes.ToList()
                 RefreshLoaded(n)
             Next
-            fAllNodes.RemoveAll(Function(n) Not IsAttached(n))
+            fAllNodes = LoadedNodes(fNodes).ToDictionary(Function(n) n.Id)
             If fFocusedNode IsNot Nothing AndAlso Not IsAttached(fFocusedNode) Then SetFocusedNodeCore(Nothing)
             If fFocusedNode Is Nothing AndAlso fNodes.Count > 0 Then SetFocusedNodeCore(fNodes(0))
             OnNodeChanged()
@@ -190,14 +192,19 @@ Namespace DevExpress.XtraTreeList
             AddHandler bl.ListChanged, AddressOf DataListChanged
         End Sub
 
+        ''' <summary>A list change marks the nodes stale; they are read again once, on next use or when the window is idle.</summary>
         Private Sub DataListChanged(sender As Object, e As ListChangedEventArgs)
-            If e.ListChangedType = ListChangedType.ItemChanged Then
-                Invalidate()
-            ElseIf InvokeRequired Then
-                BeginInvoke(New MethodInvoker(AddressOf RefreshDataSource))
-            Else
-                RefreshDataSource()
+            If e.ListChangedType <> ListChangedType.ItemChanged Then
+                fBuilt = False
+                If IsHandleCreated AndAlso Not fRefreshQueued Then
+                    fRefreshQueued = True
+                    BeginInvoke(New MethodInvoker(Sub()
+                                                      fRefreshQueued = False
+                                                      EnsureBuilt()
+                                                  End Sub))
+                End If
             End If
+            If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf Invalidate))
         End Sub
 
         Private Function UsesKeys() As Boolean
@@ -257,15 +264,19 @@ Namespace DevExpress.XtraTreeList
         End Sub
 
         Private Sub SyncChildren(target As TreeListNodes, records As IList)
-            Dim old = target.ToList()
+            Dim old As New Dictionary(Of Object, TreeListNode)
+            For Each o In target
+                If o.Record IsNot Nothing AndAlso Not old.ContainsKey(o.Record) Then old(o.Record) = o
+            Next
             Dim result As New List(Of TreeListNode)
             For Each r In records
-                Dim n = old.FirstOrDefault(Function(o) Object.Equals(o.Record, r))
-                If n IsNot Nothing Then
-                    old.Remove(n)
+                Dim n As TreeListNode = Nothing
+                If r IsNot Nothing AndAlso old.TryGetValue(r, n) Then
+                    old.Remove(r)
                 Else
-                    n = New TreeListNode(Me, target.ParentNode, r, fAllNodes.Count)
-                    fAllNodes.Add(n)
+                    n = New TreeListNode(Me, target.ParentNode, r, fNextId)
+                    fAllNodes(fNextId) = n
+                    fNextId += 1
                 End If
                 result.Add(n)
             Next
@@ -375,7 +386,8 @@ Namespace DevExpress.XtraTreeList
         End Function
 
         Public Function GetRow(nodeId As Integer) As Object
-            Return If(nodeId >= 0 AndAlso nodeId < fAllNodes.Count, fAllNodes(nodeId).Record, Nothing)
+            Dim n As TreeListNode = Nothing
+            Return If(fAllNodes.TryGetValue(nodeId, n), n.Record, Nothing)
         End Function
 
         Public Function GetNodeByVisibleIndex(index As Integer) As TreeListNode
