@@ -728,9 +728,8 @@ Namespace DevExpress.XtraTreeList
             Try
                 Dim il = TryCast(images, ImageList)
                 If il IsNot Nothing Then Return If(index < il.Images.Count, il.Images(index), Nothing)
-                Dim item As Object = CObj(images).Images(index)
-                If TypeOf item Is Image Then Return DirectCast(item, Image)
-                Return TryCast(CObj(item).ToImage(), Image)
+                If images.GetType().GetMethod("GetImage", {GetType(Integer)}) IsNot Nothing Then Return TryCast(CObj(images).GetImage(index), Image)
+                Return TryCast(CObj(images).Images(index), Image)
             Catch
                 Return Nothing
             End Try
@@ -912,62 +911,9 @@ Namespace DevExpress.XtraTreeList
             If args.Allow Then ShowDXMenu(menu, Me, e.Location)
         End Sub
 
-        ''' <summary>Shows a DXPopupMenu as a context menu strip; a click runs the item's Click handlers.</summary>
-        Friend Shared Sub ShowDXMenu(menu As Object, owner As Control, location As Point)
-            Dim strip As New ContextMenuStrip
-            FillMenu(strip.Items, menu)
-            If strip.Items.Count = 0 Then Return
-            AddHandler strip.Closed, Sub() owner.BeginInvoke(New MethodInvoker(AddressOf strip.Dispose))
-            strip.Show(owner, location)
-        End Sub
-
-        Private Shared Sub FillMenu(target As ToolStripItemCollection, menu As Object)
-            For Each item As Object In CObj(menu).Items
-                Dim visible = True
-                Try
-                    visible = CBool(item.Visible)
-                Catch
-                End Try
-                If Not visible Then Continue For
-                Dim begin = False
-                Try
-                    begin = CBool(item.BeginGroup)
-                Catch
-                End Try
-                If begin AndAlso target.Count > 0 Then target.Add(New ToolStripSeparator)
-                Dim mi As New ToolStripMenuItem(CStr(item.Caption))
-                Try
-                    mi.Checked = CBool(item.Checked)
-                Catch
-                End Try
-                Dim subItems As Object = Nothing
-                Try
-                    If TypeOf item Is DevExpress.Utils.Menu.DXSubMenuItem Then subItems = item
-                Catch
-                End Try
-                If subItems IsNot Nothing Then
-                    FillMenu(mi.DropDownItems, subItems)
-                Else
-                    Dim captured = item
-                    AddHandler mi.Click, Sub() RaiseClick(captured)
-                End If
-                target.Add(mi)
-            Next
-        End Sub
-
-        Private Shared Sub RaiseClick(item As Object)
-            Dim t = item.GetType()
-            Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic
-            While t IsNot Nothing
-                Dim m = t.GetMethod("GenerateClickEvent", flags, Nothing, Type.EmptyTypes, Nothing)
-                If m IsNot Nothing Then m.Invoke(item, Nothing) : Return
-                Dim f = t.GetField("ClickEvent", flags)
-                If f IsNot Nothing Then
-                    DirectCast(f.GetValue(item), [Delegate])?.DynamicInvoke(item, EventArgs.Empty)
-                    Return
-                End If
-                t = t.BaseType
-            End While
+        ''' <summary>Shows a menu the PopupMenuShowing handlers filled, when it has items.</summary>
+        Friend Shared Sub ShowDXMenu(menu As DevExpress.Utils.Menu.DXPopupMenu, owner As Control, location As Point)
+            If menu.Items.Count > 0 Then menu.Show(owner, location)
         End Sub
 
         Protected Overrides Function IsInputKey(keyData As Keys) As Boolean
