@@ -524,6 +524,21 @@ Namespace DevExpress.XtraTreeList
             Invalidate()
         End Sub
 
+        ''' <summary>Sibling nodes are put in the new order when the tree is next read or drawn.</summary>
+        Friend Sub OnSortChanged()
+            If fBuilt AndAlso fUpdateLock = 0 Then Resort(fNodes)
+            OnNodeChanged()
+        End Sub
+
+        Private Sub Resort(nodes As TreeListNodes)
+            Dim list = nodes.ToList()
+            SortNodes(list)
+            nodes.SetItems(list)
+            For Each n In list.Where(Function(x) x.fLoaded)
+                Resort(n.fNodes)
+            Next
+        End Sub
+
         Friend Sub OnColumnsChanged()
             If fUpdateLock = 0 Then Invalidate()
         End Sub

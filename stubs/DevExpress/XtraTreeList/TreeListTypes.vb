@@ -380,8 +380,28 @@ Namespace DevExpress.XtraTreeList.Columns
         Public Property Name As String = String.Empty
         Public Property FieldName As String = String.Empty
         Public Property MinWidth As Integer = 20
-        Public Property SortOrder As SortOrder = SortOrder.None
-        Public Property SortIndex As Integer = -1
+        Private fSortOrder As SortOrder = SortOrder.None
+        Private fSortIndex As Integer = -1
+
+        Public Property SortOrder As SortOrder
+            Get
+                Return fSortOrder
+            End Get
+            Set(value As SortOrder)
+                fSortOrder = value
+                TreeList?.OnSortChanged()
+            End Set
+        End Property
+
+        Public Property SortIndex As Integer
+            Get
+                Return fSortIndex
+            End Get
+            Set(value As Integer)
+                fSortIndex = value
+                TreeList?.OnSortChanged()
+            End Set
+        End Property
         Public Property UnboundType As DevExpress.XtraTreeList.Data.UnboundColumnType = Data.UnboundColumnType.Bound
         Public Property ColumnEdit As RepositoryItem
         ''' <summary>How the column filters (a grid ColumnFilterMode); held only.</summary>
