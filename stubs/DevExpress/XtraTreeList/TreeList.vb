@@ -58,6 +58,7 @@ Namespace DevExpress.XtraTreeList
         Private fRows As New List(Of TreeListNode)
         Private fTopRow As Integer
         Private ReadOnly fScroll As New VScrollBar With {.Dock = DockStyle.Right, .Visible = False}
+        Private ReadOnly fAutoFilter As New TextBox With {.Dock = DockStyle.Top, .Visible = False}
         Private fEditor As Control
         Private fEditNode As TreeListNode
         Private fEditColumn As TreeListColumn
@@ -69,6 +70,8 @@ Namespace DevExpress.XtraTreeList
             fNodes = New TreeListNodes(Me, Nothing)
             NodesIterator = New NodesIterator(Me)
             Controls.Add(fScroll)
+            Controls.Add(fAutoFilter)
+            AddHandler fAutoFilter.TextChanged, Sub() ApplyAutoFilter()
             AddHandler fScroll.ValueChanged, Sub()
                                                  fTopRow = fScroll.Value
                                                  PlaceEditor()
@@ -642,11 +645,45 @@ Namespace DevExpress.XtraTreeList
             End Get
         End Property
 
-        Private ReadOnly Property HeaderH As Integer
+        Private ReadOnly Property FilterH As Integer
             Get
-                Return If(OptionsView.ShowColumns, Font.Height + 8, 0)
+                Return If(fAutoFilter.Visible, fAutoFilter.Height, 0)
             End Get
         End Property
+
+        Private ReadOnly Property HeaderH As Integer
+            Get
+                Return FilterH + If(OptionsView.ShowColumns, Font.Height + 8, 0)
+            End Get
+        End Property
+
+        ''' <summary>The auto filter row: nodes whose text (in the first column) matches, and their parents, stay visible.</summary>
+        Private Sub ApplyAutoFilter()
+            Dim text = fAutoFilter.Text
+            Dim col = VisibleColumns().FirstOrDefault()
+            If col Is Nothing Then Return
+            Dim contains = col.OptionsFilter.AutoFilterCondition = AutoFilterCondition.Contains
+            BeginUpdate()
+            For Each n As TreeListNode In Nodes
+                MatchFilter(n, text, col, contains)
+            Next
+            EndUpdate()
+        End Sub
+
+        Private Function MatchFilter(node As TreeListNode, text As String, col As TreeListColumn, contains As Boolean) As Boolean
+            Dim shown = text.Length = 0
+            If Not shown Then
+                Dim t = GetNodeDisplayText(node, col)
+                shown = If(contains, t.IndexOf(text, StringComparison.CurrentCultureIgnoreCase) >= 0, t.StartsWith(text, StringComparison.CurrentCultureIgnoreCase))
+            End If
+            If node.fLoaded Then
+                For Each c In node.fNodes
+                    If MatchFilter(c, text, col, contains) Then shown = True
+                Next
+            End If
+            node.Visible = shown
+            Return shown
+        End Function
 
         Private ReadOnly Property VisibleRowCount As Integer
             Get
@@ -779,9 +816,10 @@ Namespace DevExpress.XtraTreeList
             Dim g = e.Graphics
             Dim bounds = ColumnBounds()
             Dim lineColor = If(Appearance.HorzLine.BorderColor.IsEmpty, SystemColors.ControlLight, Appearance.HorzLine.BorderColor)
+            If fAutoFilter.Visible <> OptionsView.ShowAutoFilterRow Then fAutoFilter.Visible = OptionsView.ShowAutoFilterRow
             If OptionsView.ShowColumns Then
                 For Each kv In bounds
-                    Dim r As New Rectangle(kv.Value.X, 0, kv.Value.Width, HeaderH)
+                    Dim r As New Rectangle(kv.Value.X, FilterH, kv.Value.Width, HeaderH - FilterH)
                     g.FillRectangle(SystemBrushes.Control, r)
                     g.DrawRectangle(SystemPens.ControlDark, r.X, r.Y, r.Width - 1, r.Height - 1)
                     TextRenderer.DrawText(g, kv.Key.Caption, Font, Rectangle.Inflate(r, -3, 0), SystemColors.ControlText, TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
@@ -1022,7 +1060,6 @@ Namespace DevExpress.XtraTreeList
             If ee.RepositoryItem IsNot Nothing Then
                 Try
                     editor = TryCast(CObj(ee.RepositoryItem).CreateEditor(), Control)
-                    If editor IsNot Nothing Then CObj(editor).Properties.Assign(ee.RepositoryItem)
                 Catch
                 End Try
             End If
