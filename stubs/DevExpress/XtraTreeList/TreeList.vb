@@ -157,7 +157,8 @@ Namespace DevExpress.XtraTreeList
             If fDataSource IsNot Nothing AndAlso Not TypeOf fDataSource Is IVirtualTreeListData Then
                 Dim list = TryCast(ListBindingHelper.GetList(fDataSource), IEnumerable)
                 If list Is Nothing OrElse TypeOf list Is String Then
-                    fRootRecords = New List(Of Object) From {fDataSource}
+                    ' A single object holding a child list stands for its children, as a virtual root does.
+                    fRootRecords = If(GetProperty(fDataSource, ChildListFieldName) IsNot Nothing, GetChildRecords(fDataSource), New List(Of Object) From {fDataSource})
                 Else
                     Watch(list)
                     fRootRecords = list.Cast(Of Object)().ToList()
