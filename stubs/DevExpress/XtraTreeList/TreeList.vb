@@ -856,6 +856,7 @@ Namespace DevExpress.XtraTreeList
                         If Not p.Check.IsEmpty Then
                             Dim ce As New CustomDrawNodeCheckBoxEventArgs(node, g, p.Check)
                             RaiseEvent CustomDrawNodeCheckBox(Me, ce)
+                            node.fCheckHidden = ce.Handled
                             If Not ce.Handled Then
                                 Dim st = If(node.CheckState = CheckState.Checked, VisualStyles.CheckBoxState.CheckedNormal,
                                          If(node.CheckState = CheckState.Indeterminate, VisualStyles.CheckBoxState.MixedNormal, VisualStyles.CheckBoxState.UncheckedNormal))
@@ -913,7 +914,7 @@ Namespace DevExpress.XtraTreeList
                 Dim p = GetRowParts(hi.Node, cell)
                 If p.Button.Contains(pt) AndAlso hi.Node.HasChildren Then
                     hi.HitInfoType = HitInfoType.Button
-                ElseIf p.Check.Contains(pt) Then
+                ElseIf p.Check.Contains(pt) AndAlso Not hi.Node.fCheckHidden Then
                     hi.HitInfoType = HitInfoType.Check
                 ElseIf p.SelectImage.Contains(pt) Then
                     hi.HitInfoType = HitInfoType.SelectImage

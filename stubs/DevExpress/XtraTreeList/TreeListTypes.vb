@@ -637,6 +637,7 @@ Namespace DevExpress.XtraTreeList.Nodes
         Private fVisible As Boolean = True
         Friend fNodes As TreeListNodes
         Friend fLoaded As Boolean
+        Friend fCheckHidden As Boolean
 
         Friend Sub New(treeList As TreeList, parent As TreeListNode, record As Object, id As Integer)
             Me.TreeList = treeList
