@@ -1008,7 +1008,7 @@ Namespace DevExpress.XtraTreeList
                         End If
                     End If
                 Case Keys.Space
-                    If State <> TreeListState.IncrementalSearch AndAlso fFocusedNode IsNot Nothing AndAlso ShowsCheckBox(fFocusedNode) Then ToggleCheck(fFocusedNode) : e.Handled = True
+                    If State <> TreeListState.IncrementalSearch AndAlso fFocusedNode IsNot Nothing AndAlso ShowsCheckBox(fFocusedNode) AndAlso Not fFocusedNode.fCheckHidden Then ToggleCheck(fFocusedNode) : e.Handled = True
                 Case Keys.F2, Keys.Enter
                     ShowEditor()
                 Case Keys.Escape
