@@ -1,24 +1,5 @@
-' Stand-in for DevExpress.XtraRichEdit (control, document server, API.Native document, services, ribbon UI) and DevExpress.Office.Utils.Units, over RichTextBox.
+' Stand-in for DevExpress.XtraRichEdit (control, document server, API.Native document, services, ribbon UI) over RichTextBox.
 Imports DevExpress.XtraRichEdit.API.Native
-
-Namespace DevExpress.Office.Utils
-
-    ''' <summary>Document units are 1/300 inch.</summary>
-    Public NotInheritable Class Units
-        Public Shared Function PixelsToDocuments(value As Integer, dpi As Single) As Integer
-            Return CInt(Math.Round(value * 300.0 / dpi))
-        End Function
-
-        Public Shared Function PixelsToDocumentsF(value As Single, dpi As Single) As Single
-            Return CSng(value * 300.0 / dpi)
-        End Function
-
-        Public Shared Function DocumentsToPixels(value As Single, dpi As Single) As Integer
-            Return CInt(Math.Round(value * dpi / 300.0))
-        End Function
-    End Class
-
-End Namespace
 
 Namespace DevExpress.XtraRichEdit.API.Native
 
@@ -120,6 +101,7 @@ Namespace DevExpress.XtraRichEdit.API.Native
         End Sub
         Friend ReadOnly Start, Length As Integer
         Public Property Alignment As ParagraphAlignment?
+        ''' <summary>Indents and spacing are in document units (1/300 inch).</summary>
         Public Property LeftIndent As Single?
         Public Property RightIndent As Single?
         Public Property SpacingBefore As Single?
@@ -307,8 +289,8 @@ Namespace DevExpress.XtraRichEdit.API.Native
                 fBox.SelectionAlignment = If(pp.Alignment.Value = ParagraphAlignment.Right, HorizontalAlignment.Right,
                                           If(pp.Alignment.Value = ParagraphAlignment.Center, HorizontalAlignment.Center, HorizontalAlignment.Left))
             End If
-            If pp.LeftIndent.HasValue Then fBox.SelectionIndent = Office.Utils.Units.DocumentsToPixels(pp.LeftIndent.Value, 96)
-            If pp.RightIndent.HasValue Then fBox.SelectionRightIndent = Office.Utils.Units.DocumentsToPixels(pp.RightIndent.Value, 96)
+            If pp.LeftIndent.HasValue Then fBox.SelectionIndent = CInt(pp.LeftIndent.Value * 96 / 300)
+            If pp.RightIndent.HasValue Then fBox.SelectionRightIndent = CInt(pp.RightIndent.Value * 96 / 300)
             fBox.Select(Length, 0)
         End Sub
     End Class
