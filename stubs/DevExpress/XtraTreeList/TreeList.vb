@@ -369,8 +369,12 @@ Namespace DevExpress.XtraTreeList
                 If p Is Nothing OrElse p.IsReadOnly Then Return
                 Dim target = Nullable.GetUnderlyingType(p.PropertyType)
                 If target Is Nothing Then target = p.PropertyType
-                If value IsNot Nothing AndAlso Not TypeOf value Is DBNull AndAlso Not target.IsInstanceOfType(value) AndAlso TypeOf value Is IConvertible AndAlso Not target.IsEnum Then value = Convert.ChangeType(value, target)
-                p.SetValue(node.Record, If(TypeOf value Is DBNull, Nothing, value))
+                Try
+                    If value IsNot Nothing AndAlso Not TypeOf value Is DBNull AndAlso Not target.IsInstanceOfType(value) AndAlso TypeOf value Is IConvertible AndAlso Not target.IsEnum Then value = Convert.ChangeType(value, target)
+                    p.SetValue(node.Record, If(TypeOf value Is DBNull, Nothing, value))
+                Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is FormatException OrElse TypeOf ex Is ArgumentException
+                    Return
+                End Try
             End If
             RaiseEvent CellValueChanged(Me, EventArgs.Empty)
             Invalidate()
