@@ -216,8 +216,12 @@ Namespace DevExpress.XtraRichEdit.API.Native
 
         ''' <summary>Reloads the text so every line is laid out again after formatted text was inserted.</summary>
         Private Sub Relayout()
-            Dim caret = fBox.SelectionStart
+            Dim caret = fBox.SelectionStart, len = fBox.TextLength
             fBox.Rtf = fBox.Rtf
+            If fBox.TextLength > len Then
+                fBox.Select(len, fBox.TextLength - len)
+                fBox.SelectedText = String.Empty
+            End If
             fBox.Select(Math.Min(caret, Length), 0)
         End Sub
 
@@ -232,9 +236,15 @@ Namespace DevExpress.XtraRichEdit.API.Native
         ''' <summary>Replaces a range with text; text in RTF is inserted as formatted text.</summary>
         Public Sub Replace(range As DocumentRange, text As String)
             Dim before = Length
+            Dim endsParagraph = GetText(range).EndsWith(vbLf)
             fBox.Select(range.Start.Position, range.Length)
             If text IsNot Nothing AndAlso text.StartsWith("{\rtf") Then
                 fBox.SelectedRtf = text
+                Dim after = range.Start.Position + Length - (before - range.Length)
+                If endsParagraph AndAlso (after = 0 OrElse fBox.Text(after - 1) <> vbLf) Then
+                    fBox.Select(after, 0)
+                    fBox.SelectedText = vbLf
+                End If
                 Relayout()
             Else
                 fBox.SelectedText = FromDocumentText(text)
