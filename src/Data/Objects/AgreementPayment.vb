@@ -1,0 +1,102 @@
+Imports DevExpress.Xpo
+Imports DevExpress.Data.Filtering
+Imports Belnorex.Data
+Imports Belnorex.Attributes.Data
+
+Namespace Data.Objects
+
+    ''' <summary>A payment received against a call plan agreement.</summary>
+    Public Class AgreementPayment
+        Inherits BaseObjectWithID
+
+        Public Sub New(session As Session)
+            MyBase.New(session)
+        End Sub
+
+        Private fAgreement As CallPlan
+        <Association("CallPlan-Payments")>
+        Public Property Agreement As CallPlan
+            Get
+                Return fAgreement
+            End Get
+            Set(value As CallPlan)
+                SetPropertyValue(NameOf(Agreement), fAgreement, value)
+            End Set
+        End Property
+
+        Private fCategory As PaymentCategory
+        Public Property Category As PaymentCategory
+            Get
+                Return fCategory
+            End Get
+            Set(value As PaymentCategory)
+                SetPropertyValue(NameOf(Category), fCategory, value)
+            End Set
+        End Property
+
+        Private fPaymentDate As Date
+        Public Property PaymentDate As Date
+            Get
+                Return fPaymentDate
+            End Get
+            Set(value As Date)
+                SetPropertyValue(NameOf(PaymentDate), fPaymentDate, value)
+            End Set
+        End Property
+
+        Private fAmount As Decimal
+        Public Property Amount As Decimal
+            Get
+                Return fAmount
+            End Get
+            Set(value As Decimal)
+                SetPropertyValue(NameOf(Amount), fAmount, value)
+            End Set
+        End Property
+
+        Private fComment As String
+        Public Property Comment As String
+            Get
+                Return fComment
+            End Get
+            Set(value As String)
+                SetPropertyValue(NameOf(Comment), fComment, value)
+            End Set
+        End Property
+
+        Public Shadows Class FieldsClass
+            Inherits BaseObjectWithID.FieldsClass
+            Public Sub New()
+            End Sub
+            Public Sub New(propertyName As String)
+                MyBase.New(propertyName)
+            End Sub
+            Public ReadOnly Property Agreement As CallPlan.FieldsClass
+                Get
+                    Return New CallPlan.FieldsClass(GetNestedName("Agreement"))
+                End Get
+            End Property
+            Public ReadOnly Property Category As PaymentCategory.FieldsClass
+                Get
+                    Return New PaymentCategory.FieldsClass(GetNestedName("Category"))
+                End Get
+            End Property
+            Public ReadOnly Property PaymentDate As OperandProperty
+                Get
+                    Return P("PaymentDate")
+                End Get
+            End Property
+            Public ReadOnly Property Amount As OperandProperty
+                Get
+                    Return P("Amount")
+                End Get
+            End Property
+            Public ReadOnly Property Comment As OperandProperty
+                Get
+                    Return P("Comment")
+                End Get
+            End Property
+        End Class
+        Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
+    End Class
+End Namespace

@@ -1,0 +1,178 @@
+Imports DevExpress.Xpo
+Imports DevExpress.Data.Filtering
+Imports Belnorex.Data
+Imports Belnorex.Attributes.Data
+
+Namespace Data.Objects
+
+    ''' <summary>A person at a client.</summary>
+    Public Class Contact
+        Inherits BaseObjectWithID
+
+        Public Sub New(session As Session)
+            MyBase.New(session)
+        End Sub
+
+        Private fEntity As Entity
+        <Association("Entity-Contacts")>
+        Public Property Entity As Entity
+            Get
+                Return fEntity
+            End Get
+            Set(value As Entity)
+                SetPropertyValue(NameOf(Entity), fEntity, value)
+            End Set
+        End Property
+
+        Private fFullName As String
+        Public Property FullName As String
+            Get
+                Return fFullName
+            End Get
+            Set(value As String)
+                SetPropertyValue(NameOf(FullName), fFullName, value)
+            End Set
+        End Property
+
+        Private fPosition As String
+        Public Property Position As String
+            Get
+                Return fPosition
+            End Get
+            Set(value As String)
+                SetPropertyValue(NameOf(Position), fPosition, value)
+            End Set
+        End Property
+
+        Private fComment As String
+        Public Property Comment As String
+            Get
+                Return fComment
+            End Get
+            Set(value As String)
+                SetPropertyValue(NameOf(Comment), fComment, value)
+            End Set
+        End Property
+
+        Private fReportsTo As Contact
+        Public Property ReportsTo As Contact
+            Get
+                Return fReportsTo
+            End Get
+            Set(value As Contact)
+                SetPropertyValue(NameOf(ReportsTo), fReportsTo, value)
+            End Set
+        End Property
+
+        <Aggregated>
+        <Association("Contact-Emails")>
+        Public ReadOnly Property Emails As XPCollection(Of ContactEmail)
+            Get
+                Return GetCollection(Of ContactEmail)(NameOf(Emails))
+            End Get
+        End Property
+
+        <Aggregated>
+        <Association("Contact-Phones")>
+        Public ReadOnly Property Phones As XPCollection(Of ContactPhone)
+            Get
+                Return GetCollection(Of ContactPhone)(NameOf(Phones))
+            End Get
+        End Property
+
+        <PersistentAlias("[Emails][[IsPrimary] = True].Max([EmailAddress])")>
+        Public ReadOnly Property PrimaryEmail As String
+            Get
+                Return CType(EvaluateAlias(NameOf(PrimaryEmail)), String)
+            End Get
+        End Property
+
+        <PersistentAlias("[Phones][[IsPrimary] = True].Max([Number])")>
+        Public ReadOnly Property PrimaryPhone As String
+            Get
+                Return CType(EvaluateAlias(NameOf(PrimaryPhone)), String)
+            End Get
+        End Property
+
+        Public ReadOnly Property EmailAddress As String
+            Get
+                Return If(PrimaryEmail, Emails.Select(Function(e) e.EmailAddress).FirstOrDefault())
+            End Get
+        End Property
+
+        Public ReadOnly Property PhoneNumber As String
+            Get
+                Return If(PrimaryPhone, Phones.Select(Function(p) p.Number).FirstOrDefault())
+            End Get
+        End Property
+
+        Protected Overrides Sub Validate(errors As List(Of String))
+            If String.IsNullOrWhiteSpace(FullName) Then errors.Add("Full name is required")
+        End Sub
+
+        Public Shadows Class FieldsClass
+            Inherits BaseObjectWithID.FieldsClass
+            Public Sub New()
+            End Sub
+            Public Sub New(propertyName As String)
+                MyBase.New(propertyName)
+            End Sub
+            Public ReadOnly Property Entity As Entity.FieldsClass
+                Get
+                    Return New Entity.FieldsClass(GetNestedName("Entity"))
+                End Get
+            End Property
+            Public ReadOnly Property FullName As OperandProperty
+                Get
+                    Return P("FullName")
+                End Get
+            End Property
+            Public ReadOnly Property Position As OperandProperty
+                Get
+                    Return P("Position")
+                End Get
+            End Property
+            Public ReadOnly Property Comment As OperandProperty
+                Get
+                    Return P("Comment")
+                End Get
+            End Property
+            Public ReadOnly Property ReportsTo As Contact.FieldsClass
+                Get
+                    Return New Contact.FieldsClass(GetNestedName("ReportsTo"))
+                End Get
+            End Property
+            Public ReadOnly Property Emails As OperandProperty
+                Get
+                    Return P("Emails")
+                End Get
+            End Property
+            Public ReadOnly Property Phones As OperandProperty
+                Get
+                    Return P("Phones")
+                End Get
+            End Property
+            Public ReadOnly Property PrimaryEmail As OperandProperty
+                Get
+                    Return P("PrimaryEmail")
+                End Get
+            End Property
+            Public ReadOnly Property PrimaryPhone As OperandProperty
+                Get
+                    Return P("PrimaryPhone")
+                End Get
+            End Property
+            Public ReadOnly Property EmailAddress As OperandProperty
+                Get
+                    Return P("EmailAddress")
+                End Get
+            End Property
+            Public ReadOnly Property PhoneNumber As OperandProperty
+                Get
+                    Return P("PhoneNumber")
+                End Get
+            End Property
+        End Class
+        Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
+    End Class
+End Namespace

@@ -1,0 +1,102 @@
+Imports DevExpress.Xpo
+Imports DevExpress.Data.Filtering
+Imports Belnorex.Data
+Imports Belnorex.Attributes.Data
+
+Namespace Data.Objects
+
+    ''' <summary>An e-mail address of a contact.</summary>
+    Public Class ContactEmail
+        Inherits BaseObjectWithID
+
+        Public Sub New(session As Session)
+            MyBase.New(session)
+        End Sub
+
+        Private fContact As Contact
+        <Association("Contact-Emails")>
+        Public Property Contact As Contact
+            Get
+                Return fContact
+            End Get
+            Set(value As Contact)
+                SetPropertyValue(NameOf(Contact), fContact, value)
+            End Set
+        End Property
+
+        Private fEmailAddress As String
+        Public Property EmailAddress As String
+            Get
+                Return fEmailAddress
+            End Get
+            Set(value As String)
+                SetPropertyValue(NameOf(EmailAddress), fEmailAddress, value)
+            End Set
+        End Property
+
+        Private fIsPrimary As Boolean
+        Public Property IsPrimary As Boolean
+            Get
+                Return fIsPrimary
+            End Get
+            Set(value As Boolean)
+                SetPropertyValue(NameOf(IsPrimary), fIsPrimary, value)
+            End Set
+        End Property
+
+        Private fNoSpam As Boolean
+        Public Property NoSpam As Boolean
+            Get
+                Return fNoSpam
+            End Get
+            Set(value As Boolean)
+                SetPropertyValue(NameOf(NoSpam), fNoSpam, value)
+            End Set
+        End Property
+
+        Private fUseForENS As Boolean
+        Public Property UseForENS As Boolean
+            Get
+                Return fUseForENS
+            End Get
+            Set(value As Boolean)
+                SetPropertyValue(NameOf(UseForENS), fUseForENS, value)
+            End Set
+        End Property
+
+        Public Shadows Class FieldsClass
+            Inherits BaseObjectWithID.FieldsClass
+            Public Sub New()
+            End Sub
+            Public Sub New(propertyName As String)
+                MyBase.New(propertyName)
+            End Sub
+            Public ReadOnly Property Contact As Contact.FieldsClass
+                Get
+                    Return New Contact.FieldsClass(GetNestedName("Contact"))
+                End Get
+            End Property
+            Public ReadOnly Property EmailAddress As OperandProperty
+                Get
+                    Return P("EmailAddress")
+                End Get
+            End Property
+            Public ReadOnly Property IsPrimary As OperandProperty
+                Get
+                    Return P("IsPrimary")
+                End Get
+            End Property
+            Public ReadOnly Property NoSpam As OperandProperty
+                Get
+                    Return P("NoSpam")
+                End Get
+            End Property
+            Public ReadOnly Property UseForENS As OperandProperty
+                Get
+                    Return P("UseForENS")
+                End Get
+            End Property
+        End Class
+        Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
+    End Class
+End Namespace

@@ -1,0 +1,57 @@
+Imports DevExpress.Xpo
+Imports DevExpress.Data.Filtering
+Imports Belnorex.Data
+Imports Belnorex.Attributes.Data
+
+Namespace Data.Objects
+
+    ''' <summary>A kind of agreement payment; DefaultPercent of the agreement revenue.</summary>
+    <ComponentModel.DefaultProperty("Title")>
+    Public Class PaymentCategory
+        Inherits BaseObjectWithID
+
+        Public Sub New(session As Session)
+            MyBase.New(session)
+        End Sub
+
+        Private fTitle As String
+        Public Property Title As String
+            Get
+                Return fTitle
+            End Get
+            Set(value As String)
+                SetPropertyValue(NameOf(Title), fTitle, value)
+            End Set
+        End Property
+
+        Private fDefaultPercent As Decimal
+        Public Property DefaultPercent As Decimal
+            Get
+                Return fDefaultPercent
+            End Get
+            Set(value As Decimal)
+                SetPropertyValue(NameOf(DefaultPercent), fDefaultPercent, value)
+            End Set
+        End Property
+
+        Public Shadows Class FieldsClass
+            Inherits BaseObjectWithID.FieldsClass
+            Public Sub New()
+            End Sub
+            Public Sub New(propertyName As String)
+                MyBase.New(propertyName)
+            End Sub
+            Public ReadOnly Property Title As OperandProperty
+                Get
+                    Return P("Title")
+                End Get
+            End Property
+            Public ReadOnly Property DefaultPercent As OperandProperty
+                Get
+                    Return P("DefaultPercent")
+                End Get
+            End Property
+        End Class
+        Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
+    End Class
+End Namespace

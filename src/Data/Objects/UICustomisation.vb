@@ -1,0 +1,149 @@
+Imports DevExpress.Xpo
+Imports DevExpress.Data.Filtering
+Imports Belnorex.Data
+Imports Belnorex.Attributes.Data
+
+Namespace Data.Objects
+
+    ''' <summary>A saved layout of a screen (by Key), owned by a user and possibly shared.</summary>
+    <ComponentModel.DefaultProperty("Title")>
+    Public Class UICustomisation
+        Inherits BaseObjectWithID
+
+        Public Sub New(session As Session)
+            MyBase.New(session)
+        End Sub
+
+        Private fKey As String
+        Public Property Key As String
+            Get
+                Return fKey
+            End Get
+            Set(value As String)
+                SetPropertyValue(NameOf(Key), fKey, value)
+            End Set
+        End Property
+
+        Private fTitle As String
+        Public Property Title As String
+            Get
+                Return fTitle
+            End Get
+            Set(value As String)
+                SetPropertyValue(NameOf(Title), fTitle, value)
+            End Set
+        End Property
+
+        Private fData As String
+        <Size(SizeAttribute.Unlimited)>
+        Public Property Data As String
+            Get
+                Return fData
+            End Get
+            Set(value As String)
+                SetPropertyValue(NameOf(Data), fData, value)
+            End Set
+        End Property
+
+        Private fOwner As User
+        Public Property Owner As User
+            Get
+                Return fOwner
+            End Get
+            Set(value As User)
+                SetPropertyValue(NameOf(Owner), fOwner, value)
+            End Set
+        End Property
+
+        Private fGlobalDefault As Boolean
+        Public Property GlobalDefault As Boolean
+            Get
+                Return fGlobalDefault
+            End Get
+            Set(value As Boolean)
+                SetPropertyValue(NameOf(GlobalDefault), fGlobalDefault, value)
+            End Set
+        End Property
+
+        Private fStartupDefault As Boolean
+        Public Property StartupDefault As Boolean
+            Get
+                Return fStartupDefault
+            End Get
+            Set(value As Boolean)
+                SetPropertyValue(NameOf(StartupDefault), fStartupDefault, value)
+            End Set
+        End Property
+
+        <Aggregated>
+        <Association("UICustomisation-SharedWith")>
+        Public ReadOnly Property SharedWith As XPCollection(Of UICustomisationShare)
+            Get
+                Return GetCollection(Of UICustomisationShare)(NameOf(SharedWith))
+            End Get
+        End Property
+
+        <Aggregated>
+        <Association("UICustomisation-UserDefaults")>
+        Public ReadOnly Property UserDefaults As XPCollection(Of UICustomisationDefault)
+            Get
+                Return GetCollection(Of UICustomisationDefault)(NameOf(UserDefaults))
+            End Get
+        End Property
+
+        Public Overrides Sub AfterConstruction()
+            MyBase.AfterConstruction()
+            Owner = CurrentUser
+        End Sub
+
+        Public Shadows Class FieldsClass
+            Inherits BaseObjectWithID.FieldsClass
+            Public Sub New()
+            End Sub
+            Public Sub New(propertyName As String)
+                MyBase.New(propertyName)
+            End Sub
+            Public ReadOnly Property Key As OperandProperty
+                Get
+                    Return P("Key")
+                End Get
+            End Property
+            Public ReadOnly Property Title As OperandProperty
+                Get
+                    Return P("Title")
+                End Get
+            End Property
+            Public ReadOnly Property Data As OperandProperty
+                Get
+                    Return P("Data")
+                End Get
+            End Property
+            Public ReadOnly Property Owner As User.FieldsClass
+                Get
+                    Return New User.FieldsClass(GetNestedName("Owner"))
+                End Get
+            End Property
+            Public ReadOnly Property GlobalDefault As OperandProperty
+                Get
+                    Return P("GlobalDefault")
+                End Get
+            End Property
+            Public ReadOnly Property StartupDefault As OperandProperty
+                Get
+                    Return P("StartupDefault")
+                End Get
+            End Property
+            Public ReadOnly Property SharedWith As OperandProperty
+                Get
+                    Return P("SharedWith")
+                End Get
+            End Property
+            Public ReadOnly Property UserDefaults As OperandProperty
+                Get
+                    Return P("UserDefaults")
+                End Get
+            End Property
+        End Class
+        Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
+    End Class
+End Namespace
