@@ -64,11 +64,11 @@ Namespace Data
             Return Evaluate(GetType(T), expression, SessionCore.WithActive(GetType(T), criteria, includeInactive))
         End Function
 
-        Public Function GetObjectCount(Of T)(criteria As CriteriaOperator, Optional includeInactive As Boolean = False, Optional inTransaction As Boolean = False) As Integer Implements IBelnorexSession.GetObjectCount
+        Public Overloads Function GetObjectCount(Of T)(criteria As CriteriaOperator, Optional includeInactive As Boolean = False, Optional inTransaction As Boolean = False) As Integer Implements IBelnorexSession.GetObjectCount
             Return SessionCore.Count(Me, GetType(T), criteria, includeInactive)
         End Function
 
-        Public Function GetObjectCount(type As Type, criteria As CriteriaOperator, Optional includeInactive As Boolean = False, Optional inTransaction As Boolean = False) As Integer Implements IBelnorexSession.GetObjectCount
+        Public Overloads Function GetObjectCount(type As Type, criteria As CriteriaOperator, Optional includeInactive As Boolean = False, Optional inTransaction As Boolean = False) As Integer Implements IBelnorexSession.GetObjectCount
             Return SessionCore.Count(Me, type, criteria, includeInactive)
         End Function
 
@@ -88,8 +88,8 @@ Namespace Data
             Return SessionCore.GetDefault(Of T)(Me)
         End Function
 
-        Public Function Query(Of T)() As IQueryable(Of T) Implements IBelnorexSession.Query
-            Return New XPCollection(Of T)(Me).AsQueryable()
+        Private Function IQuery(Of T)() As IQueryable(Of T) Implements IBelnorexSession.Query
+            Return Query(Of T)()
         End Function
 
         Public Function GetCurrentUser() As User Implements IBelnorexSession.GetCurrentUser

@@ -1,6 +1,5 @@
 Imports System.IO
 Imports DevExpress.Xpo
-Imports DevExpress.Xpo.DB
 Imports DevExpress.Data.Filtering
 Imports Belnorex.Data.Objects
 
@@ -11,8 +10,6 @@ Namespace Data
     ''' the data file shipped with the program), signs the user in and hands out sessions.
     ''' </summary>
     Public Module DataModule
-
-        Private fDataLayer As IDataLayer
 
         ''' <summary>The user the program's sessions work for (0 before sign-in).</summary>
         Public Property CurrentUserId As Integer
@@ -38,12 +35,9 @@ Namespace Data
         ''' </summary>
         Public Sub Initialize(Optional dataFile As String = Nothing)
             If dataFile Is Nothing Then dataFile = Path.Combine(StorageFolder, "Belnorex.xml")
-            If Not File.Exists(dataFile) Then
-                Directory.CreateDirectory(Path.GetDirectoryName(Path.GetFullPath(dataFile)))
-                If File.Exists(SeedFilePath) Then File.Copy(SeedFilePath, dataFile)
-            End If
+            Directory.CreateDirectory(Path.GetDirectoryName(Path.GetFullPath(dataFile)))
+            XpoDefault.OpenDataFile(dataFile, If(File.Exists(SeedFilePath), SeedFilePath, Nothing))
             _DataFilePath = dataFile
-            fDataLayer = New SimpleDataLayer(New InMemoryDataStore(dataFile, AutoCreateOption.DatabaseAndSchema))
         End Sub
 
         Public Function CreateSession() As BelnorexSession
@@ -52,8 +46,8 @@ Namespace Data
 
         ''' <summary>A new session for the signed-in user; name tells what it is for.</summary>
         Public Function CreateSession(name As String) As BelnorexSession
-            If fDataLayer Is Nothing Then Initialize()
-            Return New BelnorexSession(fDataLayer, CurrentUserId, name)
+            If _DataFilePath Is Nothing Then Initialize()
+            Return New BelnorexSession(CurrentUserId, name)
         End Function
 
         ''' <summary>

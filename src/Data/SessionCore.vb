@@ -13,7 +13,7 @@ Namespace Data
             If includeInactive Then Return criteria
             Dim flag = CType(Attribute.GetCustomAttribute(type, GetType(ActiveFlagFieldAttribute), True), ActiveFlagFieldAttribute)
             If flag Is Nothing Then Return criteria
-            Dim active As CriteriaOperator = New BinaryOperator(flag.FieldName, Not flag.InactiveValue)
+            Dim active As CriteriaOperator = New BinaryOperator(New OperandProperty(flag.FieldName), New OperandValue(Not flag.InactiveValue), BinaryOperatorType.Equal)
             If criteria Is Nothing Then Return active
             Return CriteriaOperator.And(criteria, active)
         End Function
@@ -35,7 +35,7 @@ Namespace Data
         End Function
 
         Function GetDefault(Of T)(s As Session) As T
-            Return s.FindObject(Of T)(New BinaryOperator("IsDefault", True))
+            Return s.FindObject(Of T)(New BinaryOperator(New OperandProperty("IsDefault"), New OperandValue(True), BinaryOperatorType.Equal))
         End Function
 
         Sub Audit(auditEvent As String, comment As String)

@@ -50,7 +50,7 @@ Namespace Data
                         pending.Enqueue(c)
                     Next
                 End While
-                info.RoleIds.AddRange(u.Roles.SelectMany(Function(r) r.GetRoleIds).Distinct())
+                info.RoleIds.AddRange(u.Roles.Select(Function(r) r.ID))
             End If
             Cache(userId) = info
             Return info

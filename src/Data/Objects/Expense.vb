@@ -95,7 +95,7 @@ Namespace Data.Objects
         End Property
 
         Private fIsLocked As Boolean
-        Public Property IsLocked As Boolean
+        Public Shadows Property IsLocked As Boolean
             Get
                 Return fIsLocked
             End Get

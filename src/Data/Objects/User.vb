@@ -131,11 +131,15 @@ Namespace Data.Objects
             End Get
         End Property
 
-        <Association("UserRoles-Users")>
-        Public ReadOnly Property Roles As XPCollection(Of UserRole)
+        Private fRole As UserRole
+        <Association("UserRole-Users")>
+        Public Property Role As UserRole
             Get
-                Return GetCollection(Of UserRole)(NameOf(Roles))
+                Return fRole
             End Get
+            Set(value As UserRole)
+                SetPropertyValue(NameOf(Role), fRole, value)
+            End Set
         End Property
 
         <Association("UserNotificationGroups-Users")>
@@ -252,11 +256,30 @@ Namespace Data.Objects
             End Get
         End Property
 
-        ''' <summary>True for super users and when one of the user's roles allows the permission.</summary>
+        ''' <summary>The user's role and the roles it inherits, nearest first.</summary>
+        Public ReadOnly Property Roles As List(Of UserRole)
+            Get
+                Dim l As New List(Of UserRole)
+                Dim r = Role
+                While r IsNot Nothing AndAlso Not l.Contains(r)
+                    l.Add(r)
+                    r = r.ParentRole
+                End While
+                Return l
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' True for super users, else the value the nearest of the user's roles defining the item
+        ''' gives it (1 allowed, 0 denied); an item no role defines is denied.
+        ''' </summary>
         Public Function HasPermission(itemKey As String) As Boolean
             If IsSuperUser Then Return True
-            Dim roleIds = Roles.SelectMany(Function(r) r.GetRoleIds).ToList()
-            Return New XPCollection(Of UserRolePermission)(Session, New InOperator("Role.ID", roleIds)).Any(Function(p) p.ItemKey = itemKey AndAlso p.Value > 0)
+            For Each r In Roles
+                Dim p = r.Permissions.FirstOrDefault(Function(x) x.ItemKey = itemKey AndAlso x.Value >= 0)
+                If p IsNot Nothing Then Return p.Value > 0
+            Next
+            Return False
         End Function
 
         ''' <summary>The user's address for mail; useEns takes the notification (ENS) address when there is one.</summary>
@@ -348,9 +371,9 @@ Namespace Data.Objects
                     Return P("DealersManaged")
                 End Get
             End Property
-            Public ReadOnly Property Roles As OperandProperty
+            Public ReadOnly Property Role As UserRole.FieldsClass
                 Get
-                    Return P("Roles")
+                    Return New UserRole.FieldsClass(GetNestedName("Role"))
                 End Get
             End Property
             Public ReadOnly Property NotificationGroups As OperandProperty

@@ -34,7 +34,7 @@ Namespace Data.Objects
             End Set
         End Property
 
-        <Association("UserRoles-Users")>
+        <Association("UserRole-Users")>
         Public ReadOnly Property Users As XPCollection(Of User)
             Get
                 Return GetCollection(Of User)(NameOf(Users))
