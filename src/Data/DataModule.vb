@@ -30,13 +30,14 @@ Namespace Data
         End Property
 
         ''' <summary>
-        ''' Opens the data file (by default Belnorex.xml in the storage folder), copying the seed
-        ''' there first when it does not exist yet.
+        ''' Opens the data file (by default Belnorex.xml in the storage folder); a data file that
+        ''' does not exist yet starts from the seed (by default the one shipped with the program).
         ''' </summary>
-        Public Sub Initialize(Optional dataFile As String = Nothing)
+        Public Sub Initialize(Optional dataFile As String = Nothing, Optional seedFile As String = Nothing)
             If dataFile Is Nothing Then dataFile = Path.Combine(StorageFolder, "Belnorex.xml")
             Directory.CreateDirectory(Path.GetDirectoryName(Path.GetFullPath(dataFile)))
-            XpoDefault.OpenDataFile(dataFile, If(File.Exists(SeedFilePath), SeedFilePath, Nothing))
+            If seedFile Is Nothing Then seedFile = SeedFilePath
+            XpoDefault.OpenDataFile(dataFile, If(File.Exists(seedFile), seedFile, Nothing))
             _DataFilePath = dataFile
         End Sub
 
