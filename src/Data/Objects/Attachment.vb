@@ -109,6 +109,11 @@ Namespace Data.Objects
             Me.LinkID = linkId
         End Sub
 
+        ''' <summary>The file on the file server (and its local copy).</summary>
+        Public Function ToFileInfo() As Communication.AttachmentFileInfo
+            Return New Communication.AttachmentFileInfo(LinkType, LinkID, IO.Path.GetFileName(FileLocation))
+        End Function
+
         Public Shadows Class FieldsClass
             Inherits BaseObjectWithID.FieldsClass
             Public Sub New()

@@ -80,29 +80,37 @@ Namespace Data.Objects
             End Get
         End Property
 
-        <PersistentAlias("[Emails][[IsPrimary] = True].Max([EmailAddress])")>
-        Public ReadOnly Property PrimaryEmail As String
+        Private fPrimaryEmail As ContactEmail
+        Public Property PrimaryEmail As ContactEmail
             Get
-                Return CType(EvaluateAlias(NameOf(PrimaryEmail)), String)
+                Return fPrimaryEmail
             End Get
+            Set(value As ContactEmail)
+                SetPropertyValue(NameOf(PrimaryEmail), fPrimaryEmail, value)
+            End Set
         End Property
 
-        <PersistentAlias("[Phones][[IsPrimary] = True].Max([Number])")>
-        Public ReadOnly Property PrimaryPhone As String
+        Private fPrimaryPhone As ContactPhone
+        Public Property PrimaryPhone As ContactPhone
             Get
-                Return CType(EvaluateAlias(NameOf(PrimaryPhone)), String)
+                Return fPrimaryPhone
             End Get
+            Set(value As ContactPhone)
+                SetPropertyValue(NameOf(PrimaryPhone), fPrimaryPhone, value)
+            End Set
         End Property
 
+        <PersistentAlias("[PrimaryEmail.EmailAddress]")>
         Public ReadOnly Property EmailAddress As String
             Get
-                Return If(PrimaryEmail, Emails.Select(Function(e) e.EmailAddress).FirstOrDefault())
+                Return CType(EvaluateAlias(NameOf(EmailAddress)), String)
             End Get
         End Property
 
+        <PersistentAlias("[PrimaryPhone.Number]")>
         Public ReadOnly Property PhoneNumber As String
             Get
-                Return If(PrimaryPhone, Phones.Select(Function(p) p.Number).FirstOrDefault())
+                Return CType(EvaluateAlias(NameOf(PhoneNumber)), String)
             End Get
         End Property
 
@@ -152,14 +160,14 @@ Namespace Data.Objects
                     Return P("Phones")
                 End Get
             End Property
-            Public ReadOnly Property PrimaryEmail As OperandProperty
+            Public ReadOnly Property PrimaryEmail As ContactEmail.FieldsClass
                 Get
-                    Return P("PrimaryEmail")
+                    Return New ContactEmail.FieldsClass(GetNestedName("PrimaryEmail"))
                 End Get
             End Property
-            Public ReadOnly Property PrimaryPhone As OperandProperty
+            Public ReadOnly Property PrimaryPhone As ContactPhone.FieldsClass
                 Get
-                    Return P("PrimaryPhone")
+                    Return New ContactPhone.FieldsClass(GetNestedName("PrimaryPhone"))
                 End Get
             End Property
             Public ReadOnly Property EmailAddress As OperandProperty

@@ -53,6 +53,16 @@ Namespace Data.Objects
             End Set
         End Property
 
+        Private fCallDate As Date?
+        Public Property CallDate As Date?
+            Get
+                Return fCallDate
+            End Get
+            Set(value As Date?)
+                SetPropertyValue(NameOf(CallDate), fCallDate, value)
+            End Set
+        End Property
+
         <Aggregated>
         <Association("Job-Actions")>
         Public ReadOnly Property Actions As XPCollection(Of Action)
@@ -105,6 +115,11 @@ Namespace Data.Objects
             Public ReadOnly Property TechnicianAssigned As User.FieldsClass
                 Get
                     Return New User.FieldsClass(GetNestedName("TechnicianAssigned"))
+                End Get
+            End Property
+            Public ReadOnly Property CallDate As OperandProperty
+                Get
+                    Return P("CallDate")
                 End Get
             End Property
             Public ReadOnly Property Actions As OperandProperty

@@ -44,12 +44,12 @@ Namespace Data.Objects
             End Set
         End Property
 
-        Private fPhone As String
-        Public Property Phone As String
+        Private fPhone As Part
+        Public Property Phone As Part
             Get
                 Return fPhone
             End Get
-            Set(value As String)
+            Set(value As Part)
                 SetPropertyValue(NameOf(Phone), fPhone, value)
             End Set
         End Property
@@ -193,9 +193,9 @@ Namespace Data.Objects
                     Return P("MobileNumber")
                 End Get
             End Property
-            Public ReadOnly Property Phone As OperandProperty
+            Public ReadOnly Property Phone As Part.FieldsClass
                 Get
-                    Return P("Phone")
+                    Return New Part.FieldsClass(GetNestedName("Phone"))
                 End Get
             End Property
             Public ReadOnly Property PhoneSerialNumber As OperandProperty

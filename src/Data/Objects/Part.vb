@@ -35,14 +35,11 @@ Namespace Data.Objects
             End Set
         End Property
 
-        Private fCategory As PartCategory
-        Public Property Category As PartCategory
+        <Association("Part-Categories")>
+        Public ReadOnly Property Categories As XPCollection(Of PartCategory)
             Get
-                Return fCategory
+                Return GetCollection(Of PartCategory)(NameOf(Categories))
             End Get
-            Set(value As PartCategory)
-                SetPropertyValue(NameOf(Category), fCategory, value)
-            End Set
         End Property
 
         Private fSupplier As Supplier
@@ -177,9 +174,9 @@ Namespace Data.Objects
                     Return P("Description")
                 End Get
             End Property
-            Public ReadOnly Property Category As PartCategory.FieldsClass
+            Public ReadOnly Property Categories As OperandProperty
                 Get
-                    Return New PartCategory.FieldsClass(GetNestedName("Category"))
+                    Return P("Categories")
                 End Get
             End Property
             Public ReadOnly Property Supplier As Supplier.FieldsClass

@@ -24,6 +24,13 @@ Namespace Data.Objects
             End Set
         End Property
 
+        <Association("Part-Categories")>
+        Public ReadOnly Property Parts As XPCollection(Of Part)
+            Get
+                Return GetCollection(Of Part)(NameOf(Parts))
+            End Get
+        End Property
+
         Public Shadows Class FieldsClass
             Inherits BaseObjectWithID.FieldsClass
             Public Sub New()
@@ -34,6 +41,11 @@ Namespace Data.Objects
             Public ReadOnly Property Title As OperandProperty
                 Get
                     Return P("Title")
+                End Get
+            End Property
+            Public ReadOnly Property Parts As OperandProperty
+                Get
+                    Return P("Parts")
                 End Get
             End Property
         End Class

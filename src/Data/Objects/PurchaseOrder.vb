@@ -23,12 +23,12 @@ Namespace Data.Objects
             End Set
         End Property
 
-        Private fStatus As String
-        Public Property Status As String
+        Private fStatus As PurchaseOrderStatus
+        Public Property Status As PurchaseOrderStatus
             Get
                 Return fStatus
             End Get
-            Set(value As String)
+            Set(value As PurchaseOrderStatus)
                 SetPropertyValue(NameOf(Status), fStatus, value)
             End Set
         End Property
@@ -65,9 +65,9 @@ Namespace Data.Objects
                     Return New Supplier.FieldsClass(GetNestedName("Supplier"))
                 End Get
             End Property
-            Public ReadOnly Property Status As OperandProperty
+            Public ReadOnly Property Status As PurchaseOrderStatus.FieldsClass
                 Get
-                    Return P("Status")
+                    Return New PurchaseOrderStatus.FieldsClass(GetNestedName("Status"))
                 End Get
             End Property
             Public ReadOnly Property Reference As OperandProperty

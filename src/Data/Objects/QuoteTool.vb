@@ -24,6 +24,16 @@ Namespace Data.Objects
             End Set
         End Property
 
+        Private fToolType As QuoteTool.ToolTypeEnum
+        Public Property ToolType As QuoteTool.ToolTypeEnum
+            Get
+                Return fToolType
+            End Get
+            Set(value As QuoteTool.ToolTypeEnum)
+                SetPropertyValue(NameOf(ToolType), fToolType, value)
+            End Set
+        End Property
+
         Private fFolderLocation As String
         Public Property FolderLocation As String
             Get
@@ -45,6 +55,11 @@ Namespace Data.Objects
             End Set
         End Property
 
+        Public Enum ToolTypeEnum
+            Folder = 0
+            BMSTBSPT = 1
+        End Enum
+
         Public Shadows Class FieldsClass
             Inherits BaseObjectWithID.FieldsClass
             Public Sub New()
@@ -55,6 +70,11 @@ Namespace Data.Objects
             Public ReadOnly Property Title As OperandProperty
                 Get
                     Return P("Title")
+                End Get
+            End Property
+            Public ReadOnly Property ToolType As OperandProperty
+                Get
+                    Return P("ToolType")
                 End Get
             End Property
             Public ReadOnly Property FolderLocation As OperandProperty

@@ -237,6 +237,13 @@ Namespace Data.Objects
             End Set
         End Property
 
+        <PersistentAlias("[Fullname]")>
+        Public ReadOnly Property DisplayName As String
+            Get
+                Return CType(EvaluateAlias(NameOf(DisplayName)), String)
+            End Get
+        End Property
+
         Private fSettingsRecord As UserSettings
         <Aggregated>
         Public Property SettingsRecord As UserSettings
@@ -424,6 +431,11 @@ Namespace Data.Objects
             Public ReadOnly Property IsTechnician As OperandProperty
                 Get
                     Return P("IsTechnician")
+                End Get
+            End Property
+            Public ReadOnly Property DisplayName As OperandProperty
+                Get
+                    Return P("DisplayName")
                 End Get
             End Property
             Public ReadOnly Property SettingsRecord As UserSettings.FieldsClass

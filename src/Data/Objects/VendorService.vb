@@ -134,12 +134,12 @@ Namespace Data.Objects
             End Set
         End Property
 
-        Private fDeviceProductStock As Boolean
-        Public Property DeviceProductStock As Boolean
+        Private fDeviceProductStock As StockItem
+        Public Property DeviceProductStock As StockItem
             Get
                 Return fDeviceProductStock
             End Get
-            Set(value As Boolean)
+            Set(value As StockItem)
                 SetPropertyValue(NameOf(DeviceProductStock), fDeviceProductStock, value)
             End Set
         End Property
@@ -598,9 +598,9 @@ Namespace Data.Objects
                     Return P("DeviceProductSell")
                 End Get
             End Property
-            Public ReadOnly Property DeviceProductStock As OperandProperty
+            Public ReadOnly Property DeviceProductStock As StockItem.FieldsClass
                 Get
-                    Return P("DeviceProductStock")
+                    Return New StockItem.FieldsClass(GetNestedName("DeviceProductStock"))
                 End Get
             End Property
             Public ReadOnly Property Quantity As OperandProperty

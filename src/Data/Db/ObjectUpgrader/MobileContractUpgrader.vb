@@ -5,8 +5,8 @@ Namespace Data.Db.ObjectUpgrader
     Public Class MobileContractUpgrader
         Public Sub Upgrade(contract As MobileContract)
             If contract Is Nothing OrElse contract.IsMigrated Then Return
-            If contract.Sale IsNot Nothing AndAlso Not String.IsNullOrEmpty(contract.Phone) Then
-                Dim m As New Material(contract.Session) With {.Description = contract.Phone, .Quantity = 1D, .MobileContractPhone = contract,
+            If contract.Sale IsNot Nothing AndAlso contract.Phone IsNot Nothing Then
+                Dim m As New Material(contract.Session) With {.Part = contract.Phone, .Quantity = 1D, .MobileContractPhone = contract,
                     .Comment = $"Phone {contract.PhoneSerialNumber} of mobile {contract.MobileNumber}"}
                 contract.Sale.Materials.Add(m)
             End If
