@@ -40,7 +40,7 @@ Namespace DevExpress.Xpo
             End Get
             Set(value As Session)
                 fSession = value
-                Invalidate()
+                Reload()
             End Set
         End Property
 
@@ -68,7 +68,7 @@ Namespace DevExpress.Xpo
             End Get
             Set(value As CriteriaOperator)
                 fCriteria = value
-                Invalidate()
+                Reload()
             End Set
         End Property
 
@@ -174,10 +174,10 @@ Namespace DevExpress.Xpo
         End Sub
 
         Public Sub Reload()
-            Invalidate()
-            OnListChanged(New ListChangedEventArgs(ListChangedType.Reset, -1))
+            If fLoaded Then Invalidate() Else OnListChanged(New ListChangedEventArgs(ListChangedType.Reset, -1))
         End Sub
 
+        ''' <summary>Drops the loaded objects so the next read loads again; a bound list hears a reset.</summary>
         Friend Sub Invalidate()
             If Not fLoaded Then Return
             For Each o In fObjects
@@ -186,6 +186,7 @@ Namespace DevExpress.Xpo
             fObjects.Clear()
             fLoaded = False
             fVisible = Nothing
+            OnListChanged(New ListChangedEventArgs(ListChangedType.Reset, -1))
         End Sub
 
         Private Sub Hook(o As Object)
@@ -478,6 +479,7 @@ Namespace DevExpress.Xpo
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
             fInitializing = False
+            OnListChanged(New ListChangedEventArgs(ListChangedType.Reset, -1))
         End Sub
 #End Region
 
@@ -539,7 +541,7 @@ Namespace DevExpress.Xpo
             End Get
             Set(value As Type)
                 fClassInfo = If(value Is Nothing, Nothing, XPDictionary.Default.GetClassInfo(value))
-                Invalidate()
+                Reload()
             End Set
         End Property
 
@@ -548,6 +550,10 @@ Namespace DevExpress.Xpo
                 Return fClassInfo
             End Get
         End Property
+
+        Public Function [Object](index As Integer) As Object
+            Return Item(index)
+        End Function
 
         Public Function Add(newObject As Object) As Integer
             Return AddObject(newObject)
@@ -630,6 +636,11 @@ Namespace DevExpress.Xpo
                 Throw New NotSupportedException()
             End Set
         End Property
+
+        ''' <summary>The object at a list index.</summary>
+        Public Function [Object](index As Integer) As T
+            Return Item(index)
+        End Function
 
         Public Sub Add(newObject As T) Implements ICollection(Of T).Add
             AddObject(newObject)
