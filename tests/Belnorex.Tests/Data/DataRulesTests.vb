@@ -158,4 +158,35 @@ Public Class DataRulesTests
             Assert.NotNull(s.FindObject(Of Entity)(Entity.Fields.TradingName = "Corner Store"))
         End Using
     End Sub
+    <Fact>
+    Public Sub SavingRaisesSavedAndClearsTheModifiedState()
+        Using s = DataModule.CreateSession()
+            Dim client = Find(Of Entity)(s, "[TradingName] = 'Harbour Cafe'")
+            Dim saved = 0, changes = 0
+            AddHandler client.Saved, Sub(o) saved += 1
+            AddHandler client.ModifiedStateChanged, Sub() changes += 1
+            client.MainPhone = "0299990000"
+            Assert.True(client.IsModified)
+            client.Save(True, False, False)
+            Assert.False(client.IsModified)
+            Assert.Equal(1, saved)
+            Assert.Equal(2, changes)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChoosingAProductRebuildsTheServiceCommissions()
+        Using s = DataModule.CreateSession()
+            Dim sale = Find(Of Sale)(s, "[Comments] = 'NBN upgrade for head office'")
+            Dim service As New VendorService(s) With {.Quantity = 2}
+            sale.VendorServices.Add(service)
+            service.Product = Find(Of VendorServiceProduct)(s, "[ProductCode] = 'BPL'")
+            Assert.Same(sale, DirectCast(sale.VendorServices, IBelnorexAssociationCollection).RelatedObject)
+            Assert.Equal(240D, service.Commissions.Single().Amount)
+            Assert.Equal(240D, service.Commissions.Single().SaleCommissions.Sum(Function(c) c.Amount))
+            service.IsManualCommission = True
+            service.Quantity = 3
+            Assert.Equal(240D, service.TotalVendorCommissions)
+        End Using
+    End Sub
 End Class
