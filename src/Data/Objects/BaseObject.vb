@@ -1,3 +1,4 @@
+Imports System.ComponentModel
 Imports DevExpress.Xpo
 Imports Belnorex.Communication
 Imports Belnorex.Data
@@ -24,24 +25,28 @@ Namespace Data.Objects
             MyBase.New(session)
         End Sub
 
+        <Browsable(False)>
         Public ReadOnly Property ISession As IBelnorexSession
             Get
                 Return TryCast(Session, IBelnorexSession)
             End Get
         End Property
 
+        <Browsable(False)>
         Public ReadOnly Property IsNew As Boolean
             Get
                 Return Session.IsNewObject(Me)
             End Get
         End Property
 
+        <Browsable(False)>
         Public ReadOnly Property IsModified As Boolean
             Get
                 Return fIsModified OrElse IsNew
             End Get
         End Property
 
+        <Browsable(False)>
         Public Overridable ReadOnly Property GetID As Integer
             Get
                 Return 0
@@ -63,6 +68,7 @@ Namespace Data.Objects
         Protected Overridable Sub Validate(errors As List(Of String))
         End Sub
 
+        <Browsable(False)>
         Public ReadOnly Property Errors As List(Of String)
             Get
                 Dim l As New List(Of String)
@@ -71,6 +77,7 @@ Namespace Data.Objects
             End Get
         End Property
 
+        <Browsable(False)>
         Public ReadOnly Property HasErrors As Boolean
             Get
                 Return Errors.Count > 0
@@ -87,6 +94,7 @@ Namespace Data.Objects
 
 #Region "Read only and lock"
         ''' <summary>Reasons the record may not be edited; none means it is editable.</summary>
+        <Browsable(False)>
         Public Overridable ReadOnly Property ReadOnlyReason As List(Of String)
             Get
                 Dim l As New List(Of String)
@@ -95,6 +103,7 @@ Namespace Data.Objects
             End Get
         End Property
 
+        <Browsable(False)>
         Public ReadOnly Property IsReadOnly As Boolean
             Get
                 Return ReadOnlyReason.Count > 0
@@ -102,6 +111,7 @@ Namespace Data.Objects
         End Property
 
         ''' <summary>The user holding the record lock (possibly the current user).</summary>
+        <Browsable(False)>
         Public ReadOnly Property LockedBy As User
             Get
                 If Not fLockChecked AndAlso Not IsNew Then UpdateLockFromDb()
@@ -109,6 +119,7 @@ Namespace Data.Objects
             End Get
         End Property
 
+        <Browsable(False)>
         Public ReadOnly Property LockedOn As Date?
             Get
                 Return fLockedOn
@@ -116,6 +127,7 @@ Namespace Data.Objects
         End Property
 
         ''' <summary>True when another user than the session's holds the lock.</summary>
+        <Browsable(False)>
         Public ReadOnly Property IsLocked As Boolean
             Get
                 Dim u = LockedBy
