@@ -137,6 +137,56 @@ Namespace Data.Objects
             End Set
         End Property
 
+        Private fLeadSourceLegacy As LeadSource
+        Public Property LeadSourceLegacy As LeadSource
+            Get
+                Return fLeadSourceLegacy
+            End Get
+            Set(value As LeadSource)
+                SetPropertyValue(NameOf(LeadSourceLegacy), fLeadSourceLegacy, value)
+            End Set
+        End Property
+
+        Private fDealSplit As DealSplit
+        Public Property DealSplit As DealSplit
+            Get
+                Return fDealSplit
+            End Get
+            Set(value As DealSplit)
+                SetPropertyValue(NameOf(DealSplit), fDealSplit, value)
+            End Set
+        End Property
+
+        Private fProduct As Product
+        Public Property Product As Product
+            Get
+                Return fProduct
+            End Get
+            Set(value As Product)
+                SetPropertyValue(NameOf(Product), fProduct, value)
+            End Set
+        End Property
+
+        Private fMarketingManager As User
+        Public Property MarketingManager As User
+            Get
+                Return fMarketingManager
+            End Get
+            Set(value As User)
+                SetPropertyValue(NameOf(MarketingManager), fMarketingManager, value)
+            End Set
+        End Property
+
+        Private fClientReference As String
+        Public Property ClientReference As String
+            Get
+                Return fClientReference
+            End Get
+            Set(value As String)
+                SetPropertyValue(NameOf(ClientReference), fClientReference, value)
+            End Set
+        End Property
+
         Private fSaleDate As Date
         Public Property SaleDate As Date
             Get
@@ -402,6 +452,55 @@ Namespace Data.Objects
             End Get
         End Property
 
+        <PersistentAlias("IsNull([VendorServices][[IsCancelled] = False And [InstallationProduct] Is Not Null].Sum([OnceOffRetailRevenue]), 0)")>
+        Public ReadOnly Property TotalInstallRevenue As Decimal
+            Get
+                Return If(EvaluateAlias(NameOf(TotalInstallRevenue)), 0)
+            End Get
+        End Property
+
+        <PersistentAlias("IsNull([VendorServices][[IsCancelled] = False].Sum([AnnualRetailRevenue]), 0)")>
+        Public ReadOnly Property TotalMaintenanceRevenue As Decimal
+            Get
+                Return If(EvaluateAlias(NameOf(TotalMaintenanceRevenue)), 0)
+            End Get
+        End Property
+
+        <PersistentAlias("[TotalRepGrossProfit]")>
+        Public ReadOnly Property TotalContractGrossProfit As Decimal
+            Get
+                Return If(EvaluateAlias(NameOf(TotalContractGrossProfit)), 0)
+            End Get
+        End Property
+
+        <PersistentAlias("[TotalGrossProfit] + [FeeTotalAmount]")>
+        Public ReadOnly Property TotalGrossProfitBeforeFee As Decimal
+            Get
+                Return If(EvaluateAlias(NameOf(TotalGrossProfitBeforeFee)), 0)
+            End Get
+        End Property
+
+        <PersistentAlias("Iif([TotalSaleRevenue] = 0, 0, [TotalGrossProfit] / [TotalSaleRevenue])")>
+        Public ReadOnly Property TotalGrossMargin As Decimal
+            Get
+                Return If(EvaluateAlias(NameOf(TotalGrossMargin)), 0)
+            End Get
+        End Property
+
+        <PersistentAlias("[TotalGrossProfit] * IsNull([DealerAssignments].Max([Split]), 100) / 100")>
+        Public ReadOnly Property Rep1TotalGrossProfit As Decimal
+            Get
+                Return If(EvaluateAlias(NameOf(Rep1TotalGrossProfit)), 0)
+            End Get
+        End Property
+
+        <PersistentAlias("[TotalRepGrossProfit] * IsNull([DealerAssignments].Max([Split]), 100) / 100")>
+        Public ReadOnly Property Rep1ContractGrossProfit As Decimal
+            Get
+                Return If(EvaluateAlias(NameOf(Rep1ContractGrossProfit)), 0)
+            End Get
+        End Property
+
         Public Overrides Sub AfterConstruction()
             MyBase.AfterConstruction()
             SaleDate = Date.Today
@@ -525,6 +624,31 @@ Namespace Data.Objects
             Public ReadOnly Property LeadSource As LeadSource.FieldsClass
                 Get
                     Return New LeadSource.FieldsClass(GetNestedName("LeadSource"))
+                End Get
+            End Property
+            Public ReadOnly Property LeadSourceLegacy As LeadSource.FieldsClass
+                Get
+                    Return New LeadSource.FieldsClass(GetNestedName("LeadSourceLegacy"))
+                End Get
+            End Property
+            Public ReadOnly Property DealSplit As DealSplit.FieldsClass
+                Get
+                    Return New DealSplit.FieldsClass(GetNestedName("DealSplit"))
+                End Get
+            End Property
+            Public ReadOnly Property Product As Product.FieldsClass
+                Get
+                    Return New Product.FieldsClass(GetNestedName("Product"))
+                End Get
+            End Property
+            Public ReadOnly Property MarketingManager As User.FieldsClass
+                Get
+                    Return New User.FieldsClass(GetNestedName("MarketingManager"))
+                End Get
+            End Property
+            Public ReadOnly Property ClientReference As OperandProperty
+                Get
+                    Return P("ClientReference")
                 End Get
             End Property
             Public ReadOnly Property SaleDate As OperandProperty
@@ -685,6 +809,41 @@ Namespace Data.Objects
             Public ReadOnly Property FeeTotalAmount As OperandProperty
                 Get
                     Return P("FeeTotalAmount")
+                End Get
+            End Property
+            Public ReadOnly Property TotalInstallRevenue As OperandProperty
+                Get
+                    Return P("TotalInstallRevenue")
+                End Get
+            End Property
+            Public ReadOnly Property TotalMaintenanceRevenue As OperandProperty
+                Get
+                    Return P("TotalMaintenanceRevenue")
+                End Get
+            End Property
+            Public ReadOnly Property TotalContractGrossProfit As OperandProperty
+                Get
+                    Return P("TotalContractGrossProfit")
+                End Get
+            End Property
+            Public ReadOnly Property TotalGrossProfitBeforeFee As OperandProperty
+                Get
+                    Return P("TotalGrossProfitBeforeFee")
+                End Get
+            End Property
+            Public ReadOnly Property TotalGrossMargin As OperandProperty
+                Get
+                    Return P("TotalGrossMargin")
+                End Get
+            End Property
+            Public ReadOnly Property Rep1TotalGrossProfit As OperandProperty
+                Get
+                    Return P("Rep1TotalGrossProfit")
+                End Get
+            End Property
+            Public ReadOnly Property Rep1ContractGrossProfit As OperandProperty
+                Get
+                    Return P("Rep1ContractGrossProfit")
                 End Get
             End Property
         End Class
