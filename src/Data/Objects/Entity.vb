@@ -106,22 +106,22 @@ Namespace Data.Objects
             End Set
         End Property
 
-        Private fSector As String
-        Public Property Sector As String
+        Private fSector As EntitySector
+        Public Property Sector As EntitySector
             Get
                 Return fSector
             End Get
-            Set(value As String)
+            Set(value As EntitySector)
                 SetPropertyValue(NameOf(Sector), fSector, value)
             End Set
         End Property
 
-        Private fSectorEltera As String
-        Public Property SectorEltera As String
+        Private fSectorEltera As EntitySector
+        Public Property SectorEltera As EntitySector
             Get
                 Return fSectorEltera
             End Get
-            Set(value As String)
+            Set(value As EntitySector)
                 SetPropertyValue(NameOf(SectorEltera), fSectorEltera, value)
             End Set
         End Property
@@ -626,14 +626,14 @@ Namespace Data.Objects
                     Return P("TelstraBusinessUnit")
                 End Get
             End Property
-            Public ReadOnly Property Sector As OperandProperty
+            Public ReadOnly Property Sector As EntitySector.FieldsClass
                 Get
-                    Return P("Sector")
+                    Return New EntitySector.FieldsClass(GetNestedName("Sector"))
                 End Get
             End Property
-            Public ReadOnly Property SectorEltera As OperandProperty
+            Public ReadOnly Property SectorEltera As EntitySector.FieldsClass
                 Get
-                    Return P("SectorEltera")
+                    Return New EntitySector.FieldsClass(GetNestedName("SectorEltera"))
                 End Get
             End Property
             Public ReadOnly Property Dealer As Dealer.FieldsClass
