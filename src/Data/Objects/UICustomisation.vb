@@ -96,6 +96,19 @@ Namespace Data.Objects
             Owner = CurrentUser
         End Sub
 
+        ''' <summary>
+        ''' True for the owner, super users and holders of a write share (for the user, the user's
+        ''' dealer or one of the user's dealer groups).
+        ''' </summary>
+        Public Function CanWrite(userId As Integer) As Boolean
+            If Owner IsNot Nothing AndAlso Owner.ID = userId Then Return True
+            Dim info = UserSessionInfo.Get(Session, userId, False)
+            If info.IsSuperUser Then Return True
+            Return SharedWith.Any(Function(v) v.CanWrite AndAlso ((v.User IsNot Nothing AndAlso v.User.ID = userId) OrElse
+                                                                 (v.Dealer IsNot Nothing AndAlso v.Dealer.ID = info.DealerId) OrElse
+                                                                 (v.DealerGroup IsNot Nothing AndAlso info.DealerGroupIds.Contains(v.DealerGroup.ID))))
+        End Function
+
         Public Shadows Class FieldsClass
             Inherits BaseObjectWithID.FieldsClass
             Public Sub New()

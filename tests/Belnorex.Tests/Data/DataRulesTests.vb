@@ -189,4 +189,16 @@ Public Class DataRulesTests
             Assert.Equal(240D, service.TotalVendorCommissions)
         End Using
     End Sub
+    <Fact>
+    Public Sub OnlyOwnersSuperUsersAndWriteSharesMayChangeAView()
+        Using s = DataModule.CreateSession()
+            Dim view = Find(Of UICustomisation)(s, "[Title] = 'Sales by date'")
+            Dim sam = UserNamed(s, "sam").ID
+            Assert.True(view.CanWrite(UserNamed(s, "mary").ID))
+            Assert.True(view.CanWrite(UserNamed(s, "admin").ID))
+            Assert.False(view.CanWrite(sam))
+            view.SharedWith.Single().CanWrite = True
+            Assert.True(view.CanWrite(sam))
+        End Using
+    End Sub
 End Class
