@@ -291,7 +291,7 @@ Namespace Data.Objects
 
         ''' <summary>The user's address for mail; useEns takes the notification (ENS) address when there is one.</summary>
         Public Function ToBelnorexEmailAddress(useEns As Boolean) As Communication.EmailAddress
-            Return New Communication.EmailAddress(If(useEns AndAlso Not String.IsNullOrEmpty(EmailAddressENS), EmailAddressENS, EmailAddress))
+            Return New Communication.EmailAddress(Fullname, If(useEns AndAlso Not String.IsNullOrEmpty(EmailAddressENS), EmailAddressENS, EmailAddress))
         End Function
 
         ''' <summary>Notes with an open reminder for the user (a user id or an operand) due by the end of untilDate.</summary>
