@@ -111,7 +111,7 @@ Namespace Data.Objects
 
         ''' <summary>The file on the file server (and its local copy).</summary>
         Public Function ToFileInfo() As Communication.AttachmentFileInfo
-            Return New Communication.AttachmentFileInfo(LinkType, LinkID, IO.Path.GetFileName(FileLocation))
+            Return New Communication.AttachmentFileInfo(FileLocation)
         End Function
 
         Public Shadows Class FieldsClass
