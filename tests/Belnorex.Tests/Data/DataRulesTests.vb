@@ -201,4 +201,17 @@ Public Class DataRulesTests
             Assert.True(view.CanWrite(sam))
         End Using
     End Sub
+    <Fact>
+    Public Sub TheAuditTrailOfAMonitorListsItsExportsWithTheirDetails()
+        Using s = DataModule.CreateSession()
+            Dim a As New Audit(s) With {.AuditEvent = "monitor export", .LinkTable = NameOf(Sale), .Comment = "sam exported Sales",
+                .Value = "<AuditMonitorExportItem><ExportedBy>sam</ExportedBy><RowsExported>2</RowsExported><ExportType>xlsx</ExportType></AuditMonitorExportItem>"}
+            a.Save(True, False, False)
+            Dim trail = BaseObject.GetAuditTrail(s, GetType(Sale))
+            Assert.Equal(1, trail.Rows.Count)
+            Assert.Equal("sam", trail.Rows(0)("ExportedBy"))
+            Assert.Equal(2, trail.Rows(0)("RowsExported"))
+            Assert.Equal(0, BaseObject.GetAuditTrail(s, GetType(Entity)).Rows.Count)
+        End Using
+    End Sub
 End Class
