@@ -158,51 +158,15 @@ Namespace Data.Objects
                     Return New User.FieldsClass(GetNestedName("Technician"))
                 End Get
             End Property
-            Public ReadOnly Property DateOfAction As OperandProperty
-                Get
-                    Return P("DateOfAction")
-                End Get
-            End Property
-            Public ReadOnly Property StartTime As OperandProperty
-                Get
-                    Return P("StartTime")
-                End Get
-            End Property
-            Public ReadOnly Property EndTime As OperandProperty
-                Get
-                    Return P("EndTime")
-                End Get
-            End Property
-            Public ReadOnly Property Description As OperandProperty
-                Get
-                    Return P("Description")
-                End Get
-            End Property
-            Public ReadOnly Property Reference As OperandProperty
-                Get
-                    Return P("Reference")
-                End Get
-            End Property
-            Public ReadOnly Property Quantity As OperandProperty
-                Get
-                    Return P("Quantity")
-                End Get
-            End Property
-            Public ReadOnly Property UnitCostPrice As OperandProperty
-                Get
-                    Return P("UnitCostPrice")
-                End Get
-            End Property
-            Public ReadOnly Property UnitSellPrice As OperandProperty
-                Get
-                    Return P("UnitSellPrice")
-                End Get
-            End Property
-            Public ReadOnly Property TotalSellPrice As OperandProperty
-                Get
-                    Return P("TotalSellPrice")
-                End Get
-            End Property
+            Public ReadOnly DateOfAction As OperandProperty = P("DateOfAction")
+            Public ReadOnly StartTime As OperandProperty = P("StartTime")
+            Public ReadOnly EndTime As OperandProperty = P("EndTime")
+            Public ReadOnly Description As OperandProperty = P("Description")
+            Public ReadOnly Reference As OperandProperty = P("Reference")
+            Public ReadOnly Quantity As OperandProperty = P("Quantity")
+            Public ReadOnly UnitCostPrice As OperandProperty = P("UnitCostPrice")
+            Public ReadOnly UnitSellPrice As OperandProperty = P("UnitSellPrice")
+            Public ReadOnly TotalSellPrice As OperandProperty = P("TotalSellPrice")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -81,21 +81,9 @@ Namespace Data.Objects
                     Return New PaymentCategory.FieldsClass(GetNestedName("Category"))
                 End Get
             End Property
-            Public ReadOnly Property PaymentDate As OperandProperty
-                Get
-                    Return P("PaymentDate")
-                End Get
-            End Property
-            Public ReadOnly Property Amount As OperandProperty
-                Get
-                    Return P("Amount")
-                End Get
-            End Property
-            Public ReadOnly Property Comment As OperandProperty
-                Get
-                    Return P("Comment")
-                End Get
-            End Property
+            Public ReadOnly PaymentDate As OperandProperty = P("PaymentDate")
+            Public ReadOnly Amount As OperandProperty = P("Amount")
+            Public ReadOnly Comment As OperandProperty = P("Comment")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -121,51 +121,19 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Name As OperandProperty
-                Get
-                    Return P("Name")
-                End Get
-            End Property
-            Public ReadOnly Property Description As OperandProperty
-                Get
-                    Return P("Description")
-                End Get
-            End Property
-            Public ReadOnly Property FileExtension As OperandProperty
-                Get
-                    Return P("FileExtension")
-                End Get
-            End Property
-            Public ReadOnly Property FileLocation As OperandProperty
-                Get
-                    Return P("FileLocation")
-                End Get
-            End Property
-            Public ReadOnly Property FileSize As OperandProperty
-                Get
-                    Return P("FileSize")
-                End Get
-            End Property
+            Public ReadOnly Name As OperandProperty = P("Name")
+            Public ReadOnly Description As OperandProperty = P("Description")
+            Public ReadOnly FileExtension As OperandProperty = P("FileExtension")
+            Public ReadOnly FileLocation As OperandProperty = P("FileLocation")
+            Public ReadOnly FileSize As OperandProperty = P("FileSize")
             Public ReadOnly Property Category As AttachmentCategory.FieldsClass
                 Get
                     Return New AttachmentCategory.FieldsClass(GetNestedName("Category"))
                 End Get
             End Property
-            Public ReadOnly Property LinkType As OperandProperty
-                Get
-                    Return P("LinkType")
-                End Get
-            End Property
-            Public ReadOnly Property LinkID As OperandProperty
-                Get
-                    Return P("LinkID")
-                End Get
-            End Property
-            Public ReadOnly Property IsArchived As OperandProperty
-                Get
-                    Return P("IsArchived")
-                End Get
-            End Property
+            Public ReadOnly LinkType As OperandProperty = P("LinkType")
+            Public ReadOnly LinkID As OperandProperty = P("LinkID")
+            Public ReadOnly IsArchived As OperandProperty = P("IsArchived")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

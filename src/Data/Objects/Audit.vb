@@ -61,26 +61,10 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property AuditEvent As OperandProperty
-                Get
-                    Return P("AuditEvent")
-                End Get
-            End Property
-            Public ReadOnly Property LinkTable As OperandProperty
-                Get
-                    Return P("LinkTable")
-                End Get
-            End Property
-            Public ReadOnly Property Comment As OperandProperty
-                Get
-                    Return P("Comment")
-                End Get
-            End Property
-            Public ReadOnly Property Value As OperandProperty
-                Get
-                    Return P("Value")
-                End Get
-            End Property
+            Public ReadOnly AuditEvent As OperandProperty = P("AuditEvent")
+            Public ReadOnly LinkTable As OperandProperty = P("LinkTable")
+            Public ReadOnly Comment As OperandProperty = P("Comment")
+            Public ReadOnly Value As OperandProperty = P("Value")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -95,31 +95,19 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property ID As OperandProperty
-                Get
-                    Return P("ID")
-                End Get
-            End Property
+            Public ReadOnly ID As OperandProperty = P("ID")
             Public ReadOnly Property CreatedBy As User.FieldsClass
                 Get
                     Return New User.FieldsClass(GetNestedName("CreatedBy"))
                 End Get
             End Property
-            Public ReadOnly Property CreatedOn As OperandProperty
-                Get
-                    Return P("CreatedOn")
-                End Get
-            End Property
+            Public ReadOnly CreatedOn As OperandProperty = P("CreatedOn")
             Public ReadOnly Property LastModifiedBy As User.FieldsClass
                 Get
                     Return New User.FieldsClass(GetNestedName("LastModifiedBy"))
                 End Get
             End Property
-            Public ReadOnly Property LastModifiedOn As OperandProperty
-                Get
-                    Return P("LastModifiedOn")
-                End Get
-            End Property
+            Public ReadOnly LastModifiedOn As OperandProperty = P("LastModifiedOn")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -193,81 +193,21 @@ Namespace Data.Objects
                     Return New CallPlanProduct.FieldsClass(GetNestedName("Product"))
                 End Get
             End Property
-            Public ReadOnly Property ProductDescription As OperandProperty
-                Get
-                    Return P("ProductDescription")
-                End Get
-            End Property
-            Public ReadOnly Property StartDate As OperandProperty
-                Get
-                    Return P("StartDate")
-                End Get
-            End Property
-            Public ReadOnly Property Period As OperandProperty
-                Get
-                    Return P("Period")
-                End Get
-            End Property
-            Public ReadOnly Property UpfrontAmount As OperandProperty
-                Get
-                    Return P("UpfrontAmount")
-                End Get
-            End Property
-            Public ReadOnly Property RepGrossProfit As OperandProperty
-                Get
-                    Return P("RepGrossProfit")
-                End Get
-            End Property
-            Public ReadOnly Property RepGrossProfitMultiplier As OperandProperty
-                Get
-                    Return P("RepGrossProfitMultiplier")
-                End Get
-            End Property
-            Public ReadOnly Property TotalRevenue As OperandProperty
-                Get
-                    Return P("TotalRevenue")
-                End Get
-            End Property
-            Public ReadOnly Property IsUpgraded As OperandProperty
-                Get
-                    Return P("IsUpgraded")
-                End Get
-            End Property
-            Public ReadOnly Property IsMigrated As OperandProperty
-                Get
-                    Return P("IsMigrated")
-                End Get
-            End Property
-            Public ReadOnly Property Payments As OperandProperty
-                Get
-                    Return P("Payments")
-                End Get
-            End Property
-            Public ReadOnly Property SaleId As OperandProperty
-                Get
-                    Return P("SaleId")
-                End Get
-            End Property
-            Public ReadOnly Property EndDate As OperandProperty
-                Get
-                    Return P("EndDate")
-                End Get
-            End Property
-            Public ReadOnly Property TotalRepGrossProfit As OperandProperty
-                Get
-                    Return P("TotalRepGrossProfit")
-                End Get
-            End Property
-            Public ReadOnly Property TotalPayments As OperandProperty
-                Get
-                    Return P("TotalPayments")
-                End Get
-            End Property
-            Public ReadOnly Property Balance As OperandProperty
-                Get
-                    Return P("Balance")
-                End Get
-            End Property
+            Public ReadOnly ProductDescription As OperandProperty = P("ProductDescription")
+            Public ReadOnly StartDate As OperandProperty = P("StartDate")
+            Public ReadOnly Period As OperandProperty = P("Period")
+            Public ReadOnly UpfrontAmount As OperandProperty = P("UpfrontAmount")
+            Public ReadOnly RepGrossProfit As OperandProperty = P("RepGrossProfit")
+            Public ReadOnly RepGrossProfitMultiplier As OperandProperty = P("RepGrossProfitMultiplier")
+            Public ReadOnly TotalRevenue As OperandProperty = P("TotalRevenue")
+            Public ReadOnly IsUpgraded As OperandProperty = P("IsUpgraded")
+            Public ReadOnly IsMigrated As OperandProperty = P("IsMigrated")
+            Public ReadOnly Payments As OperandProperty = P("Payments")
+            Public ReadOnly SaleId As OperandProperty = P("SaleId")
+            Public ReadOnly EndDate As OperandProperty = P("EndDate")
+            Public ReadOnly TotalRepGrossProfit As OperandProperty = P("TotalRepGrossProfit")
+            Public ReadOnly TotalPayments As OperandProperty = P("TotalPayments")
+            Public ReadOnly Balance As OperandProperty = P("Balance")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

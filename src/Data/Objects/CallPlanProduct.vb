@@ -109,51 +109,15 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
-            Public ReadOnly Property Description As OperandProperty
-                Get
-                    Return P("Description")
-                End Get
-            End Property
-            Public ReadOnly Property PlanName As OperandProperty
-                Get
-                    Return P("PlanName")
-                End Get
-            End Property
-            Public ReadOnly Property PlanType As OperandProperty
-                Get
-                    Return P("PlanType")
-                End Get
-            End Property
-            Public ReadOnly Property PlanPeriod As OperandProperty
-                Get
-                    Return P("PlanPeriod")
-                End Get
-            End Property
-            Public ReadOnly Property InstallmentAmount As OperandProperty
-                Get
-                    Return P("InstallmentAmount")
-                End Get
-            End Property
-            Public ReadOnly Property RepGrossProfit As OperandProperty
-                Get
-                    Return P("RepGrossProfit")
-                End Get
-            End Property
-            Public ReadOnly Property IsObsolete As OperandProperty
-                Get
-                    Return P("IsObsolete")
-                End Get
-            End Property
-            Public ReadOnly Property TotalRevenue As OperandProperty
-                Get
-                    Return P("TotalRevenue")
-                End Get
-            End Property
+            Public ReadOnly Title As OperandProperty = P("Title")
+            Public ReadOnly Description As OperandProperty = P("Description")
+            Public ReadOnly PlanName As OperandProperty = P("PlanName")
+            Public ReadOnly PlanType As OperandProperty = P("PlanType")
+            Public ReadOnly PlanPeriod As OperandProperty = P("PlanPeriod")
+            Public ReadOnly InstallmentAmount As OperandProperty = P("InstallmentAmount")
+            Public ReadOnly RepGrossProfit As OperandProperty = P("RepGrossProfit")
+            Public ReadOnly IsObsolete As OperandProperty = P("IsObsolete")
+            Public ReadOnly TotalRevenue As OperandProperty = P("TotalRevenue")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

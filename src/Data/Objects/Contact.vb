@@ -130,36 +130,16 @@ Namespace Data.Objects
                     Return New Entity.FieldsClass(GetNestedName("Entity"))
                 End Get
             End Property
-            Public ReadOnly Property FullName As OperandProperty
-                Get
-                    Return P("FullName")
-                End Get
-            End Property
-            Public ReadOnly Property Position As OperandProperty
-                Get
-                    Return P("Position")
-                End Get
-            End Property
-            Public ReadOnly Property Comment As OperandProperty
-                Get
-                    Return P("Comment")
-                End Get
-            End Property
+            Public ReadOnly FullName As OperandProperty = P("FullName")
+            Public ReadOnly Position As OperandProperty = P("Position")
+            Public ReadOnly Comment As OperandProperty = P("Comment")
             Public ReadOnly Property ReportsTo As Contact.FieldsClass
                 Get
                     Return New Contact.FieldsClass(GetNestedName("ReportsTo"))
                 End Get
             End Property
-            Public ReadOnly Property Emails As OperandProperty
-                Get
-                    Return P("Emails")
-                End Get
-            End Property
-            Public ReadOnly Property Phones As OperandProperty
-                Get
-                    Return P("Phones")
-                End Get
-            End Property
+            Public ReadOnly Emails As OperandProperty = P("Emails")
+            Public ReadOnly Phones As OperandProperty = P("Phones")
             Public ReadOnly Property PrimaryEmail As ContactEmail.FieldsClass
                 Get
                     Return New ContactEmail.FieldsClass(GetNestedName("PrimaryEmail"))
@@ -170,16 +150,8 @@ Namespace Data.Objects
                     Return New ContactPhone.FieldsClass(GetNestedName("PrimaryPhone"))
                 End Get
             End Property
-            Public ReadOnly Property EmailAddress As OperandProperty
-                Get
-                    Return P("EmailAddress")
-                End Get
-            End Property
-            Public ReadOnly Property PhoneNumber As OperandProperty
-                Get
-                    Return P("PhoneNumber")
-                End Get
-            End Property
+            Public ReadOnly EmailAddress As OperandProperty = P("EmailAddress")
+            Public ReadOnly PhoneNumber As OperandProperty = P("PhoneNumber")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -76,26 +76,10 @@ Namespace Data.Objects
                     Return New Contact.FieldsClass(GetNestedName("Contact"))
                 End Get
             End Property
-            Public ReadOnly Property EmailAddress As OperandProperty
-                Get
-                    Return P("EmailAddress")
-                End Get
-            End Property
-            Public ReadOnly Property IsPrimary As OperandProperty
-                Get
-                    Return P("IsPrimary")
-                End Get
-            End Property
-            Public ReadOnly Property NoSpam As OperandProperty
-                Get
-                    Return P("NoSpam")
-                End Get
-            End Property
-            Public ReadOnly Property UseForENS As OperandProperty
-                Get
-                    Return P("UseForENS")
-                End Get
-            End Property
+            Public ReadOnly EmailAddress As OperandProperty = P("EmailAddress")
+            Public ReadOnly IsPrimary As OperandProperty = P("IsPrimary")
+            Public ReadOnly NoSpam As OperandProperty = P("NoSpam")
+            Public ReadOnly UseForENS As OperandProperty = P("UseForENS")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -76,26 +76,10 @@ Namespace Data.Objects
                     Return New Contact.FieldsClass(GetNestedName("Contact"))
                 End Get
             End Property
-            Public ReadOnly Property Number As OperandProperty
-                Get
-                    Return P("Number")
-                End Get
-            End Property
-            Public ReadOnly Property PhoneType As OperandProperty
-                Get
-                    Return P("PhoneType")
-                End Get
-            End Property
-            Public ReadOnly Property IsPrimary As OperandProperty
-                Get
-                    Return P("IsPrimary")
-                End Get
-            End Property
-            Public ReadOnly Property Comment As OperandProperty
-                Get
-                    Return P("Comment")
-                End Get
-            End Property
+            Public ReadOnly Number As OperandProperty = P("Number")
+            Public ReadOnly PhoneType As OperandProperty = P("PhoneType")
+            Public ReadOnly IsPrimary As OperandProperty = P("IsPrimary")
+            Public ReadOnly Comment As OperandProperty = P("Comment")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -186,21 +186,9 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Code As OperandProperty
-                Get
-                    Return P("Code")
-                End Get
-            End Property
-            Public ReadOnly Property TradingName As OperandProperty
-                Get
-                    Return P("TradingName")
-                End Get
-            End Property
-            Public ReadOnly Property LegalName As OperandProperty
-                Get
-                    Return P("LegalName")
-                End Get
-            End Property
+            Public ReadOnly Code As OperandProperty = P("Code")
+            Public ReadOnly TradingName As OperandProperty = P("TradingName")
+            Public ReadOnly LegalName As OperandProperty = P("LegalName")
             Public ReadOnly Property Category As DealerCategory.FieldsClass
                 Get
                     Return New DealerCategory.FieldsClass(GetNestedName("Category"))
@@ -211,66 +199,18 @@ Namespace Data.Objects
                     Return New User.FieldsClass(GetNestedName("AccountManager"))
                 End Get
             End Property
-            Public ReadOnly Property Contact1 As OperandProperty
-                Get
-                    Return P("Contact1")
-                End Get
-            End Property
-            Public ReadOnly Property Address As OperandProperty
-                Get
-                    Return P("Address")
-                End Get
-            End Property
-            Public ReadOnly Property Suburb As OperandProperty
-                Get
-                    Return P("Suburb")
-                End Get
-            End Property
-            Public ReadOnly Property State As OperandProperty
-                Get
-                    Return P("State")
-                End Get
-            End Property
-            Public ReadOnly Property PostCode As OperandProperty
-                Get
-                    Return P("PostCode")
-                End Get
-            End Property
-            Public ReadOnly Property Phone As OperandProperty
-                Get
-                    Return P("Phone")
-                End Get
-            End Property
-            Public ReadOnly Property EmailAddress As OperandProperty
-                Get
-                    Return P("EmailAddress")
-                End Get
-            End Property
-            Public ReadOnly Property Inactive As OperandProperty
-                Get
-                    Return P("Inactive")
-                End Get
-            End Property
-            Public ReadOnly Property Users As OperandProperty
-                Get
-                    Return P("Users")
-                End Get
-            End Property
-            Public ReadOnly Property Vendors As OperandProperty
-                Get
-                    Return P("Vendors")
-                End Get
-            End Property
-            Public ReadOnly Property DealerGroups As OperandProperty
-                Get
-                    Return P("DealerGroups")
-                End Get
-            End Property
-            Public ReadOnly Property DisplayName As OperandProperty
-                Get
-                    Return P("DisplayName")
-                End Get
-            End Property
+            Public ReadOnly Contact1 As OperandProperty = P("Contact1")
+            Public ReadOnly Address As OperandProperty = P("Address")
+            Public ReadOnly Suburb As OperandProperty = P("Suburb")
+            Public ReadOnly State As OperandProperty = P("State")
+            Public ReadOnly PostCode As OperandProperty = P("PostCode")
+            Public ReadOnly Phone As OperandProperty = P("Phone")
+            Public ReadOnly EmailAddress As OperandProperty = P("EmailAddress")
+            Public ReadOnly Inactive As OperandProperty = P("Inactive")
+            Public ReadOnly Users As OperandProperty = P("Users")
+            Public ReadOnly Vendors As OperandProperty = P("Vendors")
+            Public ReadOnly DealerGroups As OperandProperty = P("DealerGroups")
+            Public ReadOnly DisplayName As OperandProperty = P("DisplayName")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -38,16 +38,8 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Name As OperandProperty
-                Get
-                    Return P("Name")
-                End Get
-            End Property
-            Public ReadOnly Property Dealers As OperandProperty
-                Get
-                    Return P("Dealers")
-                End Get
-            End Property
+            Public ReadOnly Name As OperandProperty = P("Name")
+            Public ReadOnly Dealers As OperandProperty = P("Dealers")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -30,11 +30,7 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property RunDate As OperandProperty
-                Get
-                    Return P("RunDate")
-                End Get
-            End Property
+            Public ReadOnly RunDate As OperandProperty = P("RunDate")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -581,31 +581,11 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property TradingName As OperandProperty
-                Get
-                    Return P("TradingName")
-                End Get
-            End Property
-            Public ReadOnly Property LegalName As OperandProperty
-                Get
-                    Return P("LegalName")
-                End Get
-            End Property
-            Public ReadOnly Property ABN As OperandProperty
-                Get
-                    Return P("ABN")
-                End Get
-            End Property
-            Public ReadOnly Property ACN As OperandProperty
-                Get
-                    Return P("ACN")
-                End Get
-            End Property
-            Public ReadOnly Property CIDN As OperandProperty
-                Get
-                    Return P("CIDN")
-                End Get
-            End Property
+            Public ReadOnly TradingName As OperandProperty = P("TradingName")
+            Public ReadOnly LegalName As OperandProperty = P("LegalName")
+            Public ReadOnly ABN As OperandProperty = P("ABN")
+            Public ReadOnly ACN As OperandProperty = P("ACN")
+            Public ReadOnly CIDN As OperandProperty = P("CIDN")
             Public ReadOnly Property CompanyType As EntityCompanyType.FieldsClass
                 Get
                     Return New EntityCompanyType.FieldsClass(GetNestedName("CompanyType"))
@@ -621,11 +601,7 @@ Namespace Data.Objects
                     Return New EntityElteraBusinessUnit.FieldsClass(GetNestedName("ElteraBusinessUnit"))
                 End Get
             End Property
-            Public ReadOnly Property TelstraBusinessUnit As OperandProperty
-                Get
-                    Return P("TelstraBusinessUnit")
-                End Get
-            End Property
+            Public ReadOnly TelstraBusinessUnit As OperandProperty = P("TelstraBusinessUnit")
             Public ReadOnly Property Sector As EntitySector.FieldsClass
                 Get
                     Return New EntitySector.FieldsClass(GetNestedName("Sector"))
@@ -646,226 +622,62 @@ Namespace Data.Objects
                     Return New User.FieldsClass(GetNestedName("AccountManager"))
                 End Get
             End Property
-            Public ReadOnly Property Contact1FirstName As OperandProperty
-                Get
-                    Return P("Contact1FirstName")
-                End Get
-            End Property
-            Public ReadOnly Property Contact1LastName As OperandProperty
-                Get
-                    Return P("Contact1LastName")
-                End Get
-            End Property
-            Public ReadOnly Property Contact1DisplayName As OperandProperty
-                Get
-                    Return P("Contact1DisplayName")
-                End Get
-            End Property
-            Public ReadOnly Property Contact1Position As OperandProperty
-                Get
-                    Return P("Contact1Position")
-                End Get
-            End Property
-            Public ReadOnly Property Contact1Phone As OperandProperty
-                Get
-                    Return P("Contact1Phone")
-                End Get
-            End Property
-            Public ReadOnly Property Contact1AltPhone As OperandProperty
-                Get
-                    Return P("Contact1AltPhone")
-                End Get
-            End Property
-            Public ReadOnly Property Contact1Email As OperandProperty
-                Get
-                    Return P("Contact1Email")
-                End Get
-            End Property
-            Public ReadOnly Property Contact2FirstName As OperandProperty
-                Get
-                    Return P("Contact2FirstName")
-                End Get
-            End Property
-            Public ReadOnly Property Contact2LastName As OperandProperty
-                Get
-                    Return P("Contact2LastName")
-                End Get
-            End Property
-            Public ReadOnly Property Contact2DisplayName As OperandProperty
-                Get
-                    Return P("Contact2DisplayName")
-                End Get
-            End Property
-            Public ReadOnly Property Contact2Position As OperandProperty
-                Get
-                    Return P("Contact2Position")
-                End Get
-            End Property
-            Public ReadOnly Property Contact2Phone As OperandProperty
-                Get
-                    Return P("Contact2Phone")
-                End Get
-            End Property
-            Public ReadOnly Property Contact2AltPhone As OperandProperty
-                Get
-                    Return P("Contact2AltPhone")
-                End Get
-            End Property
-            Public ReadOnly Property Contact2Email As OperandProperty
-                Get
-                    Return P("Contact2Email")
-                End Get
-            End Property
-            Public ReadOnly Property MainPhone As OperandProperty
-                Get
-                    Return P("MainPhone")
-                End Get
-            End Property
-            Public ReadOnly Property MainFax As OperandProperty
-                Get
-                    Return P("MainFax")
-                End Get
-            End Property
-            Public ReadOnly Property MainEmail As OperandProperty
-                Get
-                    Return P("MainEmail")
-                End Get
-            End Property
-            Public ReadOnly Property Street As OperandProperty
-                Get
-                    Return P("Street")
-                End Get
-            End Property
-            Public ReadOnly Property Street2 As OperandProperty
-                Get
-                    Return P("Street2")
-                End Get
-            End Property
-            Public ReadOnly Property Suburb As OperandProperty
-                Get
-                    Return P("Suburb")
-                End Get
-            End Property
-            Public ReadOnly Property State As OperandProperty
-                Get
-                    Return P("State")
-                End Get
-            End Property
-            Public ReadOnly Property PostCode As OperandProperty
-                Get
-                    Return P("PostCode")
-                End Get
-            End Property
-            Public ReadOnly Property Country As OperandProperty
-                Get
-                    Return P("Country")
-                End Get
-            End Property
+            Public ReadOnly Contact1FirstName As OperandProperty = P("Contact1FirstName")
+            Public ReadOnly Contact1LastName As OperandProperty = P("Contact1LastName")
+            Public ReadOnly Contact1DisplayName As OperandProperty = P("Contact1DisplayName")
+            Public ReadOnly Contact1Position As OperandProperty = P("Contact1Position")
+            Public ReadOnly Contact1Phone As OperandProperty = P("Contact1Phone")
+            Public ReadOnly Contact1AltPhone As OperandProperty = P("Contact1AltPhone")
+            Public ReadOnly Contact1Email As OperandProperty = P("Contact1Email")
+            Public ReadOnly Contact2FirstName As OperandProperty = P("Contact2FirstName")
+            Public ReadOnly Contact2LastName As OperandProperty = P("Contact2LastName")
+            Public ReadOnly Contact2DisplayName As OperandProperty = P("Contact2DisplayName")
+            Public ReadOnly Contact2Position As OperandProperty = P("Contact2Position")
+            Public ReadOnly Contact2Phone As OperandProperty = P("Contact2Phone")
+            Public ReadOnly Contact2AltPhone As OperandProperty = P("Contact2AltPhone")
+            Public ReadOnly Contact2Email As OperandProperty = P("Contact2Email")
+            Public ReadOnly MainPhone As OperandProperty = P("MainPhone")
+            Public ReadOnly MainFax As OperandProperty = P("MainFax")
+            Public ReadOnly MainEmail As OperandProperty = P("MainEmail")
+            Public ReadOnly Street As OperandProperty = P("Street")
+            Public ReadOnly Street2 As OperandProperty = P("Street2")
+            Public ReadOnly Suburb As OperandProperty = P("Suburb")
+            Public ReadOnly State As OperandProperty = P("State")
+            Public ReadOnly PostCode As OperandProperty = P("PostCode")
+            Public ReadOnly Country As OperandProperty = P("Country")
             Public ReadOnly Property Geozone As Geozone.FieldsClass
                 Get
                     Return New Geozone.FieldsClass(GetNestedName("Geozone"))
                 End Get
             End Property
-            Public ReadOnly Property PostalAddress1 As OperandProperty
-                Get
-                    Return P("PostalAddress1")
-                End Get
-            End Property
-            Public ReadOnly Property PostalAddress2 As OperandProperty
-                Get
-                    Return P("PostalAddress2")
-                End Get
-            End Property
-            Public ReadOnly Property PostalSuburb As OperandProperty
-                Get
-                    Return P("PostalSuburb")
-                End Get
-            End Property
-            Public ReadOnly Property PostalState As OperandProperty
-                Get
-                    Return P("PostalState")
-                End Get
-            End Property
-            Public ReadOnly Property PostalPostCode As OperandProperty
-                Get
-                    Return P("PostalPostCode")
-                End Get
-            End Property
+            Public ReadOnly PostalAddress1 As OperandProperty = P("PostalAddress1")
+            Public ReadOnly PostalAddress2 As OperandProperty = P("PostalAddress2")
+            Public ReadOnly PostalSuburb As OperandProperty = P("PostalSuburb")
+            Public ReadOnly PostalState As OperandProperty = P("PostalState")
+            Public ReadOnly PostalPostCode As OperandProperty = P("PostalPostCode")
             Public ReadOnly Property VendorLegacy As Vendor.FieldsClass
                 Get
                     Return New Vendor.FieldsClass(GetNestedName("VendorLegacy"))
                 End Get
             End Property
-            Public ReadOnly Property Inactive As OperandProperty
-                Get
-                    Return P("Inactive")
-                End Get
-            End Property
+            Public ReadOnly Inactive As OperandProperty = P("Inactive")
             Public ReadOnly Property ParentEntity As Entity.FieldsClass
                 Get
                     Return New Entity.FieldsClass(GetNestedName("ParentEntity"))
                 End Get
             End Property
-            Public ReadOnly Property Sites As OperandProperty
-                Get
-                    Return P("Sites")
-                End Get
-            End Property
-            Public ReadOnly Property Sales As OperandProperty
-                Get
-                    Return P("Sales")
-                End Get
-            End Property
-            Public ReadOnly Property Contacts As OperandProperty
-                Get
-                    Return P("Contacts")
-                End Get
-            End Property
-            Public ReadOnly Property Assets As OperandProperty
-                Get
-                    Return P("Assets")
-                End Get
-            End Property
-            Public ReadOnly Property InterestLevels As OperandProperty
-                Get
-                    Return P("InterestLevels")
-                End Get
-            End Property
-            Public ReadOnly Property RemoteAccess As OperandProperty
-                Get
-                    Return P("RemoteAccess")
-                End Get
-            End Property
-            Public ReadOnly Property SiteNotes As OperandProperty
-                Get
-                    Return P("SiteNotes")
-                End Get
-            End Property
-            Public ReadOnly Property TBSPTLinks As OperandProperty
-                Get
-                    Return P("TBSPTLinks")
-                End Get
-            End Property
-            Public ReadOnly Property DisplayName As OperandProperty
-                Get
-                    Return P("DisplayName")
-                End Get
-            End Property
-            Public ReadOnly Property Contact1FullName As OperandProperty
-                Get
-                    Return P("Contact1FullName")
-                End Get
-            End Property
-            Public ReadOnly Property Address As OperandProperty
-                Get
-                    Return P("Address")
-                End Get
-            End Property
-            Public ReadOnly Property PostalAddress As OperandProperty
-                Get
-                    Return P("PostalAddress")
-                End Get
-            End Property
+            Public ReadOnly Sites As OperandProperty = P("Sites")
+            Public ReadOnly Sales As OperandProperty = P("Sales")
+            Public ReadOnly Contacts As OperandProperty = P("Contacts")
+            Public ReadOnly Assets As OperandProperty = P("Assets")
+            Public ReadOnly InterestLevels As OperandProperty = P("InterestLevels")
+            Public ReadOnly RemoteAccess As OperandProperty = P("RemoteAccess")
+            Public ReadOnly SiteNotes As OperandProperty = P("SiteNotes")
+            Public ReadOnly TBSPTLinks As OperandProperty = P("TBSPTLinks")
+            Public ReadOnly DisplayName As OperandProperty = P("DisplayName")
+            Public ReadOnly Contact1FullName As OperandProperty = P("Contact1FullName")
+            Public ReadOnly Address As OperandProperty = P("Address")
+            Public ReadOnly PostalAddress As OperandProperty = P("PostalAddress")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -116,31 +116,11 @@ Namespace Data.Objects
                     Return New Sale.FieldsClass(GetNestedName("Sale"))
                 End Get
             End Property
-            Public ReadOnly Property Make As OperandProperty
-                Get
-                    Return P("Make")
-                End Get
-            End Property
-            Public ReadOnly Property Model As OperandProperty
-                Get
-                    Return P("Model")
-                End Get
-            End Property
-            Public ReadOnly Property SerialNumber As OperandProperty
-                Get
-                    Return P("SerialNumber")
-                End Get
-            End Property
-            Public ReadOnly Property InstallDate As OperandProperty
-                Get
-                    Return P("InstallDate")
-                End Get
-            End Property
-            Public ReadOnly Property Primary As OperandProperty
-                Get
-                    Return P("Primary")
-                End Get
-            End Property
+            Public ReadOnly Make As OperandProperty = P("Make")
+            Public ReadOnly Model As OperandProperty = P("Model")
+            Public ReadOnly SerialNumber As OperandProperty = P("SerialNumber")
+            Public ReadOnly InstallDate As OperandProperty = P("InstallDate")
+            Public ReadOnly Primary As OperandProperty = P("Primary")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -106,16 +106,8 @@ Namespace Data.Objects
                     Return New LeadSource.FieldsClass(GetNestedName("LeadSource"))
                 End Get
             End Property
-            Public ReadOnly Property FollowUpOn As OperandProperty
-                Get
-                    Return P("FollowUpOn")
-                End Get
-            End Property
-            Public ReadOnly Property Comment As OperandProperty
-                Get
-                    Return P("Comment")
-                End Get
-            End Property
+            Public ReadOnly FollowUpOn As OperandProperty = P("FollowUpOn")
+            Public ReadOnly Comment As OperandProperty = P("Comment")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -101,31 +101,11 @@ Namespace Data.Objects
                     Return New Product.FieldsClass(GetNestedName("Product"))
                 End Get
             End Property
-            Public ReadOnly Property RemoteAddress As OperandProperty
-                Get
-                    Return P("RemoteAddress")
-                End Get
-            End Property
-            Public ReadOnly Property ConnectionDetails As OperandProperty
-                Get
-                    Return P("ConnectionDetails")
-                End Get
-            End Property
-            Public ReadOnly Property Password As OperandProperty
-                Get
-                    Return P("Password")
-                End Get
-            End Property
-            Public ReadOnly Property LastDownload As OperandProperty
-                Get
-                    Return P("LastDownload")
-                End Get
-            End Property
-            Public ReadOnly Property AttachmentCount As OperandProperty
-                Get
-                    Return P("AttachmentCount")
-                End Get
-            End Property
+            Public ReadOnly RemoteAddress As OperandProperty = P("RemoteAddress")
+            Public ReadOnly ConnectionDetails As OperandProperty = P("ConnectionDetails")
+            Public ReadOnly Password As OperandProperty = P("Password")
+            Public ReadOnly LastDownload As OperandProperty = P("LastDownload")
+            Public ReadOnly AttachmentCount As OperandProperty = P("AttachmentCount")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

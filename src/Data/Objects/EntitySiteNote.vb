@@ -46,11 +46,7 @@ Namespace Data.Objects
                     Return New Entity.FieldsClass(GetNestedName("Client"))
                 End Get
             End Property
-            Public ReadOnly Property Comment As OperandProperty
-                Get
-                    Return P("Comment")
-                End Get
-            End Property
+            Public ReadOnly Comment As OperandProperty = P("Comment")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

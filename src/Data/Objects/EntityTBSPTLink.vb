@@ -85,26 +85,10 @@ Namespace Data.Objects
                     Return New QuoteTool.FieldsClass(GetNestedName("Tool"))
                 End Get
             End Property
-            Public ReadOnly Property CustomerId As OperandProperty
-                Get
-                    Return P("CustomerId")
-                End Get
-            End Property
-            Public ReadOnly Property IsSite As OperandProperty
-                Get
-                    Return P("IsSite")
-                End Get
-            End Property
-            Public ReadOnly Property ToolName As OperandProperty
-                Get
-                    Return P("ToolName")
-                End Get
-            End Property
-            Public ReadOnly Property HeadEntity As OperandProperty
-                Get
-                    Return P("HeadEntity")
-                End Get
-            End Property
+            Public ReadOnly CustomerId As OperandProperty = P("CustomerId")
+            Public ReadOnly IsSite As OperandProperty = P("IsSite")
+            Public ReadOnly ToolName As OperandProperty = P("ToolName")
+            Public ReadOnly HeadEntity As OperandProperty = P("HeadEntity")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -129,46 +129,14 @@ Namespace Data.Objects
                     Return New Job.FieldsClass(GetNestedName("Job"))
                 End Get
             End Property
-            Public ReadOnly Property Code As OperandProperty
-                Get
-                    Return P("Code")
-                End Get
-            End Property
-            Public ReadOnly Property DateOfExpense As OperandProperty
-                Get
-                    Return P("DateOfExpense")
-                End Get
-            End Property
-            Public ReadOnly Property Description As OperandProperty
-                Get
-                    Return P("Description")
-                End Get
-            End Property
-            Public ReadOnly Property Reference As OperandProperty
-                Get
-                    Return P("Reference")
-                End Get
-            End Property
-            Public ReadOnly Property Comment As OperandProperty
-                Get
-                    Return P("Comment")
-                End Get
-            End Property
-            Public ReadOnly Property UnitCostPrice As OperandProperty
-                Get
-                    Return P("UnitCostPrice")
-                End Get
-            End Property
-            Public ReadOnly Property UnitSellPrice As OperandProperty
-                Get
-                    Return P("UnitSellPrice")
-                End Get
-            End Property
-            Public ReadOnly Property IsLocked As OperandProperty
-                Get
-                    Return P("IsLocked")
-                End Get
-            End Property
+            Public ReadOnly Code As OperandProperty = P("Code")
+            Public ReadOnly DateOfExpense As OperandProperty = P("DateOfExpense")
+            Public ReadOnly Description As OperandProperty = P("Description")
+            Public ReadOnly Reference As OperandProperty = P("Reference")
+            Public ReadOnly Comment As OperandProperty = P("Comment")
+            Public ReadOnly UnitCostPrice As OperandProperty = P("UnitCostPrice")
+            Public ReadOnly UnitSellPrice As OperandProperty = P("UnitSellPrice")
+            Public ReadOnly IsLocked As OperandProperty = P("IsLocked")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

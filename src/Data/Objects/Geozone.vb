@@ -31,11 +31,7 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Display As OperandProperty
-                Get
-                    Return P("Display")
-                End Get
-            End Property
+            Public ReadOnly Display As OperandProperty = P("Display")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -72,26 +72,10 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
-            Public ReadOnly Property LinkType As OperandProperty
-                Get
-                    Return P("LinkType")
-                End Get
-            End Property
-            Public ReadOnly Property ValueType As OperandProperty
-                Get
-                    Return P("ValueType")
-                End Get
-            End Property
-            Public ReadOnly Property Values As OperandProperty
-                Get
-                    Return P("Values")
-                End Get
-            End Property
+            Public ReadOnly Title As OperandProperty = P("Title")
+            Public ReadOnly LinkType As OperandProperty = P("LinkType")
+            Public ReadOnly ValueType As OperandProperty = P("ValueType")
+            Public ReadOnly Values As OperandProperty = P("Values")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

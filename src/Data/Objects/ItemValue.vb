@@ -162,51 +162,19 @@ Namespace Data.Objects
                     Return New ItemField.FieldsClass(GetNestedName("ItemField"))
                 End Get
             End Property
-            Public ReadOnly Property LinkType As OperandProperty
-                Get
-                    Return P("LinkType")
-                End Get
-            End Property
-            Public ReadOnly Property LinkID As OperandProperty
-                Get
-                    Return P("LinkID")
-                End Get
-            End Property
+            Public ReadOnly LinkType As OperandProperty = P("LinkType")
+            Public ReadOnly LinkID As OperandProperty = P("LinkID")
             Public ReadOnly Property Template As ItemValueTemplate.FieldsClass
                 Get
                     Return New ItemValueTemplate.FieldsClass(GetNestedName("Template"))
                 End Get
             End Property
-            Public ReadOnly Property Order As OperandProperty
-                Get
-                    Return P("Order")
-                End Get
-            End Property
-            Public ReadOnly Property Comments As OperandProperty
-                Get
-                    Return P("Comments")
-                End Get
-            End Property
-            Public ReadOnly Property ValueText As OperandProperty
-                Get
-                    Return P("ValueText")
-                End Get
-            End Property
-            Public ReadOnly Property ValueNumber As OperandProperty
-                Get
-                    Return P("ValueNumber")
-                End Get
-            End Property
-            Public ReadOnly Property ValueDate As OperandProperty
-                Get
-                    Return P("ValueDate")
-                End Get
-            End Property
-            Public ReadOnly Property ValueBoolean As OperandProperty
-                Get
-                    Return P("ValueBoolean")
-                End Get
-            End Property
+            Public ReadOnly Order As OperandProperty = P("Order")
+            Public ReadOnly Comments As OperandProperty = P("Comments")
+            Public ReadOnly ValueText As OperandProperty = P("ValueText")
+            Public ReadOnly ValueNumber As OperandProperty = P("ValueNumber")
+            Public ReadOnly ValueDate As OperandProperty = P("ValueDate")
+            Public ReadOnly ValueBoolean As OperandProperty = P("ValueBoolean")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

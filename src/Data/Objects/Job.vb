@@ -107,36 +107,16 @@ Namespace Data.Objects
                     Return New Sale.FieldsClass(GetNestedName("Sale"))
                 End Get
             End Property
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
+            Public ReadOnly Title As OperandProperty = P("Title")
             Public ReadOnly Property TechnicianAssigned As User.FieldsClass
                 Get
                     Return New User.FieldsClass(GetNestedName("TechnicianAssigned"))
                 End Get
             End Property
-            Public ReadOnly Property CallDate As OperandProperty
-                Get
-                    Return P("CallDate")
-                End Get
-            End Property
-            Public ReadOnly Property Actions As OperandProperty
-                Get
-                    Return P("Actions")
-                End Get
-            End Property
-            Public ReadOnly Property Materials As OperandProperty
-                Get
-                    Return P("Materials")
-                End Get
-            End Property
-            Public ReadOnly Property Expenses As OperandProperty
-                Get
-                    Return P("Expenses")
-                End Get
-            End Property
+            Public ReadOnly CallDate As OperandProperty = P("CallDate")
+            Public ReadOnly Actions As OperandProperty = P("Actions")
+            Public ReadOnly Materials As OperandProperty = P("Materials")
+            Public ReadOnly Expenses As OperandProperty = P("Expenses")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

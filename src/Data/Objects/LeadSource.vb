@@ -42,16 +42,8 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
-            Public ReadOnly Property Inactive As OperandProperty
-                Get
-                    Return P("Inactive")
-                End Get
-            End Property
+            Public ReadOnly Title As OperandProperty = P("Title")
+            Public ReadOnly Inactive As OperandProperty = P("Inactive")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

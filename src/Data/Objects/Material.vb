@@ -370,126 +370,30 @@ Namespace Data.Objects
                     Return New MobileContract.FieldsClass(GetNestedName("MobileContractPhone"))
                 End Get
             End Property
-            Public ReadOnly Property Description As OperandProperty
-                Get
-                    Return P("Description")
-                End Get
-            End Property
-            Public ReadOnly Property Comment As OperandProperty
-                Get
-                    Return P("Comment")
-                End Get
-            End Property
-            Public ReadOnly Property Quantity As OperandProperty
-                Get
-                    Return P("Quantity")
-                End Get
-            End Property
-            Public ReadOnly Property UnitCostPrice As OperandProperty
-                Get
-                    Return P("UnitCostPrice")
-                End Get
-            End Property
-            Public ReadOnly Property UnitSellPrice As OperandProperty
-                Get
-                    Return P("UnitSellPrice")
-                End Get
-            End Property
-            Public ReadOnly Property PartCost As OperandProperty
-                Get
-                    Return P("PartCost")
-                End Get
-            End Property
-            Public ReadOnly Property Markup As OperandProperty
-                Get
-                    Return P("Markup")
-                End Get
-            End Property
-            Public ReadOnly Property QuantityStock As OperandProperty
-                Get
-                    Return P("QuantityStock")
-                End Get
-            End Property
-            Public ReadOnly Property QuantityOrdered As OperandProperty
-                Get
-                    Return P("QuantityOrdered")
-                End Get
-            End Property
-            Public ReadOnly Property QuantityBackOrdered As OperandProperty
-                Get
-                    Return P("QuantityBackOrdered")
-                End Get
-            End Property
-            Public ReadOnly Property QuantityArrived As OperandProperty
-                Get
-                    Return P("QuantityArrived")
-                End Get
-            End Property
-            Public ReadOnly Property QuantityAllocated As OperandProperty
-                Get
-                    Return P("QuantityAllocated")
-                End Get
-            End Property
-            Public ReadOnly Property PurchaseOrderEtaComment As OperandProperty
-                Get
-                    Return P("PurchaseOrderEtaComment")
-                End Get
-            End Property
-            Public ReadOnly Property IsLocked As OperandProperty
-                Get
-                    Return P("IsLocked")
-                End Get
-            End Property
-            Public ReadOnly Property TotalCostPrice As OperandProperty
-                Get
-                    Return P("TotalCostPrice")
-                End Get
-            End Property
-            Public ReadOnly Property TotalSellPrice As OperandProperty
-                Get
-                    Return P("TotalSellPrice")
-                End Get
-            End Property
-            Public ReadOnly Property TotalGrossProfit As OperandProperty
-                Get
-                    Return P("TotalGrossProfit")
-                End Get
-            End Property
-            Public ReadOnly Property CreatedByFullname As OperandProperty
-                Get
-                    Return P("CreatedByFullname")
-                End Get
-            End Property
-            Public ReadOnly Property PurchaseOrderId As OperandProperty
-                Get
-                    Return P("PurchaseOrderId")
-                End Get
-            End Property
-            Public ReadOnly Property JobId As OperandProperty
-                Get
-                    Return P("JobId")
-                End Get
-            End Property
-            Public ReadOnly Property SaleId As OperandProperty
-                Get
-                    Return P("SaleId")
-                End Get
-            End Property
-            Public ReadOnly Property MobileContractId As OperandProperty
-                Get
-                    Return P("MobileContractId")
-                End Get
-            End Property
-            Public ReadOnly Property MobileContractPhoneId As OperandProperty
-                Get
-                    Return P("MobileContractPhoneId")
-                End Get
-            End Property
-            Public ReadOnly Property LinkedTo As OperandProperty
-                Get
-                    Return P("LinkedTo")
-                End Get
-            End Property
+            Public ReadOnly Description As OperandProperty = P("Description")
+            Public ReadOnly Comment As OperandProperty = P("Comment")
+            Public ReadOnly Quantity As OperandProperty = P("Quantity")
+            Public ReadOnly UnitCostPrice As OperandProperty = P("UnitCostPrice")
+            Public ReadOnly UnitSellPrice As OperandProperty = P("UnitSellPrice")
+            Public ReadOnly PartCost As OperandProperty = P("PartCost")
+            Public ReadOnly Markup As OperandProperty = P("Markup")
+            Public ReadOnly QuantityStock As OperandProperty = P("QuantityStock")
+            Public ReadOnly QuantityOrdered As OperandProperty = P("QuantityOrdered")
+            Public ReadOnly QuantityBackOrdered As OperandProperty = P("QuantityBackOrdered")
+            Public ReadOnly QuantityArrived As OperandProperty = P("QuantityArrived")
+            Public ReadOnly QuantityAllocated As OperandProperty = P("QuantityAllocated")
+            Public ReadOnly PurchaseOrderEtaComment As OperandProperty = P("PurchaseOrderEtaComment")
+            Public ReadOnly IsLocked As OperandProperty = P("IsLocked")
+            Public ReadOnly TotalCostPrice As OperandProperty = P("TotalCostPrice")
+            Public ReadOnly TotalSellPrice As OperandProperty = P("TotalSellPrice")
+            Public ReadOnly TotalGrossProfit As OperandProperty = P("TotalGrossProfit")
+            Public ReadOnly CreatedByFullname As OperandProperty = P("CreatedByFullname")
+            Public ReadOnly PurchaseOrderId As OperandProperty = P("PurchaseOrderId")
+            Public ReadOnly JobId As OperandProperty = P("JobId")
+            Public ReadOnly SaleId As OperandProperty = P("SaleId")
+            Public ReadOnly MobileContractId As OperandProperty = P("MobileContractId")
+            Public ReadOnly MobileContractPhoneId As OperandProperty = P("MobileContractPhoneId")
+            Public ReadOnly LinkedTo As OperandProperty = P("LinkedTo")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

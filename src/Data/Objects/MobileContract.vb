@@ -183,81 +183,25 @@ Namespace Data.Objects
                     Return New Sale.FieldsClass(GetNestedName("Sale"))
                 End Get
             End Property
-            Public ReadOnly Property ContractDate As OperandProperty
-                Get
-                    Return P("ContractDate")
-                End Get
-            End Property
-            Public ReadOnly Property MobileNumber As OperandProperty
-                Get
-                    Return P("MobileNumber")
-                End Get
-            End Property
+            Public ReadOnly ContractDate As OperandProperty = P("ContractDate")
+            Public ReadOnly MobileNumber As OperandProperty = P("MobileNumber")
             Public ReadOnly Property Phone As Part.FieldsClass
                 Get
                     Return New Part.FieldsClass(GetNestedName("Phone"))
                 End Get
             End Property
-            Public ReadOnly Property PhoneSerialNumber As OperandProperty
-                Get
-                    Return P("PhoneSerialNumber")
-                End Get
-            End Property
-            Public ReadOnly Property SimCard As OperandProperty
-                Get
-                    Return P("SimCard")
-                End Get
-            End Property
-            Public ReadOnly Property ClientReference As OperandProperty
-                Get
-                    Return P("ClientReference")
-                End Get
-            End Property
-            Public ReadOnly Property OrderReference As OperandProperty
-                Get
-                    Return P("OrderReference")
-                End Get
-            End Property
-            Public ReadOnly Property CategoryTitle As OperandProperty
-                Get
-                    Return P("CategoryTitle")
-                End Get
-            End Property
-            Public ReadOnly Property PlanTitle As OperandProperty
-                Get
-                    Return P("PlanTitle")
-                End Get
-            End Property
-            Public ReadOnly Property PlanTermTitle As OperandProperty
-                Get
-                    Return P("PlanTermTitle")
-                End Get
-            End Property
-            Public ReadOnly Property PlanCallSpendTitle As OperandProperty
-                Get
-                    Return P("PlanCallSpendTitle")
-                End Get
-            End Property
-            Public ReadOnly Property PlanGrossProfit As OperandProperty
-                Get
-                    Return P("PlanGrossProfit")
-                End Get
-            End Property
-            Public ReadOnly Property PhoneGrossProfit As OperandProperty
-                Get
-                    Return P("PhoneGrossProfit")
-                End Get
-            End Property
-            Public ReadOnly Property IsMigrated As OperandProperty
-                Get
-                    Return P("IsMigrated")
-                End Get
-            End Property
-            Public ReadOnly Property TotalGrossProfit As OperandProperty
-                Get
-                    Return P("TotalGrossProfit")
-                End Get
-            End Property
+            Public ReadOnly PhoneSerialNumber As OperandProperty = P("PhoneSerialNumber")
+            Public ReadOnly SimCard As OperandProperty = P("SimCard")
+            Public ReadOnly ClientReference As OperandProperty = P("ClientReference")
+            Public ReadOnly OrderReference As OperandProperty = P("OrderReference")
+            Public ReadOnly CategoryTitle As OperandProperty = P("CategoryTitle")
+            Public ReadOnly PlanTitle As OperandProperty = P("PlanTitle")
+            Public ReadOnly PlanTermTitle As OperandProperty = P("PlanTermTitle")
+            Public ReadOnly PlanCallSpendTitle As OperandProperty = P("PlanCallSpendTitle")
+            Public ReadOnly PlanGrossProfit As OperandProperty = P("PlanGrossProfit")
+            Public ReadOnly PhoneGrossProfit As OperandProperty = P("PhoneGrossProfit")
+            Public ReadOnly IsMigrated As OperandProperty = P("IsMigrated")
+            Public ReadOnly TotalGrossProfit As OperandProperty = P("TotalGrossProfit")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -293,101 +293,37 @@ Namespace Data.Objects
                     Return New Sale.FieldsClass(GetNestedName("Sale"))
                 End Get
             End Property
-            Public ReadOnly Property LinkType As OperandProperty
-                Get
-                    Return P("LinkType")
-                End Get
-            End Property
-            Public ReadOnly Property LinkID As OperandProperty
-                Get
-                    Return P("LinkID")
-                End Get
-            End Property
-            Public ReadOnly Property Category As OperandProperty
-                Get
-                    Return P("Category")
-                End Get
-            End Property
+            Public ReadOnly LinkType As OperandProperty = P("LinkType")
+            Public ReadOnly LinkID As OperandProperty = P("LinkID")
+            Public ReadOnly Category As OperandProperty = P("Category")
             Public ReadOnly Property NoteBy As User.FieldsClass
                 Get
                     Return New User.FieldsClass(GetNestedName("NoteBy"))
                 End Get
             End Property
-            Public ReadOnly Property NoteTitle As OperandProperty
-                Get
-                    Return P("NoteTitle")
-                End Get
-            End Property
-            Public ReadOnly Property Notes As OperandProperty
-                Get
-                    Return P("Notes")
-                End Get
-            End Property
-            Public ReadOnly Property InternalOnly As OperandProperty
-                Get
-                    Return P("InternalOnly")
-                End Get
-            End Property
-            Public ReadOnly Property InternalManagementOnly As OperandProperty
-                Get
-                    Return P("InternalManagementOnly")
-                End Get
-            End Property
+            Public ReadOnly NoteTitle As OperandProperty = P("NoteTitle")
+            Public ReadOnly Notes As OperandProperty = P("Notes")
+            Public ReadOnly InternalOnly As OperandProperty = P("InternalOnly")
+            Public ReadOnly InternalManagementOnly As OperandProperty = P("InternalManagementOnly")
             Public ReadOnly Property ParentNote As Note.FieldsClass
                 Get
                     Return New Note.FieldsClass(GetNestedName("ParentNote"))
                 End Get
             End Property
-            Public ReadOnly Property Replies As OperandProperty
-                Get
-                    Return P("Replies")
-                End Get
-            End Property
-            Public ReadOnly Property ThreadLevel As OperandProperty
-                Get
-                    Return P("ThreadLevel")
-                End Get
-            End Property
-            Public ReadOnly Property ReplyCount As OperandProperty
-                Get
-                    Return P("ReplyCount")
-                End Get
-            End Property
+            Public ReadOnly Replies As OperandProperty = P("Replies")
+            Public ReadOnly ThreadLevel As OperandProperty = P("ThreadLevel")
+            Public ReadOnly ReplyCount As OperandProperty = P("ReplyCount")
             Public ReadOnly Property ReminderFor As User.FieldsClass
                 Get
                     Return New User.FieldsClass(GetNestedName("ReminderFor"))
                 End Get
             End Property
-            Public ReadOnly Property ReminderDue As OperandProperty
-                Get
-                    Return P("ReminderDue")
-                End Get
-            End Property
-            Public ReadOnly Property ReminderAction As OperandProperty
-                Get
-                    Return P("ReminderAction")
-                End Get
-            End Property
-            Public ReadOnly Property ReminderDone As OperandProperty
-                Get
-                    Return P("ReminderDone")
-                End Get
-            End Property
-            Public ReadOnly Property Notifications As OperandProperty
-                Get
-                    Return P("Notifications")
-                End Get
-            End Property
-            Public ReadOnly Property NotificationCount As OperandProperty
-                Get
-                    Return P("NotificationCount")
-                End Get
-            End Property
-            Public ReadOnly Property OverdueDays As OperandProperty
-                Get
-                    Return P("OverdueDays")
-                End Get
-            End Property
+            Public ReadOnly ReminderDue As OperandProperty = P("ReminderDue")
+            Public ReadOnly ReminderAction As OperandProperty = P("ReminderAction")
+            Public ReadOnly ReminderDone As OperandProperty = P("ReminderDone")
+            Public ReadOnly Notifications As OperandProperty = P("Notifications")
+            Public ReadOnly NotificationCount As OperandProperty = P("NotificationCount")
+            Public ReadOnly OverdueDays As OperandProperty = P("OverdueDays")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -88,21 +88,9 @@ Namespace Data.Objects
                     Return New VendorServiceQualification.FieldsClass(GetNestedName("VendorServiceQualification"))
                 End Get
             End Property
-            Public ReadOnly Property EmailAddress As OperandProperty
-                Get
-                    Return P("EmailAddress")
-                End Get
-            End Property
-            Public ReadOnly Property Comment As OperandProperty
-                Get
-                    Return P("Comment")
-                End Get
-            End Property
-            Public ReadOnly Property Urgent As OperandProperty
-                Get
-                    Return P("Urgent")
-                End Get
-            End Property
+            Public ReadOnly EmailAddress As OperandProperty = P("EmailAddress")
+            Public ReadOnly Comment As OperandProperty = P("Comment")
+            Public ReadOnly Urgent As OperandProperty = P("Urgent")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -164,81 +164,29 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Code As OperandProperty
-                Get
-                    Return P("Code")
-                End Get
-            End Property
-            Public ReadOnly Property Description As OperandProperty
-                Get
-                    Return P("Description")
-                End Get
-            End Property
-            Public ReadOnly Property Categories As OperandProperty
-                Get
-                    Return P("Categories")
-                End Get
-            End Property
+            Public ReadOnly Code As OperandProperty = P("Code")
+            Public ReadOnly Description As OperandProperty = P("Description")
+            Public ReadOnly Categories As OperandProperty = P("Categories")
             Public ReadOnly Property Supplier As Supplier.FieldsClass
                 Get
                     Return New Supplier.FieldsClass(GetNestedName("Supplier"))
                 End Get
             End Property
-            Public ReadOnly Property UnitCostPrice As OperandProperty
-                Get
-                    Return P("UnitCostPrice")
-                End Get
-            End Property
-            Public ReadOnly Property UnitSellPrice As OperandProperty
-                Get
-                    Return P("UnitSellPrice")
-                End Get
-            End Property
-            Public ReadOnly Property UnitRecommendedRetailPrice As OperandProperty
-                Get
-                    Return P("UnitRecommendedRetailPrice")
-                End Get
-            End Property
-            Public ReadOnly Property IsMobilePhone As OperandProperty
-                Get
-                    Return P("IsMobilePhone")
-                End Get
-            End Property
-            Public ReadOnly Property IsMobilePrepaid As OperandProperty
-                Get
-                    Return P("IsMobilePrepaid")
-                End Get
-            End Property
-            Public ReadOnly Property Obsolete As OperandProperty
-                Get
-                    Return P("Obsolete")
-                End Get
-            End Property
-            Public ReadOnly Property ObsoleteComment As OperandProperty
-                Get
-                    Return P("ObsoleteComment")
-                End Get
-            End Property
-            Public ReadOnly Property ImportantNotes As OperandProperty
-                Get
-                    Return P("ImportantNotes")
-                End Get
-            End Property
+            Public ReadOnly UnitCostPrice As OperandProperty = P("UnitCostPrice")
+            Public ReadOnly UnitSellPrice As OperandProperty = P("UnitSellPrice")
+            Public ReadOnly UnitRecommendedRetailPrice As OperandProperty = P("UnitRecommendedRetailPrice")
+            Public ReadOnly IsMobilePhone As OperandProperty = P("IsMobilePhone")
+            Public ReadOnly IsMobilePrepaid As OperandProperty = P("IsMobilePrepaid")
+            Public ReadOnly Obsolete As OperandProperty = P("Obsolete")
+            Public ReadOnly ObsoleteComment As OperandProperty = P("ObsoleteComment")
+            Public ReadOnly ImportantNotes As OperandProperty = P("ImportantNotes")
             Public ReadOnly Property SupercededBy As Part.FieldsClass
                 Get
                     Return New Part.FieldsClass(GetNestedName("SupercededBy"))
                 End Get
             End Property
-            Public ReadOnly Property Barcodes As OperandProperty
-                Get
-                    Return P("Barcodes")
-                End Get
-            End Property
-            Public ReadOnly Property SupercededByCode As OperandProperty
-                Get
-                    Return P("SupercededByCode")
-                End Get
-            End Property
+            Public ReadOnly Barcodes As OperandProperty = P("Barcodes")
+            Public ReadOnly SupercededByCode As OperandProperty = P("SupercededByCode")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

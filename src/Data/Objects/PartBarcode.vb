@@ -46,11 +46,7 @@ Namespace Data.Objects
                     Return New Part.FieldsClass(GetNestedName("Part"))
                 End Get
             End Property
-            Public ReadOnly Property Barcode As OperandProperty
-                Get
-                    Return P("Barcode")
-                End Get
-            End Property
+            Public ReadOnly Barcode As OperandProperty = P("Barcode")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

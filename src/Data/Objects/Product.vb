@@ -61,16 +61,8 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
-            Public ReadOnly Property CommissionCode As OperandProperty
-                Get
-                    Return P("CommissionCode")
-                End Get
-            End Property
+            Public ReadOnly Title As OperandProperty = P("Title")
+            Public ReadOnly CommissionCode As OperandProperty = P("CommissionCode")
             Public ReadOnly Property Descriptor As VendorServiceProductDescriptor.FieldsClass
                 Get
                     Return New VendorServiceProductDescriptor.FieldsClass(GetNestedName("Descriptor"))

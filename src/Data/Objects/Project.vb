@@ -40,11 +40,7 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
+            Public ReadOnly Title As OperandProperty = P("Title")
             Public ReadOnly Property Client As Entity.FieldsClass
                 Get
                     Return New Entity.FieldsClass(GetNestedName("Client"))

@@ -70,16 +70,8 @@ Namespace Data.Objects
                     Return New PurchaseOrderStatus.FieldsClass(GetNestedName("Status"))
                 End Get
             End Property
-            Public ReadOnly Property Reference As OperandProperty
-                Get
-                    Return P("Reference")
-                End Get
-            End Property
-            Public ReadOnly Property EtaComment As OperandProperty
-                Get
-                    Return P("EtaComment")
-                End Get
-            End Property
+            Public ReadOnly Reference As OperandProperty = P("Reference")
+            Public ReadOnly EtaComment As OperandProperty = P("EtaComment")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

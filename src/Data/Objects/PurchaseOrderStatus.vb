@@ -51,21 +51,9 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
-            Public ReadOnly Property IsOrdered As OperandProperty
-                Get
-                    Return P("IsOrdered")
-                End Get
-            End Property
-            Public ReadOnly Property IsClosed As OperandProperty
-                Get
-                    Return P("IsClosed")
-                End Get
-            End Property
+            Public ReadOnly Title As OperandProperty = P("Title")
+            Public ReadOnly IsOrdered As OperandProperty = P("IsOrdered")
+            Public ReadOnly IsClosed As OperandProperty = P("IsClosed")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -67,21 +67,9 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
-            Public ReadOnly Property ToolType As OperandProperty
-                Get
-                    Return P("ToolType")
-                End Get
-            End Property
-            Public ReadOnly Property FolderLocation As OperandProperty
-                Get
-                    Return P("FolderLocation")
-                End Get
-            End Property
+            Public ReadOnly Title As OperandProperty = P("Title")
+            Public ReadOnly ToolType As OperandProperty = P("ToolType")
+            Public ReadOnly FolderLocation As OperandProperty = P("FolderLocation")
             Public ReadOnly Property Manufacturer As Vendor.FieldsClass
                 Get
                     Return New Vendor.FieldsClass(GetNestedName("Manufacturer"))

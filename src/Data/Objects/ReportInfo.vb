@@ -78,36 +78,12 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
-            Public ReadOnly Property DataType As OperandProperty
-                Get
-                    Return P("DataType")
-                End Get
-            End Property
-            Public ReadOnly Property ShowInDetail As OperandProperty
-                Get
-                    Return P("ShowInDetail")
-                End Get
-            End Property
-            Public ReadOnly Property ShowInMonitor As OperandProperty
-                Get
-                    Return P("ShowInMonitor")
-                End Get
-            End Property
-            Public ReadOnly Property ReportFile As OperandProperty
-                Get
-                    Return P("ReportFile")
-                End Get
-            End Property
-            Public ReadOnly Property UserRoles As OperandProperty
-                Get
-                    Return P("UserRoles")
-                End Get
-            End Property
+            Public ReadOnly Title As OperandProperty = P("Title")
+            Public ReadOnly DataType As OperandProperty = P("DataType")
+            Public ReadOnly ShowInDetail As OperandProperty = P("ShowInDetail")
+            Public ReadOnly ShowInMonitor As OperandProperty = P("ShowInMonitor")
+            Public ReadOnly ReportFile As OperandProperty = P("ReportFile")
+            Public ReadOnly UserRoles As OperandProperty = P("UserRoles")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -646,61 +646,25 @@ Namespace Data.Objects
                     Return New User.FieldsClass(GetNestedName("MarketingManager"))
                 End Get
             End Property
-            Public ReadOnly Property ClientReference As OperandProperty
-                Get
-                    Return P("ClientReference")
-                End Get
-            End Property
-            Public ReadOnly Property SaleDate As OperandProperty
-                Get
-                    Return P("SaleDate")
-                End Get
-            End Property
-            Public ReadOnly Property SubmissionDate As OperandProperty
-                Get
-                    Return P("SubmissionDate")
-                End Get
-            End Property
-            Public ReadOnly Property InstallDate As OperandProperty
-                Get
-                    Return P("InstallDate")
-                End Get
-            End Property
+            Public ReadOnly ClientReference As OperandProperty = P("ClientReference")
+            Public ReadOnly SaleDate As OperandProperty = P("SaleDate")
+            Public ReadOnly SubmissionDate As OperandProperty = P("SubmissionDate")
+            Public ReadOnly InstallDate As OperandProperty = P("InstallDate")
             Public ReadOnly Property InstallJob As Job.FieldsClass
                 Get
                     Return New Job.FieldsClass(GetNestedName("InstallJob"))
                 End Get
             End Property
-            Public ReadOnly Property Comments As OperandProperty
-                Get
-                    Return P("Comments")
-                End Get
-            End Property
-            Public ReadOnly Property SolutionProposed As OperandProperty
-                Get
-                    Return P("SolutionProposed")
-                End Get
-            End Property
-            Public ReadOnly Property IsApproved As OperandProperty
-                Get
-                    Return P("IsApproved")
-                End Get
-            End Property
+            Public ReadOnly Comments As OperandProperty = P("Comments")
+            Public ReadOnly SolutionProposed As OperandProperty = P("SolutionProposed")
+            Public ReadOnly IsApproved As OperandProperty = P("IsApproved")
             Public ReadOnly Property ApprovedBy As User.FieldsClass
                 Get
                     Return New User.FieldsClass(GetNestedName("ApprovedBy"))
                 End Get
             End Property
-            Public ReadOnly Property ApprovedOn As OperandProperty
-                Get
-                    Return P("ApprovedOn")
-                End Get
-            End Property
-            Public ReadOnly Property IsCompleted As OperandProperty
-                Get
-                    Return P("IsCompleted")
-                End Get
-            End Property
+            Public ReadOnly ApprovedOn As OperandProperty = P("ApprovedOn")
+            Public ReadOnly IsCompleted As OperandProperty = P("IsCompleted")
             Public ReadOnly Property TBSPTClientLink As EntityTBSPTLink.FieldsClass
                 Get
                     Return New EntityTBSPTLink.FieldsClass(GetNestedName("TBSPTClientLink"))
@@ -711,141 +675,33 @@ Namespace Data.Objects
                     Return New EntityTBSPTLink.FieldsClass(GetNestedName("TBSPTSite"))
                 End Get
             End Property
-            Public ReadOnly Property DealerAssignments As OperandProperty
-                Get
-                    Return P("DealerAssignments")
-                End Get
-            End Property
-            Public ReadOnly Property VendorServices As OperandProperty
-                Get
-                    Return P("VendorServices")
-                End Get
-            End Property
-            Public ReadOnly Property Qualifications As OperandProperty
-                Get
-                    Return P("Qualifications")
-                End Get
-            End Property
-            Public ReadOnly Property CallPlans As OperandProperty
-                Get
-                    Return P("CallPlans")
-                End Get
-            End Property
-            Public ReadOnly Property Materials As OperandProperty
-                Get
-                    Return P("Materials")
-                End Get
-            End Property
-            Public ReadOnly Property MobileContracts As OperandProperty
-                Get
-                    Return P("MobileContracts")
-                End Get
-            End Property
-            Public ReadOnly Property Fees As OperandProperty
-                Get
-                    Return P("Fees")
-                End Get
-            End Property
-            Public ReadOnly Property Payments As OperandProperty
-                Get
-                    Return P("Payments")
-                End Get
-            End Property
-            Public ReadOnly Property Notes As OperandProperty
-                Get
-                    Return P("Notes")
-                End Get
-            End Property
-            Public ReadOnly Property Age As OperandProperty
-                Get
-                    Return P("Age")
-                End Get
-            End Property
-            Public ReadOnly Property SalePerson As OperandProperty
-                Get
-                    Return P("SalePerson")
-                End Get
-            End Property
-            Public ReadOnly Property TotalSalePrice As OperandProperty
-                Get
-                    Return P("TotalSalePrice")
-                End Get
-            End Property
-            Public ReadOnly Property TotalMaterialCost As OperandProperty
-                Get
-                    Return P("TotalMaterialCost")
-                End Get
-            End Property
-            Public ReadOnly Property TotalServiceRevenue As OperandProperty
-                Get
-                    Return P("TotalServiceRevenue")
-                End Get
-            End Property
-            Public ReadOnly Property TotalSaleRevenue As OperandProperty
-                Get
-                    Return P("TotalSaleRevenue")
-                End Get
-            End Property
-            Public ReadOnly Property TotalRepGrossProfit As OperandProperty
-                Get
-                    Return P("TotalRepGrossProfit")
-                End Get
-            End Property
-            Public ReadOnly Property TotalEquipmentGrossProfit As OperandProperty
-                Get
-                    Return P("TotalEquipmentGrossProfit")
-                End Get
-            End Property
-            Public ReadOnly Property TotalGrossProfit As OperandProperty
-                Get
-                    Return P("TotalGrossProfit")
-                End Get
-            End Property
-            Public ReadOnly Property TotalPayments As OperandProperty
-                Get
-                    Return P("TotalPayments")
-                End Get
-            End Property
-            Public ReadOnly Property FeeTotalAmount As OperandProperty
-                Get
-                    Return P("FeeTotalAmount")
-                End Get
-            End Property
-            Public ReadOnly Property TotalInstallRevenue As OperandProperty
-                Get
-                    Return P("TotalInstallRevenue")
-                End Get
-            End Property
-            Public ReadOnly Property TotalMaintenanceRevenue As OperandProperty
-                Get
-                    Return P("TotalMaintenanceRevenue")
-                End Get
-            End Property
-            Public ReadOnly Property TotalContractGrossProfit As OperandProperty
-                Get
-                    Return P("TotalContractGrossProfit")
-                End Get
-            End Property
-            Public ReadOnly Property TotalGrossProfitBeforeFee As OperandProperty
-                Get
-                    Return P("TotalGrossProfitBeforeFee")
-                End Get
-            End Property
-            Public ReadOnly Property TotalGrossMargin As OperandProperty
-                Get
-                    Return P("TotalGrossMargin")
-                End Get
-            End Property
-            Public ReadOnly Property Rep1TotalGrossProfit As OperandProperty
-                Get
-                    Return P("Rep1TotalGrossProfit")
-                End Get
-            End Property
-            Public ReadOnly Property Rep1ContractGrossProfit As OperandProperty
-                Get
-                    Return P("Rep1ContractGrossProfit")
-                End Get
-            End Property
+            Public ReadOnly DealerAssignments As OperandProperty = P("DealerAssignments")
+            Public ReadOnly VendorServices As OperandProperty = P("VendorServices")
+            Public ReadOnly Qualifications As OperandProperty = P("Qualifications")
+            Public ReadOnly CallPlans As OperandProperty = P("CallPlans")
+            Public ReadOnly Materials As OperandProperty = P("Materials")
+            Public ReadOnly MobileContracts As OperandProperty = P("MobileContracts")
+            Public ReadOnly Fees As OperandProperty = P("Fees")
+            Public ReadOnly Payments As OperandProperty = P("Payments")
+            Public ReadOnly Notes As OperandProperty = P("Notes")
+            Public ReadOnly Age As OperandProperty = P("Age")
+            Public ReadOnly SalePerson As OperandProperty = P("SalePerson")
+            Public ReadOnly TotalSalePrice As OperandProperty = P("TotalSalePrice")
+            Public ReadOnly TotalMaterialCost As OperandProperty = P("TotalMaterialCost")
+            Public ReadOnly TotalServiceRevenue As OperandProperty = P("TotalServiceRevenue")
+            Public ReadOnly TotalSaleRevenue As OperandProperty = P("TotalSaleRevenue")
+            Public ReadOnly TotalRepGrossProfit As OperandProperty = P("TotalRepGrossProfit")
+            Public ReadOnly TotalEquipmentGrossProfit As OperandProperty = P("TotalEquipmentGrossProfit")
+            Public ReadOnly TotalGrossProfit As OperandProperty = P("TotalGrossProfit")
+            Public ReadOnly TotalPayments As OperandProperty = P("TotalPayments")
+            Public ReadOnly FeeTotalAmount As OperandProperty = P("FeeTotalAmount")
+            Public ReadOnly TotalInstallRevenue As OperandProperty = P("TotalInstallRevenue")
+            Public ReadOnly TotalMaintenanceRevenue As OperandProperty = P("TotalMaintenanceRevenue")
+            Public ReadOnly TotalContractGrossProfit As OperandProperty = P("TotalContractGrossProfit")
+            Public ReadOnly TotalGrossProfitBeforeFee As OperandProperty = P("TotalGrossProfitBeforeFee")
+            Public ReadOnly TotalGrossMargin As OperandProperty = P("TotalGrossMargin")
+            Public ReadOnly Rep1TotalGrossProfit As OperandProperty = P("Rep1TotalGrossProfit")
+            Public ReadOnly Rep1ContractGrossProfit As OperandProperty = P("Rep1ContractGrossProfit")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

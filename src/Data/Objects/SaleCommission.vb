@@ -156,46 +156,14 @@ Namespace Data.Objects
                     Return New Dealer.FieldsClass(GetNestedName("Dealer"))
                 End Get
             End Property
-            Public ReadOnly Property CommissionType As OperandProperty
-                Get
-                    Return P("CommissionType")
-                End Get
-            End Property
-            Public ReadOnly Property BaseSaleCommission As OperandProperty
-                Get
-                    Return P("BaseSaleCommission")
-                End Get
-            End Property
-            Public ReadOnly Property Multiplier As OperandProperty
-                Get
-                    Return P("Multiplier")
-                End Get
-            End Property
-            Public ReadOnly Property Quantity As OperandProperty
-                Get
-                    Return P("Quantity")
-                End Get
-            End Property
-            Public ReadOnly Property AmountSubmitted As OperandProperty
-                Get
-                    Return P("AmountSubmitted")
-                End Get
-            End Property
-            Public ReadOnly Property DateExpected As OperandProperty
-                Get
-                    Return P("DateExpected")
-                End Get
-            End Property
-            Public ReadOnly Property IsManualCommission As OperandProperty
-                Get
-                    Return P("IsManualCommission")
-                End Get
-            End Property
-            Public ReadOnly Property Amount As OperandProperty
-                Get
-                    Return P("Amount")
-                End Get
-            End Property
+            Public ReadOnly CommissionType As OperandProperty = P("CommissionType")
+            Public ReadOnly BaseSaleCommission As OperandProperty = P("BaseSaleCommission")
+            Public ReadOnly Multiplier As OperandProperty = P("Multiplier")
+            Public ReadOnly Quantity As OperandProperty = P("Quantity")
+            Public ReadOnly AmountSubmitted As OperandProperty = P("AmountSubmitted")
+            Public ReadOnly DateExpected As OperandProperty = P("DateExpected")
+            Public ReadOnly IsManualCommission As OperandProperty = P("IsManualCommission")
+            Public ReadOnly Amount As OperandProperty = P("Amount")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

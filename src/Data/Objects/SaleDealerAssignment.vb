@@ -84,16 +84,8 @@ Namespace Data.Objects
                     Return New User.FieldsClass(GetNestedName("SalePerson"))
                 End Get
             End Property
-            Public ReadOnly Property Split As OperandProperty
-                Get
-                    Return P("Split")
-                End Get
-            End Property
-            Public ReadOnly Property Commissions As OperandProperty
-                Get
-                    Return P("Commissions")
-                End Get
-            End Property
+            Public ReadOnly Split As OperandProperty = P("Split")
+            Public ReadOnly Commissions As OperandProperty = P("Commissions")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

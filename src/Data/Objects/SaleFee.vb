@@ -138,51 +138,15 @@ Namespace Data.Objects
                     Return New SaleFeeCategory.FieldsClass(GetNestedName("Category"))
                 End Get
             End Property
-            Public ReadOnly Property AppliedPercent As OperandProperty
-                Get
-                    Return P("AppliedPercent")
-                End Get
-            End Property
-            Public ReadOnly Property AppliedAmount As OperandProperty
-                Get
-                    Return P("AppliedAmount")
-                End Get
-            End Property
-            Public ReadOnly Property IsContractFee As OperandProperty
-                Get
-                    Return P("IsContractFee")
-                End Get
-            End Property
-            Public ReadOnly Property IsEquipmentFee As OperandProperty
-                Get
-                    Return P("IsEquipmentFee")
-                End Get
-            End Property
-            Public ReadOnly Property IsInstallFee As OperandProperty
-                Get
-                    Return P("IsInstallFee")
-                End Get
-            End Property
-            Public ReadOnly Property ContractAmount As OperandProperty
-                Get
-                    Return P("ContractAmount")
-                End Get
-            End Property
-            Public ReadOnly Property EquipmentAmount As OperandProperty
-                Get
-                    Return P("EquipmentAmount")
-                End Get
-            End Property
-            Public ReadOnly Property InstallAmount As OperandProperty
-                Get
-                    Return P("InstallAmount")
-                End Get
-            End Property
-            Public ReadOnly Property TotalAmount As OperandProperty
-                Get
-                    Return P("TotalAmount")
-                End Get
-            End Property
+            Public ReadOnly AppliedPercent As OperandProperty = P("AppliedPercent")
+            Public ReadOnly AppliedAmount As OperandProperty = P("AppliedAmount")
+            Public ReadOnly IsContractFee As OperandProperty = P("IsContractFee")
+            Public ReadOnly IsEquipmentFee As OperandProperty = P("IsEquipmentFee")
+            Public ReadOnly IsInstallFee As OperandProperty = P("IsInstallFee")
+            Public ReadOnly ContractAmount As OperandProperty = P("ContractAmount")
+            Public ReadOnly EquipmentAmount As OperandProperty = P("EquipmentAmount")
+            Public ReadOnly InstallAmount As OperandProperty = P("InstallAmount")
+            Public ReadOnly TotalAmount As OperandProperty = P("TotalAmount")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

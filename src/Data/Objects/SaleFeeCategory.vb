@@ -71,31 +71,11 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
-            Public ReadOnly Property DefaultPercent As OperandProperty
-                Get
-                    Return P("DefaultPercent")
-                End Get
-            End Property
-            Public ReadOnly Property IsContractFee As OperandProperty
-                Get
-                    Return P("IsContractFee")
-                End Get
-            End Property
-            Public ReadOnly Property IsEquipmentFee As OperandProperty
-                Get
-                    Return P("IsEquipmentFee")
-                End Get
-            End Property
-            Public ReadOnly Property IsInstallFee As OperandProperty
-                Get
-                    Return P("IsInstallFee")
-                End Get
-            End Property
+            Public ReadOnly Title As OperandProperty = P("Title")
+            Public ReadOnly DefaultPercent As OperandProperty = P("DefaultPercent")
+            Public ReadOnly IsContractFee As OperandProperty = P("IsContractFee")
+            Public ReadOnly IsEquipmentFee As OperandProperty = P("IsEquipmentFee")
+            Public ReadOnly IsInstallFee As OperandProperty = P("IsInstallFee")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

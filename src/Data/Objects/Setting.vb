@@ -111,41 +111,13 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property DefaultUserName As OperandProperty
-                Get
-                    Return P("DefaultUserName")
-                End Get
-            End Property
-            Public ReadOnly Property MaxFileSizeUploadMb As OperandProperty
-                Get
-                    Return P("MaxFileSizeUploadMb")
-                End Get
-            End Property
-            Public ReadOnly Property FileInactivityClosureTime As OperandProperty
-                Get
-                    Return P("FileInactivityClosureTime")
-                End Get
-            End Property
-            Public ReadOnly Property FileInactivityWarningTime As OperandProperty
-                Get
-                    Return P("FileInactivityWarningTime")
-                End Get
-            End Property
-            Public ReadOnly Property UrgentNoteRestrictionDailyLimit As OperandProperty
-                Get
-                    Return P("UrgentNoteRestrictionDailyLimit")
-                End Get
-            End Property
-            Public ReadOnly Property MailPickupDirectory As OperandProperty
-                Get
-                    Return P("MailPickupDirectory")
-                End Get
-            End Property
-            Public ReadOnly Property MailFromAddress As OperandProperty
-                Get
-                    Return P("MailFromAddress")
-                End Get
-            End Property
+            Public ReadOnly DefaultUserName As OperandProperty = P("DefaultUserName")
+            Public ReadOnly MaxFileSizeUploadMb As OperandProperty = P("MaxFileSizeUploadMb")
+            Public ReadOnly FileInactivityClosureTime As OperandProperty = P("FileInactivityClosureTime")
+            Public ReadOnly FileInactivityWarningTime As OperandProperty = P("FileInactivityWarningTime")
+            Public ReadOnly UrgentNoteRestrictionDailyLimit As OperandProperty = P("UrgentNoteRestrictionDailyLimit")
+            Public ReadOnly MailPickupDirectory As OperandProperty = P("MailPickupDirectory")
+            Public ReadOnly MailFromAddress As OperandProperty = P("MailFromAddress")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

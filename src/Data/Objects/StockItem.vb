@@ -55,16 +55,8 @@ Namespace Data.Objects
                     Return New Part.FieldsClass(GetNestedName("Part"))
                 End Get
             End Property
-            Public ReadOnly Property SerialNumber As OperandProperty
-                Get
-                    Return P("SerialNumber")
-                End Get
-            End Property
-            Public ReadOnly Property IsAssigned As OperandProperty
-                Get
-                    Return P("IsAssigned")
-                End Get
-            End Property
+            Public ReadOnly SerialNumber As OperandProperty = P("SerialNumber")
+            Public ReadOnly IsAssigned As OperandProperty = P("IsAssigned")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

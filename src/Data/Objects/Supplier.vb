@@ -51,16 +51,8 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Company As OperandProperty
-                Get
-                    Return P("Company")
-                End Get
-            End Property
-            Public ReadOnly Property PartAlertNote As OperandProperty
-                Get
-                    Return P("PartAlertNote")
-                End Get
-            End Property
+            Public ReadOnly Company As OperandProperty = P("Company")
+            Public ReadOnly PartAlertNote As OperandProperty = P("PartAlertNote")
             Public ReadOnly Property Vendor As Vendor.FieldsClass
                 Get
                     Return New Vendor.FieldsClass(GetNestedName("Vendor"))

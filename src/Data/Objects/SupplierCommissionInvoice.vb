@@ -45,11 +45,7 @@ Namespace Data.Objects
                     Return New Supplier.FieldsClass(GetNestedName("Supplier"))
                 End Get
             End Property
-            Public ReadOnly Property Amount As OperandProperty
-                Get
-                    Return P("Amount")
-                End Get
-            End Property
+            Public ReadOnly Amount As OperandProperty = P("Amount")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

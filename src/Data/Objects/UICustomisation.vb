@@ -116,46 +116,18 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Key As OperandProperty
-                Get
-                    Return P("Key")
-                End Get
-            End Property
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
-            Public ReadOnly Property Data As OperandProperty
-                Get
-                    Return P("Data")
-                End Get
-            End Property
+            Public ReadOnly Key As OperandProperty = P("Key")
+            Public ReadOnly Title As OperandProperty = P("Title")
+            Public ReadOnly Data As OperandProperty = P("Data")
             Public ReadOnly Property Owner As User.FieldsClass
                 Get
                     Return New User.FieldsClass(GetNestedName("Owner"))
                 End Get
             End Property
-            Public ReadOnly Property GlobalDefault As OperandProperty
-                Get
-                    Return P("GlobalDefault")
-                End Get
-            End Property
-            Public ReadOnly Property StartupDefault As OperandProperty
-                Get
-                    Return P("StartupDefault")
-                End Get
-            End Property
-            Public ReadOnly Property SharedWith As OperandProperty
-                Get
-                    Return P("SharedWith")
-                End Get
-            End Property
-            Public ReadOnly Property UserDefaults As OperandProperty
-                Get
-                    Return P("UserDefaults")
-                End Get
-            End Property
+            Public ReadOnly GlobalDefault As OperandProperty = P("GlobalDefault")
+            Public ReadOnly StartupDefault As OperandProperty = P("StartupDefault")
+            Public ReadOnly SharedWith As OperandProperty = P("SharedWith")
+            Public ReadOnly UserDefaults As OperandProperty = P("UserDefaults")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

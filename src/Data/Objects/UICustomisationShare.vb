@@ -91,11 +91,7 @@ Namespace Data.Objects
                     Return New DealerGroup.FieldsClass(GetNestedName("DealerGroup"))
                 End Get
             End Property
-            Public ReadOnly Property CanWrite As OperandProperty
-                Get
-                    Return P("CanWrite")
-                End Get
-            End Property
+            Public ReadOnly CanWrite As OperandProperty = P("CanWrite")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

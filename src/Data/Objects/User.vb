@@ -318,46 +318,14 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Username As OperandProperty
-                Get
-                    Return P("Username")
-                End Get
-            End Property
-            Public ReadOnly Property Fullname As OperandProperty
-                Get
-                    Return P("Fullname")
-                End Get
-            End Property
-            Public ReadOnly Property Initials As OperandProperty
-                Get
-                    Return P("Initials")
-                End Get
-            End Property
-            Public ReadOnly Property Position As OperandProperty
-                Get
-                    Return P("Position")
-                End Get
-            End Property
-            Public ReadOnly Property EmailAddress As OperandProperty
-                Get
-                    Return P("EmailAddress")
-                End Get
-            End Property
-            Public ReadOnly Property EmailAddressENS As OperandProperty
-                Get
-                    Return P("EmailAddressENS")
-                End Get
-            End Property
-            Public ReadOnly Property Phone As OperandProperty
-                Get
-                    Return P("Phone")
-                End Get
-            End Property
-            Public ReadOnly Property Mobile As OperandProperty
-                Get
-                    Return P("Mobile")
-                End Get
-            End Property
+            Public ReadOnly Username As OperandProperty = P("Username")
+            Public ReadOnly Fullname As OperandProperty = P("Fullname")
+            Public ReadOnly Initials As OperandProperty = P("Initials")
+            Public ReadOnly Position As OperandProperty = P("Position")
+            Public ReadOnly EmailAddress As OperandProperty = P("EmailAddress")
+            Public ReadOnly EmailAddressENS As OperandProperty = P("EmailAddressENS")
+            Public ReadOnly Phone As OperandProperty = P("Phone")
+            Public ReadOnly Mobile As OperandProperty = P("Mobile")
             Public ReadOnly Property Dealer As Dealer.FieldsClass
                 Get
                     Return New Dealer.FieldsClass(GetNestedName("Dealer"))
@@ -368,76 +336,24 @@ Namespace Data.Objects
                     Return New User.FieldsClass(GetNestedName("Supervisor"))
                 End Get
             End Property
-            Public ReadOnly Property Supervises As OperandProperty
-                Get
-                    Return P("Supervises")
-                End Get
-            End Property
-            Public ReadOnly Property DealersManaged As OperandProperty
-                Get
-                    Return P("DealersManaged")
-                End Get
-            End Property
+            Public ReadOnly Supervises As OperandProperty = P("Supervises")
+            Public ReadOnly DealersManaged As OperandProperty = P("DealersManaged")
             Public ReadOnly Property Role As UserRole.FieldsClass
                 Get
                     Return New UserRole.FieldsClass(GetNestedName("Role"))
                 End Get
             End Property
-            Public ReadOnly Property NotificationGroups As OperandProperty
-                Get
-                    Return P("NotificationGroups")
-                End Get
-            End Property
-            Public ReadOnly Property UICustomisationDefaults As OperandProperty
-                Get
-                    Return P("UICustomisationDefaults")
-                End Get
-            End Property
-            Public ReadOnly Property AllowLogin As OperandProperty
-                Get
-                    Return P("AllowLogin")
-                End Get
-            End Property
-            Public ReadOnly Property Inactive As OperandProperty
-                Get
-                    Return P("Inactive")
-                End Get
-            End Property
-            Public ReadOnly Property IsSuperUser As OperandProperty
-                Get
-                    Return P("IsSuperUser")
-                End Get
-            End Property
-            Public ReadOnly Property IsAccountsOfficer As OperandProperty
-                Get
-                    Return P("IsAccountsOfficer")
-                End Get
-            End Property
-            Public ReadOnly Property IsDealerPrincipal As OperandProperty
-                Get
-                    Return P("IsDealerPrincipal")
-                End Get
-            End Property
-            Public ReadOnly Property IsSalesCoordinator As OperandProperty
-                Get
-                    Return P("IsSalesCoordinator")
-                End Get
-            End Property
-            Public ReadOnly Property IsSalesPerson As OperandProperty
-                Get
-                    Return P("IsSalesPerson")
-                End Get
-            End Property
-            Public ReadOnly Property IsTechnician As OperandProperty
-                Get
-                    Return P("IsTechnician")
-                End Get
-            End Property
-            Public ReadOnly Property DisplayName As OperandProperty
-                Get
-                    Return P("DisplayName")
-                End Get
-            End Property
+            Public ReadOnly NotificationGroups As OperandProperty = P("NotificationGroups")
+            Public ReadOnly UICustomisationDefaults As OperandProperty = P("UICustomisationDefaults")
+            Public ReadOnly AllowLogin As OperandProperty = P("AllowLogin")
+            Public ReadOnly Inactive As OperandProperty = P("Inactive")
+            Public ReadOnly IsSuperUser As OperandProperty = P("IsSuperUser")
+            Public ReadOnly IsAccountsOfficer As OperandProperty = P("IsAccountsOfficer")
+            Public ReadOnly IsDealerPrincipal As OperandProperty = P("IsDealerPrincipal")
+            Public ReadOnly IsSalesCoordinator As OperandProperty = P("IsSalesCoordinator")
+            Public ReadOnly IsSalesPerson As OperandProperty = P("IsSalesPerson")
+            Public ReadOnly IsTechnician As OperandProperty = P("IsTechnician")
+            Public ReadOnly DisplayName As OperandProperty = P("DisplayName")
             Public ReadOnly Property SettingsRecord As UserSettings.FieldsClass
                 Get
                     Return New UserSettings.FieldsClass(GetNestedName("SettingsRecord"))

@@ -124,16 +124,8 @@ Namespace Data.Objects
                     Return New User.FieldsClass(GetNestedName("User"))
                 End Get
             End Property
-            Public ReadOnly Property ActivityType As OperandProperty
-                Get
-                    Return P("ActivityType")
-                End Get
-            End Property
-            Public ReadOnly Property ActivityNote As OperandProperty
-                Get
-                    Return P("ActivityNote")
-                End Get
-            End Property
+            Public ReadOnly ActivityType As OperandProperty = P("ActivityType")
+            Public ReadOnly ActivityNote As OperandProperty = P("ActivityNote")
             Public ReadOnly Property Entity As Entity.FieldsClass
                 Get
                     Return New Entity.FieldsClass(GetNestedName("Entity"))

@@ -55,16 +55,8 @@ Namespace Data.Objects
                     Return New User.FieldsClass(GetNestedName("User"))
                 End Get
             End Property
-            Public ReadOnly Property Description As OperandProperty
-                Get
-                    Return P("Description")
-                End Get
-            End Property
-            Public ReadOnly Property SerialNumber As OperandProperty
-                Get
-                    Return P("SerialNumber")
-                End Get
-            End Property
+            Public ReadOnly Description As OperandProperty = P("Description")
+            Public ReadOnly SerialNumber As OperandProperty = P("SerialNumber")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

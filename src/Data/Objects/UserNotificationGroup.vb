@@ -48,21 +48,13 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
+            Public ReadOnly Title As OperandProperty = P("Title")
             Public ReadOnly Property Owner As User.FieldsClass
                 Get
                     Return New User.FieldsClass(GetNestedName("Owner"))
                 End Get
             End Property
-            Public ReadOnly Property Users As OperandProperty
-                Get
-                    Return P("Users")
-                End Get
-            End Property
+            Public ReadOnly Users As OperandProperty = P("Users")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -76,31 +76,15 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
+            Public ReadOnly Title As OperandProperty = P("Title")
             Public ReadOnly Property ParentRole As UserRole.FieldsClass
                 Get
                     Return New UserRole.FieldsClass(GetNestedName("ParentRole"))
                 End Get
             End Property
-            Public ReadOnly Property Users As OperandProperty
-                Get
-                    Return P("Users")
-                End Get
-            End Property
-            Public ReadOnly Property Permissions As OperandProperty
-                Get
-                    Return P("Permissions")
-                End Get
-            End Property
-            Public ReadOnly Property ReportInfos As OperandProperty
-                Get
-                    Return P("ReportInfos")
-                End Get
-            End Property
+            Public ReadOnly Users As OperandProperty = P("Users")
+            Public ReadOnly Permissions As OperandProperty = P("Permissions")
+            Public ReadOnly ReportInfos As OperandProperty = P("ReportInfos")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

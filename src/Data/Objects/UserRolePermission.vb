@@ -66,21 +66,9 @@ Namespace Data.Objects
                     Return New UserRole.FieldsClass(GetNestedName("Role"))
                 End Get
             End Property
-            Public ReadOnly Property ItemKey As OperandProperty
-                Get
-                    Return P("ItemKey")
-                End Get
-            End Property
-            Public ReadOnly Property Value As OperandProperty
-                Get
-                    Return P("Value")
-                End Get
-            End Property
-            Public ReadOnly Property DateValue As OperandProperty
-                Get
-                    Return P("DateValue")
-                End Get
-            End Property
+            Public ReadOnly ItemKey As OperandProperty = P("ItemKey")
+            Public ReadOnly Value As OperandProperty = P("Value")
+            Public ReadOnly DateValue As OperandProperty = P("DateValue")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

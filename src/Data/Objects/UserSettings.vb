@@ -30,11 +30,7 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property ShowHeader As OperandProperty
-                Get
-                    Return P("ShowHeader")
-                End Get
-            End Property
+            Public ReadOnly ShowHeader As OperandProperty = P("ShowHeader")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -548,11 +548,7 @@ Namespace Data.Objects
                     Return New Entity.FieldsClass(GetNestedName("Site"))
                 End Get
             End Property
-            Public ReadOnly Property ServiceType As OperandProperty
-                Get
-                    Return P("ServiceType")
-                End Get
-            End Property
+            Public ReadOnly ServiceType As OperandProperty = P("ServiceType")
             Public ReadOnly Property Product As VendorServiceProduct.FieldsClass
                 Get
                     Return New VendorServiceProduct.FieldsClass(GetNestedName("Product"))
@@ -588,191 +584,59 @@ Namespace Data.Objects
                     Return New VendorServiceProduct.FieldsClass(GetNestedName("UpgradeFromService"))
                 End Get
             End Property
-            Public ReadOnly Property DeviceProductCost As OperandProperty
-                Get
-                    Return P("DeviceProductCost")
-                End Get
-            End Property
-            Public ReadOnly Property DeviceProductSell As OperandProperty
-                Get
-                    Return P("DeviceProductSell")
-                End Get
-            End Property
+            Public ReadOnly DeviceProductCost As OperandProperty = P("DeviceProductCost")
+            Public ReadOnly DeviceProductSell As OperandProperty = P("DeviceProductSell")
             Public ReadOnly Property DeviceProductStock As StockItem.FieldsClass
                 Get
                     Return New StockItem.FieldsClass(GetNestedName("DeviceProductStock"))
                 End Get
             End Property
-            Public ReadOnly Property Quantity As OperandProperty
-                Get
-                    Return P("Quantity")
-                End Get
-            End Property
-            Public ReadOnly Property AnnualRetailRevenue As OperandProperty
-                Get
-                    Return P("AnnualRetailRevenue")
-                End Get
-            End Property
-            Public ReadOnly Property OnceOffRetailRevenue As OperandProperty
-                Get
-                    Return P("OnceOffRetailRevenue")
-                End Get
-            End Property
-            Public ReadOnly Property SaleCommissionMultiplier As OperandProperty
-                Get
-                    Return P("SaleCommissionMultiplier")
-                End Get
-            End Property
-            Public ReadOnly Property Comment As OperandProperty
-                Get
-                    Return P("Comment")
-                End Get
-            End Property
-            Public ReadOnly Property ContractType As OperandProperty
-                Get
-                    Return P("ContractType")
-                End Get
-            End Property
-            Public ReadOnly Property OrderNumber As OperandProperty
-                Get
-                    Return P("OrderNumber")
-                End Get
-            End Property
-            Public ReadOnly Property OrderLineNumber As OperandProperty
-                Get
-                    Return P("OrderLineNumber")
-                End Get
-            End Property
-            Public ReadOnly Property ReferenceNumber As OperandProperty
-                Get
-                    Return P("ReferenceNumber")
-                End Get
-            End Property
-            Public ReadOnly Property ServiceNumber As OperandProperty
-                Get
-                    Return P("ServiceNumber")
-                End Get
-            End Property
-            Public ReadOnly Property ClaimReference As OperandProperty
-                Get
-                    Return P("ClaimReference")
-                End Get
-            End Property
-            Public ReadOnly Property ProposedDevice As OperandProperty
-                Get
-                    Return P("ProposedDevice")
-                End Get
-            End Property
-            Public ReadOnly Property ProposedSerialNumber As OperandProperty
-                Get
-                    Return P("ProposedSerialNumber")
-                End Get
-            End Property
-            Public ReadOnly Property ProvisionedDate As OperandProperty
-                Get
-                    Return P("ProvisionedDate")
-                End Get
-            End Property
-            Public ReadOnly Property ImportLineNumber As OperandProperty
-                Get
-                    Return P("ImportLineNumber")
-                End Get
-            End Property
+            Public ReadOnly Quantity As OperandProperty = P("Quantity")
+            Public ReadOnly AnnualRetailRevenue As OperandProperty = P("AnnualRetailRevenue")
+            Public ReadOnly OnceOffRetailRevenue As OperandProperty = P("OnceOffRetailRevenue")
+            Public ReadOnly SaleCommissionMultiplier As OperandProperty = P("SaleCommissionMultiplier")
+            Public ReadOnly Comment As OperandProperty = P("Comment")
+            Public ReadOnly ContractType As OperandProperty = P("ContractType")
+            Public ReadOnly OrderNumber As OperandProperty = P("OrderNumber")
+            Public ReadOnly OrderLineNumber As OperandProperty = P("OrderLineNumber")
+            Public ReadOnly ReferenceNumber As OperandProperty = P("ReferenceNumber")
+            Public ReadOnly ServiceNumber As OperandProperty = P("ServiceNumber")
+            Public ReadOnly ClaimReference As OperandProperty = P("ClaimReference")
+            Public ReadOnly ProposedDevice As OperandProperty = P("ProposedDevice")
+            Public ReadOnly ProposedSerialNumber As OperandProperty = P("ProposedSerialNumber")
+            Public ReadOnly ProvisionedDate As OperandProperty = P("ProvisionedDate")
+            Public ReadOnly ImportLineNumber As OperandProperty = P("ImportLineNumber")
             Public ReadOnly Property QuoteToolAttachment As Attachment.FieldsClass
                 Get
                     Return New Attachment.FieldsClass(GetNestedName("QuoteToolAttachment"))
                 End Get
             End Property
-            Public ReadOnly Property SaleRevision As OperandProperty
-                Get
-                    Return P("SaleRevision")
-                End Get
-            End Property
-            Public ReadOnly Property IsMobile As OperandProperty
-                Get
-                    Return P("IsMobile")
-                End Get
-            End Property
-            Public ReadOnly Property IsSinglePayment As OperandProperty
-                Get
-                    Return P("IsSinglePayment")
-                End Get
-            End Property
-            Public ReadOnly Property IsManualCommission As OperandProperty
-                Get
-                    Return P("IsManualCommission")
-                End Get
-            End Property
-            Public ReadOnly Property IsSubmitted As OperandProperty
-                Get
-                    Return P("IsSubmitted")
-                End Get
-            End Property
+            Public ReadOnly SaleRevision As OperandProperty = P("SaleRevision")
+            Public ReadOnly IsMobile As OperandProperty = P("IsMobile")
+            Public ReadOnly IsSinglePayment As OperandProperty = P("IsSinglePayment")
+            Public ReadOnly IsManualCommission As OperandProperty = P("IsManualCommission")
+            Public ReadOnly IsSubmitted As OperandProperty = P("IsSubmitted")
             Public ReadOnly Property SubmittedBy As User.FieldsClass
                 Get
                     Return New User.FieldsClass(GetNestedName("SubmittedBy"))
                 End Get
             End Property
-            Public ReadOnly Property SubmittedOn As OperandProperty
-                Get
-                    Return P("SubmittedOn")
-                End Get
-            End Property
-            Public ReadOnly Property SubmissionDate As OperandProperty
-                Get
-                    Return P("SubmissionDate")
-                End Get
-            End Property
-            Public ReadOnly Property IsCompleted As OperandProperty
-                Get
-                    Return P("IsCompleted")
-                End Get
-            End Property
-            Public ReadOnly Property IsCancelled As OperandProperty
-                Get
-                    Return P("IsCancelled")
-                End Get
-            End Property
+            Public ReadOnly SubmittedOn As OperandProperty = P("SubmittedOn")
+            Public ReadOnly SubmissionDate As OperandProperty = P("SubmissionDate")
+            Public ReadOnly IsCompleted As OperandProperty = P("IsCompleted")
+            Public ReadOnly IsCancelled As OperandProperty = P("IsCancelled")
             Public ReadOnly Property CancelledBy As User.FieldsClass
                 Get
                     Return New User.FieldsClass(GetNestedName("CancelledBy"))
                 End Get
             End Property
-            Public ReadOnly Property CancelledOn As OperandProperty
-                Get
-                    Return P("CancelledOn")
-                End Get
-            End Property
-            Public ReadOnly Property IsSuperceded As OperandProperty
-                Get
-                    Return P("IsSuperceded")
-                End Get
-            End Property
-            Public ReadOnly Property Commissions As OperandProperty
-                Get
-                    Return P("Commissions")
-                End Get
-            End Property
-            Public ReadOnly Property IsReadyForProcessing As OperandProperty
-                Get
-                    Return P("IsReadyForProcessing")
-                End Get
-            End Property
-            Public ReadOnly Property TotalVendorCommissions As OperandProperty
-                Get
-                    Return P("TotalVendorCommissions")
-                End Get
-            End Property
-            Public ReadOnly Property TotalVendorCommissionsSubmitted As OperandProperty
-                Get
-                    Return P("TotalVendorCommissionsSubmitted")
-                End Get
-            End Property
-            Public ReadOnly Property TotalSaleCommissions As OperandProperty
-                Get
-                    Return P("TotalSaleCommissions")
-                End Get
-            End Property
+            Public ReadOnly CancelledOn As OperandProperty = P("CancelledOn")
+            Public ReadOnly IsSuperceded As OperandProperty = P("IsSuperceded")
+            Public ReadOnly Commissions As OperandProperty = P("Commissions")
+            Public ReadOnly IsReadyForProcessing As OperandProperty = P("IsReadyForProcessing")
+            Public ReadOnly TotalVendorCommissions As OperandProperty = P("TotalVendorCommissions")
+            Public ReadOnly TotalVendorCommissionsSubmitted As OperandProperty = P("TotalVendorCommissionsSubmitted")
+            Public ReadOnly TotalSaleCommissions As OperandProperty = P("TotalSaleCommissions")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

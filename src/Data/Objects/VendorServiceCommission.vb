@@ -106,36 +106,16 @@ Namespace Data.Objects
                     Return New VendorService.FieldsClass(GetNestedName("VendorService"))
                 End Get
             End Property
-            Public ReadOnly Property ProductType As OperandProperty
-                Get
-                    Return P("ProductType")
-                End Get
-            End Property
+            Public ReadOnly ProductType As OperandProperty = P("ProductType")
             Public ReadOnly Property Product As VendorServiceProduct.FieldsClass
                 Get
                     Return New VendorServiceProduct.FieldsClass(GetNestedName("Product"))
                 End Get
             End Property
-            Public ReadOnly Property Amount As OperandProperty
-                Get
-                    Return P("Amount")
-                End Get
-            End Property
-            Public ReadOnly Property AmountSubmitted As OperandProperty
-                Get
-                    Return P("AmountSubmitted")
-                End Get
-            End Property
-            Public ReadOnly Property IsSubmitted As OperandProperty
-                Get
-                    Return P("IsSubmitted")
-                End Get
-            End Property
-            Public ReadOnly Property SaleCommissions As OperandProperty
-                Get
-                    Return P("SaleCommissions")
-                End Get
-            End Property
+            Public ReadOnly Amount As OperandProperty = P("Amount")
+            Public ReadOnly AmountSubmitted As OperandProperty = P("AmountSubmitted")
+            Public ReadOnly IsSubmitted As OperandProperty = P("IsSubmitted")
+            Public ReadOnly SaleCommissions As OperandProperty = P("SaleCommissions")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

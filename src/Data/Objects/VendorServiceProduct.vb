@@ -280,136 +280,36 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property ProductCode As OperandProperty
-                Get
-                    Return P("ProductCode")
-                End Get
-            End Property
-            Public ReadOnly Property CommissionCode As OperandProperty
-                Get
-                    Return P("CommissionCode")
-                End Get
-            End Property
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
-            Public ReadOnly Property Description As OperandProperty
-                Get
-                    Return P("Description")
-                End Get
-            End Property
-            Public ReadOnly Property Category As OperandProperty
-                Get
-                    Return P("Category")
-                End Get
-            End Property
-            Public ReadOnly Property Group As OperandProperty
-                Get
-                    Return P("Group")
-                End Get
-            End Property
+            Public ReadOnly ProductCode As OperandProperty = P("ProductCode")
+            Public ReadOnly CommissionCode As OperandProperty = P("CommissionCode")
+            Public ReadOnly Title As OperandProperty = P("Title")
+            Public ReadOnly Description As OperandProperty = P("Description")
+            Public ReadOnly Category As OperandProperty = P("Category")
+            Public ReadOnly Group As OperandProperty = P("Group")
             Public ReadOnly Property Descriptor As VendorServiceProductDescriptor.FieldsClass
                 Get
                     Return New VendorServiceProductDescriptor.FieldsClass(GetNestedName("Descriptor"))
                 End Get
             End Property
-            Public ReadOnly Property ServiceType As OperandProperty
-                Get
-                    Return P("ServiceType")
-                End Get
-            End Property
-            Public ReadOnly Property Term As OperandProperty
-                Get
-                    Return P("Term")
-                End Get
-            End Property
-            Public ReadOnly Property AnnualRetailRevenue As OperandProperty
-                Get
-                    Return P("AnnualRetailRevenue")
-                End Get
-            End Property
-            Public ReadOnly Property TotalBaseSaleCommission As OperandProperty
-                Get
-                    Return P("TotalBaseSaleCommission")
-                End Get
-            End Property
-            Public ReadOnly Property IsAro As OperandProperty
-                Get
-                    Return P("IsAro")
-                End Get
-            End Property
-            Public ReadOnly Property IsMro As OperandProperty
-                Get
-                    Return P("IsMro")
-                End Get
-            End Property
-            Public ReadOnly Property IsDevice As OperandProperty
-                Get
-                    Return P("IsDevice")
-                End Get
-            End Property
-            Public ReadOnly Property IsInstallation As OperandProperty
-                Get
-                    Return P("IsInstallation")
-                End Get
-            End Property
-            Public ReadOnly Property AllowMultiplePerOrderLine As OperandProperty
-                Get
-                    Return P("AllowMultiplePerOrderLine")
-                End Get
-            End Property
-            Public ReadOnly Property IsObsolete As OperandProperty
-                Get
-                    Return P("IsObsolete")
-                End Get
-            End Property
-            Public ReadOnly Property ObsoleteOn As OperandProperty
-                Get
-                    Return P("ObsoleteOn")
-                End Get
-            End Property
-            Public ReadOnly Property EffectiveFrom As OperandProperty
-                Get
-                    Return P("EffectiveFrom")
-                End Get
-            End Property
-            Public ReadOnly Property EffectiveTill As OperandProperty
-                Get
-                    Return P("EffectiveTill")
-                End Get
-            End Property
-            Public ReadOnly Property Data1 As OperandProperty
-                Get
-                    Return P("Data1")
-                End Get
-            End Property
-            Public ReadOnly Property Data2 As OperandProperty
-                Get
-                    Return P("Data2")
-                End Get
-            End Property
-            Public ReadOnly Property Data3 As OperandProperty
-                Get
-                    Return P("Data3")
-                End Get
-            End Property
-            Public ReadOnly Property Data4 As OperandProperty
-                Get
-                    Return P("Data4")
-                End Get
-            End Property
-            Public ReadOnly Property Data5 As OperandProperty
-                Get
-                    Return P("Data5")
-                End Get
-            End Property
-            Public ReadOnly Property Aliases As OperandProperty
-                Get
-                    Return P("Aliases")
-                End Get
-            End Property
+            Public ReadOnly ServiceType As OperandProperty = P("ServiceType")
+            Public ReadOnly Term As OperandProperty = P("Term")
+            Public ReadOnly AnnualRetailRevenue As OperandProperty = P("AnnualRetailRevenue")
+            Public ReadOnly TotalBaseSaleCommission As OperandProperty = P("TotalBaseSaleCommission")
+            Public ReadOnly IsAro As OperandProperty = P("IsAro")
+            Public ReadOnly IsMro As OperandProperty = P("IsMro")
+            Public ReadOnly IsDevice As OperandProperty = P("IsDevice")
+            Public ReadOnly IsInstallation As OperandProperty = P("IsInstallation")
+            Public ReadOnly AllowMultiplePerOrderLine As OperandProperty = P("AllowMultiplePerOrderLine")
+            Public ReadOnly IsObsolete As OperandProperty = P("IsObsolete")
+            Public ReadOnly ObsoleteOn As OperandProperty = P("ObsoleteOn")
+            Public ReadOnly EffectiveFrom As OperandProperty = P("EffectiveFrom")
+            Public ReadOnly EffectiveTill As OperandProperty = P("EffectiveTill")
+            Public ReadOnly Data1 As OperandProperty = P("Data1")
+            Public ReadOnly Data2 As OperandProperty = P("Data2")
+            Public ReadOnly Data3 As OperandProperty = P("Data3")
+            Public ReadOnly Data4 As OperandProperty = P("Data4")
+            Public ReadOnly Data5 As OperandProperty = P("Data5")
+            Public ReadOnly Aliases As OperandProperty = P("Aliases")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

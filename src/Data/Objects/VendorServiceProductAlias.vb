@@ -76,26 +76,10 @@ Namespace Data.Objects
                     Return New VendorServiceProduct.FieldsClass(GetNestedName("Product"))
                 End Get
             End Property
-            Public ReadOnly Property AliasKey As OperandProperty
-                Get
-                    Return P("AliasKey")
-                End Get
-            End Property
-            Public ReadOnly Property AliasCommissionCode As OperandProperty
-                Get
-                    Return P("AliasCommissionCode")
-                End Get
-            End Property
-            Public ReadOnly Property RealCommissionCode As OperandProperty
-                Get
-                    Return P("RealCommissionCode")
-                End Get
-            End Property
-            Public ReadOnly Property Inactive As OperandProperty
-                Get
-                    Return P("Inactive")
-                End Get
-            End Property
+            Public ReadOnly AliasKey As OperandProperty = P("AliasKey")
+            Public ReadOnly AliasCommissionCode As OperandProperty = P("AliasCommissionCode")
+            Public ReadOnly RealCommissionCode As OperandProperty = P("RealCommissionCode")
+            Public ReadOnly Inactive As OperandProperty = P("Inactive")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -110,46 +110,14 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Description As OperandProperty
-                Get
-                    Return P("Description")
-                End Get
-            End Property
-            Public ReadOnly Property ServiceType As OperandProperty
-                Get
-                    Return P("ServiceType")
-                End Get
-            End Property
-            Public ReadOnly Property UiConfig As OperandProperty
-                Get
-                    Return P("UiConfig")
-                End Get
-            End Property
-            Public ReadOnly Property Data1Title As OperandProperty
-                Get
-                    Return P("Data1Title")
-                End Get
-            End Property
-            Public ReadOnly Property Data2Title As OperandProperty
-                Get
-                    Return P("Data2Title")
-                End Get
-            End Property
-            Public ReadOnly Property Data3Title As OperandProperty
-                Get
-                    Return P("Data3Title")
-                End Get
-            End Property
-            Public ReadOnly Property Data4Title As OperandProperty
-                Get
-                    Return P("Data4Title")
-                End Get
-            End Property
-            Public ReadOnly Property Data5Title As OperandProperty
-                Get
-                    Return P("Data5Title")
-                End Get
-            End Property
+            Public ReadOnly Description As OperandProperty = P("Description")
+            Public ReadOnly ServiceType As OperandProperty = P("ServiceType")
+            Public ReadOnly UiConfig As OperandProperty = P("UiConfig")
+            Public ReadOnly Data1Title As OperandProperty = P("Data1Title")
+            Public ReadOnly Data2Title As OperandProperty = P("Data2Title")
+            Public ReadOnly Data3Title As OperandProperty = P("Data3Title")
+            Public ReadOnly Data4Title As OperandProperty = P("Data4Title")
+            Public ReadOnly Data5Title As OperandProperty = P("Data5Title")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -241,61 +241,17 @@ Namespace Data.Objects
                     Return New VendorServiceQualificationCategory.FieldsClass(GetNestedName("Category"))
                 End Get
             End Property
-            Public ReadOnly Property Status As OperandProperty
-                Get
-                    Return P("Status")
-                End Get
-            End Property
-            Public ReadOnly Property StatusLastChanged As OperandProperty
-                Get
-                    Return P("StatusLastChanged")
-                End Get
-            End Property
-            Public ReadOnly Property CostApproval As OperandProperty
-                Get
-                    Return P("CostApproval")
-                End Get
-            End Property
-            Public ReadOnly Property EstimatedCosts As OperandProperty
-                Get
-                    Return P("EstimatedCosts")
-                End Get
-            End Property
-            Public ReadOnly Property IsSubmitted As OperandProperty
-                Get
-                    Return P("IsSubmitted")
-                End Get
-            End Property
-            Public ReadOnly Property SubmittedOn As OperandProperty
-                Get
-                    Return P("SubmittedOn")
-                End Get
-            End Property
-            Public ReadOnly Property SubmissionReference As OperandProperty
-                Get
-                    Return P("SubmissionReference")
-                End Get
-            End Property
-            Public ReadOnly Property IsCompleted As OperandProperty
-                Get
-                    Return P("IsCompleted")
-                End Get
-            End Property
-            Public ReadOnly Property CompletedOn As OperandProperty
-                Get
-                    Return P("CompletedOn")
-                End Get
-            End Property
-            Public ReadOnly Property ResultDetails As OperandProperty
-                Get
-                    Return P("ResultDetails")
-                End Get
-            End Property
-            Public ReadOnly Property Notifications As OperandProperty
-                Get
-                    Return P("Notifications")
-                End Get
-            End Property
+            Public ReadOnly Status As OperandProperty = P("Status")
+            Public ReadOnly StatusLastChanged As OperandProperty = P("StatusLastChanged")
+            Public ReadOnly CostApproval As OperandProperty = P("CostApproval")
+            Public ReadOnly EstimatedCosts As OperandProperty = P("EstimatedCosts")
+            Public ReadOnly IsSubmitted As OperandProperty = P("IsSubmitted")
+            Public ReadOnly SubmittedOn As OperandProperty = P("SubmittedOn")
+            Public ReadOnly SubmissionReference As OperandProperty = P("SubmissionReference")
+            Public ReadOnly IsCompleted As OperandProperty = P("IsCompleted")
+            Public ReadOnly CompletedOn As OperandProperty = P("CompletedOn")
+            Public ReadOnly ResultDetails As OperandProperty = P("ResultDetails")
+            Public ReadOnly Notifications As OperandProperty = P("Notifications")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

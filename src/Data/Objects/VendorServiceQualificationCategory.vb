@@ -41,16 +41,8 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
-            Public ReadOnly Property SortOrder As OperandProperty
-                Get
-                    Return P("SortOrder")
-                End Get
-            End Property
+            Public ReadOnly Title As OperandProperty = P("Title")
+            Public ReadOnly SortOrder As OperandProperty = P("SortOrder")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class
