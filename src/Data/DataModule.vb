@@ -16,11 +16,8 @@ Namespace Data
 
         Public ReadOnly Property DataFilePath As String
 
-        Public ReadOnly Property StorageFolder As String
-            Get
-                Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Belnorex")
-            End Get
-        End Property
+        ''' <summary>The user's storage folder (the data file and mail go there).</summary>
+        Public Property StorageFolder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Belnorex")
 
         ''' <summary>The seed shipped beside the program (Data\Seed.xml).</summary>
         Public ReadOnly Property SeedFilePath As String
