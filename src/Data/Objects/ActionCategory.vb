@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A kind of job action; timed kinds record start and end.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class ActionCategory
         Inherits BaseObjectWithID
 

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A kind of attachment; one is the default for uploads.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class AttachmentCategory
         Inherits BaseObjectWithID
 

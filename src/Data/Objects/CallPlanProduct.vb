@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A call plan on offer: installments over a period.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     <ActiveFlagField("IsObsolete")>
     Public Class CallPlanProduct
         Inherits BaseObjectWithID

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>How a sale is split between dealers.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class DealSplit
         Inherits BaseObjectWithID
 

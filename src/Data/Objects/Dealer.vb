@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A dealer of the network: its users, clients, vendors and groups.</summary>
     <ComponentModel.DefaultProperty("TradingName")>
+    <SortField("TradingName")>
     <ActiveFlagField("Inactive")>
     Public Class Dealer
         Inherits BaseObjectWithID

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A commission band of dealers.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class DealerBand
         Inherits BaseObjectWithID
 

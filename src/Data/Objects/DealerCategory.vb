@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A kind of dealer.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class DealerCategory
         Inherits BaseObjectWithID
 

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>Dealers grouped together, e.g. to share views.</summary>
     <ComponentModel.DefaultProperty("Name")>
+    <SortField("Name")>
     Public Class DealerGroup
         Inherits BaseObjectWithID
 

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A client (or a site of one) of a dealer.</summary>
     <ComponentModel.DefaultProperty("TradingName")>
+    <SortField("TradingName")>
     <ActiveFlagField("Inactive")>
     Public Class Entity
         Inherits BaseObjectWithID

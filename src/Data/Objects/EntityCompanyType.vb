@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A kind of company.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class EntityCompanyType
         Inherits BaseObjectWithID
 

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A business unit clients are served by.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class EntityElteraBusinessUnit
         Inherits BaseObjectWithID
 

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>An industry clients work in.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class EntityIndustry
         Inherits BaseObjectWithID
 

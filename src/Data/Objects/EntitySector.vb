@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A market sector clients are in.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class EntitySector
         Inherits BaseObjectWithID
 

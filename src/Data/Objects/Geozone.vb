@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A delivery/service zone of suburbs.</summary>
     <ComponentModel.DefaultProperty("Display")>
+    <SortField("Display")>
     Public Class Geozone
         Inherits BaseObjectWithID
 

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>How interested a client is (hot, warm, cold).</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class InterestLevel
         Inherits BaseObjectWithID
 

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A custom field records of a kind can carry.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class ItemField
         Inherits BaseObjectWithID
 

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A set of custom field values to start records of a kind with.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class ItemValueTemplate
         Inherits BaseObjectWithID
 

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>Where a lead came from.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     <ActiveFlagField("Inactive")>
     Public Class LeadSource
         Inherits BaseObjectWithID

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A stock part with its prices, supplier and barcodes.</summary>
     <ComponentModel.DefaultProperty("Code")>
+    <SortField("Code")>
     <ActiveFlagField("Obsolete")>
     Public Class Part
         Inherits BaseObjectWithID

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A kind of part.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class PartCategory
         Inherits BaseObjectWithID
 

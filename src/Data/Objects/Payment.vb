@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A kind of payment.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class Payment
         Inherits BaseObjectWithID
 

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A kind of agreement payment; DefaultPercent of the agreement revenue.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class PaymentCategory
         Inherits BaseObjectWithID
 

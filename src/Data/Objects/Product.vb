@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A product clients hold or are sold.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class Product
         Inherits BaseObjectWithID
 

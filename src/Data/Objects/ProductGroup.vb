@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A group of products clients show interest in.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     <ActiveFlagField("Inactive")>
     Public Class ProductGroup
         Inherits BaseObjectWithID

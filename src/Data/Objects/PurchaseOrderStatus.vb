@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A stage of a purchase order.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class PurchaseOrderStatus
         Inherits BaseObjectWithID
 

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A pricing tool (TBSPT) clients and quotes are kept in.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class QuoteTool
         Inherits BaseObjectWithID
 

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A report users of some roles can run from a monitor or a record.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class ReportInfo
         Inherits BaseObjectWithID
 

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A kind of sale.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class SaleCategory
         Inherits BaseObjectWithID
 

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A kind of sale fee with its default percent and what it applies to.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class SaleFeeCategory
         Inherits BaseObjectWithID
 

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>How a sale is financed.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class SaleFinance
         Inherits BaseObjectWithID
 

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A stage of a sale; sold stages count as sold.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class SaleStatus
         Inherits BaseObjectWithID
 

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A company parts are bought from.</summary>
     <ComponentModel.DefaultProperty("Company")>
+    <SortField("Company")>
     Public Class Supplier
         Inherits BaseObjectWithID
 

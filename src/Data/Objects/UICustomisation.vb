@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A saved layout of a screen (by Key), owned by a user and possibly shared.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class UICustomisation
         Inherits BaseObjectWithID
 

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A user of the program: dealer, supervisor, roles, reminders and saved layouts.</summary>
     <ComponentModel.DefaultProperty("Fullname")>
+    <SortField("Fullname")>
     <ActiveFlagField("Inactive")>
     Public Class User
         Inherits BaseObjectWithID

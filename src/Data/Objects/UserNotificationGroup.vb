@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A named list of users notes can be sent to at once.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class UserNotificationGroup
         Inherits BaseObjectWithID
 

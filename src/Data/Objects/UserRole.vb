@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A role users hold; its permissions are records (item key and value), parents' apply too.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class UserRole
         Inherits BaseObjectWithID
 

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A vendor (manufacturer or carrier) whose products are sold.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class Vendor
         Inherits BaseObjectWithID
 

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A product a vendor service can be sold as, with its base commission.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     <ActiveFlagField("IsObsolete")>
     Public Class VendorServiceProduct
         Inherits BaseObjectWithID

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>What a kind of vendor service product records, and the titles of its data fields.</summary>
     <ComponentModel.DefaultProperty("Description")>
+    <SortField("Description")>
     Public Class VendorServiceProductDescriptor
         Inherits BaseObjectWithID
 

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A kind of service qualification.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class VendorServiceQualificationCategory
         Inherits BaseObjectWithID
 
