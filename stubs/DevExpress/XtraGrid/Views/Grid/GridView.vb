@@ -1,0 +1,1637 @@
+' Stand-in for DevExpress.XtraGrid.Views.Grid.GridView: the table view, drawn by a virtual-mode DataGridView.
+Imports DevExpress.Data
+Imports DevExpress.Utils
+Imports DevExpress.Utils.Drawing
+Imports DevExpress.Utils.Menu
+Imports DevExpress.XtraEditors
+Imports DevExpress.XtraEditors.Repository
+Imports DevExpress.XtraGrid.Columns
+Imports DevExpress.XtraGrid.Views.Base
+Imports DevExpress.XtraGrid.Views.Grid.ViewInfo
+
+Namespace DevExpress.XtraGrid.Views.Grid
+
+    Public Class GridView
+        Inherits ColumnView
+
+        Friend fDgv As GridDataView
+        Private fHost As Panel
+        Private fFindPanel As Panel
+        Private fFindBox As TextBox
+        Private fFooter As Panel
+        Private fDetailHost As Panel
+        Private fDetailSplitter As Splitter
+        Private fSyncing As Boolean
+        Private fCheckColumn As DataGridViewCheckBoxColumn
+        Private fDgvColumns As New List(Of GridColumn)
+        Private fRowAppearance As New Dictionary(Of Integer, AppearanceObject)
+        Private fEditorColumn As GridColumn
+        Private fEditorRow As Integer
+        Private fEditorOldValue As Object
+        Private fExpandedMasters As New Dictionary(Of Integer, BaseView)
+        Private fFindPanelVisible As Boolean
+        Private fAutoFillColumn As GridColumn
+        Private fRowHeight As Integer = -1
+
+        Public Event CustomDrawCell As RowCellCustomDrawEventHandler
+        Public Event CustomDrawColumnHeader As ColumnHeaderCustomDrawEventHandler
+        Public Event CustomDrawEmptyForeground As CustomDrawEventHandler
+        Public Event CustomDrawGroupRow As RowObjectCustomDrawEventHandler
+        Public Event CustomDrawRowIndicator As RowIndicatorCustomDrawEventHandler
+        Public Event CustomDrawRowPreview As RowObjectCustomDrawEventHandler
+        Public Event CustomDrawFooterCell As FooterCellCustomDrawEventHandler
+        Public Event CustomRowCellEdit As CustomRowCellEditEventHandler
+        Public Event CustomRowCellEditForEditing As CustomRowCellEditEventHandler
+        Public Event GroupRowCollapsing As RowAllowEventHandler
+        Public Event GroupRowExpanded As RowEventHandler
+        Public Event GroupRowCollapsed As RowEventHandler
+        Public Event MasterRowEmpty As MasterRowEmptyEventHandler
+        Public Event MasterRowGetChildList As MasterRowGetChildListEventHandler
+        Public Event MasterRowGetLevelDefaultView As MasterRowGetLevelDefaultViewEventHandler
+        Public Event MasterRowGetRelationCount As MasterRowGetRelationCountEventHandler
+        Public Event MasterRowGetRelationName As MasterRowGetRelationNameEventHandler
+        Public Event MasterRowGetRelationDisplayCaption As MasterRowGetRelationNameEventHandler
+        Public Event MasterRowExpanding As MasterRowCanBelnorexEventHandler
+        Public Event MasterRowExpanded As CustomMasterRowEventHandler
+        Public Event MasterRowCollapsing As MasterRowCanBelnorexEventHandler
+        Public Event MasterRowCollapsed As CustomMasterRowEventHandler
+        Public Event PopupMenuShowing As PopupMenuShowingEventHandler
+        Public Event RowCellClick As RowCellClickEventHandler
+        Public Event RowClick As RowClickEventHandler
+        Public Event RowCellStyle As RowCellStyleEventHandler
+        Public Event RowStyle As RowStyleEventHandler
+        Public Event ShowGridMenu As PopupMenuShowingEventHandler
+        Public Event TopRowChanged As EventHandler
+
+        Public Sub New()
+            MyBase.New()
+        End Sub
+
+        Public Sub New(ownerGrid As GridControl)
+            Me.New()
+            GridControl = ownerGrid
+        End Sub
+
+        Public ReadOnly Property Appearance As New GridViewAppearances
+        Public ReadOnly Property PaintAppearance As New GridViewAppearances
+        Public ReadOnly Property AppearancePrint As New GridViewAppearances
+        Public ReadOnly Property OptionsView As New GridOptionsView
+        Public ReadOnly Property OptionsDetail As New GridOptionsDetail
+        Public ReadOnly Property OptionsMenu As New GridOptionsMenu
+        Public ReadOnly Property OptionsNavigation As New GridOptionsNavigation
+        Public ReadOnly Property OptionsPrint As New GridOptionsPrint
+        Public ReadOnly Property OptionsCustomization As New GridOptionsCustomization
+        Public ReadOnly Property OptionsHint As New GridOptionsHint
+        Public ReadOnly Property OptionsClipboard As New GridOptionsClipboard
+        Public Property FocusRectStyle As DrawFocusRectStyle = DrawFocusRectStyle.CellFocus
+        Public Property PreviewFieldName As String = ""
+        Public Property PreviewLineCount As Integer = -1
+        Public Property PreviewIndent As Integer = -1
+        Public Property RowSeparatorHeight As Integer
+        Public Property DetailVerticalIndent As Integer
+        Public Property ChildGridLevelName As String = ""
+        Public Property ColumnPanelRowHeight As Integer = -1
+        Public Property CustomizationFormBounds As Rectangle
+        Public Property DetailTabHeaderLocation As Object
+        Public Property FooterPanelHeight As Integer = -1
+        Public Property GroupRowHeight As Integer = -1
+        Public Property IndicatorWidth As Integer = -1
+        Public Property LevelIndent As Integer = -1
+        Public Property NewItemRowText As String = ""
+        Public Property ShowButtonMode As ShowButtonModeEnum
+        Public Property GroupFormat As String = "{0}: [#image]{1} {2}"
+        Public Property HorzScrollVisibility As ScrollVisibility = ScrollVisibility.Auto
+        Public Property VertScrollVisibility As ScrollVisibility = ScrollVisibility.Auto
+
+        Public Property RowHeight As Integer
+            Get
+                Return fRowHeight
+            End Get
+            Set(value As Integer)
+                fRowHeight = value
+                If fDgv IsNot Nothing AndAlso value > 0 Then fDgv.RowTemplate.Height = value : LayoutChanged()
+            End Set
+        End Property
+
+        Public Property AutoFillColumn As GridColumn
+            Get
+                Return fAutoFillColumn
+            End Get
+            Set(value As GridColumn)
+                fAutoFillColumn = value
+                LayoutChanged()
+            End Set
+        End Property
+
+        Protected Friend Overrides Function CreateColumn() As GridColumn
+            Return New GridColumn
+        End Function
+
+        ' ---- host control ----
+
+        Protected Overrides Function CreateHostControl() As Control
+            fHost = New Panel With {.Dock = DockStyle.Fill}
+            fDgv = New GridDataView(Me)
+            fFindPanel = New Panel With {.Dock = DockStyle.Top, .Height = 30, .Visible = False}
+            fFindBox = New TextBox With {.Location = New Point(6, 5), .Width = 260}
+            Dim findButton As New Button With {.Text = "Find", .Location = New Point(272, 3), .Width = 60}
+            Dim clearButton As New Button With {.Text = "Clear", .Location = New Point(336, 3), .Width = 60}
+            AddHandler findButton.Click, Sub() ApplyFindFilter(fFindBox.Text)
+            AddHandler clearButton.Click, Sub()
+                                              fFindBox.Text = ""
+                                              ApplyFindFilter("")
+                                          End Sub
+            AddHandler fFindBox.KeyDown, Sub(s, e)
+                                             If e.KeyCode = Keys.Enter Then ApplyFindFilter(fFindBox.Text) : e.SuppressKeyPress = True
+                                             If e.KeyCode = Keys.Escape Then fFindBox.Text = "" : ApplyFindFilter("")
+                                         End Sub
+            fFindPanel.Controls.AddRange(New Control() {fFindBox, findButton, clearButton})
+            fFooter = New FooterPanel(Me) With {.Dock = DockStyle.Bottom, .Height = 22, .Visible = False}
+            fDetailHost = New Panel With {.Dock = DockStyle.Bottom, .Height = 180, .Visible = False}
+            fDetailSplitter = New Splitter With {.Dock = DockStyle.Bottom, .Visible = False}
+            fHost.Controls.Add(fDgv)
+            fHost.Controls.Add(fFindPanel)
+            fHost.Controls.Add(fFooter)
+            fHost.Controls.Add(fDetailSplitter)
+            fHost.Controls.Add(fDetailHost)
+            If fRowHeight > 0 Then fDgv.RowTemplate.Height = fRowHeight
+            RebuildColumns()
+            SyncRowCount()
+            Return fHost
+        End Function
+
+        Friend Overrides Sub SetDataSource(grid As GridControl, dataSource As Object, dataMember As String)
+            CollapseAllDetails()
+            MyBase.SetDataSource(grid, dataSource, dataMember)
+        End Sub
+
+        Protected Overrides Function HasNewItemRow() As Boolean
+            Return OptionsView.NewItemRowPosition <> NewItemRowPosition.None AndAlso OptionsBehavior.Editable AndAlso Not OptionsBehavior.ReadOnly AndAlso ListSource IsNot Nothing
+        End Function
+
+        ''' <summary>Display row index in the DataGridView for a row handle.</summary>
+        Friend Function DisplayIndexOf(rowHandle As Integer) As Integer
+            If rowHandle = GridControl.NewItemRowHandle Then
+                If Not HasNewItemRow() Then Return -1
+                Return If(OptionsView.NewItemRowPosition = NewItemRowPosition.Top, 0, fDisplay.Count)
+            End If
+            Dim i = fDisplay.IndexOf(rowHandle)
+            If i < 0 Then Return -1
+            Return If(HasNewItemRow() AndAlso OptionsView.NewItemRowPosition = NewItemRowPosition.Top, i + 1, i)
+        End Function
+
+        Friend Function HandleAt(displayIndex As Integer) As Integer
+            If displayIndex < 0 Then Return GridControl.InvalidRowHandle
+            If HasNewItemRow() Then
+                If OptionsView.NewItemRowPosition = NewItemRowPosition.Top Then
+                    If displayIndex = 0 Then Return GridControl.NewItemRowHandle
+                    displayIndex -= 1
+                ElseIf displayIndex = fDisplay.Count Then
+                    Return GridControl.NewItemRowHandle
+                End If
+            End If
+            Return If(displayIndex < fDisplay.Count, fDisplay(displayIndex), GridControl.InvalidRowHandle)
+        End Function
+
+        Friend Function ColumnAt(dgvColumnIndex As Integer) As GridColumn
+            If fDgv Is Nothing OrElse dgvColumnIndex < 0 OrElse dgvColumnIndex >= fDgv.Columns.Count Then Return Nothing
+            Return TryCast(fDgv.Columns(dgvColumnIndex).Tag, GridColumn)
+        End Function
+
+        Friend Function DgvIndexOf(column As GridColumn) As Integer
+            If fDgv Is Nothing OrElse column Is Nothing Then Return -1
+            For i = 0 To fDgv.Columns.Count - 1
+                If fDgv.Columns(i).Tag Is column Then Return i
+            Next
+            Return -1
+        End Function
+
+        ''' <summary>The columns in the order they are shown (banded views order them by band).</summary>
+        Protected Friend Overridable Function GetDisplayColumns() As GridColumn()
+            Dim cols = VisibleColumns
+            If Not OptionsView.ShowGroupedColumns Then cols = cols.Where(Function(c) c.GroupIndex < 0).ToArray()
+            Return cols
+        End Function
+
+        Friend ReadOnly Property CheckBoxSelect As Boolean
+            Get
+                Return OptionsSelection.MultiSelect AndAlso OptionsSelection.MultiSelectMode = GridMultiSelectMode.CheckBoxRowSelect
+            End Get
+        End Property
+
+        Private Sub RebuildColumns()
+            If fDgv Is Nothing Then Return
+            fSyncing = True
+            Try
+                fDgv.SuspendLayout()
+                fDgv.Columns.Clear()
+                fCheckColumn = Nothing
+                If CheckBoxSelect Then
+                    fCheckColumn = New DataGridViewCheckBoxColumn With {.Width = OptionsSelection.CheckBoxSelectorColumnWidth, .HeaderText = "", .Frozen = True, .SortMode = DataGridViewColumnSortMode.NotSortable}
+                    fDgv.Columns.Add(fCheckColumn)
+                End If
+                Dim cols = GetDisplayColumns()
+                For Each c In cols
+                    Dim dc As DataGridViewColumn
+                    If IsCheckColumn(c) Then dc = New DataGridViewCheckBoxColumn Else dc = New DataGridViewTextBoxColumn
+                    dc.Tag = c
+                    dc.HeaderText = If(c.OptionsColumn.ShowCaption, c.GetCaption(), "")
+                    dc.Width = Math.Max(c.Width, 5)
+                    dc.SortMode = DataGridViewColumnSortMode.Programmatic
+                    If c.SortOrder = ColumnSortOrder.Ascending Then dc.HeaderCell.SortGlyphDirection = SortOrder.Ascending
+                    If c.SortOrder = ColumnSortOrder.Descending Then dc.HeaderCell.SortGlyphDirection = SortOrder.Descending
+                    dc.Resizable = If(c.OptionsColumn.AllowSize AndAlso Not c.OptionsColumn.FixedWidth, DataGridViewTriState.True, DataGridViewTriState.False)
+                    If c.AppearanceCell.TextOptions.HAlignment = HorzAlignment.Far Then dc.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                    If c.AppearanceCell.TextOptions.HAlignment = HorzAlignment.Center Then dc.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+                    If c.AppearanceHeader.TextOptions.HAlignment = HorzAlignment.Center Then dc.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
+                    If c Is fAutoFillColumn Then dc.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
+                    fDgv.Columns.Add(dc)
+                    If c.Fixed = FixedStyle.Left Then dc.Frozen = True
+                Next
+                fDgv.AutoSizeColumnsMode = If(OptionsView.ColumnAutoWidth AndAlso fAutoFillColumn Is Nothing, DataGridViewAutoSizeColumnsMode.Fill, DataGridViewAutoSizeColumnsMode.None)
+                fDgv.ColumnHeadersVisible = OptionsView.ShowColumnHeaders
+                fDgv.RowHeadersVisible = OptionsView.ShowIndicator OrElse IsMasterView()
+                fDgv.RowHeadersWidth = If(IndicatorWidth > 0, Math.Max(IndicatorWidth, 20), 30)
+                fDgv.MultiSelect = OptionsSelection.MultiSelect AndAlso Not CheckBoxSelect
+                fDgv.CellBorderStyle = If(OptionsView.ShowVerticalLines = DefaultBoolean.False OrElse Not OptionsView.ShowVertLines, If(OptionsView.ShowHorizontalLines = DefaultBoolean.False, DataGridViewCellBorderStyle.None, DataGridViewCellBorderStyle.SingleHorizontal), If(OptionsView.ShowHorizontalLines = DefaultBoolean.False, DataGridViewCellBorderStyle.SingleVertical, DataGridViewCellBorderStyle.Single))
+                If ColumnPanelRowHeight > 0 Then fDgv.ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing : fDgv.ColumnHeadersHeight = ColumnPanelRowHeight
+                AdjustHeaderHeight()
+                fDgv.ResumeLayout()
+            Finally
+                fSyncing = False
+            End Try
+        End Sub
+
+        Protected Friend Overridable Sub AdjustHeaderHeight()
+        End Sub
+
+        Friend Function IsCheckColumn(c As GridColumn) As Boolean
+            If c.ColumnEdit IsNot Nothing Then Return c.ColumnEdit.GetType().Name.Contains("CheckEdit") OrElse c.ColumnEdit.GetType().Name.Contains("ToggleSwitch")
+            Dim t = c.ColumnType
+            Return t Is GetType(Boolean) OrElse t Is GetType(Boolean?)
+        End Function
+
+        Private Function IsMasterView() As Boolean
+            Return OptionsDetail.EnableMasterViewMode AndAlso (HasMasterRowHandlers() OrElse (GridControl IsNot Nothing AndAlso GridControl.LevelTree.Nodes.Count > 0 AndAlso ParentView Is Nothing))
+        End Function
+
+        Private Function HasMasterRowHandlers() As Boolean
+            Return MasterRowGetRelationCountEvent IsNot Nothing OrElse MasterRowGetChildListEvent IsNot Nothing
+        End Function
+
+        Private Sub SyncRowCount()
+            If fDgv Is Nothing Then Return
+            fSyncing = True
+            Try
+                Dim n = fDisplay.Count + If(HasNewItemRow(), 1, 0)
+                If fDgv.RowCount <> n Then
+                    fDgv.RowCount = 0
+                    fDgv.RowCount = n
+                End If
+                fRowAppearance.Clear()
+                SyncCurrentCell()
+                SyncSelectionToDgv()
+                fDgv.Invalidate()
+                fFooter.Visible = OptionsView.ShowFooter
+                If FooterPanelHeight > 0 Then fFooter.Height = FooterPanelHeight
+                fFooter.Invalidate()
+                fFindPanel.Visible = fFindPanelVisible OrElse OptionsFind.AlwaysVisible
+            Finally
+                fSyncing = False
+            End Try
+        End Sub
+
+        Private Sub SyncCurrentCell()
+            Dim di = DisplayIndexOf(fFocused)
+            If di < 0 OrElse fDgv.Columns.Count = 0 Then
+                If di < 0 AndAlso fDgv.CurrentCell IsNot Nothing AndAlso fFocused = GridControl.InvalidRowHandle Then
+                    Try
+                        fDgv.CurrentCell = Nothing
+                    Catch ex As InvalidOperationException
+                    End Try
+                End If
+                Return
+            End If
+            Dim ci = DgvIndexOf(FocusedColumn)
+            If ci < 0 Then ci = If(fCheckColumn IsNot Nothing AndAlso fDgv.Columns.Count > 1, 1, 0)
+            If Not fDgv.Columns(ci).Visible Then Return
+            Try
+                If fDgv.CurrentCell Is Nothing OrElse fDgv.CurrentCell.RowIndex <> di OrElse fDgv.CurrentCell.ColumnIndex <> ci Then fDgv.CurrentCell = fDgv(ci, di)
+            Catch ex As InvalidOperationException
+            Catch ex As ArgumentOutOfRangeException
+            End Try
+        End Sub
+
+        Private Sub SyncSelectionToDgv()
+            If fDgv Is Nothing OrElse Not fDgv.MultiSelect Then Return
+            Dim sel = New HashSet(Of Integer)(GetSelectedRows())
+            For i = 0 To fDgv.RowCount - 1
+                Dim s = sel.Contains(HandleAt(i))
+                If fDgv.Rows.SharedRow(i).Selected <> s Then fDgv.Rows(i).Selected = s
+            Next
+        End Sub
+
+        Protected Overrides Sub OnRowsRebuilt()
+            If fDgv Is Nothing Then Return
+            If fUpdating > 0 Then Return
+            SyncRowCount()
+        End Sub
+
+        Private fColumnSync As Boolean
+
+        Friend Sub OnDgvColumnWidthChanged(dc As DataGridViewColumn)
+            Dim c = TryCast(dc.Tag, GridColumn)
+            If fSyncing OrElse c Is Nothing Then Return
+            fColumnSync = True
+            Try
+                c.Width = dc.Width
+            Finally
+                fColumnSync = False
+            End Try
+            RaiseColumnWidthChanged(c)
+            fFooter?.Invalidate()
+            fDgv.Invalidate()
+        End Sub
+
+        Friend Sub OnDgvColumnMoved(dc As DataGridViewColumn)
+            If fSyncing Then Return
+            fColumnSync = True
+            Try
+                Dim ordered = fDgv.Columns.Cast(Of DataGridViewColumn)().OrderBy(Function(x) x.DisplayIndex).Select(Function(x) TryCast(x.Tag, GridColumn)).Where(Function(x) x IsNot Nothing).ToList()
+                For i = 0 To ordered.Count - 1
+                    ordered(i).SetVisibleIndexCore(i)
+                Next
+            Finally
+                fColumnSync = False
+            End Try
+            fFooter?.Invalidate()
+        End Sub
+
+        Friend Overridable Sub OnDgvPainted(e As PaintEventArgs)
+            If fDisplay.Count = 0 AndAlso CustomDrawEmptyForegroundEvent IsNot Nothing Then
+                Dim top = If(fDgv.ColumnHeadersVisible, fDgv.ColumnHeadersHeight, 0)
+                Dim r As New Rectangle(0, top, fDgv.ClientSize.Width, fDgv.ClientSize.Height - top)
+                Using cache As New GraphicsCache(e.Graphics)
+                    RaiseEvent CustomDrawEmptyForeground(Me, New CustomDrawEventArgs(cache, r, Appearance.Empty))
+                End Using
+            End If
+        End Sub
+
+        Public Overrides Sub LayoutChanged()
+            If fDgv Is Nothing OrElse fUpdating > 0 OrElse fInitializing > 0 OrElse fColumnSync Then Return
+            RebuildColumns()
+            SyncRowCount()
+        End Sub
+
+        Protected Overrides Sub OnFocusedRowMoved()
+            If fDgv Is Nothing OrElse fSyncing Then Return
+            fSyncing = True
+            Try
+                SyncCurrentCell()
+                SyncSelectionToDgv()
+                fDgv.Invalidate()
+            Finally
+                fSyncing = False
+            End Try
+        End Sub
+
+        Protected Overrides Sub OnFocusedColumnMoved()
+            OnFocusedRowMoved()
+        End Sub
+
+        Protected Overrides Sub OnSelectionUiChanged()
+            If fDgv Is Nothing OrElse fSyncing Then Return
+            fSyncing = True
+            Try
+                SyncSelectionToDgv()
+                fDgv.Invalidate()
+            Finally
+                fSyncing = False
+            End Try
+        End Sub
+
+        Protected Overrides Sub OnRowRefresh(rowHandle As Integer)
+            If fDgv Is Nothing Then Return
+            fRowAppearance.Remove(rowHandle)
+            Dim di = DisplayIndexOf(rowHandle)
+            If di >= 0 AndAlso di < fDgv.RowCount Then fDgv.InvalidateRow(di)
+            fFooter?.Invalidate()
+        End Sub
+
+        Protected Overrides Sub OnFindTextApplied()
+            If fFindBox IsNot Nothing AndAlso fFindBox.Text <> FindFilterText Then fFindBox.Text = FindFilterText
+        End Sub
+
+        Public Sub ShowFindPanel()
+            fFindPanelVisible = True
+            If fFindPanel IsNot Nothing Then fFindPanel.Visible = True : fFindBox.Focus()
+        End Sub
+
+        Public Sub HideFindPanel()
+            fFindPanelVisible = False
+            If fFindPanel IsNot Nothing Then fFindPanel.Visible = OptionsFind.AlwaysVisible
+        End Sub
+
+        Public ReadOnly Property IsFindPanelVisible As Boolean
+            Get
+                Return fFindPanelVisible OrElse OptionsFind.AlwaysVisible
+            End Get
+        End Property
+
+        Public Property TopRowIndex As Integer
+            Get
+                If fDgv Is Nothing OrElse fDgv.RowCount = 0 Then Return 0
+                Return Math.Max(fDgv.FirstDisplayedScrollingRowIndex, 0)
+            End Get
+            Set(value As Integer)
+                If fDgv Is Nothing OrElse fDgv.RowCount = 0 Then Return
+                Try
+                    fDgv.FirstDisplayedScrollingRowIndex = Math.Max(0, Math.Min(value, fDgv.RowCount - 1))
+                Catch ex As InvalidOperationException
+                End Try
+            End Set
+        End Property
+
+        Public Sub MakeRowVisible(rowHandle As Integer, Optional invalidate As Boolean = False)
+            If fDgv Is Nothing Then Return
+            Dim di = DisplayIndexOf(rowHandle)
+            If di < 0 OrElse di >= fDgv.RowCount Then Return
+            If di < fDgv.FirstDisplayedScrollingRowIndex OrElse di >= fDgv.FirstDisplayedScrollingRowIndex + fDgv.DisplayedRowCount(False) Then TopRowIndex = di
+        End Sub
+
+        Public Sub MakeColumnVisible(column As GridColumn)
+            Dim ci = DgvIndexOf(column)
+            If ci >= 0 AndAlso Not fDgv.Columns(ci).Frozen Then
+                Try
+                    fDgv.FirstDisplayedScrollingColumnIndex = ci
+                Catch ex As InvalidOperationException
+                End Try
+            End If
+        End Sub
+
+        Public Overrides Sub Focus()
+            If fDgv IsNot Nothing Then fDgv.Focus()
+        End Sub
+
+        Public Overrides Sub Invalidate()
+            fDgv?.Invalidate()
+        End Sub
+
+        Public Sub InvalidateRow(rowHandle As Integer)
+            OnRowRefresh(rowHandle)
+        End Sub
+
+        Public Sub InvalidateRowCell(rowHandle As Integer, column As GridColumn)
+            OnRowRefresh(rowHandle)
+        End Sub
+
+        Public Sub InvalidateRows()
+            fRowAppearance.Clear()
+            fDgv?.Invalidate()
+        End Sub
+
+        Protected Friend Overrides Sub BestFitColumn(column As GridColumn)
+            If fDgv Is Nothing Then Return
+            Dim w = TextRenderer.MeasureText(column.GetCaption(), fDgv.ColumnHeadersDefaultCellStyle.Font).Width + 20
+            Dim n = If(OptionsView.BestFitMaxRowCount > 0, Math.Min(OptionsView.BestFitMaxRowCount, DataRowCount), DataRowCount)
+            For h = 0 To n - 1
+                w = Math.Max(w, TextRenderer.MeasureText(GetRowCellDisplayText(h, column), fDgv.DefaultCellStyle.Font).Width + 10)
+            Next
+            column.Width = Math.Min(w, 600)
+        End Sub
+
+        Public Sub ShowCustomization()
+        End Sub
+
+        Public Sub HideCustomization()
+        End Sub
+
+        Public Sub ShowFilterEditor(column As GridColumn)
+        End Sub
+
+        ''' <summary>Asks for an unbound column's expression in a plain input box.</summary>
+        Public Sub ShowUnboundExpressionEditor(column As GridColumn)
+            If column Is Nothing Then Return
+            Using f As New Form With {.Text = "Expression Editor", .Size = New Size(480, 200), .StartPosition = FormStartPosition.CenterParent, .FormBorderStyle = FormBorderStyle.FixedDialog, .MinimizeBox = False, .MaximizeBox = False}
+                Dim box As New TextBox With {.Multiline = True, .Text = column.UnboundExpression, .Location = New Point(8, 8), .Size = New Size(448, 100)}
+                Dim ok As New Button With {.Text = "OK", .DialogResult = DialogResult.OK, .Location = New Point(300, 120)}
+                Dim cancel As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel, .Location = New Point(380, 120)}
+                f.Controls.AddRange(New Control() {box, ok, cancel})
+                f.AcceptButton = ok
+                f.CancelButton = cancel
+                If f.ShowDialog(GridControl?.FindForm()) = DialogResult.OK Then column.UnboundExpression = box.Text
+            End Using
+        End Sub
+
+        ' ---- appearance ----
+
+        Friend Function GetRowAppearance(rowHandle As Integer, displayIndex As Integer) As AppearanceObject
+            Dim app As AppearanceObject = Nothing
+            If fRowAppearance.TryGetValue(rowHandle, app) Then Return app
+            app = New AppearanceObject
+            app.Assign(Appearance.Row)
+            If OptionsView.EnableAppearanceEvenRow AndAlso displayIndex Mod 2 = 0 Then MergeAppearance(app, Appearance.EvenRow)
+            If OptionsView.EnableAppearanceOddRow AndAlso displayIndex Mod 2 = 1 Then MergeAppearance(app, Appearance.OddRow)
+            If IsDataRow(rowHandle) Then
+                For Each fc In FormatConditions
+                    If fc.ApplyToRow AndAlso ConditionFits(fc, rowHandle) Then MergeAppearance(app, fc.Appearance)
+                Next
+                Dim state = GridRowCellState.Default
+                If rowHandle = fFocused Then state = state Or GridRowCellState.Focused
+                If IsRowSelected(rowHandle) Then state = state Or GridRowCellState.Selected
+                RaiseEvent RowStyle(Me, New RowStyleEventArgs(rowHandle, app, state))
+            End If
+            fRowAppearance(rowHandle) = app
+            Return app
+        End Function
+
+        Friend Shared Sub MergeAppearance(target As AppearanceObject, source As AppearanceObject)
+            If source Is Nothing Then Return
+            If Not source.BackColor.IsEmpty Then target.BackColor = source.BackColor
+            If Not source.ForeColor.IsEmpty Then target.ForeColor = source.ForeColor
+            If source.Options.UseFont Then target.Font = source.Font
+        End Sub
+
+        Friend Function ConditionFits(fc As StyleFormatCondition, rowHandle As Integer) As Boolean
+            If Not fc.Enabled Then Return False
+            Select Case fc.Condition
+                Case FormatConditionEnum.Expression
+                    Return ExpressionFits(fc.Expression, rowHandle)
+                Case FormatConditionEnum.None
+                    Return False
+            End Select
+            If fc.Column Is Nothing Then Return False
+            Dim v = GetRowCellValue(rowHandle, fc.Column)
+            Dim c As Integer
+            Try
+                c = If(v Is Nothing, If(fc.Value1 Is Nothing, 0, -1), If(fc.Value1 Is Nothing, 1, Comparer(Of Object).Default.Compare(v, ConvertTo(fc.Value1, v.GetType()))))
+            Catch ex As ArgumentException
+                c = If(Object.Equals(v?.ToString(), fc.Value1?.ToString()), 0, 1)
+            End Try
+            Select Case fc.Condition
+                Case FormatConditionEnum.Equal : Return c = 0
+                Case FormatConditionEnum.NotEqual : Return c <> 0
+                Case FormatConditionEnum.Less : Return c < 0
+                Case FormatConditionEnum.LessOrEqual : Return c <= 0
+                Case FormatConditionEnum.Greater : Return c > 0
+                Case FormatConditionEnum.GreaterOrEqual : Return c >= 0
+            End Select
+            Return False
+        End Function
+
+        Private Function ExpressionFits(expression As String, rowHandle As Integer) As Boolean
+            If String.IsNullOrWhiteSpace(expression) Then Return False
+            Try
+                Dim ev As New DevExpress.Data.Filtering.Helpers.ExpressionEvaluator(If(ListSource Is Nothing, Nothing, ListBindingHelper.GetListItemProperties(ListSource)), DevExpress.Data.Filtering.CriteriaOperator.Parse(expression))
+                Return ev.Fit(GetRow(rowHandle))
+            Catch ex As Exception
+                Return False
+            End Try
+        End Function
+
+        Friend Function GetCellAppearance(rowHandle As Integer, displayIndex As Integer, column As GridColumn) As AppearanceObject
+            Dim app As New AppearanceObject
+            app.Assign(GetRowAppearance(rowHandle, displayIndex))
+            MergeAppearance(app, column.AppearanceCell)
+            For Each fc In FormatConditions
+                If Not fc.ApplyToRow AndAlso (fc.Column Is column OrElse (fc.Column Is Nothing AndAlso fc.Condition = FormatConditionEnum.Expression)) AndAlso ConditionFits(fc, rowHandle) Then MergeAppearance(app, fc.Appearance)
+            Next
+            For Each r In FormatRules
+                If Not r.Enabled OrElse r.Rule Is Nothing Then Continue For
+                If Not (r.ApplyToRow OrElse If(r.ColumnApplyTo, r.Column) Is column) Then Continue For
+                Try
+                    Dim rule As Object = r.Rule
+                    If ExpressionFits(CStr(rule.Expression), rowHandle) Then MergeAppearance(app, CType(rule.Appearance, AppearanceObject))
+                Catch ex As MissingMemberException
+                End Try
+            Next
+            RaiseEvent RowCellStyle(Me, New RowCellStyleEventArgs(rowHandle, column, GetRowCellValue(rowHandle, column), app))
+            Return app
+        End Function
+
+        Friend Sub ApplyToCellStyle(app As AppearanceObject, style As DataGridViewCellStyle, selected As Boolean)
+            If Not app.BackColor.IsEmpty Then
+                style.BackColor = app.BackColor
+                If Not selected Then style.SelectionBackColor = app.BackColor
+            End If
+            If Not app.ForeColor.IsEmpty Then
+                style.ForeColor = app.ForeColor
+                If Not selected Then style.SelectionForeColor = app.ForeColor
+            End If
+            If app.Options.UseFont Then style.Font = app.Font
+            Try
+                Dim o As Object = app
+                Dim delta As FontStyle = CType(o.FontStyleDelta, FontStyle)
+                If delta <> FontStyle.Regular Then style.Font = New Font(If(style.Font, fDgv.Font), delta Or If(style.Font, fDgv.Font).Style)
+            Catch ex As MissingMemberException
+            End Try
+        End Sub
+
+        ' ---- DataGridView callbacks ----
+
+        Friend Function CellValue(displayIndex As Integer, columnIndex As Integer) As Object
+            Dim h = HandleAt(displayIndex)
+            Dim dc = fDgv.Columns(columnIndex)
+            If dc Is fCheckColumn Then Return IsRowSelected(h)
+            Dim c = TryCast(dc.Tag, GridColumn)
+            If c Is Nothing Then Return Nothing
+            If h = GridControl.NewItemRowHandle Then
+                If columnIndex = FirstTextColumnIndex() Then Return If(NewItemRowText <> "", NewItemRowText, "Click here to add a new row")
+                Return If(TypeOf dc Is DataGridViewCheckBoxColumn, CObj(False), "")
+            End If
+            If IsGroupRow(h) Then Return If(TypeOf dc Is DataGridViewCheckBoxColumn, CObj(False), "")
+            If TypeOf dc Is DataGridViewCheckBoxColumn Then
+                Dim v = GetRowCellValue(h, c)
+                Return If(TypeOf v Is Boolean, v, False)
+            End If
+            Return GetRowCellDisplayText(h, c)
+        End Function
+
+        Private Function FirstTextColumnIndex() As Integer
+            For i = 0 To fDgv.Columns.Count - 1
+                If fDgv.Columns(i) IsNot fCheckColumn Then Return i
+            Next
+            Return 0
+        End Function
+
+        Friend Sub OnDgvCellFormatting(e As DataGridViewCellFormattingEventArgs)
+            Dim h = HandleAt(e.RowIndex)
+            Dim c = ColumnAt(e.ColumnIndex)
+            If c Is Nothing Then Return
+            If h = GridControl.NewItemRowHandle Then
+                e.CellStyle.ForeColor = SystemColors.GrayText
+                Return
+            End If
+            If Not IsDataRow(h) Then Return
+            Dim selected = IsRowSelected(h) OrElse h = fFocused
+            ApplyToCellStyle(GetCellAppearance(h, e.RowIndex, c), e.CellStyle, selected)
+            If Not OptionsSelection.EnableAppearanceFocusedRow AndAlso Not OptionsSelection.MultiSelect Then
+                e.CellStyle.SelectionBackColor = e.CellStyle.BackColor
+                e.CellStyle.SelectionForeColor = e.CellStyle.ForeColor
+            End If
+            If Not Appearance.FocusedRow.BackColor.IsEmpty AndAlso h = fFocused Then e.CellStyle.SelectionBackColor = Appearance.FocusedRow.BackColor
+            If Not Appearance.FocusedRow.ForeColor.IsEmpty AndAlso h = fFocused Then e.CellStyle.SelectionForeColor = Appearance.FocusedRow.ForeColor
+            If Not Appearance.SelectedRow.BackColor.IsEmpty AndAlso h <> fFocused Then e.CellStyle.SelectionBackColor = Appearance.SelectedRow.BackColor
+        End Sub
+
+        Friend Function HasCustomDrawCell() As Boolean
+            Return CustomDrawCellEvent IsNot Nothing
+        End Function
+
+        Friend Sub OnDgvCellPainting(e As DataGridViewCellPaintingEventArgs)
+            If e.RowIndex < 0 Then
+                PaintHeader(e)
+                Return
+            End If
+            Dim h = HandleAt(e.RowIndex)
+            Dim c = ColumnAt(e.ColumnIndex)
+            If c Is Nothing OrElse Not IsDataRow(h) OrElse CustomDrawCellEvent Is Nothing Then Return
+            Dim app = GetCellAppearance(h, e.RowIndex, c)
+            If IsRowSelected(h) OrElse h = fFocused Then app.BackColor = e.CellStyle.SelectionBackColor : app.ForeColor = e.CellStyle.SelectionForeColor
+            Using cache As New GraphicsCache(e.Graphics)
+                Dim info As New GridCellInfo(h, c, e.CellBounds, New GridDataRowInfo(h, e.CellBounds, Me))
+                Dim args As New RowCellCustomDrawEventArgs(cache, e.CellBounds, app, h, c, GetRowCellValue(h, c), CStr(If(e.FormattedValue, "")), info)
+                Try
+                    RaiseEvent CustomDrawCell(Me, args)
+                Catch ex As NullReferenceException
+                Catch ex As MissingMemberException
+                End Try
+                If args.Handled Then e.Handled = True
+            End Using
+        End Sub
+
+        Protected Friend Overridable Sub PaintHeader(e As DataGridViewCellPaintingEventArgs)
+        End Sub
+
+        Friend Sub OnDgvRowPrePaint(e As DataGridViewRowPrePaintEventArgs)
+            Dim h = HandleAt(e.RowIndex)
+            If Not IsGroupRow(h) Then Return
+            Dim g = e.Graphics
+            Dim r = fDgv.GetRowDisplayRectangle(e.RowIndex, False)
+            r = New Rectangle(0, r.Y, fDgv.ClientSize.Width, r.Height)
+            Dim back = If(Appearance.GroupRow.BackColor.IsEmpty, Color.FromArgb(235, 238, 245), Appearance.GroupRow.BackColor)
+            If h = fFocused Then back = SystemColors.Highlight
+            Using b As New SolidBrush(back)
+                g.FillRectangle(b, r)
+            End Using
+            g.DrawLine(SystemPens.ControlDark, r.Left, r.Bottom - 1, r.Right, r.Bottom - 1)
+            Dim indent = (GetRowLevel(h)) * 16 + If(fDgv.RowHeadersVisible, fDgv.RowHeadersWidth, 0) + 4
+            Dim box As New Rectangle(indent, r.Y + (r.Height - 9) \ 2, 9, 9)
+            g.FillRectangle(Brushes.White, box)
+            g.DrawRectangle(SystemPens.ControlDarkDark, box)
+            g.DrawLine(SystemPens.ControlText, box.Left + 2, box.Top + 4, box.Right - 2, box.Top + 4)
+            If Not GetRowExpanded(h) Then g.DrawLine(SystemPens.ControlText, box.Left + 4, box.Top + 2, box.Left + 4, box.Bottom - 2)
+            Dim fore = If(h = fFocused, SystemColors.HighlightText, If(Appearance.GroupRow.ForeColor.IsEmpty, fDgv.ForeColor, Appearance.GroupRow.ForeColor))
+            Dim font = New Font(fDgv.Font, FontStyle.Bold)
+            Dim textRect As New Rectangle(box.Right + 6, r.Y, r.Width - box.Right - 6, r.Height)
+            If CheckBoxSelect Then
+                ControlPaint.DrawCheckBox(g, New Rectangle(textRect.X, r.Y + (r.Height - 13) \ 2, 13, 13), If(IsRowSelected(h), ButtonState.Checked, ButtonState.Normal) Or ButtonState.Flat)
+                textRect.X += 18
+            End If
+            TextRenderer.DrawText(g, GetGroupRowText(h), font, textRect, fore, TextFormatFlags.VerticalCenter Or TextFormatFlags.Left Or TextFormatFlags.EndEllipsis)
+            font.Dispose()
+            e.Handled = True
+        End Sub
+
+        Friend Sub OnDgvRowPostPaint(e As DataGridViewRowPostPaintEventArgs)
+            If Not fDgv.RowHeadersVisible Then Return
+            Dim h = HandleAt(e.RowIndex)
+            If Not IsDataRow(h) OrElse Not IsMasterView() Then Return
+            If Not IsMasterRow(h) Then Return
+            Dim r = e.RowBounds
+            Dim box As New Rectangle(r.X + 4, r.Y + (r.Height - 9) \ 2, 9, 9)
+            e.Graphics.FillRectangle(Brushes.White, box)
+            e.Graphics.DrawRectangle(SystemPens.ControlDarkDark, box)
+            e.Graphics.DrawLine(SystemPens.ControlText, box.Left + 2, box.Top + 4, box.Right - 2, box.Top + 4)
+            If Not GetMasterRowExpanded(h) Then e.Graphics.DrawLine(SystemPens.ControlText, box.Left + 4, box.Top + 2, box.Left + 4, box.Bottom - 2)
+        End Sub
+
+        Friend Sub OnDgvCurrentCellChanged()
+            If fSyncing OrElse fDgv.CurrentCell Is Nothing Then Return
+            fSyncing = True
+            Try
+                Dim h = HandleAt(fDgv.CurrentCell.RowIndex)
+                Dim c = ColumnAt(fDgv.CurrentCell.ColumnIndex)
+                If c IsNot Nothing AndAlso c IsNot FocusedColumn Then FocusedColumn = c
+                If h <> fFocused Then
+                    SetFocusedRow(h, False)
+                    If h <> fFocused Then
+                        Dim di = DisplayIndexOf(fFocused)
+                        If di >= 0 Then fDgv.CurrentCell = fDgv(fDgv.CurrentCell.ColumnIndex, di)
+                    End If
+                End If
+            Finally
+                fSyncing = False
+            End Try
+            fDgv.Invalidate()
+        End Sub
+
+        Friend Sub OnDgvSelectionChanged()
+            If fSyncing OrElse Not fDgv.MultiSelect Then Return
+            fSyncing = True
+            Try
+                Dim wanted As New HashSet(Of Integer)
+                For Each r As DataGridViewRow In fDgv.SelectedRows
+                    wanted.Add(HandleAt(r.Index))
+                Next
+                For Each c As DataGridViewCell In fDgv.SelectedCells
+                    wanted.Add(HandleAt(c.RowIndex))
+                Next
+                For Each h In GetSelectedRows()
+                    If Not wanted.Contains(h) Then UnselectRow(h)
+                Next
+                For Each h In wanted
+                    If Not IsRowSelected(h) Then SelectRow(h)
+                Next
+            Finally
+                fSyncing = False
+            End Try
+        End Sub
+
+        Friend Function CalcHitInfoDgv(p As Point) As GridHitInfo
+            Dim hi As New GridHitInfo With {.View = Me, .HitPoint = p}
+            If fDgv Is Nothing Then Return hi
+            Dim ht = fDgv.HitTest(p.X, p.Y)
+            Dim c = ColumnAt(ht.ColumnIndex)
+            Select Case ht.Type
+                Case DataGridViewHitTestType.ColumnHeader
+                    hi.Column = c
+                    hi.HitTest = GridHitTest.Column
+                Case DataGridViewHitTestType.Cell, DataGridViewHitTestType.RowHeader
+                    hi.RowHandle = HandleAt(ht.RowIndex)
+                    hi.Column = If(IsGroupRow(hi.RowHandle), Nothing, c)
+                    If IsGroupRow(hi.RowHandle) Then
+                        Dim indent = GetRowLevel(hi.RowHandle) * 16 + If(fDgv.RowHeadersVisible, fDgv.RowHeadersWidth, 0) + 4
+                        hi.HitTest = If(p.X >= indent - 2 AndAlso p.X <= indent + 11, GridHitTest.RowGroupButton, GridHitTest.Row)
+                    ElseIf ht.Type = DataGridViewHitTestType.RowHeader Then
+                        hi.HitTest = If(IsMasterRow(hi.RowHandle) AndAlso p.X < 16, GridHitTest.MasterRowButton, GridHitTest.RowIndicator)
+                    ElseIf fCheckColumn IsNot Nothing AndAlso ht.ColumnIndex = fCheckColumn.Index Then
+                        hi.HitTest = GridHitTest.RowCell
+                        hi.IsCheckBoxSelector = True
+                    Else
+                        hi.HitTest = GridHitTest.RowCell
+                    End If
+                Case DataGridViewHitTestType.TopLeftHeader
+                    hi.HitTest = GridHitTest.ColumnPanel
+                Case Else
+                    hi.HitTest = If(fDgv.RowCount > 0 AndAlso p.Y > 0, GridHitTest.EmptyRow, GridHitTest.None)
+            End Select
+            Return hi
+        End Function
+
+        ''' <summary>Hit information for a point in the grid control's client coordinates.</summary>
+        Public Shadows Function CalcHitInfo(pt As Point) As GridHitInfo
+            If fDgv Is Nothing OrElse GridControl Is Nothing Then Return New GridHitInfo With {.View = Me, .HitPoint = pt}
+            Dim p = fDgv.PointToClient(GridControl.PointToScreen(pt))
+            Dim hi = CalcHitInfoDgv(p)
+            hi.HitPoint = pt
+            Return hi
+        End Function
+
+        Public Shadows Function CalcHitInfo(x As Integer, y As Integer) As GridHitInfo
+            Return CalcHitInfo(New Point(x, y))
+        End Function
+
+        Protected Overrides Function CalcHitInfoCore(pt As Point) As Base.ViewInfo.BaseHitInfo
+            Return CalcHitInfo(pt)
+        End Function
+
+        Friend Function ToGridPoint(p As Point) As Point
+            If GridControl Is Nothing Then Return p
+            Return GridControl.PointToClient(fDgv.PointToScreen(p))
+        End Function
+
+        Friend Sub OnDgvMouseDown(e As MouseEventArgs)
+            RaiseMouse(0, New MouseEventArgs(e.Button, e.Clicks, ToGridPoint(e.Location).X, ToGridPoint(e.Location).Y, e.Delta))
+            If e.Button = MouseButtons.Right Then
+                Dim hi = CalcHitInfoDgv(e.Location)
+                If hi.InRow AndAlso Not IsRowSelected(hi.RowHandle) Then FocusedRowHandle = hi.RowHandle
+            End If
+        End Sub
+
+        Friend Sub OnDgvMouseUp(e As MouseEventArgs)
+            Dim gp = ToGridPoint(e.Location)
+            RaiseMouse(1, New MouseEventArgs(e.Button, e.Clicks, gp.X, gp.Y, e.Delta))
+            If e.Button <> MouseButtons.Right Then Return
+            Dim hi = CalcHitInfoDgv(e.Location)
+            hi.HitPoint = gp
+            Dim kind = GridMenuType.User
+            If hi.HitTest = GridHitTest.Column Then
+                kind = GridMenuType.Column
+            ElseIf IsGroupRow(hi.RowHandle) Then
+                kind = GridMenuType.Group
+            ElseIf hi.InRow Then
+                kind = GridMenuType.Row
+            End If
+            Dim menu As New DXPopupMenu
+            If kind = GridMenuType.Column Then BuildColumnMenu(menu, hi.Column)
+            If kind = GridMenuType.Group Then BuildGroupMenu(menu)
+            Dim args As New PopupMenuShowingEventArgs(kind, menu, hi, gp)
+            RaiseEvent PopupMenuShowing(Me, args)
+            RaiseEvent ShowGridMenu(Me, args)
+            If args.Allow AndAlso args.Menu IsNot Nothing AndAlso args.Menu.Items.Count > 0 Then
+                Dim std As New DXPopupStandardMenu(args.Menu)
+                std.Show(fDgv, e.Location)
+            End If
+        End Sub
+
+        Private Sub BuildColumnMenu(menu As DXPopupMenu, column As GridColumn)
+            Dim loc = Localization.GridLocalizer.Active
+            If column IsNot Nothing Then
+                menu.Items.Add(New DXMenuItem(loc.GetLocalizedString(Localization.GridStringId.MenuColumnSortAscending), Sub() SortBy(column, ColumnSortOrder.Ascending)))
+                menu.Items.Add(New DXMenuItem(loc.GetLocalizedString(Localization.GridStringId.MenuColumnSortDescending), Sub() SortBy(column, ColumnSortOrder.Descending)))
+                If column.SortOrder <> ColumnSortOrder.None Then menu.Items.Add(New DXMenuItem(loc.GetLocalizedString(Localization.GridStringId.MenuColumnClearSorting), Sub() column.SortOrder = ColumnSortOrder.None))
+                If column.GroupIndex < 0 Then
+                    menu.Items.Add(New DXMenuItem(loc.GetLocalizedString(Localization.GridStringId.MenuColumnGroup), Sub() column.Group()) With {.BeginGroup = True})
+                Else
+                    menu.Items.Add(New DXMenuItem(loc.GetLocalizedString(Localization.GridStringId.MenuColumnUnGroup), Sub() column.UnGroup()) With {.BeginGroup = True})
+                End If
+                menu.Items.Add(New DXMenuItem(loc.GetLocalizedString(Localization.GridStringId.MenuColumnRemoveColumn), Sub() column.Visible = False) With {.BeginGroup = True})
+                menu.Items.Add(New DXMenuItem(loc.GetLocalizedString(Localization.GridStringId.MenuColumnColumnCustomization), Sub() ShowCustomization()))
+                menu.Items.Add(New DXMenuItem(loc.GetLocalizedString(Localization.GridStringId.MenuColumnBestFit), Sub() column.BestFit()) With {.BeginGroup = True})
+            End If
+            If ActiveFilterCriteria IsNot Nothing OrElse fAutoFilter.Count > 0 Then menu.Items.Add(New DXMenuItem(loc.GetLocalizedString(Localization.GridStringId.MenuColumnClearFilter), Sub() ClearColumnsFilter()))
+            menu.Items.Add(New DXMenuItem(loc.GetLocalizedString(Localization.GridStringId.MenuColumnFindFilterShow), Sub() ShowFindPanel()) With {.BeginGroup = True})
+        End Sub
+
+        Private Sub BuildGroupMenu(menu As DXPopupMenu)
+            Dim loc = Localization.GridLocalizer.Active
+            menu.Items.Add(New DXMenuItem(loc.GetLocalizedString(Localization.GridStringId.MenuGroupPanelFullExpand), Sub() ExpandAllGroups()))
+            menu.Items.Add(New DXMenuItem(loc.GetLocalizedString(Localization.GridStringId.MenuGroupPanelFullCollapse), Sub() CollapseAllGroups()))
+        End Sub
+
+        Private Sub SortBy(column As GridColumn, order As ColumnSortOrder)
+            BeginUpdate()
+            For Each c In Columns
+                If c IsNot column AndAlso c.GroupIndex < 0 Then c.SortOrder = ColumnSortOrder.None
+            Next
+            column.SortOrder = order
+            column.SortIndex = 0
+            EndUpdate()
+        End Sub
+
+        Friend Sub OnDgvCellMouseClick(e As DataGridViewCellMouseEventArgs)
+            Dim gp = ToGridPoint(fDgv.PointToClient(Control.MousePosition))
+            Dim margs As New MouseEventArgs(e.Button, e.Clicks, gp.X, gp.Y, 0)
+            If e.RowIndex < 0 Then
+                If e.Button = MouseButtons.Left AndAlso e.ColumnIndex >= 0 Then
+                    If fCheckColumn IsNot Nothing AndAlso e.ColumnIndex = fCheckColumn.Index Then
+                        If fRows.Count > 0 AndAlso SelectedRowsCount >= fRows.Count Then ClearSelection() Else SelectAll()
+                    Else
+                        Dim c = ColumnAt(e.ColumnIndex)
+                        If c IsNot Nothing AndAlso c.OptionsColumn.AllowSort <> DefaultBoolean.False Then SortBy(c, If(c.SortOrder = ColumnSortOrder.Ascending, ColumnSortOrder.Descending, ColumnSortOrder.Ascending))
+                    End If
+                End If
+                RaiseMouse(3, margs)
+                Return
+            End If
+            Dim h = HandleAt(e.RowIndex)
+            Dim col = ColumnAt(e.ColumnIndex)
+            If h = GridControl.NewItemRowHandle AndAlso e.Button = MouseButtons.Left Then
+                AddNewRow()
+                RaiseMouse(3, margs)
+                Return
+            End If
+            If IsGroupRow(h) AndAlso e.Button = MouseButtons.Left Then
+                Dim hi = CalcHitInfoDgv(fDgv.PointToClient(Control.MousePosition))
+                If hi.HitTest = GridHitTest.RowGroupButton Then SetRowExpanded(h, Not GetRowExpanded(h))
+            End If
+            If e.ColumnIndex < 0 AndAlso IsDataRow(h) AndAlso e.Button = MouseButtons.Left AndAlso IsMasterRow(h) AndAlso e.X < 16 Then
+                If GetMasterRowExpanded(h) Then CollapseMasterRow(h) Else BelnorexMasterRow(h)
+            End If
+            If fCheckColumn IsNot Nothing AndAlso e.ColumnIndex = fCheckColumn.Index AndAlso e.Button = MouseButtons.Left Then
+                If IsGroupRow(h) Then
+                    Dim g = GroupOf(h)
+                    Dim sel = Not IsRowSelected(h)
+                    For i = g.FirstData To g.FirstData + g.DataCount - 1
+                        If sel Then SelectRow(i) Else UnselectRow(i)
+                    Next
+                    If sel Then SelectRow(h) Else UnselectRow(h)
+                Else
+                    InvertRowSelection(h)
+                End If
+            End If
+            Dim rowArgs As New RowClickEventArgs(margs, h)
+            RaiseEvent RowClick(Me, rowArgs)
+            If IsDataRow(h) AndAlso col IsNot Nothing Then
+                Dim cellArgs As New RowCellClickEventArgs(margs, h, col, GetRowCellValue(h, col))
+                RaiseEvent RowCellClick(Me, cellArgs)
+                If e.Button = MouseButtons.Left AndAlso Not cellArgs.Handled AndAlso Not rowArgs.Handled Then
+                    If IsCheckColumn(col) AndAlso CanEditCell(h, col) Then
+                        If RaiseShowingEditor() Then
+                            Dim v = GetRowCellValue(h, col)
+                            SetRowCellValue(h, col, Not (TypeOf v Is Boolean AndAlso CBool(v)))
+                        End If
+                    ElseIf Not (OptionsSelection.MultiSelect AndAlso (Control.ModifierKeys And (Keys.Control Or Keys.Shift)) <> 0) Then
+                        ShowEditor()
+                    End If
+                End If
+            End If
+            RaiseMouse(3, margs)
+        End Sub
+
+        Friend Sub OnDgvDoubleClick(e As MouseEventArgs)
+            Dim gp = ToGridPoint(e.Location)
+            Dim hi = CalcHitInfoDgv(e.Location)
+            If IsGroupRow(hi.RowHandle) AndAlso hi.HitTest <> GridHitTest.RowGroupButton Then SetRowExpanded(hi.RowHandle, Not GetRowExpanded(hi.RowHandle))
+            RaiseMouse(4, New MouseEventArgs(e.Button, 2, gp.X, gp.Y, e.Delta))
+        End Sub
+
+        Friend Sub OnDgvKeyDown(e As KeyEventArgs)
+            RaiseKey(0, e)
+            If e.Handled Then Return
+            If GridControl IsNot Nothing AndAlso GridControl.RaiseProcessGridKey(e) Then Return
+            Select Case e.KeyCode
+                Case Keys.F2
+                    ShowEditor() : e.Handled = True
+                Case Keys.Enter
+                    If ActiveEditor Is Nothing AndAlso CanEditCell(fFocused, FocusedColumn) Then ShowEditor() : e.Handled = True
+                Case Keys.Delete
+                    If e.Control AndAlso OptionsBehavior.AllowDeleteRows = DefaultBoolean.True Then DeleteSelectedRows() : e.Handled = True
+                Case Keys.Add, Keys.Right
+                    If IsGroupRow(fFocused) AndAlso Not GetRowExpanded(fFocused) Then SetRowExpanded(fFocused, True) : e.Handled = True
+                Case Keys.Subtract, Keys.Left
+                    If IsGroupRow(fFocused) AndAlso GetRowExpanded(fFocused) Then SetRowExpanded(fFocused, False) : e.Handled = True
+                Case Keys.F
+                    If e.Control AndAlso OptionsFind.AllowFindPanel Then ShowFindPanel() : e.Handled = True
+                Case Keys.Space
+                    If CheckBoxSelect AndAlso IsValidRowHandle(fFocused) Then InvertRowSelection(fFocused) : e.Handled = True
+            End Select
+        End Sub
+
+        Friend Sub OnDgvKeyPress(e As KeyPressEventArgs)
+            RaiseKeyPress(e)
+            If e.Handled OrElse Char.IsControl(e.KeyChar) OrElse ActiveEditor IsNot Nothing Then Return
+            If CanEditCell(fFocused, FocusedColumn) AndAlso Not IsCheckColumn(FocusedColumn) Then
+                ShowEditor()
+                If ActiveEditor IsNot Nothing AndAlso TypeOf ActiveEditor Is TextEdit Then
+                    ActiveEditor.EditValue = e.KeyChar.ToString()
+                End If
+                e.Handled = True
+            End If
+        End Sub
+
+        ' ---- in-place editing ----
+
+        Friend Function CanEditCell(rowHandle As Integer, column As GridColumn) As Boolean
+            If column Is Nothing OrElse Not IsDataRow(rowHandle) Then Return False
+            If Not OptionsBehavior.Editable OrElse OptionsBehavior.ReadOnly Then Return False
+            Return column.OptionsColumn.AllowEdit AndAlso Not column.OptionsColumn.ReadOnly
+        End Function
+
+        Protected Friend Overrides Function GetRowCellRepositoryItem(rowHandle As Integer, column As GridColumn) As RepositoryItem
+            If CustomRowCellEditEvent Is Nothing OrElse Not IsDataRow(rowHandle) Then Return column.ColumnEdit
+            Dim e As New CustomRowCellEditEventArgs(rowHandle, column, column.ColumnEdit, GetRowValueSafe(rowHandle, column))
+            RaiseEvent CustomRowCellEdit(Me, e)
+            Return e.RepositoryItem
+        End Function
+
+        Private Function GetRowValueSafe(rowHandle As Integer, column As GridColumn) As Object
+            Return GetRowCellValue(rowHandle, column)
+        End Function
+
+        Public Function GetRowCellEditor(rowHandle As Integer, column As GridColumn) As RepositoryItem
+            Return If(GetRowCellRepositoryItem(rowHandle, column), column.RealColumnEdit)
+        End Function
+
+        Public Overrides Sub ShowEditor()
+            If fDgv Is Nothing OrElse ActiveEditor IsNot Nothing Then Return
+            Dim h = fFocused
+            Dim c = FocusedColumn
+            If Not CanEditCell(h, c) Then Return
+            Dim di = DisplayIndexOf(h)
+            Dim ci = DgvIndexOf(c)
+            If di < 0 OrElse ci < 0 Then Return
+            If Not RaiseShowingEditor() Then Return
+            Dim ri = GetRowCellRepositoryItem(h, c)
+            If CustomRowCellEditForEditingEvent IsNot Nothing Then
+                Dim e As New CustomRowCellEditEventArgs(h, c, ri, GetRowCellValue(h, c))
+                RaiseEvent CustomRowCellEditForEditing(Me, e)
+                ri = e.RepositoryItem
+            End If
+            If ri Is Nothing Then ri = New RepositoryItemTextEdit
+            Dim editor As BaseEdit
+            Try
+                editor = ri.CreateEditor()
+            Catch ex As NotImplementedException
+                editor = Nothing
+            End Try
+            If editor Is Nothing Then editor = New TextEdit
+            Try
+                Dim props As Object = editor.Properties
+                props.Assign(ri)
+            Catch ex As MissingMemberException
+            Catch ex As InvalidCastException
+            End Try
+            MakeRowVisible(h)
+            Dim r = fDgv.GetCellDisplayRectangle(ci, di, False)
+            If r.Width <= 0 OrElse r.Height <= 0 Then Return
+            fEditorColumn = c
+            fEditorRow = h
+            fEditorOldValue = GetRowCellValue(h, c)
+            editor.Bounds = r
+            editor.EditValue = fEditorOldValue
+            AddHandler editor.EditValueChanged, AddressOf Editor_EditValueChanged
+            AddHandler editor.KeyDown, AddressOf Editor_KeyDown
+            AddHandler editor.Leave, AddressOf Editor_Leave
+            ActiveEditor = editor
+            fDgv.Controls.Add(editor)
+            editor.Focus()
+            RaiseShownEditor()
+        End Sub
+
+        Private Sub Editor_EditValueChanged(sender As Object, e As EventArgs)
+            If ActiveEditor Is Nothing Then Return
+            EditingValue = ActiveEditor.EditValue
+            RaiseCellValueChanging(fEditorRow, fEditorColumn, ActiveEditor.EditValue)
+        End Sub
+
+        Private Sub Editor_KeyDown(sender As Object, e As KeyEventArgs)
+            Select Case e.KeyCode
+                Case Keys.Escape
+                    HideEditor()
+                    fDgv.Focus()
+                    e.Handled = True
+                Case Keys.Enter
+                    CloseEditor()
+                    fDgv.Focus()
+                    e.Handled = True
+                Case Keys.Tab
+                    CloseEditor()
+                    fDgv.Focus()
+                    Dim cols = GetDisplayColumns()
+                    Dim i = Array.IndexOf(cols, FocusedColumn)
+                    If i >= 0 AndAlso i < cols.Length - 1 Then FocusedColumn = cols(i + 1)
+                    e.Handled = True
+                Case Keys.Up, Keys.Down
+                    If TypeOf sender Is TextEdit AndAlso sender.GetType() Is GetType(TextEdit) Then
+                        CloseEditor()
+                        fDgv.Focus()
+                        If e.KeyCode = Keys.Up Then MovePrev() Else MoveNext()
+                        e.Handled = True
+                    End If
+            End Select
+        End Sub
+
+        Private Sub Editor_Leave(sender As Object, e As EventArgs)
+            If ActiveEditor Is sender AndAlso Not ActiveEditor.ContainsFocus Then
+                fDgv.BeginInvoke(New MethodInvoker(Sub()
+                                                       If ActiveEditor Is sender AndAlso Not ActiveEditor.ContainsFocus AndAlso Form.ActiveForm Is fDgv.FindForm() Then CloseEditor()
+                                                   End Sub))
+            End If
+        End Sub
+
+        Public Overrides Function PostEditor() As Boolean
+            If ActiveEditor Is Nothing Then Return True
+            Dim v = ActiveEditor.EditValue
+            Dim result As Object = Nothing
+            If Not RaiseValidatingEditor(v, result) Then Return False
+            v = result
+            If Not Object.Equals(v, fEditorOldValue) AndAlso IsDataRow(fEditorRow) Then
+                Dim old = fEditorOldValue
+                fEditorOldValue = v
+                SetRowCellValue(fEditorRow, fEditorColumn, v)
+            End If
+            Return True
+        End Function
+
+        Public Overrides Sub HideEditor()
+            Dim editor = ActiveEditor
+            If editor Is Nothing Then Return
+            ActiveEditor = Nothing
+            RemoveHandler editor.EditValueChanged, AddressOf Editor_EditValueChanged
+            RemoveHandler editor.KeyDown, AddressOf Editor_KeyDown
+            RemoveHandler editor.Leave, AddressOf Editor_Leave
+            fDgv.Controls.Remove(editor)
+            editor.Dispose()
+            fEditorColumn = Nothing
+            RaiseHiddenEditor()
+            OnRowRefresh(fEditorRow)
+        End Sub
+
+        Public ReadOnly Property EditingValueModified As Boolean
+            Get
+                Return ActiveEditor IsNot Nothing AndAlso Not Object.Equals(ActiveEditor.EditValue, fEditorOldValue)
+            End Get
+        End Property
+
+        Public Overrides Sub AddNewRow()
+            MyBase.AddNewRow()
+            If fDgv IsNot Nothing Then SyncRowCount()
+        End Sub
+
+        Protected Overrides Function OnGroupRowCollapsing(rowHandle As Integer) As Boolean
+            Dim e As New RowAllowEventArgs(rowHandle)
+            RaiseEvent GroupRowCollapsing(Me, e)
+            Return e.Allow
+        End Function
+
+        ' ---- master-detail: the detail view of the expanded master row shows under the grid ----
+
+        Public Function GetRelationCount(rowHandle As Integer) As Integer
+            If Not IsDataRow(rowHandle) Then Return 0
+            Dim e As New MasterRowGetRelationCountEventArgs(rowHandle)
+            If GridControl IsNot Nothing AndAlso ParentView Is Nothing Then e.RelationCount = GridControl.LevelTree.Nodes.Count
+            RaiseEvent MasterRowGetRelationCount(Me, e)
+            Return e.RelationCount
+        End Function
+
+        Public Function GetRelationName(rowHandle As Integer, relationIndex As Integer) As String
+            Dim e As New MasterRowGetRelationNameEventArgs(rowHandle, relationIndex)
+            If GridControl IsNot Nothing AndAlso ParentView Is Nothing AndAlso relationIndex < GridControl.LevelTree.Nodes.Count Then e.RelationName = GridControl.LevelTree.Nodes(relationIndex).RelationName
+            RaiseEvent MasterRowGetRelationName(Me, e)
+            Return e.RelationName
+        End Function
+
+        Public Function GetRelationDisplayName(rowHandle As Integer, relationIndex As Integer) As String
+            Dim e As New MasterRowGetRelationNameEventArgs(rowHandle, relationIndex) With {.RelationName = GetRelationName(rowHandle, relationIndex)}
+            RaiseEvent MasterRowGetRelationDisplayCaption(Me, e)
+            Return e.RelationName
+        End Function
+
+        Public Function IsMasterRow(rowHandle As Integer) As Boolean
+            If Not IsDataRow(rowHandle) OrElse Not OptionsDetail.EnableMasterViewMode Then Return False
+            Dim n = GetRelationCount(rowHandle)
+            If n = 0 Then Return False
+            If OptionsDetail.AllowBelnorexEmptyDetails Then Return True
+            For i = 0 To n - 1
+                If Not IsMasterRowEmptyEx(rowHandle, i) Then Return True
+            Next
+            Return False
+        End Function
+
+        Public Function IsMasterRowEmpty(rowHandle As Integer) As Boolean
+            Return IsMasterRowEmptyEx(rowHandle, 0)
+        End Function
+
+        Public Function IsMasterRowEmptyEx(rowHandle As Integer, relationIndex As Integer) As Boolean
+            Dim e As New MasterRowEmptyEventArgs(rowHandle, relationIndex)
+            Dim list = GetChildList(rowHandle, relationIndex)
+            e.IsEmpty = list Is Nothing OrElse list.Count = 0
+            RaiseEvent MasterRowEmpty(Me, e)
+            Return e.IsEmpty
+        End Function
+
+        Private Function GetChildList(rowHandle As Integer, relationIndex As Integer) As IList
+            Dim e As New MasterRowGetChildListEventArgs(rowHandle, relationIndex)
+            RaiseEvent MasterRowGetChildList(Me, e)
+            If e.ChildList IsNot Nothing Then Return e.ChildList
+            Dim name = GetRelationName(rowHandle, relationIndex)
+            If String.IsNullOrEmpty(name) Then Return Nothing
+            Dim v = GetFieldValue(GetRow(rowHandle), name)
+            If TypeOf v Is IList Then Return CType(v, IList)
+            If TypeOf v Is IListSource Then Return CType(v, IListSource).GetList()
+            If TypeOf v Is IEnumerable AndAlso Not TypeOf v Is String Then Return CType(v, IEnumerable).Cast(Of Object)().ToList()
+            Return Nothing
+        End Function
+
+        Public Function GetMasterRowExpanded(rowHandle As Integer) As Boolean
+            Return fExpandedMasters.ContainsKey(rowHandle)
+        End Function
+
+        Public Function GetMasterRowExpandedEx(rowHandle As Integer, relationIndex As Integer) As Boolean
+            Return GetMasterRowExpanded(rowHandle)
+        End Function
+
+        Public Function GetDetailView(rowHandle As Integer, relationIndex As Integer) As BaseView
+            Dim v As BaseView = Nothing
+            fExpandedMasters.TryGetValue(rowHandle, v)
+            Return v
+        End Function
+
+        Public Function GetVisibleDetailView(rowHandle As Integer) As BaseView
+            Return GetDetailView(rowHandle, 0)
+        End Function
+
+        ''' <summary>Expands a master row (DevExpress: ExpandMasterRow): its detail view shows under the grid.</summary>
+        Public Sub BelnorexMasterRow(rowHandle As Integer, Optional relationIndex As Integer = 0)
+            SetMasterRowExpandedEx(rowHandle, relationIndex, True)
+        End Sub
+
+        Public Sub CollapseMasterRow(rowHandle As Integer, Optional relationIndex As Integer = 0)
+            SetMasterRowExpandedEx(rowHandle, relationIndex, False)
+        End Sub
+
+        Public Sub SetMasterRowExpanded(rowHandle As Integer, expand As Boolean)
+            SetMasterRowExpandedEx(rowHandle, 0, expand)
+        End Sub
+
+        Public Sub CollapseAllDetails()
+            For Each h In fExpandedMasters.Keys.ToArray()
+                SetMasterRowExpandedEx(h, 0, False)
+            Next
+        End Sub
+
+        Public Sub SetMasterRowExpandedEx(rowHandle As Integer, relationIndex As Integer, expand As Boolean)
+            If Not IsDataRow(rowHandle) Then Return
+            If expand = GetMasterRowExpanded(rowHandle) Then Return
+            If Not expand Then
+                Dim c As New MasterRowCanBelnorexEventArgs(rowHandle, relationIndex)
+                RaiseEvent MasterRowCollapsing(Me, c)
+                If Not c.Allow Then Return
+                Dim old = fExpandedMasters(rowHandle)
+                fExpandedMasters.Remove(rowHandle)
+                If old IsNot Nothing Then
+                    old.DetachFromGrid()
+                    old.ParentView = Nothing
+                End If
+                If fDetailHost IsNot Nothing AndAlso fExpandedMasters.Count = 0 Then fDetailHost.Visible = False : fDetailSplitter.Visible = False
+                RaiseEvent MasterRowCollapsed(Me, New CustomMasterRowEventArgs(rowHandle, relationIndex))
+                OnRowRefresh(rowHandle)
+                Return
+            End If
+            Dim ex As New MasterRowCanBelnorexEventArgs(rowHandle, relationIndex)
+            RaiseEvent MasterRowExpanding(Me, ex)
+            If Not ex.Allow Then Return
+            If OptionsDetail.AllowOnlyOneMasterRowExpanded OrElse True Then CollapseAllDetails()
+            Dim list = GetChildList(rowHandle, relationIndex)
+            Dim name = GetRelationName(rowHandle, relationIndex)
+            Dim dv As BaseView = Nothing
+            Dim node = If(GridControl Is Nothing, Nothing, GridControl.LevelTree.Find(name))
+            If node IsNot Nothing Then dv = node.LevelTemplate
+            Dim lv As New MasterRowGetLevelDefaultViewEventArgs(rowHandle, relationIndex, dv)
+            RaiseEvent MasterRowGetLevelDefaultView(Me, lv)
+            dv = lv.DefaultView
+            If dv Is Nothing Then dv = New GridView(GridControl)
+            dv.GridControl = GridControl
+            dv.ParentView = Me
+            dv.SourceRowHandle = rowHandle
+            fExpandedMasters(rowHandle) = dv
+            If fDetailHost IsNot Nothing Then
+                Dim host = dv.HostControl
+                host.Dock = DockStyle.Fill
+                fDetailHost.Controls.Clear()
+                fDetailHost.Controls.Add(host)
+                fDetailHost.Visible = True
+                fDetailSplitter.Visible = True
+            End If
+            dv.SetDataSource(GridControl, list, "")
+            RaiseEvent MasterRowExpanded(Me, New CustomMasterRowEventArgs(rowHandle, relationIndex))
+            OnRowRefresh(rowHandle)
+        End Sub
+
+        Public Overrides Sub RefreshData()
+            If fExpandedMasters.Count > 0 Then CollapseAllDetails()
+            MyBase.RefreshData()
+        End Sub
+
+        ' ---- export ----
+
+        Public Sub ExportToText(filePath As String, options As DevExpress.XtraPrinting.ExportOptionsBase)
+            DevExpress.XtraGrid.Export.GridExporter.ExportText(Me, filePath, options)
+        End Sub
+
+        Public Sub ExportToText(filePath As String)
+            ExportToText(filePath, New DevExpress.XtraPrinting.TextExportOptions)
+        End Sub
+
+        Public Sub ExportToCsv(filePath As String, options As DevExpress.XtraPrinting.ExportOptionsBase)
+            DevExpress.XtraGrid.Export.GridExporter.ExportText(Me, filePath, If(TryCast(options, DevExpress.XtraPrinting.TextExportOptions), New DevExpress.XtraPrinting.CsvExportOptions))
+        End Sub
+
+        Public Sub ExportToCsv(filePath As String)
+            ExportToCsv(filePath, New DevExpress.XtraPrinting.CsvExportOptions)
+        End Sub
+
+        Public Sub ExportToHtml(filePath As String, options As DevExpress.XtraPrinting.ExportOptionsBase)
+            DevExpress.XtraGrid.Export.GridExporter.ExportHtml(Me, filePath, options)
+        End Sub
+
+        Public Sub ExportToHtml(filePath As String)
+            ExportToHtml(filePath, New DevExpress.XtraPrinting.HtmlExportOptions)
+        End Sub
+
+        Public Sub ExportToXls(filePath As String, options As DevExpress.XtraPrinting.ExportOptionsBase)
+            DevExpress.XtraGrid.Export.GridExporter.ExportXls(Me, filePath, options)
+        End Sub
+
+        Public Sub ExportToXls(filePath As String)
+            ExportToXls(filePath, New DevExpress.XtraPrinting.XlsExportOptions)
+        End Sub
+
+        Public Sub ExportToXlsx(filePath As String, options As DevExpress.XtraPrinting.ExportOptionsBase)
+            DevExpress.XtraGrid.Export.GridExporter.ExportXlsx(Me, filePath, options)
+        End Sub
+
+        Public Sub ExportToXlsx(filePath As String)
+            ExportToXlsx(filePath, New DevExpress.XtraPrinting.XlsxExportOptions)
+        End Sub
+
+        ' ---- view info ----
+
+        Public Overrides Function GetViewInfo() As Base.ViewInfo.BaseViewInfo
+            Return New GridViewInfo(Me)
+        End Function
+
+        Friend Function GetRowBounds(rowHandle As Integer) As Rectangle
+            If fDgv Is Nothing Then Return Rectangle.Empty
+            Dim di = DisplayIndexOf(rowHandle)
+            If di < 0 Then Return Rectangle.Empty
+            Return fDgv.GetRowDisplayRectangle(di, False)
+        End Function
+
+        Friend Function GetCellBounds(rowHandle As Integer, column As GridColumn) As Rectangle
+            If fDgv Is Nothing Then Return Rectangle.Empty
+            Dim di = DisplayIndexOf(rowHandle)
+            Dim ci = DgvIndexOf(column)
+            If di < 0 OrElse ci < 0 Then Return Rectangle.Empty
+            Return fDgv.GetCellDisplayRectangle(ci, di, False)
+        End Function
+
+        Friend ReadOnly Property DataView As GridDataView
+            Get
+                Return fDgv
+            End Get
+        End Property
+
+        Protected Overrides Sub SaveLayoutCore(root As XElement)
+            MyBase.SaveLayoutCore(root)
+            root.Add(New XElement("View", New XAttribute("ShowAutoFilterRow", OptionsView.ShowAutoFilterRow), New XAttribute("ShowFooter", OptionsView.ShowFooter),
+                                  New XAttribute("ShowGroupPanel", OptionsView.ShowGroupPanel), New XAttribute("ColumnAutoWidth", OptionsView.ColumnAutoWidth),
+                                  New XAttribute("GroupFooterShowMode", CInt(OptionsView.GroupFooterShowMode)),
+                                  New XAttribute("AutoFillColumn", If(fAutoFillColumn Is Nothing, "", If(fAutoFillColumn.Name <> "", fAutoFillColumn.Name, fAutoFillColumn.FieldName)))))
+            For Each s In GroupSummary
+                root.Add(New XElement("GroupSummary", New XAttribute("Type", CInt(s.SummaryType)), New XAttribute("FieldName", s.FieldName), New XAttribute("DisplayFormat", If(s.DisplayFormat, ""))))
+            Next
+            For Each c In Columns
+                For Each s In c.Summary
+                    root.Add(New XElement("Summary", New XAttribute("Column", If(c.Name <> "", c.Name, c.FieldName)), New XAttribute("Type", CInt(s.SummaryType)), New XAttribute("FieldName", s.FieldName), New XAttribute("DisplayFormat", If(s.DisplayFormat, ""))))
+                Next
+                root.Add(New XElement("Format", New XAttribute("Column", If(c.Name <> "", c.Name, c.FieldName)), New XAttribute("Type", CInt(c.DisplayFormat.FormatType)), New XAttribute("String", If(c.DisplayFormat.FormatString, ""))))
+            Next
+        End Sub
+
+        Protected Overrides Sub RestoreLayoutCore(root As XElement)
+            MyBase.RestoreLayoutCore(root)
+            Dim find = Function(key As String) Columns.FirstOrDefault(Function(c) c.Name = key OrElse (c.Name = "" AndAlso c.FieldName = key))
+            Dim v = root.Element("View")
+            If v IsNot Nothing Then
+                OptionsView.ShowAutoFilterRow = CBool(v.Attribute("ShowAutoFilterRow"))
+                OptionsView.ShowFooter = CBool(v.Attribute("ShowFooter"))
+                OptionsView.ShowGroupPanel = CBool(v.Attribute("ShowGroupPanel"))
+                OptionsView.ColumnAutoWidth = CBool(v.Attribute("ColumnAutoWidth"))
+                If v.Attribute("GroupFooterShowMode") IsNot Nothing Then OptionsView.GroupFooterShowMode = CType(CInt(v.Attribute("GroupFooterShowMode")), GroupFooterShowMode)
+                fAutoFillColumn = find(CStr(If(v.Attribute("AutoFillColumn"), New XAttribute("x", ""))))
+            End If
+            If root.Elements("GroupSummary").Any() Then
+                GroupSummary.Clear()
+                For Each x In root.Elements("GroupSummary")
+                    GroupSummary.Add(New GridGroupSummaryItem(CType(CInt(x.Attribute("Type")), SummaryItemType), CStr(x.Attribute("FieldName")), Nothing, CStr(x.Attribute("DisplayFormat"))))
+                Next
+            End If
+            Dim cleared As New HashSet(Of GridColumn)
+            For Each x In root.Elements("Summary")
+                Dim c = find(CStr(x.Attribute("Column")))
+                If c Is Nothing Then Continue For
+                If cleared.Add(c) Then c.Summary.Clear()
+                c.Summary.Add(New GridColumnSummaryItem(CType(CInt(x.Attribute("Type")), SummaryItemType), CStr(x.Attribute("FieldName")), CStr(x.Attribute("DisplayFormat"))))
+            Next
+            For Each x In root.Elements("Format")
+                Dim c = find(CStr(x.Attribute("Column")))
+                If c Is Nothing Then Continue For
+                c.DisplayFormat.FormatType = CType(CInt(x.Attribute("Type")), FormatType)
+                c.DisplayFormat.FormatString = CStr(x.Attribute("String"))
+            Next
+        End Sub
+
+        Public Overrides Sub Assign(v As BaseView, copyEvents As Boolean)
+            MyBase.Assign(v, copyEvents)
+            Dim gv = TryCast(v, GridView)
+            If gv Is Nothing Then Return
+            OptionsView.ShowGroupPanel = gv.OptionsView.ShowGroupPanel
+            OptionsView.ShowFooter = gv.OptionsView.ShowFooter
+            OptionsView.ShowIndicator = gv.OptionsView.ShowIndicator
+            OptionsView.ColumnAutoWidth = gv.OptionsView.ColumnAutoWidth
+            OptionsView.NewItemRowPosition = gv.OptionsView.NewItemRowPosition
+        End Sub
+
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then HideEditor()
+            MyBase.Dispose(disposing)
+        End Sub
+    End Class
+
+    ''' <summary>The DataGridView a GridView draws in: virtual mode, read-only (editing uses the column editors).</summary>
+    Friend Class GridDataView
+        Inherits DataGridView
+
+        Private ReadOnly fView As GridView
+
+        Public Sub New(view As GridView)
+            fView = view
+            VirtualMode = True
+            [ReadOnly] = True
+            AllowUserToAddRows = False
+            AllowUserToDeleteRows = False
+            AllowUserToResizeRows = False
+            AllowUserToOrderColumns = True
+            SelectionMode = DataGridViewSelectionMode.FullRowSelect
+            RowHeadersWidth = 30
+            BackgroundColor = SystemColors.Window
+            BorderStyle = BorderStyle.None
+            DoubleBuffered = True
+            EditMode = DataGridViewEditMode.EditProgrammatically
+            StandardTab = True
+            ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing
+            ColumnHeadersHeight = 24
+            RowTemplate.Height = 22
+        End Sub
+
+        Protected Overrides Sub OnCellValueNeeded(e As DataGridViewCellValueEventArgs)
+            MyBase.OnCellValueNeeded(e)
+            If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then e.Value = fView.CellValue(e.RowIndex, e.ColumnIndex)
+        End Sub
+
+        Protected Overrides Sub OnCellFormatting(e As DataGridViewCellFormattingEventArgs)
+            MyBase.OnCellFormatting(e)
+            If e.RowIndex >= 0 Then fView.OnDgvCellFormatting(e)
+        End Sub
+
+        Protected Overrides Sub OnCellPainting(e As DataGridViewCellPaintingEventArgs)
+            MyBase.OnCellPainting(e)
+            fView.OnDgvCellPainting(e)
+        End Sub
+
+        Protected Overrides Sub OnRowPrePaint(e As DataGridViewRowPrePaintEventArgs)
+            MyBase.OnRowPrePaint(e)
+            fView.OnDgvRowPrePaint(e)
+        End Sub
+
+        Protected Overrides Sub OnRowPostPaint(e As DataGridViewRowPostPaintEventArgs)
+            MyBase.OnRowPostPaint(e)
+            fView.OnDgvRowPostPaint(e)
+        End Sub
+
+        Protected Overrides Sub OnPaint(e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            fView.OnDgvPainted(e)
+        End Sub
+
+        Protected Overrides Sub OnCurrentCellChanged(e As EventArgs)
+            MyBase.OnCurrentCellChanged(e)
+            fView.OnDgvCurrentCellChanged()
+        End Sub
+
+        Protected Overrides Sub OnSelectionChanged(e As EventArgs)
+            MyBase.OnSelectionChanged(e)
+            fView.OnDgvSelectionChanged()
+        End Sub
+
+        Protected Overrides Sub OnCellMouseClick(e As DataGridViewCellMouseEventArgs)
+            MyBase.OnCellMouseClick(e)
+            fView.OnDgvCellMouseClick(e)
+        End Sub
+
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            If fView.ActiveEditor IsNot Nothing Then fView.CloseEditor()
+            MyBase.OnMouseDown(e)
+            fView.OnDgvMouseDown(e)
+        End Sub
+
+        Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
+            MyBase.OnMouseUp(e)
+            fView.OnDgvMouseUp(e)
+        End Sub
+
+        Protected Overrides Sub OnMouseMove(e As MouseEventArgs)
+            MyBase.OnMouseMove(e)
+            Dim p = fView.ToGridPoint(e.Location)
+            fView.RaiseMouse(2, New MouseEventArgs(e.Button, e.Clicks, p.X, p.Y, e.Delta))
+        End Sub
+
+        Protected Overrides Sub OnMouseDoubleClick(e As MouseEventArgs)
+            MyBase.OnMouseDoubleClick(e)
+            fView.OnDgvDoubleClick(e)
+        End Sub
+
+        Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+            fView.OnDgvKeyDown(e)
+            If Not e.Handled Then MyBase.OnKeyDown(e)
+        End Sub
+
+        Protected Overrides Sub OnKeyUp(e As KeyEventArgs)
+            fView.RaiseKey(1, e)
+            If Not e.Handled Then MyBase.OnKeyUp(e)
+        End Sub
+
+        Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
+            fView.OnDgvKeyPress(e)
+            If Not e.Handled Then MyBase.OnKeyPress(e)
+        End Sub
+
+        Protected Overrides Sub OnEnter(e As EventArgs)
+            MyBase.OnEnter(e)
+            fView.RaiseFocus(True)
+        End Sub
+
+        Protected Overrides Sub OnLeave(e As EventArgs)
+            MyBase.OnLeave(e)
+            fView.RaiseFocus(False)
+        End Sub
+
+        Protected Overrides Sub OnScroll(e As ScrollEventArgs)
+            If fView.ActiveEditor IsNot Nothing Then fView.CloseEditor()
+            MyBase.OnScroll(e)
+        End Sub
+
+        Protected Overrides Sub OnColumnWidthChanged(e As DataGridViewColumnEventArgs)
+            MyBase.OnColumnWidthChanged(e)
+            fView.OnDgvColumnWidthChanged(e.Column)
+        End Sub
+
+        Protected Overrides Sub OnColumnDisplayIndexChanged(e As DataGridViewColumnEventArgs)
+            MyBase.OnColumnDisplayIndexChanged(e)
+            fView.OnDgvColumnMoved(e.Column)
+        End Sub
+
+        Protected Overrides Sub OnDragEnter(e As DragEventArgs)
+            MyBase.OnDragEnter(e)
+            fView.GridControl?.ForwardDrag(0, e)
+        End Sub
+
+        Protected Overrides Sub OnDragOver(e As DragEventArgs)
+            MyBase.OnDragOver(e)
+            fView.GridControl?.ForwardDrag(1, e)
+        End Sub
+
+        Protected Overrides Sub OnDragDrop(e As DragEventArgs)
+            MyBase.OnDragDrop(e)
+            fView.GridControl?.ForwardDrag(2, e)
+        End Sub
+
+        Protected Overrides Sub OnDataError(displayErrorDialogIfNoHandler As Boolean, e As DataGridViewDataErrorEventArgs)
+            e.ThrowException = False
+        End Sub
+    End Class
+
+    ''' <summary>The footer: total summaries under their columns.</summary>
+    Friend Class FooterPanel
+        Inherits Panel
+
+        Private ReadOnly fView As GridView
+
+        Public Sub New(view As GridView)
+            fView = view
+            DoubleBuffered = True
+            BackColor = SystemColors.Control
+        End Sub
+
+        Protected Overrides Sub OnPaint(e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            Dim dgv = fView.DataView
+            If dgv Is Nothing Then Return
+            e.Graphics.DrawLine(SystemPens.ControlDark, 0, 0, Width, 0)
+            For i = 0 To dgv.Columns.Count - 1
+                Dim c = fView.ColumnAt(i)
+                If c Is Nothing OrElse c.SummaryText = "" Then Continue For
+                Dim r = dgv.GetColumnDisplayRectangle(i, False)
+                If r.Width <= 0 Then Continue For
+                Dim cell As New Rectangle(r.X + 1, 2, r.Width - 2, Height - 4)
+                e.Graphics.DrawRectangle(SystemPens.ControlDark, cell)
+                Dim flags = TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis Or If(c.AppearanceCell.TextOptions.HAlignment = HorzAlignment.Far OrElse IsNumeric(c.Summary(0).SummaryValue), TextFormatFlags.Right, TextFormatFlags.Left)
+                TextRenderer.DrawText(e.Graphics, c.SummaryText, Font, cell, ForeColor, flags)
+            Next
+        End Sub
+    End Class
+
+End Namespace
