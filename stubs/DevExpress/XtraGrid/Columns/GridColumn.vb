@@ -67,8 +67,7 @@ Namespace DevExpress.XtraGrid.Columns
         ''' <summary>The caption shown in the header: Caption, or the field name split into words.</summary>
         Public Function GetCaption() As String
             If Not String.IsNullOrEmpty(fCaption) Then Return fCaption
-            Dim s = fFieldName.Replace("!Key", "").Replace("!", "")
-            If s.Contains(".") Then s = s.Substring(s.LastIndexOf("."c) + 1)
+            Dim s = fFieldName.Replace("!Key", "").Replace("!", "").Replace(".", " ")
             Return System.Text.RegularExpressions.Regex.Replace(s, "(?<=[a-z0-9])(?=[A-Z])", " ")
         End Function
 

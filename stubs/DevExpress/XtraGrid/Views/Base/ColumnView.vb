@@ -140,7 +140,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             fUnboundCache.Clear()
             fSelected.Clear()
             fFocused = GridControl.InvalidRowHandle
-            If fInitializing = 0 AndAlso OptionsBehavior.AutoPopulateColumns AndAlso Columns.Count = 0 AndAlso Not IsDetailView Then PopulateColumns()
+            If fInitializing = 0 AndAlso OptionsBehavior.AutoPopulateColumns AndAlso Columns.Count = 0 Then PopulateColumns()
             RaiseDataSourceChanged()
             RefreshData()
             If fFocused = GridControl.InvalidRowHandle AndAlso fDisplay.Count > 0 Then FocusedRowHandle = fDisplay(0)
@@ -1010,7 +1010,8 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Overrides Sub EndUpdate()
             If fUpdating > 0 Then fUpdating -= 1
             If fUpdating = 0 Then
-                If fDirty Then RefreshData() Else LayoutChanged()
+                LayoutChanged()
+                If fDirty Then RefreshData()
             End If
         End Sub
 
@@ -1019,7 +1020,8 @@ Namespace DevExpress.XtraGrid.Views.Base
             For i = 0 To visible.Count - 1
                 visible(i).SetVisibleIndexCore(i)
             Next
-            If fList IsNot Nothing OrElse fDirty Then RefreshData() Else LayoutChanged()
+            LayoutChanged()
+            If fList IsNot Nothing OrElse fDirty Then RefreshData()
         End Sub
 
         Private Function RowFits(i As Integer, ev As ExpressionEvaluator, words As String(), searchCols As GridColumn()) As Boolean

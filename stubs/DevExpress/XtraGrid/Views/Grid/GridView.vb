@@ -131,7 +131,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Protected Overrides Function CreateHostControl() As Control
             fHost = New Panel With {.Dock = DockStyle.Fill}
-            fDgv = New GridDataView(Me)
+            fDgv = New GridDataView(Me) With {.Dock = DockStyle.Fill}
             fFindPanel = New Panel With {.Dock = DockStyle.Top, .Height = 30, .Visible = False}
             fFindBox = New TextBox With {.Location = New Point(6, 5), .Width = 260}
             Dim findButton As New Button With {.Text = "Find", .Location = New Point(272, 3), .Width = 60}
@@ -284,9 +284,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
             fSyncing = True
             Try
                 Dim n = fDisplay.Count + If(HasNewItemRow(), 1, 0)
+                If fDgv.Columns.Count = 0 Then n = 0
                 If fDgv.RowCount <> n Then
-                    fDgv.RowCount = 0
-                    fDgv.RowCount = n
+                    If n = 0 Then fDgv.Rows.Clear() Else fDgv.RowCount = n
                 End If
                 fRowAppearance.Clear()
                 SyncCurrentCell()
@@ -341,7 +341,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Friend Sub OnDgvColumnWidthChanged(dc As DataGridViewColumn)
             Dim c = TryCast(dc.Tag, GridColumn)
-            If fSyncing OrElse c Is Nothing Then Return
+            If fSyncing OrElse c Is Nothing OrElse fDgv.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill OrElse dc.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill Then Return
             fColumnSync = True
             Try
                 c.Width = dc.Width
