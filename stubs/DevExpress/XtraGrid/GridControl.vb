@@ -88,7 +88,7 @@ Namespace DevExpress.XtraGrid
 
         Public Property MainView As BaseView
             Get
-                If fMainView Is Nothing AndAlso fInit = 0 AndAlso Not IsDisposed Then MainView = CreateDefaultView()
+                If fMainView Is Nothing AndAlso fInit = 0 AndAlso Not IsDisposed Then Me.MainView = CreateDefaultView()
                 Return fMainView
             End Get
             Set(value As BaseView)

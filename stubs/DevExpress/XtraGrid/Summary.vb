@@ -168,3 +168,14 @@ Namespace DevExpress.XtraGrid
     End Class
 
 End Namespace
+
+Namespace DevExpress.XtraGrid
+
+    ''' <summary>The step of a custom summary calculation (CustomSummaryCalculate).</summary>
+    Public Enum CustomSummaryProcess
+        Start
+        Calculate
+        Finalize
+    End Enum
+
+End Namespace

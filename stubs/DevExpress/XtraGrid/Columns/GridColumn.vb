@@ -83,7 +83,7 @@ Namespace DevExpress.XtraGrid.Columns
                 If value = fVisible Then Return
                 If View Is Nothing Then
                     fVisible = value
-                    If Not value Then fVisibleIndex = -1
+                    fVisibleIndex = If(value, Integer.MaxValue, -1)
                 Else
                     View.SetColumnVisibleIndex(Me, If(value, Integer.MaxValue, -1))
                 End If
@@ -92,7 +92,7 @@ Namespace DevExpress.XtraGrid.Columns
 
         Public Property VisibleIndex As Integer
             Get
-                Return fVisibleIndex
+                Return If(fVisibleIndex = Integer.MaxValue, -1, fVisibleIndex)
             End Get
             Set(value As Integer)
                 If View Is Nothing Then
@@ -101,6 +101,12 @@ Namespace DevExpress.XtraGrid.Columns
                     View.SetColumnVisibleIndex(Me, value)
                 End If
             End Set
+        End Property
+
+        Friend ReadOnly Property RawVisibleIndex As Integer
+            Get
+                Return fVisibleIndex
+            End Get
         End Property
 
         Friend Sub SetVisibleIndexCore(value As Integer)

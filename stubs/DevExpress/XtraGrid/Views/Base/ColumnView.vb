@@ -1,7 +1,7 @@
 ' Stand-in for DevExpress.XtraGrid.Views.Base.ColumnView: rows of a data source with columns, filter, sort, groups, summaries, focus and selection.
 Imports DevExpress.Data
 Imports DevExpress.Data.Filtering
-Imports DevExpress.Data.Filtering.Helpers
+
 Imports DevExpress.Utils
 Imports DevExpress.XtraEditors
 Imports DevExpress.XtraEditors.Repository
@@ -49,6 +49,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Friend fAutoFilter As New Dictionary(Of GridColumn, String)
         Protected fEditingRow As Integer = GridControl.InvalidRowHandle
         Private fRowModified As Boolean
+        Private fNewRow As Object
 
         Public Event FocusedRowChanged As FocusedRowChangedEventHandler
         Public Event FocusedColumnChanged As FocusedColumnChangedEventHandler
@@ -146,7 +147,10 @@ Namespace DevExpress.XtraGrid.Views.Base
             If fFocused = GridControl.InvalidRowHandle AndAlso fDisplay.Count > 0 Then FocusedRowHandle = fDisplay(0)
         End Sub
 
+        Private fAddingNew As Boolean
+
         Private Sub List_ListChanged(sender As Object, e As ListChangedEventArgs)
+            If fAddingNew Then Return
             If e.ListChangedType = ListChangedType.PropertyDescriptorAdded OrElse e.ListChangedType = ListChangedType.PropertyDescriptorDeleted OrElse e.ListChangedType = ListChangedType.PropertyDescriptorChanged Then
                 fProps = If(TypeOf fList Is ITypedList, CType(fList, ITypedList).GetItemProperties(Nothing), ListBindingHelper.GetListItemProperties(fList))
                 fPathCache.Clear()
@@ -958,7 +962,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         ' ---- building rows ----
 
         Friend Sub OnColumnsChanged(column As GridColumn)
-            If column IsNot Nothing AndAlso column.Visible AndAlso fInitializing = 0 Then SetColumnVisibleIndex(column, column.VisibleIndex)
+            If column IsNot Nothing AndAlso column.Visible AndAlso fInitializing = 0 Then SetColumnVisibleIndex(column, column.RawVisibleIndex)
             fUnboundCache.Clear()
             If fInitializing = 0 Then LayoutChanged()
         End Sub
@@ -987,7 +991,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                 column.SetVisibleIndexCore(If(index = Integer.MaxValue, Columns.Where(Function(c) c.Visible).Count(), index))
                 Return
             End If
-            Dim visible = Columns.Where(Function(c) c.Visible AndAlso c IsNot column).OrderBy(Function(c) c.VisibleIndex).ToList()
+            Dim visible = Columns.Where(Function(c) c.Visible AndAlso c IsNot column).OrderBy(Function(c) c.RawVisibleIndex).ToList()
             If index >= 0 Then visible.Insert(Math.Min(index, visible.Count), column) Else column.SetVisibleIndexCore(-1)
             For i = 0 To visible.Count - 1
                 visible(i).SetVisibleIndexCore(i)
@@ -1016,7 +1020,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
 
         Protected Overrides Sub OnEndInit()
-            Dim visible = Columns.Where(Function(c) c.Visible).OrderBy(Function(c) c.VisibleIndex).ToList()
+            Dim visible = Columns.Where(Function(c) c.Visible).OrderBy(Function(c) c.RawVisibleIndex).ToList()
             For i = 0 To visible.Count - 1
                 visible(i).SetVisibleIndexCore(i)
             Next
@@ -1026,6 +1030,7 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Private Function RowFits(i As Integer, ev As ExpressionEvaluator, words As String(), searchCols As GridColumn()) As Boolean
             Dim row = fList(i)
+            If fNewRow IsNot Nothing AndAlso row Is fNewRow Then Return True
             Dim visible = True
             If ev IsNot Nothing Then
                 Try
@@ -1242,14 +1247,14 @@ Namespace DevExpress.XtraGrid.Views.Base
             Dim col = If(Columns.ColumnByFieldName(item.FieldName), Nothing)
             If item.SummaryType = SummaryItemType.Custom Then
                 Dim e As New CustomSummaryEventArgs(item, isTotal, groupHandle)
-                e.SummaryProcess = CustomSummaryProcess.Start
+                e.SummaryProcess = DevExpress.XtraGrid.CustomSummaryProcess.Start
                 RaiseEvent CustomSummaryCalculate(Me, e)
-                e.SummaryProcess = CustomSummaryProcess.Calculate
+                e.SummaryProcess = DevExpress.XtraGrid.CustomSummaryProcess.Calculate
                 For h = first To first + count - 1
                     e.SetRow(h, If(col Is Nothing, GetFieldValue(GetRow(h), item.FieldName), GetRowCellValue(h, col)))
                     RaiseEvent CustomSummaryCalculate(Me, e)
                 Next
-                e.SummaryProcess = CustomSummaryProcess.Finalize
+                e.SummaryProcess = DevExpress.XtraGrid.CustomSummaryProcess.Finalize
                 e.SetRow(GridControl.InvalidRowHandle, Nothing)
                 RaiseEvent CustomSummaryCalculate(Me, e)
                 Return e.TotalValue
@@ -1410,7 +1415,12 @@ Namespace DevExpress.XtraGrid.Views.Base
             fRowModified = False
             fEditingRow = GridControl.InvalidRowHandle
             If TypeOf row Is IEditableObject Then CType(row, IEditableObject).EndEdit()
+            If row IsNot Nothing AndAlso row Is fNewRow Then
+                fNewRow = Nothing
+                If TypeOf fList Is ICancelAddNew Then CType(fList, ICancelAddNew).EndNew(fList.IndexOf(row))
+            End If
             RaiseEvent RowUpdated(Me, New RowObjectEventArgs(h, row))
+            If fNewRow Is Nothing AndAlso (fFilter IsNot Nothing OrElse SortedColumns.Length > 0) Then RefreshData()
             Return True
         End Function
 
@@ -1418,6 +1428,13 @@ Namespace DevExpress.XtraGrid.Views.Base
             HideEditor()
             Dim row = GetRow(fFocused)
             If TypeOf row Is IEditableObject Then CType(row, IEditableObject).CancelEdit()
+            If row IsNot Nothing AndAlso row Is fNewRow Then
+                fNewRow = Nothing
+                fRowModified = False
+                If TypeOf fList Is ICancelAddNew Then CType(fList, ICancelAddNew).CancelNew(fList.IndexOf(row)) Else fList.Remove(row)
+                RefreshData()
+                Return
+            End If
             fRowModified = False
             fEditingRow = GridControl.InvalidRowHandle
             OnRowRefresh(fFocused)
@@ -1428,15 +1445,22 @@ Namespace DevExpress.XtraGrid.Views.Base
             If fList Is Nothing Then Return
             If Not UpdateCurrentRow() Then Return
             Dim item As Object = Nothing
+            Dim t = ListBindingHelper.GetListItemType(fList)
             If fBindingList IsNot Nothing AndAlso fBindingList.AllowNew Then
-                item = fBindingList.AddNew()
+                fNewRow = Nothing
+                fAddingNew = True
+                Try
+                    item = fBindingList.AddNew()
+                Finally
+                    fAddingNew = False
+                End Try
             Else
-                Dim t = ListBindingHelper.GetListItemType(fList)
                 If t Is Nothing OrElse t Is GetType(Object) OrElse t.IsAbstract Then Return
                 item = Activator.CreateInstance(t)
                 fList.Add(item)
             End If
-            If fBindingList Is Nothing Then RefreshData()
+            fNewRow = item
+            RefreshData()
             Dim idx = fList.IndexOf(item)
             Dim h = GetRowHandle(idx)
             If Not IsDataRow(h) Then RefreshData() : h = GetRowHandle(fList.IndexOf(item))

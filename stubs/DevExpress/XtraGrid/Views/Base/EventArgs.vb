@@ -157,7 +157,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Property
         Public Property TotalValue As Object
         Public Property TotalValueReady As Boolean
-        Public Property SummaryProcess As CustomSummaryProcess
+        Public Property SummaryProcess As DevExpress.XtraGrid.CustomSummaryProcess
     End Class
     Public Delegate Sub CustomSummaryEventHandler(sender As Object, e As CustomSummaryEventArgs)
 

@@ -221,13 +221,17 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Private Sub RebuildColumns()
             If fDgv Is Nothing Then Return
+            fLayoutSignature = LayoutSignature()
             fSyncing = True
             Try
                 fDgv.SuspendLayout()
                 fDgv.Columns.Clear()
                 fCheckColumn = Nothing
+                Dim fill = OptionsView.ColumnAutoWidth AndAlso fAutoFillColumn Is Nothing
+                Dim canFreeze = Not fill AndAlso fAutoFillColumn Is Nothing
+                fDgv.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
                 If CheckBoxSelect Then
-                    fCheckColumn = New DataGridViewCheckBoxColumn With {.Width = OptionsSelection.CheckBoxSelectorColumnWidth, .HeaderText = "", .Frozen = True, .SortMode = DataGridViewColumnSortMode.NotSortable}
+                    fCheckColumn = New DataGridViewCheckBoxColumn With {.Width = OptionsSelection.CheckBoxSelectorColumnWidth, .HeaderText = "", .Frozen = canFreeze, .SortMode = DataGridViewColumnSortMode.NotSortable, .Resizable = DataGridViewTriState.False, .AutoSizeMode = DataGridViewAutoSizeColumnMode.None}
                     fDgv.Columns.Add(fCheckColumn)
                 End If
                 Dim cols = GetDisplayColumns()
@@ -246,9 +250,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     If c.AppearanceHeader.TextOptions.HAlignment = HorzAlignment.Center Then dc.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                     If c Is fAutoFillColumn Then dc.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
                     fDgv.Columns.Add(dc)
-                    If c.Fixed = FixedStyle.Left Then dc.Frozen = True
+                    If c.Fixed = FixedStyle.Left AndAlso canFreeze Then dc.Frozen = True
                 Next
-                fDgv.AutoSizeColumnsMode = If(OptionsView.ColumnAutoWidth AndAlso fAutoFillColumn Is Nothing, DataGridViewAutoSizeColumnsMode.Fill, DataGridViewAutoSizeColumnsMode.None)
+                If fill Then fDgv.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
                 fDgv.ColumnHeadersVisible = OptionsView.ShowColumnHeaders
                 fDgv.RowHeadersVisible = OptionsView.ShowIndicator OrElse IsMasterView()
                 fDgv.RowHeadersWidth = If(IndicatorWidth > 0, Math.Max(IndicatorWidth, 20), 30)
@@ -279,8 +283,15 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Return MasterRowGetRelationCountEvent IsNot Nothing OrElse MasterRowGetChildListEvent IsNot Nothing
         End Function
 
+        Private fLayoutSignature As String
+
+        Private Function LayoutSignature() As String
+            Return String.Join("|", CheckBoxSelect, OptionsSelection.MultiSelect, OptionsView.ShowColumnHeaders, OptionsView.ShowIndicator, OptionsView.ColumnAutoWidth, OptionsView.ShowGroupedColumns, OptionsView.NewItemRowPosition, OptionsDetail.EnableMasterViewMode)
+        End Function
+
         Private Sub SyncRowCount()
             If fDgv Is Nothing Then Return
+            If fLayoutSignature <> LayoutSignature() Then RebuildColumns()
             fSyncing = True
             Try
                 Dim n = fDisplay.Count + If(HasNewItemRow(), 1, 0)
@@ -582,7 +593,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private Function ExpressionFits(expression As String, rowHandle As Integer) As Boolean
             If String.IsNullOrWhiteSpace(expression) Then Return False
             Try
-                Dim ev As New DevExpress.Data.Filtering.Helpers.ExpressionEvaluator(If(ListSource Is Nothing, Nothing, ListBindingHelper.GetListItemProperties(ListSource)), DevExpress.Data.Filtering.CriteriaOperator.Parse(expression))
+                Dim ev As New DevExpress.Data.Filtering.ExpressionEvaluator(If(ListSource Is Nothing, Nothing, ListBindingHelper.GetListItemProperties(ListSource)), DevExpress.Data.Filtering.CriteriaOperator.Parse(expression))
                 Return ev.Fit(GetRow(rowHandle))
             Catch ex As Exception
                 Return False
@@ -672,6 +683,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If Not Appearance.FocusedRow.BackColor.IsEmpty AndAlso h = fFocused Then e.CellStyle.SelectionBackColor = Appearance.FocusedRow.BackColor
             If Not Appearance.FocusedRow.ForeColor.IsEmpty AndAlso h = fFocused Then e.CellStyle.SelectionForeColor = Appearance.FocusedRow.ForeColor
             If Not Appearance.SelectedRow.BackColor.IsEmpty AndAlso h <> fFocused Then e.CellStyle.SelectionBackColor = Appearance.SelectedRow.BackColor
+            If CheckBoxSelect AndAlso h <> fFocused AndAlso IsRowSelected(h) Then e.CellStyle.BackColor = If(Appearance.SelectedRow.BackColor.IsEmpty, Color.FromArgb(214, 228, 248), Appearance.SelectedRow.BackColor)
         End Sub
 
         Friend Function HasCustomDrawCell() As Boolean
