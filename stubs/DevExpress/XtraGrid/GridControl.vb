@@ -48,7 +48,7 @@ Namespace DevExpress.XtraGrid
         Public Property ShowOnlyPredefinedDetails As Boolean
         Public Property MenuManager As Object
         Public Property ToolTipController As DevExpress.Utils.ToolTipController
-        Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
+        Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel(Me)
 
         Public ReadOnly Property IsLoaded As Boolean
             Get

@@ -37,7 +37,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Property BorderStyle As DevExpress.XtraEditors.Controls.BorderStyles
         Public Property SynchronizeClones As Boolean = True
         Public ReadOnly Property OptionsLayout As New OptionsLayoutGrid
-        Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
+        Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel(Me)
 
         Public Property GridControl As GridControl
             Get
@@ -233,7 +233,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             BuildLayout().Save(stream)
         End Sub
 
-        Public Sub SaveLayoutToStream(stream As Stream, options As OptionsLayoutBase)
+        Public Sub SaveLayoutToStream(stream As Stream, options As OptionsLayoutGrid)
             SaveLayoutToStream(stream)
         End Sub
 
@@ -247,7 +247,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             ApplyLayout(doc)
         End Sub
 
-        Public Sub RestoreLayoutFromStream(stream As Stream, options As OptionsLayoutBase)
+        Public Sub RestoreLayoutFromStream(stream As Stream, options As OptionsLayoutGrid)
             RestoreLayoutFromStream(stream)
         End Sub
 
@@ -255,7 +255,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             BuildLayout().Save(xmlFile)
         End Sub
 
-        Public Sub SaveLayoutToXml(xmlFile As String, options As OptionsLayoutBase)
+        Public Sub SaveLayoutToXml(xmlFile As String, options As OptionsLayoutGrid)
             SaveLayoutToXml(xmlFile)
         End Sub
 
@@ -266,7 +266,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Using
         End Sub
 
-        Public Sub RestoreLayoutFromXml(xmlFile As String, options As OptionsLayoutBase)
+        Public Sub RestoreLayoutFromXml(xmlFile As String, options As OptionsLayoutGrid)
             RestoreLayoutFromXml(xmlFile)
         End Sub
 

@@ -691,12 +691,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Function
 
         Private Shared Function EditorText(ri As RepositoryItem, column As GridColumn, value As Object) As String
-            Try
-                Dim o As Object = ri
-                Return CStr(o.GetDisplayText(column.DisplayFormat, value))
-            Catch ex As Exception
-                Return If(value Is Nothing, "", Nothing)
-            End Try
+            Return ri.GetDisplayText(If(column.DisplayFormat.FormatType = FormatType.None AndAlso column.DisplayFormat.FormatString = "", Nothing, column.DisplayFormat), value)
         End Function
 
         Friend Shared Function FormatWith(fi As FormatInfo, value As Object) As String

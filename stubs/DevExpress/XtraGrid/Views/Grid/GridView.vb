@@ -1069,12 +1069,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 editor = Nothing
             End Try
             If editor Is Nothing Then editor = New TextEdit
-            Try
-                Dim props As Object = editor.Properties
-                props.Assign(ri)
-            Catch ex As MissingMemberException
-            Catch ex As InvalidCastException
-            End Try
             MakeRowVisible(h)
             Dim r = fDgv.GetCellDisplayRectangle(ci, di, False)
             If r.Width <= 0 OrElse r.Height <= 0 Then Return
