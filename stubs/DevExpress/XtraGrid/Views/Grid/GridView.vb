@@ -149,7 +149,15 @@ Namespace DevExpress.XtraGrid.Views.Grid
             fFooter = New FooterPanel(Me) With {.Dock = DockStyle.Bottom, .Height = 22, .Visible = False}
             fDetailHost = New Panel With {.Dock = DockStyle.Bottom, .Height = 180, .Visible = False}
             fDetailSplitter = New Splitter With {.Dock = DockStyle.Bottom, .Visible = False}
+            fFilterStrip = New Panel With {.Dock = DockStyle.Top, .Height = 22, .Visible = False}
+            AddHandler fDgv.Scroll, Sub() PlaceFilterBoxes()
+            AddHandler fDgv.ColumnWidthChanged, Sub() PlaceFilterBoxes()
+            AddHandler fDgv.SizeChanged, Sub()
+                                             ApplyAutoWidth()
+                                             PlaceFilterBoxes()
+                                         End Sub
             fHost.Controls.Add(fDgv)
+            fHost.Controls.Add(fFilterStrip)
             fHost.Controls.Add(fFindPanel)
             fHost.Controls.Add(fFooter)
             fHost.Controls.Add(fDetailSplitter)
@@ -227,8 +235,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 fDgv.SuspendLayout()
                 fDgv.Columns.Clear()
                 fCheckColumn = Nothing
-                Dim fill = OptionsView.ColumnAutoWidth AndAlso fAutoFillColumn Is Nothing
-                Dim canFreeze = Not fill AndAlso fAutoFillColumn Is Nothing
+                Dim canFreeze = True
                 fDgv.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
                 If CheckBoxSelect Then
                     fCheckColumn = New DataGridViewCheckBoxColumn With {.Width = OptionsSelection.CheckBoxSelectorColumnWidth, .HeaderText = "", .Frozen = canFreeze, .SortMode = DataGridViewColumnSortMode.NotSortable, .Resizable = DataGridViewTriState.False, .AutoSizeMode = DataGridViewAutoSizeColumnMode.None}
@@ -248,11 +255,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     If c.AppearanceCell.TextOptions.HAlignment = HorzAlignment.Far Then dc.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                     If c.AppearanceCell.TextOptions.HAlignment = HorzAlignment.Center Then dc.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
                     If c.AppearanceHeader.TextOptions.HAlignment = HorzAlignment.Center Then dc.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
-                    If c Is fAutoFillColumn Then dc.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
                     fDgv.Columns.Add(dc)
                     If c.Fixed = FixedStyle.Left AndAlso canFreeze Then dc.Frozen = True
                 Next
-                If fill Then fDgv.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
                 fDgv.ColumnHeadersVisible = OptionsView.ShowColumnHeaders
                 fDgv.RowHeadersVisible = OptionsView.ShowIndicator OrElse IsMasterView()
                 fDgv.RowHeadersWidth = If(IndicatorWidth > 0, Math.Max(IndicatorWidth, 20), 30)
@@ -260,10 +265,86 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 fDgv.CellBorderStyle = If(OptionsView.ShowVerticalLines = DefaultBoolean.False OrElse Not OptionsView.ShowVertLines, If(OptionsView.ShowHorizontalLines = DefaultBoolean.False, DataGridViewCellBorderStyle.None, DataGridViewCellBorderStyle.SingleHorizontal), If(OptionsView.ShowHorizontalLines = DefaultBoolean.False, DataGridViewCellBorderStyle.SingleVertical, DataGridViewCellBorderStyle.Single))
                 If ColumnPanelRowHeight > 0 Then fDgv.ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing : fDgv.ColumnHeadersHeight = ColumnPanelRowHeight
                 AdjustHeaderHeight()
+                ApplyAutoWidth()
                 fDgv.ResumeLayout()
+                RebuildFilterBoxes()
             Finally
                 fSyncing = False
             End Try
+        End Sub
+
+        ''' <summary>ColumnAutoWidth: the columns share the width in proportion to their widths; AutoFillColumn takes what is left.</summary>
+        Private Sub ApplyAutoWidth()
+            If fDgv Is Nothing OrElse fDgv.Columns.Count = 0 Then Return
+            If Not OptionsView.ColumnAutoWidth AndAlso fAutoFillColumn Is Nothing Then Return
+            Dim avail = fDgv.ClientSize.Width - If(fDgv.RowHeadersVisible, fDgv.RowHeadersWidth, 0) - SystemInformation.VerticalScrollBarWidth - 2
+            If fCheckColumn IsNot Nothing Then avail -= fCheckColumn.Width
+            Dim cols = fDgv.Columns.Cast(Of DataGridViewColumn)().Where(Function(d) d IsNot fCheckColumn AndAlso TypeOf d.Tag Is GridColumn).ToList()
+            If avail <= cols.Count * 10 OrElse cols.Count = 0 Then Return
+            Dim was = fSyncing
+            fSyncing = True
+            Try
+                Dim fillCol = cols.FirstOrDefault(Function(d) d.Tag Is fAutoFillColumn)
+                If fillCol IsNot Nothing Then
+                    Dim others = cols.Where(Function(d) d IsNot fillCol).Sum(Function(d) CType(d.Tag, GridColumn).Width)
+                    For Each d In cols
+                        d.Width = If(d Is fillCol, Math.Max(avail - others, CType(d.Tag, GridColumn).MinWidth), CType(d.Tag, GridColumn).Width)
+                    Next
+                Else
+                    Dim total = cols.Sum(Function(d) CType(d.Tag, GridColumn).Width)
+                    If total <= 0 Then Return
+                    Dim used = 0
+                    For i = 0 To cols.Count - 1
+                        Dim w = If(i = cols.Count - 1, avail - used, CInt(CType(cols(i).Tag, GridColumn).Width * avail / total))
+                        cols(i).Width = Math.Max(w, 10)
+                        used += cols(i).Width
+                    Next
+                End If
+            Finally
+                fSyncing = was
+            End Try
+        End Sub
+
+        ' ---- auto-filter row: a text box over each column; rows whose text contains it stay ----
+
+        Private fFilterStrip As Panel
+
+        Private Sub RebuildFilterBoxes()
+            If fFilterStrip Is Nothing Then Return
+            fFilterStrip.Visible = OptionsView.ShowAutoFilterRow
+            fFilterStrip.Controls.Clear()
+            If Not OptionsView.ShowAutoFilterRow Then Return
+            For i = 0 To fDgv.Columns.Count - 1
+                Dim c = ColumnAt(i)
+                If c Is Nothing OrElse Not c.OptionsFilter.AllowAutoFilter Then Continue For
+                Dim box As New TextBox With {.Tag = c, .BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle}
+                Dim v As String = Nothing
+                If fAutoFilter.TryGetValue(c, v) Then box.Text = v
+                Dim col = c
+                AddHandler box.TextChanged, Sub() SetAutoFilterValue(col, box.Text)
+                AddHandler box.MouseUp, Sub(sender, e)
+                                            If e.Button <> MouseButtons.Right Then Return
+                                            Dim hi As New GridHitInfo With {.View = Me, .Column = col, .HitTest = GridHitTest.RowCell, .RowHandle = GridControl.AutoFilterRowHandle}
+                                            Dim args As New PopupMenuShowingEventArgs(GridMenuType.AutoFilter, New DXPopupMenu, hi, e.Location)
+                                            RaiseEvent PopupMenuShowing(Me, args)
+                                            If args.Allow AndAlso args.Menu.Items.Count > 0 Then
+                                                Dim std As New DXPopupStandardMenu(args.Menu)
+                                                std.Show(box, e.Location)
+                                            End If
+                                        End Sub
+                fFilterStrip.Controls.Add(box)
+            Next
+            PlaceFilterBoxes()
+        End Sub
+
+        Private Sub PlaceFilterBoxes()
+            If fFilterStrip Is Nothing OrElse Not fFilterStrip.Visible Then Return
+            For Each box As Control In fFilterStrip.Controls
+                Dim i = DgvIndexOf(CType(box.Tag, GridColumn))
+                Dim r = If(i < 0, Rectangle.Empty, fDgv.GetColumnDisplayRectangle(i, False))
+                box.Visible = r.Width > 4
+                If box.Visible Then box.Bounds = New Rectangle(r.X, 0, r.Width, fFilterStrip.Height)
+            Next
         End Sub
 
         Protected Friend Overridable Sub AdjustHeaderHeight()
@@ -286,7 +367,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private fLayoutSignature As String
 
         Private Function LayoutSignature() As String
-            Return String.Join("|", CheckBoxSelect, OptionsSelection.MultiSelect, OptionsView.ShowColumnHeaders, OptionsView.ShowIndicator, OptionsView.ColumnAutoWidth, OptionsView.ShowGroupedColumns, OptionsView.NewItemRowPosition, OptionsDetail.EnableMasterViewMode)
+            Return String.Join("|", OptionsView.ShowAutoFilterRow, CheckBoxSelect, OptionsSelection.MultiSelect, OptionsView.ShowColumnHeaders, OptionsView.ShowIndicator, OptionsView.ColumnAutoWidth, OptionsView.ShowGroupedColumns, OptionsView.NewItemRowPosition, OptionsDetail.EnableMasterViewMode)
         End Function
 
         Private Sub SyncRowCount()
@@ -352,7 +433,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Friend Sub OnDgvColumnWidthChanged(dc As DataGridViewColumn)
             Dim c = TryCast(dc.Tag, GridColumn)
-            If fSyncing OrElse c Is Nothing OrElse fDgv.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill OrElse dc.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill Then Return
+            If fSyncing OrElse c Is Nothing OrElse OptionsView.ColumnAutoWidth OrElse c Is fAutoFillColumn Then Return
             fColumnSync = True
             Try
                 c.Width = dc.Width
@@ -1409,7 +1490,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Protected Overrides Sub RestoreLayoutCore(root As XElement)
             MyBase.RestoreLayoutCore(root)
-            Dim find = Function(key As String) Columns.FirstOrDefault(Function(c) c.Name = key OrElse (c.Name = "" AndAlso c.FieldName = key))
+            Dim find = Function(key As String) If(String.IsNullOrEmpty(key), Nothing, Columns.FirstOrDefault(Function(c) c.Name = key OrElse (c.Name = "" AndAlso c.FieldName = key)))
             Dim v = root.Element("View")
             If v IsNot Nothing Then
                 OptionsView.ShowAutoFilterRow = CBool(v.Attribute("ShowAutoFilterRow"))
@@ -1511,6 +1592,14 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)
             fView.OnDgvPainted(e)
+            Dim grid = fView.GridControl
+            If grid IsNot Nothing AndAlso grid.MainView Is fView Then
+                Dim origin = fView.ToGridPoint(Point.Empty)
+                Dim state = e.Graphics.Save()
+                e.Graphics.TranslateTransform(-origin.X, -origin.Y)
+                grid.RaisePaintEx(e.Graphics, New Rectangle(origin, ClientSize))
+                e.Graphics.Restore(state)
+            End If
         End Sub
 
         Protected Overrides Sub OnCurrentCellChanged(e As EventArgs)
