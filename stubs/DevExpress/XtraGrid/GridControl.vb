@@ -132,6 +132,7 @@ Namespace DevExpress.XtraGrid
                 Return fDataSource
             End Get
             Set(value As Object)
+                If value Is fDataSource AndAlso value IsNot Nothing Then Return
                 fDataSource = value
                 If fInit = 0 Then MainView?.SetDataSource(Me, fDataSource, fDataMember)
             End Set

@@ -186,7 +186,7 @@ Namespace DevExpress.XtraGrid.Columns
 
         Public ReadOnly Property IsUnbound As Boolean
             Get
-                Return fUnboundType <> UnboundColumnType.Bound OrElse fUnboundExpression <> ""
+                Return fUnboundType <> UnboundColumnType.Bound
             End Get
         End Property
 

@@ -365,8 +365,8 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
             Next
         End Sub
 
-        Protected Overrides Sub RestoreLayoutCore(root As XElement)
-            MyBase.RestoreLayoutCore(root)
+        Protected Overrides Sub RestoreLayoutCore(root As XElement, options As OptionsLayoutGrid)
+            MyBase.RestoreLayoutCore(root, options)
             Dim all = AllBands(Bands).ToList()
             For Each x In root.Elements("Band")
                 Dim b = all.FirstOrDefault(Function(k) k.Name = CStr(x.Attribute("Name")) AndAlso k.Name <> "")

@@ -204,7 +204,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Protected Overridable Sub SaveLayoutCore(root As XElement)
         End Sub
 
-        Protected Overridable Sub RestoreLayoutCore(root As XElement)
+        Protected Overridable Sub RestoreLayoutCore(root As XElement, options As OptionsLayoutGrid)
         End Sub
 
         Private Function BuildLayout() As XDocument
@@ -213,7 +213,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return New XDocument(root)
         End Function
 
-        Private Sub ApplyLayout(doc As XDocument)
+        Private Sub ApplyLayout(doc As XDocument, options As OptionsLayoutGrid)
             Dim root = doc.Root
             If root Is Nothing OrElse root.Name.LocalName <> "ViewLayout" Then Return
             Dim version = CStr(root.Attribute("Version"))
@@ -222,7 +222,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             If Not e.Allow Then Return
             BeginUpdate()
             Try
-                RestoreLayoutCore(root)
+                RestoreLayoutCore(root, If(options, OptionsLayout))
             Finally
                 EndUpdate()
             End Try
@@ -238,17 +238,18 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
 
         Public Sub RestoreLayoutFromStream(stream As Stream)
+            RestoreLayoutFromStream(stream, Nothing)
+        End Sub
+
+        ''' <summary>Applies a saved layout; a layout in another format is ignored.</summary>
+        Public Sub RestoreLayoutFromStream(stream As Stream, options As OptionsLayoutGrid)
             Dim doc As XDocument
             Try
                 doc = XDocument.Load(stream)
             Catch ex As Xml.XmlException
                 Return
             End Try
-            ApplyLayout(doc)
-        End Sub
-
-        Public Sub RestoreLayoutFromStream(stream As Stream, options As OptionsLayoutGrid)
-            RestoreLayoutFromStream(stream)
+            ApplyLayout(doc, options)
         End Sub
 
         Public Sub SaveLayoutToXml(xmlFile As String)
@@ -260,14 +261,14 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
 
         Public Sub RestoreLayoutFromXml(xmlFile As String)
-            If Not File.Exists(xmlFile) Then Return
-            Using s = File.OpenRead(xmlFile)
-                RestoreLayoutFromStream(s)
-            End Using
+            RestoreLayoutFromXml(xmlFile, Nothing)
         End Sub
 
         Public Sub RestoreLayoutFromXml(xmlFile As String, options As OptionsLayoutGrid)
-            RestoreLayoutFromXml(xmlFile)
+            If Not File.Exists(xmlFile) Then Return
+            Using s = File.OpenRead(xmlFile)
+                RestoreLayoutFromStream(s, options)
+            End Using
         End Sub
 
         Public Overridable Sub BeginInit() Implements ISupportInitialize.BeginInit

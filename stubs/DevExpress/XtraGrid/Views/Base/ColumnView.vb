@@ -1536,8 +1536,9 @@ Namespace DevExpress.XtraGrid.Views.Base
             Next
         End Sub
 
-        Protected Overrides Sub RestoreLayoutCore(root As XElement)
+        Protected Overrides Sub RestoreLayoutCore(root As XElement, options As OptionsLayoutGrid)
             Dim order As New List(Of KeyValuePair(Of GridColumn, Integer))
+            Dim seen As New HashSet(Of GridColumn)
             fAutoFilter.Clear()
             For Each x In root.Elements("Column")
                 Dim name = CStr(x.Attribute("Name"))
@@ -1545,8 +1546,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                 Dim c = If(Not String.IsNullOrEmpty(name), Columns.ColumnByName(name), Nothing)
                 If c Is Nothing Then c = Columns.FirstOrDefault(Function(k) k.FieldName = field AndAlso (String.IsNullOrEmpty(name) OrElse k.Name = ""))
                 If c Is Nothing Then
-                    If Not OptionsLayout.Columns.AddNewColumns AndAlso Not OptionsLayout.Columns.StoreAllOptions Then Continue For
-                    If CInt(x.Attribute("UnboundType")) = 0 AndAlso String.IsNullOrEmpty(CStr(x.Attribute("UnboundExpression"))) AndAlso String.IsNullOrEmpty(field) Then Continue For
+                    If options.Columns.RemoveOldColumns Then Continue For
                     c = CreateColumn()
                     c.Name = name
                     c.FieldName = field
@@ -1562,7 +1562,13 @@ Namespace DevExpress.XtraGrid.Views.Base
                 c.GroupIndex = CInt(x.Attribute("GroupIndex"))
                 If x.Attribute("AutoFilter") IsNot Nothing Then fAutoFilter(c) = CStr(x.Attribute("AutoFilter"))
                 order.Add(New KeyValuePair(Of GridColumn, Integer)(c, If(CBool(x.Attribute("Visible")), CInt(x.Attribute("VisibleIndex")), -1)))
+                seen.Add(c)
             Next
+            If Not options.Columns.AddNewColumns Then
+                For Each c In Columns.Where(Function(k) Not seen.Contains(k)).ToList()
+                    Columns.Remove(c)
+                Next
+            End If
             For Each kv In order
                 kv.Key.SetVisibleIndexCore(kv.Value)
             Next

@@ -1488,8 +1488,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Next
         End Sub
 
-        Protected Overrides Sub RestoreLayoutCore(root As XElement)
-            MyBase.RestoreLayoutCore(root)
+        Protected Overrides Sub RestoreLayoutCore(root As XElement, options As OptionsLayoutGrid)
+            MyBase.RestoreLayoutCore(root, options)
             Dim find = Function(key As String) If(String.IsNullOrEmpty(key), Nothing, Columns.FirstOrDefault(Function(c) c.Name = key OrElse (c.Name = "" AndAlso c.FieldName = key)))
             Dim v = root.Element("View")
             If v IsNot Nothing Then
