@@ -36,7 +36,7 @@ Namespace DevExpress.XtraEditors.Filtering
         Public ReadOnly Property ColumnCaption As String
         Public ReadOnly Property ColumnType As Type
         Public ReadOnly Property Parent As FilterColumn
-        Public ReadOnly Property Children As IList = New List(Of FilterColumn) Implements ITreeSelectableItem.Children
+        Public ReadOnly Property Children As IList = New List(Of FilterColumn)
 
         Private ReadOnly Property SelectableParent As ITreeSelectableItem Implements ITreeSelectableItem.Parent
             Get
