@@ -1,0 +1,104 @@
+Imports System.IO
+Imports System.Runtime.CompilerServices
+Imports System.Text
+Imports System.Text.RegularExpressions
+Imports DevExpress.Data.Filtering
+
+Namespace Extensions
+    Public Module ExtensionModule
+
+        ''' <summary>Lets a task run on without waiting for it; a failure is logged, not lost.</summary>
+        <Extension>
+        Public Sub DoNotAwait(task As Task)
+            If task Is Nothing Then Return
+            task.ContinueWith(Sub(t) Logging.BmsErrorReport.Report(t.Exception), TaskContinuationOptions.OnlyOnFaulted)
+        End Sub
+
+        ''' <summary>The message of the exception and of each inner exception, one a line.</summary>
+        <Extension>
+        Public Function ToFullMessage(ex As Exception) As String
+            Dim sb As New StringBuilder
+            Dim e = ex
+            While e IsNot Nothing
+                If sb.Length > 0 Then sb.AppendLine()
+                sb.Append(e.Message)
+                e = e.InnerException
+            End While
+            Return sb.ToString
+        End Function
+
+        ''' <summary>The distinct messages of the innermost exceptions, one a line.</summary>
+        <Extension>
+        Public Function ToSummaryMessage(ex As Exception) As String
+            If ex Is Nothing Then Return ""
+            Dim inner As IEnumerable(Of Exception)
+            If TypeOf ex Is AggregateException Then inner = DirectCast(ex, AggregateException).Flatten.InnerExceptions Else inner = {ex}
+            Return String.Join(Environment.NewLine, inner.Select(Function(e) e.GetBaseException.Message).Distinct)
+        End Function
+
+        ''' <summary>Joins a condition onto a criteria (which may be Nothing) with And or Or.</summary>
+        <Extension>
+        Public Function AddWith(criteria As CriteriaOperator, condition As CriteriaOperator, Optional type As GroupOperatorType = GroupOperatorType.And) As CriteriaOperator
+            If criteria Is Nothing Then Return condition
+            If condition Is Nothing Then Return criteria
+            Return New GroupOperator(type, criteria, condition)
+        End Function
+
+        <Extension>
+        Public Function ToOperandValue(Of T)(value As T) As OperandValue
+            Return New OperandValue(value)
+        End Function
+
+        ''' <summary>"VendorServiceProduct" gives "Vendor Service Product"; "ABNNumber" gives "ABN Number".</summary>
+        <Extension>
+        Public Function SplitPascalCaseString(text As String) As String
+            If String.IsNullOrEmpty(text) Then Return text
+            Return Regex.Replace(Regex.Replace(text.Replace("_", " "), "([a-z0-9])([A-Z])", "$1 $2"), "([A-Z]+)([A-Z][a-z])", "$1 $2").Trim
+        End Function
+
+        <Extension>
+        Public Function AsStream(text As String) As MemoryStream
+            Return New MemoryStream(Encoding.UTF8.GetBytes(If(text, "")))
+        End Function
+
+        <Extension>
+        Public Function AsString(stream As MemoryStream) As String
+            Return Encoding.UTF8.GetString(stream.ToArray)
+        End Function
+
+        ''' <summary>The English plural of a word when count is not one ("minute" -> "minutes", "entry" -> "entries").</summary>
+        <Extension>
+        Public Function ToPlural(word As String, count As Integer) As String
+            If count = 1 OrElse String.IsNullOrEmpty(word) Then Return word
+            If Regex.IsMatch(word, "[^aeiou]y$", RegexOptions.IgnoreCase) Then Return word.Substring(0, word.Length - 1) & "ies"
+            If Regex.IsMatch(word, "(s|x|z|ch|sh)$", RegexOptions.IgnoreCase) Then Return word & "es"
+            Return word & "s"
+        End Function
+
+        <Extension>
+        Public Function ToFileSizeDisplay(bytes As Long) As String
+            Dim units = {"bytes", "KB", "MB", "GB", "TB"}
+            Dim size As Double = bytes
+            Dim i = 0
+            While Math.Abs(size) >= 1024 AndAlso i < units.Length - 1
+                size /= 1024
+                i += 1
+            End While
+            Return If(i = 0, $"{bytes} bytes", $"{size:0.##} {units(i)}")
+        End Function
+
+        <Extension>
+        Public Function ToFileSizeDisplay(bytes As Integer) As String
+            Return CLng(bytes).ToFileSizeDisplay
+        End Function
+
+        ''' <summary>The MD5 hash of the text's UTF-8 bytes as 32 lower-case hex digits.</summary>
+        <Extension>
+        Public Function ToMD5Hash(text As String) As String
+            Using md5 = System.Security.Cryptography.MD5.Create
+                Return String.Concat(md5.ComputeHash(Encoding.UTF8.GetBytes(If(text, ""))).Select(Function(b) b.ToString("x2")))
+            End Using
+        End Function
+
+    End Module
+End Namespace
