@@ -330,7 +330,7 @@ Partial Public Class frmUploadAttachment
             ' With a parent form, the helper runs the upload and calls TransferComplete back.
             ' Without one, the dialog shows its own transfer progress.
             If fParentForm IsNot Nothing Then
-                AttachmentHelper.UploadFile(FileServer, FileStream, New AttachmentFileInfo(fLinkType, fLinkID, fFilename), fParentForm, AddressOf TransferComplete)
+                AttachmentHelper.UploadFile(FileServer, FileStream, New AttachmentFileInfo(fLinkType, fLinkID, fFilename), fParentForm, AddressOf TransferComplete, AddressOf TransferComplete)
                 Me.Hide()
             Else
                 fileTransfer.Transfer = New FileTransferUpload(FileServer, FileStream, New AttachmentFileInfo(fLinkType, fLinkID, fFilename))

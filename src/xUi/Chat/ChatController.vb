@@ -20,6 +20,9 @@ Public Class ChatController
         MyBase.New()
 
         fClient = client
+        AddHandler client.ChatMessageReceived, AddressOf Client_ChatMessageReceived
+        AddHandler client.UserConnected, AddressOf Client_UserConnected
+        AddHandler client.UserDisconnected, AddressOf Client_UserDisconnected
 
         ' The user's security info is looked up once, here, and OwnerUser reads from this cached
         ' value.

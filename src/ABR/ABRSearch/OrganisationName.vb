@@ -1,0 +1,5 @@
+Namespace ABR.ABRSearch
+    Public Class OrganisationName
+        Inherits Organisation
+    End Class
+End Namespace

@@ -1,0 +1,3 @@
+Namespace Communication.SignalR
+    Public Delegate Sub ChatMessageReceivedEventHandler(sender As Object, message As ChatMessageModel)
+End Namespace

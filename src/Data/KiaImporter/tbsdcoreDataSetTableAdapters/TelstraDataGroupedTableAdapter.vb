@@ -1,0 +1,13 @@
+Namespace Data.KiaImporter.tbsdcoreDataSetTableAdapters
+    Public Class TelstraDataGroupedTableAdapter
+        Inherits MdbTableAdapter
+
+        Public Sub New(connection As OleDbConnection)
+            MyBase.New(connection)
+        End Sub
+
+        Public Function FillByWhere(table As tbsdcoreDataSet.TelstraDataGroupedDataTable, where As String) As Integer
+            Return Fill(table, where)
+        End Function
+    End Class
+End Namespace
