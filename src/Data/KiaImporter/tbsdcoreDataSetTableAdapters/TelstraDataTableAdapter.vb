@@ -2,6 +2,10 @@ Namespace Data.KiaImporter.tbsdcoreDataSetTableAdapters
     Public Class TelstraDataTableAdapter
         Inherits MdbTableAdapter
 
+        Public Sub New()
+            MyBase.New(Nothing)
+        End Sub
+
         Public Sub New(connection As OleDbConnection)
             MyBase.New(connection)
         End Sub
