@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A set of custom field values to start records of a kind with.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class ItemValueTemplate
         Inherits BaseObjectWithID
 
@@ -48,21 +49,9 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
-            Public ReadOnly Property LinkType As OperandProperty
-                Get
-                    Return P("LinkType")
-                End Get
-            End Property
-            Public ReadOnly Property Values As OperandProperty
-                Get
-                    Return P("Values")
-                End Get
-            End Property
+            Public ReadOnly Title As OperandProperty = P("Title")
+            Public ReadOnly LinkType As OperandProperty = P("LinkType")
+            Public ReadOnly Values As OperandProperty = P("Values")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A product clients hold or are sold.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class Product
         Inherits BaseObjectWithID
 
@@ -61,16 +62,8 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
-            Public ReadOnly Property CommissionCode As OperandProperty
-                Get
-                    Return P("CommissionCode")
-                End Get
-            End Property
+            Public ReadOnly Title As OperandProperty = P("Title")
+            Public ReadOnly CommissionCode As OperandProperty = P("CommissionCode")
             Public ReadOnly Property Descriptor As VendorServiceProductDescriptor.FieldsClass
                 Get
                     Return New VendorServiceProductDescriptor.FieldsClass(GetNestedName("Descriptor"))

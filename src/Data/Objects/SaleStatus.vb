@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A stage of a sale; sold stages count as sold.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class SaleStatus
         Inherits BaseObjectWithID
 
@@ -51,21 +52,9 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
-            Public ReadOnly Property IsSold As OperandProperty
-                Get
-                    Return P("IsSold")
-                End Get
-            End Property
-            Public ReadOnly Property SortOrder As OperandProperty
-                Get
-                    Return P("SortOrder")
-                End Get
-            End Property
+            Public ReadOnly Title As OperandProperty = P("Title")
+            Public ReadOnly IsSold As OperandProperty = P("IsSold")
+            Public ReadOnly SortOrder As OperandProperty = P("SortOrder")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A company parts are bought from.</summary>
     <ComponentModel.DefaultProperty("Company")>
+    <SortField("Company")>
     Public Class Supplier
         Inherits BaseObjectWithID
 
@@ -51,16 +52,8 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Company As OperandProperty
-                Get
-                    Return P("Company")
-                End Get
-            End Property
-            Public ReadOnly Property PartAlertNote As OperandProperty
-                Get
-                    Return P("PartAlertNote")
-                End Get
-            End Property
+            Public ReadOnly Company As OperandProperty = P("Company")
+            Public ReadOnly PartAlertNote As OperandProperty = P("PartAlertNote")
             Public ReadOnly Property Vendor As Vendor.FieldsClass
                 Get
                     Return New Vendor.FieldsClass(GetNestedName("Vendor"))

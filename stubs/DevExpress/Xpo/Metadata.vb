@@ -306,7 +306,7 @@ Namespace DevExpress.Xpo.Metadata
 
         Public ReadOnly Property DisplayName As String
             Get
-                Dim d = TryCast(FindAttributeInfo(GetType(DisplayNameAttribute)), DisplayNameAttribute)
+                Dim d = TryCast(FindAttributeInfo(GetType(System.ComponentModel.DisplayNameAttribute)), System.ComponentModel.DisplayNameAttribute)
                 Return If(d IsNot Nothing AndAlso Not String.IsNullOrEmpty(d.DisplayName), d.DisplayName, Name)
             End Get
         End Property
@@ -362,6 +362,23 @@ Namespace DevExpress.Xpo.Metadata
         Public ReadOnly Property IsAssociationList As Boolean
             Get
                 Return IsCollection AndAlso IsAssociation
+            End Get
+        End Property
+
+        Public ReadOnly Property IsManyToMany As Boolean
+            Get
+                If Not IsAssociationList Then Return False
+                Dim other = GetAssociatedMember()
+                Return other IsNot Nothing AndAlso other.IsCollection
+            End Get
+        End Property
+
+        ''' <summary>Which end of a many-to-many association this is (the store keeps links as A-B pairs).</summary>
+        Friend ReadOnly Property IsSideA As Boolean
+            Get
+                Dim other = GetAssociatedMember()
+                Dim mine = PropertyInfo.DeclaringType.FullName & "." & Name
+                Return other Is Nothing OrElse String.CompareOrdinal(mine, other.PropertyInfo.DeclaringType.FullName & "." & other.Name) <= 0
             End Get
         End Property
 

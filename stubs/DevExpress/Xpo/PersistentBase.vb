@@ -4,7 +4,7 @@ Imports DevExpress.Xpo.Metadata
 
 Namespace DevExpress.Xpo
 
-    <NonPersistent>
+    <NonPersistent, TypeDescriptionProvider(GetType(Helpers.XPTypeDescriptionProvider))>
     Public MustInherit Class PersistentBase
         Implements INotifyPropertyChanged, IXPClassInfoProvider, ISessionProvider, IEvaluatorSource
 
@@ -18,6 +18,8 @@ Namespace DevExpress.Xpo
         Public Sub New(session As Session)
             fSession = If(session, XpoDefault.Session)
             If fSession.ConstructingForLoad Then
+                ' Consumed here, so objects the constructor itself creates are new objects.
+                fSession.ConstructingForLoad = False
                 fLoading = 1
             Else
                 fSession.RegisterNewObject(Me)
@@ -163,10 +165,15 @@ Namespace DevExpress.Xpo
         Protected Function GetCollection(Of T)(propertyName As String) As XPCollection(Of T)
             Dim c As XPBaseCollection = Nothing
             If Not fCollections.TryGetValue(propertyName, c) Then
-                c = New XPCollection(Of T)(fSession, Me, ClassInfo.GetMember(propertyName))
+                c = CreateCollection(Of T)(ClassInfo.GetMember(propertyName))
                 fCollections(propertyName) = c
             End If
             Return DirectCast(c, XPCollection(Of T))
+        End Function
+
+        ''' <summary>Makes the collection GetCollection hands out; override to use a subclass of XPCollection(Of T).</summary>
+        Protected Overridable Function CreateCollection(Of T)([property] As XPMemberInfo) As XPCollection(Of T)
+            Return New XPCollection(Of T)(fSession, Me, [property])
         End Function
 
         Protected Function GetCollection(propertyName As String) As XPCollection

@@ -24,7 +24,7 @@ Namespace DevExpress.Xpo
         Inherits Component
 
         Friend ConstructingForLoad As Boolean
-        Private ReadOnly identity As New Dictionary(Of String, PersistentBase)
+        Private ReadOnly identity As New Dictionary(Of String, List(Of PersistentBase))
         Private ReadOnly toSave As New List(Of PersistentBase)
         Private ReadOnly toDelete As New List(Of PersistentBase)
         Private ReadOnly newObjects As New HashSet(Of Object)(RefComparer.Instance)
@@ -78,8 +78,6 @@ Namespace DevExpress.Xpo
             End Get
         End Property
 
-        Public Property LockingOption As Integer
-        Public Property OptimisticLockingReadBehavior As Integer
 
 #Region "Class info"
         Public Function GetClassInfo(Of T)() As XPClassInfo
@@ -100,8 +98,19 @@ Namespace DevExpress.Xpo
 #End Region
 
 #Region "Identity and loading"
-        Private Shared Function IdKey(ci As XPClassInfo, key As Object) As String
-            Return ci.KeyRoot.FullName & "|" & ObjectStore.ToText(key)
+        Private Shared Function IdKey(key As Object) As String
+            Return ObjectStore.ToText(key)
+        End Function
+
+        ''' <summary>The loaded object of the class (or a descendant) with the key; classes may reuse each other's keys.</summary>
+        Private Function FindLoaded(classType As Type, key As Object) As PersistentBase
+            Dim list As List(Of PersistentBase) = Nothing
+            If identity.TryGetValue(IdKey(key), list) Then
+                For Each o In list
+                    If classType.IsInstanceOfType(o) Then Return o
+                Next
+            End If
+            Return Nothing
         End Function
 
         Private Shared Function IsEmptyKey(key As Object) As Boolean
@@ -119,15 +128,21 @@ Namespace DevExpress.Xpo
             Dim ci = obj.ClassInfo
             If ci.KeyProperty Is Nothing Then Return
             Dim key = ci.GetId(obj)
-            If Not IsEmptyKey(key) Then identity(IdKey(ci, key)) = obj
+            If IsEmptyKey(key) Then Return
+            Dim list As List(Of PersistentBase) = Nothing
+            If Not identity.TryGetValue(IdKey(key), list) Then
+                list = New List(Of PersistentBase)
+                identity(IdKey(key)) = list
+            End If
+            list.RemoveAll(Function(o) o.GetType() Is obj.GetType())
+            list.Add(obj)
         End Sub
 
         Private Sub UnregisterIdentity(obj As PersistentBase)
             Dim ci = obj.ClassInfo
             If ci.KeyProperty Is Nothing Then Return
-            Dim k = IdKey(ci, ci.GetId(obj))
-            Dim found As PersistentBase = Nothing
-            If identity.TryGetValue(k, found) AndAlso found Is obj Then identity.Remove(k)
+            Dim list As List(Of PersistentBase) = Nothing
+            If identity.TryGetValue(IdKey(ci.GetId(obj)), list) Then list.Remove(obj)
         End Sub
 
         ''' <summary>Makes an object for loading: no AfterConstruction, not counted as new.</summary>
@@ -193,8 +208,8 @@ Namespace DevExpress.Xpo
         Friend Function LoadFromRecord(concreteType As Type, record As Dictionary(Of String, Object)) As PersistentBase
             Dim ci = Dictionary.GetClassInfo(concreteType)
             Dim key = record(ci.KeyProperty.Name)
-            Dim existing As PersistentBase = Nothing
-            If identity.TryGetValue(IdKey(ci, key), existing) Then Return existing
+            Dim existing = FindLoaded(concreteType, key)
+            If existing IsNot Nothing Then Return existing
             Dim obj = CreateForLoad(concreteType)
             obj.fLoading += 1
             ci.KeyProperty.SetValue(obj, key)
@@ -224,6 +239,22 @@ Namespace DevExpress.Xpo
             Return result
         End Function
 
+        ''' <summary>The objects whose reference (refMember) points to the owner: the collection end of a one-to-many association.</summary>
+        Friend Overridable Function LoadAssociation(owner As PersistentBase, member As XPMemberInfo, refMember As XPMemberInfo) As List(Of Object)
+            Return QueryObjects(member.CollectionElementType, Nothing, True).Where(Function(o) refMember.GetValue(o) Is owner).ToList()
+        End Function
+
+        ''' <summary>The objects on the other end of a many-to-many association of the owner.</summary>
+        Friend Overridable Function LoadManyToMany(owner As PersistentBase, member As XPMemberInfo) As List(Of Object)
+            Dim result As New List(Of Object)
+            If IsNewObject(owner) Then Return result
+            For Each k In ObjectStore.Instance.LinkedKeys(member.AssociationName, member.IsSideA, ObjectStore.ToText(owner.ClassInfo.GetId(owner)))
+                Dim o = TryCast(GetObjectByKey(member.CollectionElementType, k), PersistentBase)
+                If o IsNot Nothing AndAlso Not o.IsDeleted Then result.Add(o)
+            Next
+            Return result
+        End Function
+
         Friend Overridable Sub ReloadFromSource(obj As PersistentBase)
             Dim ci = obj.ClassInfo
             Dim concrete As Type = Nothing
@@ -242,8 +273,8 @@ Namespace DevExpress.Xpo
             Catch ex As FormatException
                 Return Nothing
             End Try
-            Dim found As PersistentBase = Nothing
-            If identity.TryGetValue(IdKey(classInfo, key), found) AndAlso classInfo.ClassType.IsInstanceOfType(found) Then Return found
+            Dim found = FindLoaded(classInfo.ClassType, key)
+            If found IsNot Nothing Then Return found
             Return FetchByKey(classInfo, key)
         End Function
 
@@ -482,6 +513,9 @@ Namespace DevExpress.Xpo
                             Delete(item)
                         ElseIf other IsNot Nothing AndAlso Not other.IsCollection AndAlso other.GetValue(item) Is obj Then
                             other.SetValue(item, Nothing)
+                        ElseIf other IsNot Nothing AndAlso other.IsCollection Then
+                            DirectCast(other.GetValue(item), XPBaseCollection).BaseRemove(obj)
+                            MarkChanged(DirectCast(item, PersistentBase))
                         End If
                     Next
                 ElseIf m.IsAssociation AndAlso m.ReferenceType IsNot Nothing Then
@@ -581,8 +615,19 @@ Namespace DevExpress.Xpo
                     store.Write(o.GetType(), ci.GetId(o), record)
                     RegisterIdentity(o)
                 Next
+                For Each o In saved
+                    For Each m In o.ClassInfo.Members
+                        Dim c As XPBaseCollection = Nothing
+                        If Not m.IsManyToMany OrElse Not o.fCollections.TryGetValue(m.Name, c) OrElse c.LoadedObjects Is Nothing Then Continue For
+                        Dim keys = c.LoadedObjects.OfType(Of PersistentBase)().Where(Function(x) Not x.IsDeleted AndAlso Not IsEmptyKey(x.ClassInfo.GetId(x))).Select(Function(x) ObjectStore.ToText(x.ClassInfo.GetId(x)))
+                        store.SetLinks(m.AssociationName, m.IsSideA, ObjectStore.ToText(o.ClassInfo.GetId(o)), keys.ToList())
+                    Next
+                Next
                 For Each o In toDelete
                     store.Remove(o.GetType(), o.ClassInfo.GetId(o))
+                    For Each m In o.ClassInfo.Members
+                        If m.IsManyToMany Then store.SetLinks(m.AssociationName, m.IsSideA, ObjectStore.ToText(o.ClassInfo.GetId(o)), New String() {})
+                    Next
                     UnregisterIdentity(o)
                 Next
             End SyncLock
@@ -648,7 +693,7 @@ Namespace DevExpress.Xpo
         End Sub
 
         Friend Sub ResetCollections()
-            For Each o In identity.Values.ToList()
+            For Each o In identity.Values.SelectMany(Function(l) l).ToList()
                 o.ResetCollections()
             Next
             For Each o In newObjects
@@ -661,7 +706,7 @@ Namespace DevExpress.Xpo
         End Sub
 
         Public Function GetLoadedObjects(classInfo As XPClassInfo) As ICollection
-            Return identity.Values.Where(Function(o) classInfo.ClassType.IsInstanceOfType(o)).ToList()
+            Return identity.Values.SelectMany(Function(l) l).Where(Function(o) classInfo.ClassType.IsInstanceOfType(o)).ToList()
         End Function
 
         Public Function BeginNestedUnitOfWork() As NestedUnitOfWork
@@ -766,6 +811,26 @@ Namespace DevExpress.Xpo
             End Try
         End Sub
 
+        ''' <summary>The parent's collection mapped into this unit, then adjusted by the references changed here.</summary>
+        Friend Overrides Function LoadAssociation(owner As PersistentBase, member As XPMemberInfo, refMember As XPMemberInfo) As List(Of Object)
+            Dim p As PersistentBase = Nothing
+            Dim result As New List(Of Object)
+            If toParent.TryGetValue(owner, p) Then
+                result.AddRange(DirectCast(member.GetValue(p), IEnumerable).Cast(Of Object)().Select(Function(o) GetNestedObject(o)))
+            End If
+            Dim ci = member.CollectionElementType
+            For Each o In toParent.Keys.Concat(PendingNew).ToList()
+                If ci.ClassType.IsInstanceOfType(o) AndAlso Not result.Contains(o) Then result.Add(o)
+            Next
+            Return result.Where(Function(o) Not DirectCast(o, PersistentBase).IsDeleted AndAlso refMember.GetValue(o) Is owner).ToList()
+        End Function
+
+        Friend Overrides Function LoadManyToMany(owner As PersistentBase, member As XPMemberInfo) As List(Of Object)
+            Dim p As PersistentBase = Nothing
+            If Not toParent.TryGetValue(owner, p) Then Return New List(Of Object)
+            Return DirectCast(member.GetValue(p), IEnumerable).Cast(Of Object)().Select(Function(o) GetNestedObject(o)).ToList()
+        End Function
+
         Public Overrides Function IsNewObject(theObject As Object) As Boolean
             If MyBase.IsNewObject(theObject) Then Return True
             Dim p As PersistentBase = Nothing
@@ -786,6 +851,14 @@ Namespace DevExpress.Xpo
                 Dim p = toParent(n)
                 CopyValues(n, p, AddressOf GetParentObject)
                 Parent.MarkChanged(p)
+            Next
+            For Each n In saved
+                For Each m In n.ClassInfo.Members
+                    Dim c As XPBaseCollection = Nothing
+                    If Not m.IsManyToMany OrElse Not n.fCollections.TryGetValue(m.Name, c) OrElse c.LoadedObjects Is Nothing Then Continue For
+                    Dim items = c.LoadedObjects.Where(Function(x) Not DirectCast(x, PersistentBase).IsDeleted).Select(Function(x) GetParentObject(x)).Where(Function(x) x IsNot Nothing).ToList()
+                    DirectCast(m.GetValue(toParent(n)), XPBaseCollection).SetLinkedObjects(items)
+                Next
             Next
             For Each n In PendingDeletes.ToList()
                 Dim p As PersistentBase = Nothing
