@@ -17,5 +17,34 @@ Namespace Communication
         Public Function GetRelativePath() As String Implements IFileInfo.GetRelativePath
             Return RemoteFileName
         End Function
+
+        ''' <summary>
+        ''' Downloads the file from the file server into its local copy (Paths.GetLocalFilePath), then runs
+        ''' successAction, or failureAction when the download fails or is cancelled.
+        ''' </summary>
+        Public Sub DownloadToLocal(successAction As Action, failureAction As Action)
+            Dim transfer As New FileTransferDownload(CommunicationModule.FileServer, New IO.FileStream(Paths.DataPathsModule.GetLocalFilePath(Me), IO.FileMode.Create), Me)
+            AddHandler transfer.StateChanged, Sub()
+                                                  Select Case transfer.State
+                                                      Case FileTransferBase.FileTransferState.Complete
+                                                          transfer.LocalStream.Close()
+                                                          successAction?.Invoke()
+                                                      Case FileTransferBase.FileTransferState.Failed, FileTransferBase.FileTransferState.Aborted
+                                                          transfer.LocalStream.Close()
+                                                          failureAction?.Invoke()
+                                                  End Select
+                                              End Sub
+            transfer.Start()
+        End Sub
+
+        ''' <summary>Opens the local copy with the program the desktop associates with it.</summary>
+        Public Function RunFile() As xUtils.xBoolean
+            Try
+                Process.Start(New ProcessStartInfo(Paths.DataPathsModule.GetLocalFilePath(Me)) With {.UseShellExecute = True})
+                Return New xUtils.xBoolean(True)
+            Catch ex As Exception
+                Return New xUtils.xBoolean(ex)
+            End Try
+        End Function
     End Class
 End Namespace

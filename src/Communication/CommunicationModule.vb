@@ -13,6 +13,18 @@ Namespace Communication
         ''' <summary>Nothing until the program has signed in to the application server.</summary>
         Public Shared Property CurrentBmsClient As BmsClient
 
+        ''' <summary>The file server the program's transfers use; by default the stand-in over the folder of the FileServerFolder setting.</summary>
+        Public Shared Property FileServer As IBmsClientIo
+            Get
+                If fFileServer Is Nothing Then fFileServer = New BmsClientIo()
+                Return fFileServer
+            End Get
+            Set(value As IBmsClientIo)
+                fFileServer = value
+            End Set
+        End Property
+        Private Shared fFileServer As IBmsClientIo
+
         ''' <summary>An appSettings value, or defaultValue when the setting is missing or empty.</summary>
         Public Shared Function Setting(key As String, defaultValue As String) As String
             Dim v = ConfigurationManager.AppSettings(key)
