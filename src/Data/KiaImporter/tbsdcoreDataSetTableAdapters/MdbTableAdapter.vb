@@ -7,15 +7,16 @@ Namespace Data.KiaImporter.tbsdcoreDataSetTableAdapters
 
         Public Shared MdbExportPath As String = "mdb-export"
 
-        Protected Sub New(connection As OleDbConnection)
+        Protected Sub New(connection As Object)
             Me.Connection = connection
         End Sub
 
-        Public Property Connection As OleDbConnection
+        ''' <summary>The KIA connection (KiaImporter.OleDbConnection here, as OleDb is missing under Mono); only its DataSource is read.</summary>
+        Public Property Connection As Object
 
         ''' <summary>Loads the Access table of the same name, keeps the rows the filter (DataTable.Select syntax) matches, and returns their number.</summary>
         Protected Function Fill(table As DataTable, where As String) As Integer
-            Dim psi As New ProcessStartInfo(MdbExportPath, $"-D ""%Y-%m-%d %H:%M:%S"" ""{Connection.DataSource}"" ""{table.TableName}""") With {
+            Dim psi As New ProcessStartInfo(MdbExportPath, $"-D ""%Y-%m-%d %H:%M:%S"" ""{CStr(Connection.DataSource)}"" ""{table.TableName}""") With {
                 .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True, .StandardOutputEncoding = Encoding.UTF8}
             Dim csv As String, errors As String
             Using p = Process.Start(psi)
