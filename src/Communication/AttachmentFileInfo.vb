@@ -1,6 +1,6 @@
 Namespace Communication
     ''' <summary>Where an attachment of a record is kept on the file server: {record type}/{record id}/{file name}.</summary>
-    Public Class AttachmentFileInfo
+    Partial Public Class AttachmentFileInfo
         Implements IFileInfo
 
         Public Sub New(linkType As Data.AttachmentType, linkId As Integer, fileName As String)
@@ -36,15 +36,5 @@ Namespace Communication
                                               End Sub
             transfer.Start()
         End Sub
-
-        ''' <summary>Opens the local copy with the program the desktop associates with it.</summary>
-        Public Function RunFile() As xUtils.xBoolean
-            Try
-                Process.Start(New ProcessStartInfo(Paths.DataPathsModule.GetLocalFilePath(Me)) With {.UseShellExecute = True})
-                Return New xUtils.xBoolean(True)
-            Catch ex As Exception
-                Return New xUtils.xBoolean(ex)
-            End Try
-        End Function
     End Class
 End Namespace
