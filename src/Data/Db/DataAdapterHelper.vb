@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports Belnorex.Data.KiaImporter
 Imports Belnorex.Data.KiaImporter.tbsdcoreDataSetTableAdapters
 
 Namespace Data.Db

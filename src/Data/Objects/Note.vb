@@ -254,12 +254,12 @@ Namespace Data.Objects
         ''' <summary>The e-mail body sent for this note, with the sender's comment first.</summary>
         Public Function GetNotificationText(comment As String) As String
             Dim sb As New Text.StringBuilder
-            If Not String.IsNullOrWhiteSpace(comment) Then sb.Append($"<p>{Net.WebUtility.HtmlEncode(comment)}</p><hr>")
-            sb.Append($"<p><b>{Net.WebUtility.HtmlEncode(NoteTitle)}</b><br>")
-            sb.Append($"By {Net.WebUtility.HtmlEncode(NoteBy?.Fullname)} on {CreatedOn:dd-MMM-yy}</p>")
-            If Sale IsNot Nothing Then sb.Append($"<p>Sale {Sale.ID} - {Net.WebUtility.HtmlEncode(Sale.Client?.DisplayName)}</p>")
-            sb.Append($"<p>{Net.WebUtility.HtmlEncode(Notes)?.Replace(vbLf, "<br>")}</p>")
-            If ReminderDue.HasValue Then sb.Append($"<p>Reminder for {Net.WebUtility.HtmlEncode(ReminderFor?.Fullname)} due {ReminderDue:dd-MMM-yy}: {Net.WebUtility.HtmlEncode(ReminderAction)}</p>")
+            If Not String.IsNullOrWhiteSpace(comment) Then sb.Append($"<p>{System.Net.WebUtility.HtmlEncode(comment)}</p><hr>")
+            sb.Append($"<p><b>{System.Net.WebUtility.HtmlEncode(NoteTitle)}</b><br>")
+            sb.Append($"By {System.Net.WebUtility.HtmlEncode(NoteBy?.Fullname)} on {CreatedOn:dd-MMM-yy}</p>")
+            If Sale IsNot Nothing Then sb.Append($"<p>Sale {Sale.ID} - {System.Net.WebUtility.HtmlEncode(Sale.Client?.DisplayName)}</p>")
+            sb.Append($"<p>{System.Net.WebUtility.HtmlEncode(Notes)?.Replace(vbLf, "<br>")}</p>")
+            If ReminderDue.HasValue Then sb.Append($"<p>Reminder for {System.Net.WebUtility.HtmlEncode(ReminderFor?.Fullname)} due {ReminderDue:dd-MMM-yy}: {System.Net.WebUtility.HtmlEncode(ReminderAction)}</p>")
             Return sb.ToString()
         End Function
 

@@ -194,12 +194,12 @@ Namespace Data.Objects
         ''' <summary>The e-mail body sent for this qualification, with the sender's comment first.</summary>
         Public Function GetNotificationText(comment As String) As String
             Dim sb As New Text.StringBuilder
-            If Not String.IsNullOrWhiteSpace(comment) Then sb.Append($"<p>{Net.WebUtility.HtmlEncode(comment)}</p><hr>")
-            sb.Append($"<p><b>Service qualification - {Net.WebUtility.HtmlEncode(Category?.Title)}</b><br>")
-            sb.Append($"Site: {Net.WebUtility.HtmlEncode(Site?.DisplayName)}<br>")
-            If Sale IsNot Nothing Then sb.Append($"Sale {Sale.ID} - {Net.WebUtility.HtmlEncode(Sale.Client?.DisplayName)}<br>")
+            If Not String.IsNullOrWhiteSpace(comment) Then sb.Append($"<p>{System.Net.WebUtility.HtmlEncode(comment)}</p><hr>")
+            sb.Append($"<p><b>Service qualification - {System.Net.WebUtility.HtmlEncode(Category?.Title)}</b><br>")
+            sb.Append($"Site: {System.Net.WebUtility.HtmlEncode(Site?.DisplayName)}<br>")
+            If Sale IsNot Nothing Then sb.Append($"Sale {Sale.ID} - {System.Net.WebUtility.HtmlEncode(Sale.Client?.DisplayName)}<br>")
             sb.Append($"Status: {Status}<br>Estimated costs: {EstimatedCosts:c2} ({CostApproval})</p>")
-            If Not String.IsNullOrEmpty(ResultDetails) Then sb.Append($"<p>{Net.WebUtility.HtmlEncode(ResultDetails)}</p>")
+            If Not String.IsNullOrEmpty(ResultDetails) Then sb.Append($"<p>{System.Net.WebUtility.HtmlEncode(ResultDetails)}</p>")
             Return sb.ToString()
         End Function
 
