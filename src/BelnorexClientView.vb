@@ -106,13 +106,13 @@ Partial Public Class BelnorexClientView : Inherits xUi.BaseControl : Implements 
         End Get
     End Property
 
-    Public ReadOnly Property MaxSize As Drawing.Size Implements IXtraResizableControl.MaxSize
+    Public ReadOnly Property MaxSize As System.Drawing.Size Implements IXtraResizableControl.MaxSize
         Get
             Return _CurrentSize
         End Get
     End Property
 
-    Public ReadOnly Property MinSize As Drawing.Size Implements IXtraResizableControl.MinSize
+    Public ReadOnly Property MinSize As System.Drawing.Size Implements IXtraResizableControl.MinSize
         Get
             Return _CurrentSize
         End Get

@@ -234,7 +234,7 @@ Public Class XtraInputBoxHelper
         Dim edit = New MemoEdit()
         ' A height of 200 keeps several lines visible, while a width of 0 leaves the width
         ' unconstrained.
-        edit.MinimumSize = New Drawing.Size(0, 200)
+        edit.MinimumSize = New System.Drawing.Size(0, 200)
         args.Editor = edit
         args.DefaultResponse = startValue
         Return XtraInputBox.Show(args)

@@ -224,7 +224,7 @@ Namespace Extensions
         ''' Break a string into lines with no line longer than <paramref name="pixels"/> long, respecting word wrapping.
         ''' </summary>
         <Extension()>
-        Public Function WrapText(text As String, pixels As Double, font As Drawing.Font) As String
+        Public Function WrapText(text As String, pixels As Double, font As System.Drawing.Font) As String
             ' Only single spaces separate words. Consecutive spaces give empty words, and each one
             ' still adds a space's width.
             Dim words As String() = text.Split(New String() {" "}, StringSplitOptions.None)

@@ -396,7 +396,7 @@ Namespace xUi
             End Set
         End Property
 
-        Private _iconPNG As Drawing.Image
+        Private _iconPNG As System.Drawing.Image
         Public Property IconPNG As Image
             Get
                 Return _iconPNG

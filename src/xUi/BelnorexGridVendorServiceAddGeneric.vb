@@ -89,11 +89,11 @@ Partial Public Class BelnorexGridVendorServiceAddGeneric
 
 		Me.FutureAppearance.ForeColor = skin.TranslateColor(System.Drawing.SystemColors.GrayText)
 		Me.ObsoleteAppearance.ForeColor = skin.TranslateColor(System.Drawing.SystemColors.GrayText)
-		Me.ObsoleteAppearance.FontStyleDelta = Drawing.FontStyle.Regular
+		Me.ObsoleteAppearance.FontStyleDelta = System.Drawing.FontStyle.Regular
 
         ' The designer opens on Search; the control starts on the Select tab.
         Me.tgMain.SelectedTabPage = Me.tabSelect
-        Me.FutureAppearance.FontStyleDelta = Drawing.FontStyle.Italic
+        Me.FutureAppearance.FontStyleDelta = System.Drawing.FontStyle.Italic
 
         With Me.sluProduct.Properties
             .DisplayMember = VendorServiceProduct.Fields.Title.PropertyName

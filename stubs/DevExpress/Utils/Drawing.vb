@@ -91,6 +91,12 @@ Namespace DevExpress.Utils.Drawing
     End Class
 
     Public Class GraphicsPaint
+        Public Sub FillRectangle(cache As GraphicsCache, appearance As AppearanceObject, bounds As Rectangle)
+            appearance?.FillRectangle(cache, bounds)
+        End Sub
+        Public Sub DrawString(cache As GraphicsCache, text As String, font As Font, brush As Brush, bounds As Rectangle, format As StringFormat)
+            cache.Graphics.DrawString(text, font, brush, bounds, format)
+        End Sub
         ''' <summary>Draws image number index of an ImageList, ImageCollection or Image list.</summary>
         Public Sub DrawImage(cache As GraphicsCache, images As Object, index As Integer, r As Rectangle, enabled As Boolean)
             Dim img As Image = Nothing
@@ -154,6 +160,7 @@ Namespace DevExpress.Utils.Drawing
         Public Property Cache As GraphicsCache
         Public Property Bounds As Rectangle
         Public Property State As ObjectState
+        Public ReadOnly Property Paint As New GraphicsPaint
         Public ReadOnly Property Graphics As Graphics
             Get
                 Return Cache?.Graphics

@@ -51,6 +51,13 @@ Namespace DevExpress.XtraEditors
         UseEditorWidth
         ContentWidth
     End Enum
+    Public Enum PopupCloseMode
+        Normal = 0
+        Immediate
+        Cancel
+        CloseUpKey
+        ButtonClick
+    End Enum
     Public Enum SplitCollapsePanel
         None = 0
         Panel1
@@ -825,6 +832,21 @@ Namespace DevExpress.XtraEditors
         Public Sub EndInit() Implements ISupportInitialize.EndInit
             ApplyPosition()
         End Sub
+    End Class
+
+    ''' <summary>Display texts of enum values (the Description attribute, else the name).</summary>
+    Public NotInheritable Class EnumDisplayTextHelper
+        Private Sub New()
+        End Sub
+        Public Shared Function GetDisplayText(value As Object) As String
+            If value Is Nothing Then Return String.Empty
+            If TypeOf value Is [Enum] Then
+                Dim fi = value.GetType().GetField(value.ToString())
+                Dim d = TryCast(fi?.GetCustomAttributes(GetType(DescriptionAttribute), False).FirstOrDefault(), DescriptionAttribute)
+                If d IsNot Nothing Then Return d.Description
+            End If
+            Return value.ToString()
+        End Function
     End Class
 
     Public Enum SplitFixedPanel

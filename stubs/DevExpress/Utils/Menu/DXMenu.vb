@@ -30,12 +30,16 @@ Namespace DevExpress.Utils.Menu
             Me.Caption = caption
         End Sub
         Public Sub New(caption As String, click As EventHandler)
-            Me.New(caption, click, Nothing)
+            Me.New(caption, click, CType(Nothing, Image))
         End Sub
         Public Sub New(caption As String, click As EventHandler, image As Image)
             Me.Caption = caption
             If click IsNot Nothing Then AddHandler Me.Click, click
             Me.ImageOptions.Image = image
+        End Sub
+        Public Sub New(caption As String, click As EventHandler, svgImage As Svg.SvgImage)
+            Me.New(caption, click, CType(Nothing, Image))
+            ImageOptions.SvgImage = svgImage
         End Sub
         Public Sub New(caption As String, click As EventHandler, image As Image, priority As DXMenuItemPriority)
             Me.New(caption, click, image)

@@ -105,14 +105,6 @@ Namespace DevExpress.XtraEditors.Controls
         Grayed
     End Enum
 
-    Public Enum PopupCloseMode
-        Normal = 0
-        Immediate
-        Cancel
-        CloseUpKey
-        ButtonClick
-    End Enum
-
     Public Enum SearchMode
         OnlyInPopup = 0
         AutoComplete
@@ -315,20 +307,6 @@ Namespace DevExpress.XtraEditors.Controls
         Public Overrides Function ToString() As String
             Return If(fCaption <> String.Empty, fCaption, fKind.ToString())
         End Function
-    End Class
-
-    Public Class ClearButton
-        Inherits EditorButton
-        Public Sub New()
-            MyBase.New(ButtonPredefines.Clear)
-        End Sub
-    End Class
-
-    Public Class SearchButton
-        Inherits EditorButton
-        Public Sub New()
-            MyBase.New(ButtonPredefines.Search)
-        End Sub
     End Class
 
     Public Class EditorButtonCollection

@@ -1813,6 +1813,20 @@ Namespace DevExpress.XtraEditors.Repository
     End Class
 
     ''' <summary>The repository items a grid, tree or bar manager holds.</summary>
+    Public Class ClearButton
+        Inherits EditorButton
+        Public Sub New()
+            MyBase.New(ButtonPredefines.Clear)
+        End Sub
+    End Class
+
+    Public Class SearchButton
+        Inherits EditorButton
+        Public Sub New()
+            MyBase.New(ButtonPredefines.Search)
+        End Sub
+    End Class
+
     Public Class RepositoryItemCollection
         Inherits System.Collections.ObjectModel.Collection(Of RepositoryItem)
         Public Sub New()
