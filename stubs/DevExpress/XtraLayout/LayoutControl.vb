@@ -1,0 +1,476 @@
+' Stand-in for DevExpress.XtraLayout.LayoutControl: places each item's control where the designer put the item and paints captions, group borders and tabs.
+Imports System.IO
+Imports System.Xml.Linq
+Imports DevExpress.Utils
+Imports DevExpress.XtraLayout.HitInfo
+Imports DevExpress.XtraLayout.Utils
+
+Namespace DevExpress.XtraLayout
+
+    Public Class OptionsItemText
+        Public Property TextAlignMode As TextAlignMode
+        Public Property TextToControlDistance As Integer = 3
+    End Class
+
+    Public Class OptionsCustomizationForm
+        Public Property DesignTimeCustomizationFormPositionAndSize As Rectangle?
+        Public Property ShowPropertyGrid As Boolean
+    End Class
+
+    Public Class LayoutFocusHelper
+        Private ReadOnly fOwner As LayoutControl
+        Friend Sub New(owner As LayoutControl)
+            fOwner = owner
+        End Sub
+        ''' <summary>Focuses the control of an item, or the control itself.</summary>
+        Public Function FocusElement(element As Object, visualOnly As Boolean) As Boolean
+            Dim c = TryCast(element, Control)
+            Dim ci = TryCast(element, LayoutControlItem)
+            If ci IsNot Nothing Then c = ci.Control
+            If c Is Nothing Then Return False
+            Dim it As BaseLayoutItem = fOwner.GetItemByControl(c)
+            While it IsNot Nothing
+                Dim t = TryCast(it.fParent, TabbedGroup)
+                If t IsNot Nothing Then t.SelectedTabPage = TryCast(it, LayoutGroup)
+                it = it.fParent
+            End While
+            Return c.Focus()
+        End Function
+    End Class
+
+    Public Class HiddenItemsCollection
+        Inherits List(Of BaseLayoutItem)
+        Public Overloads Sub AddRange(items As IEnumerable(Of BaseLayoutItem))
+            MyBase.AddRange(items)
+        End Sub
+    End Class
+
+    Public Class LayoutControl
+        Inherits ContainerControl
+        Implements ISupportInitialize
+
+        Private Const GroupHeader As Integer = 30, GroupSide As Integer = 12, TabHeader As Integer = 22
+
+        Private fRoot As LayoutControlGroup
+        Private fLock As Integer
+        Private fPending As Boolean
+        Private ReadOnly fTabRects As New List(Of Tuple(Of Rectangle, TabbedGroup, BaseLayoutItem))
+
+        Public Event GroupBelnorexChanged As LayoutGroupEventHandler
+
+        Public Sub New()
+            SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.UserPaint, True)
+            FocusHelper = New LayoutFocusHelper(Me)
+        End Sub
+
+        Public ReadOnly Property OptionsItemText As New OptionsItemText
+        Public ReadOnly Property OptionsCustomizationForm As New OptionsCustomizationForm
+        Public ReadOnly Property HiddenItems As New HiddenItemsCollection
+        Public ReadOnly Property FocusHelper As LayoutFocusHelper
+        Public Property AllowCustomizationMenu As Boolean = True
+        Public ReadOnly Property Appearance As New AppearanceObject
+
+        Public Property Root As LayoutControlGroup
+            Get
+                Return fRoot
+            End Get
+            Set(value As LayoutControlGroup)
+                If fRoot IsNot Nothing Then fRoot.fOwner = Nothing
+                fRoot = value
+                If value IsNot Nothing Then
+                    value.fOwner = Me
+                    Register(value)
+                End If
+                RequestLayout()
+            End Set
+        End Property
+
+        ''' <summary>Every item of the layout, the groups included.</summary>
+        Public ReadOnly Property Items As List(Of BaseLayoutItem)
+            Get
+                Dim all As New List(Of BaseLayoutItem)
+                If fRoot IsNot Nothing Then Collect(fRoot, all)
+                For Each it In HiddenItems
+                    If Not all.Contains(it) Then Collect(it, all)
+                Next
+                Return all
+            End Get
+        End Property
+
+        Private Shared Sub Collect(item As BaseLayoutItem, all As List(Of BaseLayoutItem))
+            all.Add(item)
+            For Each c In item.Children()
+                Collect(c, all)
+            Next
+        End Sub
+
+        Friend Sub Register(item As BaseLayoutItem)
+            For Each it In New BaseLayoutItem() {item}.Concat(AllBelow(item))
+                Dim ci = TryCast(it, LayoutControlItem)
+                If ci IsNot Nothing AndAlso ci.Control IsNot Nothing AndAlso ci.Control.Parent IsNot Me Then Controls.Add(ci.Control)
+            Next
+        End Sub
+
+        Private Shared Function AllBelow(item As BaseLayoutItem) As List(Of BaseLayoutItem)
+            Dim all As New List(Of BaseLayoutItem)
+            For Each c In item.Children()
+                Collect(c, all)
+            Next
+            Return all
+        End Function
+
+        Public Sub BeginUpdate()
+            fLock += 1
+        End Sub
+
+        Public Sub EndUpdate()
+            If fLock > 0 Then fLock -= 1
+            If fLock = 0 Then RequestLayout()
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            BeginUpdate()
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+            EndUpdate()
+        End Sub
+
+        Friend Sub RequestLayout()
+            If fLock > 0 Then
+                fPending = True
+                Return
+            End If
+            fPending = False
+            ArrangeItems()
+        End Sub
+
+        Friend Sub OnGroupBelnorexChanged(group As LayoutGroup)
+            RaiseEvent GroupBelnorexChanged(Me, New LayoutGroupEventArgs(group))
+        End Sub
+
+        Public Function GetItemByControl(control As Control) As LayoutControlItem
+            Return Items.OfType(Of LayoutControlItem)().FirstOrDefault(Function(i) i.Control Is control)
+        End Function
+
+        Protected Overrides Sub OnLayout(e As LayoutEventArgs)
+            MyBase.OnLayout(e)
+            If fLock = 0 AndAlso fPending Then RequestLayout()
+        End Sub
+
+#Region "Arranging"
+        Private Sub ArrangeItems()
+            fTabRects.Clear()
+            If fRoot Is Nothing Then Return
+            Dim hidden = Items.Where(Function(i) HiddenItems.Contains(i)).SelectMany(Function(i) New BaseLayoutItem() {i}.Concat(AllBelow(i))).ToList()
+            For Each it In hidden
+                it.Shown = False
+                ShowControl(it, False)
+            Next
+            Dim sz = fRoot.Size
+            If sz.IsEmpty Then sz = ClientSize
+            Arrange(fRoot, New Rectangle(0, 0, sz.Width, sz.Height), True)
+            Invalidate()
+        End Sub
+
+        Private Function IsHiddenVisibility(item As BaseLayoutItem) As Boolean
+            Return item.Visibility = LayoutVisibility.Never OrElse item.Visibility = LayoutVisibility.OnlyInCustomization OrElse HiddenItems.Contains(item)
+        End Function
+
+        Private Sub Arrange(item As BaseLayoutItem, r As Rectangle, visible As Boolean)
+            item.ViewBounds = r
+            item.Shown = visible AndAlso Not IsHiddenVisibility(item)
+            Dim ci = TryCast(item, LayoutControlItem)
+            If ci IsNot Nothing Then
+                If ci.Control IsNot Nothing Then
+                    If ci.Control.Parent Is Nothing Then Controls.Add(ci.Control)
+                    ci.Control.Bounds = ControlRect(ci)
+                End If
+                ShowControl(ci, item.Shown)
+                Return
+            End If
+            Dim g = TryCast(item, LayoutGroup)
+            If g IsNot Nothing Then
+                Dim client = GroupClient(g, r)
+                For Each c In g.Items
+                    Arrange(c, New Rectangle(client.X + c.Location.X, client.Y + c.Location.Y, c.Size.Width, c.Size.Height), item.Shown AndAlso g.Expanded)
+                Next
+                Return
+            End If
+            Dim t = TryCast(item, TabbedGroup)
+            If t IsNot Nothing Then
+                Dim pad = If(t.PaddingSet, t.Padding, New Padding(3))
+                Dim box = New Rectangle(r.X + pad.Left, r.Y + pad.Top, r.Width - pad.Left - pad.Right, r.Height - pad.Top - pad.Bottom)
+                Dim top = If(t.HeaderShown(), TabHeader + 3, 3)
+                Dim sel = t.SelectedTabPage
+                If item.Shown AndAlso t.HeaderShown() Then
+                    Dim x = box.X
+                    Using gr = CreateGraphics()
+                        For Each p In t.VisiblePages()
+                            Dim w = CInt(gr.MeasureString(p.DisplayText(), Font).Width) + 16
+                            fTabRects.Add(Tuple.Create(New Rectangle(x, box.Y, w, TabHeader), t, p))
+                            x += w
+                        Next
+                    End Using
+                End If
+                For Each p In t.TabPages
+                    Arrange(p, New Rectangle(box.X + 3 + p.Location.X, box.Y + top + p.Location.Y, p.Size.Width, p.Size.Height), item.Shown AndAlso p Is sel)
+                Next
+            End If
+        End Sub
+
+        Private Sub ShowControl(item As BaseLayoutItem, shown As Boolean)
+            Dim ci = TryCast(item, LayoutControlItem)
+            If ci Is Nothing OrElse ci.Control Is Nothing Then Return
+            shown = shown AndAlso ci.ContentVisible
+            If ci.Control.Visible <> shown Then ci.Control.Visible = shown
+            If Not shown Then Return
+            Dim p = ci.Parent
+            Dim enabled = True
+            While p IsNot Nothing
+                If Not p.Enabled Then enabled = False
+                p = p.Parent
+            End While
+            If Not enabled Then ci.Control.Enabled = False
+        End Sub
+
+        Private Function GroupClient(g As LayoutGroup, r As Rectangle) As Rectangle
+            If g.ShowsBorder() Then
+                Dim pad = If(g.PaddingSet, New Padding(g.Padding.Left + 7, g.Padding.Right + 7, g.Padding.Top + 25, g.Padding.Bottom + 7), New Padding(GroupSide, GroupSide, GroupHeader, GroupSide))
+                If Not g.TextVisible Then pad.Top = pad.Left
+                Return New Rectangle(r.X + pad.Left, r.Y + pad.Top, r.Width - pad.Left - pad.Right, r.Height - pad.Top - pad.Bottom)
+            End If
+            Dim p As Padding
+            If g.PaddingSet Then
+                p = g.Padding
+            ElseIf g Is fRoot Then
+                p = New Padding(10)
+            End If
+            Return New Rectangle(r.X + p.Left, r.Y + p.Top, r.Width - p.Left - p.Right, r.Height - p.Top - p.Bottom)
+        End Function
+
+        Private Function TextShown(item As BaseLayoutItem) As Boolean
+            Return item.TextVisible AndAlso item.Text <> "" AndAlso Not (TypeOf item Is EmptySpaceItem AndAlso Not TypeOf item Is SimpleLabelItem)
+        End Function
+
+        Private Function TextExtent(item As BaseLayoutItem) As Size
+            Dim sz = item.TextSize
+            Dim f = If(item.AppearanceItemCaption.Options.UseFont, item.AppearanceItemCaption.Font, Font)
+            Dim measured = TextRenderer.MeasureText(item.DisplayText(), f)
+            If sz.Width <= 0 OrElse item.TextAlignMode = TextAlignModeItem.AutoSize Then sz.Width = measured.Width
+            If sz.Height <= 0 Then sz.Height = measured.Height
+            Return sz
+        End Function
+
+        Private Function Inner(item As BaseLayoutItem) As Rectangle
+            Dim r = item.ViewBounds, p = item.Padding
+            Return New Rectangle(r.X + p.Left, r.Y + p.Top, Math.Max(0, r.Width - p.Left - p.Right), Math.Max(0, r.Height - p.Top - p.Bottom))
+        End Function
+
+        Private Function ControlRect(item As LayoutControlItem) As Rectangle
+            Dim r = Inner(item)
+            If Not TextShown(item) Then Return r
+            Dim ts = TextExtent(item), d = item.TextToControlDistance
+            Select Case item.TextLocation
+                Case Locations.Top
+                    Return New Rectangle(r.X, r.Y + ts.Height + d, r.Width, Math.Max(0, r.Height - ts.Height - d))
+                Case Locations.Bottom
+                    Return New Rectangle(r.X, r.Y, r.Width, Math.Max(0, r.Height - ts.Height - d))
+                Case Locations.Right
+                    Return New Rectangle(r.X, r.Y, Math.Max(0, r.Width - ts.Width - d), r.Height)
+                Case Else
+                    Return New Rectangle(r.X + ts.Width + d, r.Y, Math.Max(0, r.Width - ts.Width - d), r.Height)
+            End Select
+        End Function
+
+        Private Function TextRect(item As BaseLayoutItem) As Rectangle
+            Dim r = Inner(item)
+            If TypeOf item Is SimpleLabelItem Then Return r
+            Dim ts = TextExtent(item)
+            Select Case item.TextLocation
+                Case Locations.Top
+                    Return New Rectangle(r.X, r.Y, r.Width, ts.Height)
+                Case Locations.Bottom
+                    Return New Rectangle(r.X, r.Bottom - ts.Height, r.Width, ts.Height)
+                Case Locations.Right
+                    Return New Rectangle(r.Right - ts.Width, r.Y, ts.Width, Math.Min(r.Height, 20))
+                Case Else
+                    Return New Rectangle(r.X, r.Y, ts.Width, Math.Min(r.Height, 20))
+            End Select
+        End Function
+#End Region
+
+#Region "Painting and mouse"
+        Protected Overrides Sub OnPaint(e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            If fRoot Is Nothing Then Return
+            PaintItem(e.Graphics, fRoot)
+            For Each tr In fTabRects
+                Dim sel = tr.Item2.SelectedTabPage Is tr.Item3
+                Dim rr = tr.Item1
+                If sel Then e.Graphics.FillRectangle(SystemBrushes.Window, rr)
+                e.Graphics.DrawRectangle(SystemPens.ControlDark, rr.X, rr.Y, rr.Width - 1, rr.Height - (If(sel, 0, 1)))
+                TextRenderer.DrawText(e.Graphics, tr.Item3.DisplayText(), Font, rr, ForeColor, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+            Next
+        End Sub
+
+        Private Sub PaintItem(g As Graphics, item As BaseLayoutItem)
+            If Not item.Shown Then Return
+            Dim r = item.ViewBounds
+            If TypeOf item Is LayoutControlItem Then
+                If TypeOf item Is SimpleSeparator Then
+                    Dim ir = Inner(item)
+                    If ir.Width >= ir.Height Then g.DrawLine(SystemPens.ControlDark, ir.X, ir.Y + ir.Height \ 2, ir.Right, ir.Y + ir.Height \ 2) Else g.DrawLine(SystemPens.ControlDark, ir.X + ir.Width \ 2, ir.Y, ir.X + ir.Width \ 2, ir.Bottom)
+                ElseIf TextShown(item) Then
+                    Dim a = item.AppearanceItemCaption
+                    Dim f = If(a.Options.UseFont, a.Font, Font)
+                    Dim c = If(a.ForeColor.IsEmpty, ForeColor, a.ForeColor)
+                    Dim flags = TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis Or TextFormatFlags.NoPrefix
+                    If a.TextOptions.HAlignment = HorzAlignment.Far Then flags = flags Or TextFormatFlags.Right
+                    If a.TextOptions.HAlignment = HorzAlignment.Center Then flags = flags Or TextFormatFlags.HorizontalCenter
+                    TextRenderer.DrawText(g, item.DisplayText(), f, TextRect(item), c, flags)
+                End If
+                Return
+            End If
+            Dim grp = TryCast(item, LayoutGroup)
+            If grp IsNot Nothing AndAlso grp.ShowsBorder() Then
+                Dim box = New Rectangle(r.X + 2, r.Y + 2, r.Width - 5, r.Height - 5)
+                g.DrawRectangle(SystemPens.ControlDark, box)
+                If grp.TextVisible Then
+                    Dim hr = New Rectangle(box.X + 1, box.Y + 1, box.Width - 1, 20)
+                    g.FillRectangle(SystemBrushes.ControlLight, hr)
+                    Dim caption = If(grp.BelnorexButtonVisible, If(grp.Expanded, "▾ ", "▸ "), "") & grp.DisplayText()
+                    Dim a = grp.AppearanceItemCaption
+                    TextRenderer.DrawText(g, caption, If(a.Options.UseFont, a.Font, New Font(Font, FontStyle.Bold)), New Rectangle(hr.X + 4, hr.Y, hr.Width - 8, hr.Height), If(a.ForeColor.IsEmpty, ForeColor, a.ForeColor), TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis Or TextFormatFlags.NoPrefix)
+                End If
+            End If
+            Dim t = TryCast(item, TabbedGroup)
+            If t IsNot Nothing Then
+                Dim pad = If(t.PaddingSet, t.Padding, New Padding(3))
+                Dim top = If(t.HeaderShown(), TabHeader, 0)
+                g.DrawRectangle(SystemPens.ControlDark, r.X + pad.Left, r.Y + pad.Top + top, r.Width - pad.Left - pad.Right - 1, r.Height - pad.Top - pad.Bottom - top - 1)
+            End If
+            For Each c In item.Children()
+                PaintItem(g, c)
+            Next
+        End Sub
+
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            MyBase.OnMouseDown(e)
+            For Each tr In fTabRects
+                If tr.Item1.Contains(e.Location) Then
+                    tr.Item2.SelectedTabPage = TryCast(tr.Item3, LayoutGroup)
+                    Return
+                End If
+            Next
+            Dim hit = CalcHitInfo(e.Location)
+            Dim grp = TryCast(hit.Item, LayoutGroup)
+            If grp IsNot Nothing AndAlso grp.BelnorexButtonVisible AndAlso grp.ShowsBorder() AndAlso e.Y < grp.ViewBounds.Y + 24 Then
+                grp.Expanded = Not grp.Expanded
+                Return
+            End If
+            If hit.Item IsNot Nothing Then hit.Item.RaiseClick()
+        End Sub
+
+        Protected Overrides Sub OnMouseDoubleClick(e As MouseEventArgs)
+            MyBase.OnMouseDoubleClick(e)
+            Dim grp = TryCast(CalcHitInfo(e.Location).Item, LayoutGroup)
+            If grp IsNot Nothing AndAlso grp.BelnorexOnDoubleClick AndAlso e.Y < grp.ViewBounds.Y + 24 Then grp.Expanded = Not grp.Expanded
+        End Sub
+
+        ''' <summary>The innermost shown item at the point (client coordinates).</summary>
+        Public Function CalcHitInfo(hitPoint As Point) As BaseLayoutItemHitInfo
+            Dim found As BaseLayoutItem = Nothing
+            If fRoot IsNot Nothing Then found = HitItem(fRoot, hitPoint)
+            Dim kind = LayoutItemHitTest.None
+            If found IsNot Nothing Then
+                kind = LayoutItemHitTest.Item
+                Dim ci = TryCast(found, LayoutControlItem)
+                If ci IsNot Nothing AndAlso TextShown(ci) AndAlso TextRect(ci).Contains(hitPoint) Then kind = LayoutItemHitTest.TextArea
+                If ci IsNot Nothing AndAlso ci.Control IsNot Nothing AndAlso ci.Control.Bounds.Contains(hitPoint) Then kind = LayoutItemHitTest.ControlsArea
+            End If
+            Return New BaseLayoutItemHitInfo(found, kind, hitPoint)
+        End Function
+
+        Private Function HitItem(item As BaseLayoutItem, pt As Point) As BaseLayoutItem
+            If Not item.Shown OrElse Not item.ViewBounds.Contains(pt) Then Return Nothing
+            For Each c In item.Children()
+                Dim h = HitItem(c, pt)
+                If h IsNot Nothing Then Return h
+            Next
+            Return item
+        End Function
+#End Region
+
+#Region "Saving the layout"
+        ''' <summary>Writes each named item's place, size, caption and visibility (this stand-in's own XML).</summary>
+        Public Sub SaveLayoutToStream(stream As Stream)
+            Dim doc As New XElement("LayoutControl")
+            For Each it In Items
+                If String.IsNullOrEmpty(it.Name) Then Continue For
+                Dim x As New XElement("Item", New XAttribute("Name", it.Name), New XAttribute("Parent", If(it.fParent?.Name, "")),
+                    New XAttribute("Visibility", it.Visibility.ToString()), New XAttribute("Hidden", HiddenItems.Contains(it)),
+                    New XAttribute("X", it.Location.X), New XAttribute("Y", it.Location.Y), New XAttribute("Width", it.Size.Width), New XAttribute("Height", it.Size.Height),
+                    New XAttribute("Text", it.Text), New XAttribute("TextVisible", it.TextVisible))
+                If TypeOf it Is LayoutGroup Then x.Add(New XAttribute("Expanded", DirectCast(it, LayoutGroup).Expanded))
+                If TypeOf it Is TabbedGroup Then x.Add(New XAttribute("SelectedTabPageIndex", DirectCast(it, TabbedGroup).SelectedTabPageIndex))
+                doc.Add(x)
+            Next
+            doc.Save(stream)
+        End Sub
+
+        Public Sub SaveLayoutToXml(path As String)
+            Using fs = File.Create(path)
+                SaveLayoutToStream(fs)
+            End Using
+        End Sub
+
+        ''' <summary>Reads what SaveLayoutToStream wrote; a layout in another format is ignored.</summary>
+        Public Sub RestoreLayoutFromStream(stream As Stream)
+            Dim doc As XElement
+            Try
+                doc = XElement.Load(stream)
+            Catch ex As Exception
+                Return
+            End Try
+            If doc.Name <> "LayoutControl" Then Return
+            Dim byName = Items.Where(Function(i) Not String.IsNullOrEmpty(i.Name)).GroupBy(Function(i) i.Name).ToDictionary(Function(g) g.Key, Function(g) g.First())
+            BeginUpdate()
+            Try
+                For Each x In doc.Elements("Item")
+                    Dim it As BaseLayoutItem = Nothing
+                    If Not byName.TryGetValue(CStr(x.@Name), it) Then Continue For
+                    Dim parentName = CStr(x.@Parent)
+                    Dim newParent As BaseLayoutItem = Nothing
+                    If parentName <> "" AndAlso byName.TryGetValue(parentName, newParent) AndAlso newParent IsNot it.fParent Then
+                        If it.fParent IsNot Nothing Then it.fParent.RemoveChild(it)
+                        If TypeOf newParent Is LayoutGroup Then DirectCast(newParent, LayoutGroup).Items.Add(it)
+                        If TypeOf newParent Is TabbedGroup Then DirectCast(newParent, TabbedGroup).TabPages.Add(it)
+                    End If
+                    it.Visibility = CType([Enum].Parse(GetType(LayoutVisibility), x.@Visibility), LayoutVisibility)
+                    If CBool(x.@Hidden) Then
+                        If Not HiddenItems.Contains(it) Then HiddenItems.Add(it)
+                    Else
+                        HiddenItems.Remove(it)
+                    End If
+                    it.Location = New Point(CInt(x.@X), CInt(x.@Y))
+                    it.Size = New Size(CInt(x.@Width), CInt(x.@Height))
+                    it.Text = x.@Text
+                    it.TextVisible = CBool(x.@TextVisible)
+                    If x.@Expanded IsNot Nothing AndAlso TypeOf it Is LayoutGroup Then DirectCast(it, LayoutGroup).Expanded = CBool(x.@Expanded)
+                    If x.@SelectedTabPageIndex IsNot Nothing AndAlso TypeOf it Is TabbedGroup Then DirectCast(it, TabbedGroup).SelectedTabPageIndex = CInt(x.@SelectedTabPageIndex)
+                Next
+            Finally
+                EndUpdate()
+            End Try
+        End Sub
+
+        Public Sub RestoreLayoutFromXml(path As String)
+            Using fs = File.OpenRead(path)
+                RestoreLayoutFromStream(fs)
+            End Using
+        End Sub
+#End Region
+    End Class
+
+End Namespace
