@@ -852,7 +852,7 @@ Namespace DevExpress.XtraBars
         Public Overloads Function Insert(index As Integer, item As BarItem) As BarItemLink
             Dim l = item.CreateLink()
             l.Item = item
-            MyBase.InsertItem(index, l)
+            InsertItem(index, l)
             Return l
         End Function
 

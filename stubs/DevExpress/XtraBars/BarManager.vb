@@ -178,8 +178,10 @@ Namespace DevExpress.XtraBars
                 Strip.Dock = If(dock.Dock = System.Windows.Forms.DockStyle.Bottom, System.Windows.Forms.DockStyle.Bottom, System.Windows.Forms.DockStyle.Top)
                 If TypeOf dock Is StandaloneBarDockControl Then Strip.Dock = System.Windows.Forms.DockStyle.Fill
                 Strip.Text = Text
+                Strip.Tag = Me
             End If
             If Strip.Parent IsNot dock Then dock.Controls.Add(Strip)
+            dock.OrderStrips()
             Strip.SuspendLayout()
             BarItemLinkCollection.AddViews(ItemLinks, Strip.Items, False, Strip)
             Strip.ResumeLayout()
@@ -475,8 +477,23 @@ Namespace DevExpress.XtraBars
             TabStop = False
         End Sub
 
+        Protected Overrides Sub OnHandleCreated(e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            FitHeight()
+        End Sub
+
+        ''' <summary>Puts the bars in DockRow order (the first row nearest the form edge for top docks).</summary>
+        Friend Sub OrderStrips()
+            Dim strips = Controls.OfType(Of ToolStrip)().Where(Function(s) TypeOf s.Tag Is Bar).ToList()
+            Dim ordered = strips.OrderBy(Function(s) DirectCast(s.Tag, Bar).DockRow).ThenBy(Function(s) If(Manager Is Nothing, 0, Manager.Bars.IndexOf(DirectCast(s.Tag, Bar)))).ToList()
+            If Dock = DockStyle.Bottom Then ordered.Reverse()
+            For i = 0 To ordered.Count - 1
+                Controls.SetChildIndex(ordered(i), ordered.Count - 1 - i)
+            Next
+        End Sub
+
         Friend Overridable Sub FitHeight()
-            Dim strips = Controls.OfType(Of ToolStrip)().Where(Function(s) s.Visible).ToList()
+            Dim strips = Controls.OfType(Of ToolStrip)().Where(Function(s) If(TryCast(s.Tag, Bar)?.Visible, True)).ToList()
             If Dock = DockStyle.Left OrElse Dock = DockStyle.Right Then
                 Width = If(strips.Count = 0, 0, strips.Sum(Function(s) s.PreferredSize.Width))
             Else

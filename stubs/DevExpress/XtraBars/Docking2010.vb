@@ -63,7 +63,7 @@ Namespace DevExpress.XtraBars.Docking2010
 
         Public ReadOnly Property Properties As New WindowsUIButtonProperties
 
-        Public Property Caption As String
+        Public Property Caption As String Implements DevExpress.XtraEditors.ButtonPanel.IBaseButton.Caption
             Get
                 Return Properties.Caption
             End Get
@@ -72,12 +72,21 @@ Namespace DevExpress.XtraBars.Docking2010
             End Set
         End Property
 
-        Public Property Tag As Object
+        Public Property Tag As Object Implements DevExpress.XtraEditors.ButtonPanel.IBaseButton.Tag
             Get
                 Return Properties.Tag
             End Get
             Set(value As Object)
                 Properties.Tag = value
+            End Set
+        End Property
+
+        Public Property Enabled As Boolean Implements DevExpress.XtraEditors.ButtonPanel.IBaseButton.Enabled
+            Get
+                Return Properties.Enabled
+            End Get
+            Set(value As Boolean)
+                Properties.Enabled = value
             End Set
         End Property
 
@@ -90,7 +99,7 @@ Namespace DevExpress.XtraBars.Docking2010
             End Set
         End Property
 
-        Public Property Visible As Boolean
+        Public Property Visible As Boolean Implements DevExpress.XtraEditors.ButtonPanel.IBaseButton.Visible
             Get
                 Return Properties.Visible
             End Get

@@ -55,6 +55,7 @@ Namespace DevExpress.XtraLayout
         Private fLock As Integer
         Private fPending As Boolean
         Private ReadOnly fTabRects As New List(Of Tuple(Of Rectangle, TabbedGroup, BaseLayoutItem))
+        Private ReadOnly fButtonRects As New List(Of Tuple(Of Rectangle, BaseLayoutItem, Object))
 
         Public Event GroupBelnorexChanged As LayoutGroupEventHandler
 
@@ -153,6 +154,16 @@ Namespace DevExpress.XtraLayout
             Return Items.OfType(Of LayoutControlItem)().FirstOrDefault(Function(i) i.Control Is control)
         End Function
 
+        Protected Overrides Sub OnVisibleChanged(e As EventArgs)
+            MyBase.OnVisibleChanged(e)
+            If Visible Then RequestLayout()
+        End Sub
+
+        Protected Overrides Sub OnHandleCreated(e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            RequestLayout()
+        End Sub
+
         Protected Overrides Sub OnLayout(e As LayoutEventArgs)
             MyBase.OnLayout(e)
             If fLock = 0 AndAlso fPending Then RequestLayout()
@@ -161,6 +172,7 @@ Namespace DevExpress.XtraLayout
 #Region "Arranging"
         Private Sub ArrangeItems()
             fTabRects.Clear()
+            fButtonRects.Clear()
             If fRoot Is Nothing Then Return
             Dim hidden = Items.Where(Function(i) HiddenItems.Contains(i)).SelectMany(Function(i) New BaseLayoutItem() {i}.Concat(AllBelow(i))).ToList()
             For Each it In hidden
@@ -191,9 +203,19 @@ Namespace DevExpress.XtraLayout
             End If
             Dim g = TryCast(item, LayoutGroup)
             If g IsNot Nothing Then
+                If item.Shown AndAlso g.ShowsBorder() AndAlso g.TextVisible AndAlso g.CustomHeaderButtons.Count > 0 Then
+                    Dim bx = r.Right - 6
+                    For Each b In g.CustomHeaderButtons.Where(Function(cb) cb.Visible).Reverse()
+                        Dim bw = TextRenderer.MeasureText(If(b.Caption, ""), Font).Width + 12
+                        bx -= bw
+                        fButtonRects.Add(Tuple.Create(New Rectangle(bx, r.Y + 4, bw, 18), item, CObj(b)))
+                    Next
+                End If
                 Dim client = GroupClient(g, r)
+                Dim free = FreeBands(g.Items)
                 For Each c In g.Items
-                    Arrange(c, New Rectangle(client.X + c.Location.X, client.Y + c.Location.Y, c.Size.Width, c.Size.Height), item.Shown AndAlso g.Expanded)
+                    Dim up = Measure(free, 0, c.Location.Y)
+                    Arrange(c, New Rectangle(client.X + c.Location.X, client.Y + c.Location.Y - up, c.Size.Width, c.Size.Height - Shrink(c)), item.Shown AndAlso g.Expanded)
                 Next
                 Return
             End If
@@ -211,6 +233,12 @@ Namespace DevExpress.XtraLayout
                             fTabRects.Add(Tuple.Create(New Rectangle(x, box.Y, w, TabHeader), t, p))
                             x += w
                         Next
+                        Dim bx = box.Right
+                        For Each b In t.CustomHeaderButtons.Where(Function(cb) cb.Visible).Reverse()
+                            Dim bw = CInt(gr.MeasureString(If(b.Caption, ""), Font).Width) + 12
+                            bx -= bw
+                            fButtonRects.Add(Tuple.Create(New Rectangle(bx, box.Y + 1, bw, TabHeader - 2), item, CObj(b)))
+                        Next
                     End Using
                 End If
                 For Each p In t.TabPages
@@ -218,6 +246,50 @@ Namespace DevExpress.XtraLayout
                 Next
             End If
         End Sub
+
+        ''' <summary>How much of the item's height hidden content frees (a hidden item frees all of it).</summary>
+        Private Function Shrink(item As BaseLayoutItem) As Integer
+            If IsHiddenVisibility(item) Then Return item.Size.Height
+            Dim g = TryCast(item, LayoutGroup)
+            If g IsNot Nothing Then
+                If Not g.Expanded AndAlso g.ShowsBorder() Then Return Math.Max(0, item.Size.Height - GroupHeader + 4)
+                Return Math.Min(item.Size.Height, Measure(FreeBands(g.Items), Integer.MinValue, Integer.MaxValue))
+            End If
+            Dim t = TryCast(item, TabbedGroup)
+            If t IsNot Nothing AndAlso t.SelectedTabPage IsNot Nothing Then Return Math.Min(item.Size.Height, Shrink(t.SelectedTabPage))
+            Return 0
+        End Function
+
+        ''' <summary>Vertical bands left empty by hidden items that no shown item of the same group covers.</summary>
+        Private Function FreeBands(items As IEnumerable(Of BaseLayoutItem)) As List(Of Point)
+            Dim hidden As New List(Of Point), used As New List(Of Point)
+            For Each c In items
+                Dim s = Shrink(c), y = c.Location.Y, h = c.Size.Height
+                If s > 0 Then hidden.Add(New Point(y + h - s, y + h))
+                If s < h Then used.Add(New Point(y, y + h - s))
+            Next
+            Dim free As New List(Of Point)
+            For Each b In hidden
+                Dim parts As New List(Of Point) From {b}
+                For Each u In used
+                    parts = parts.SelectMany(Function(p) If(u.Y <= p.X OrElse u.X >= p.Y, {p}, {New Point(p.X, Math.Max(p.X, u.X)), New Point(Math.Min(p.Y, u.Y), p.Y)})).Where(Function(p) p.Y > p.X).ToList()
+                Next
+                free.AddRange(parts)
+            Next
+            Dim merged As New List(Of Point)
+            For Each p In free.OrderBy(Function(x) x.X)
+                If merged.Count > 0 AndAlso p.X <= merged(merged.Count - 1).Y Then
+                    merged(merged.Count - 1) = New Point(merged(merged.Count - 1).X, Math.Max(merged(merged.Count - 1).Y, p.Y))
+                Else
+                    merged.Add(p)
+                End If
+            Next
+            Return merged
+        End Function
+
+        Private Shared Function Measure(bands As List(Of Point), fromY As Integer, toY As Integer) As Integer
+            Return bands.Sum(Function(b) Math.Max(0, Math.Min(b.Y, toY) - Math.Max(b.X, fromY)))
+        End Function
 
         Private Sub ShowControl(item As BaseLayoutItem, shown As Boolean)
             Dim ci = TryCast(item, LayoutControlItem)
@@ -312,6 +384,11 @@ Namespace DevExpress.XtraLayout
                 e.Graphics.DrawRectangle(SystemPens.ControlDark, rr.X, rr.Y, rr.Width - 1, rr.Height - (If(sel, 0, 1)))
                 TextRenderer.DrawText(e.Graphics, tr.Item3.DisplayText(), Font, rr, ForeColor, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
             Next
+            For Each br In fButtonRects
+                Dim b = br.Item3
+                ControlPaint.DrawButton(e.Graphics, br.Item1, If(IsChecked(b), ButtonState.Pushed, ButtonState.Normal))
+                TextRenderer.DrawText(e.Graphics, CStr(b.Caption), Font, br.Item1, If(CBool(b.Enabled), ForeColor, SystemColors.GrayText), TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+            Next
         End Sub
 
         Private Sub PaintItem(g As Graphics, item As BaseLayoutItem)
@@ -355,8 +432,58 @@ Namespace DevExpress.XtraLayout
             Next
         End Sub
 
+        Private Shared Function IsChecked(b As Object) As Boolean
+            Try
+                Return CBool(b.Checked)
+            Catch ex As Exception
+                Return False
+            End Try
+        End Function
+
+        Private Shared Function IsCheckButton(b As Object) As Boolean
+            Dim style As Object = Nothing
+            Try
+                style = b.Style
+            Catch ex As Exception
+                Try
+                    style = b.Properties.Style
+                Catch ex2 As Exception
+                End Try
+            End Try
+            Return TypeOf style Is DevExpress.XtraBars.Docking2010.ButtonStyle AndAlso CType(style, DevExpress.XtraBars.Docking2010.ButtonStyle) = DevExpress.XtraBars.Docking2010.ButtonStyle.CheckButton
+        End Function
+
+        ''' <summary>A header button: check buttons toggle (Checked/Unchecked), push buttons raise Click.</summary>
+        Private Sub PressHeaderButton(owner As BaseLayoutItem, b As Object)
+            If Not CBool(b.Enabled) Then Return
+            Dim t = TryCast(owner, TabbedGroup)
+            If t IsNot Nothing Then
+                t.RaiseHeaderButtonClick(New DevExpress.XtraTab.ViewInfo.CustomHeaderButtonEventArgs(TryCast(b, DevExpress.XtraTab.Buttons.CustomHeaderButton), t.SelectedTabPage))
+                Return
+            End If
+            Dim g = DirectCast(owner, LayoutGroup)
+            Dim args As New DevExpress.XtraBars.Docking2010.BaseButtonEventArgs(b)
+            If IsCheckButton(b) Then
+                Dim now = Not IsChecked(b)
+                Try
+                    b.Checked = now
+                Catch ex As Exception
+                End Try
+                g.RaiseCustomButton(If(now, 1, 2), args)
+            Else
+                g.RaiseCustomButton(0, args)
+            End If
+            Invalidate()
+        End Sub
+
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
             MyBase.OnMouseDown(e)
+            For Each br In fButtonRects
+                If br.Item1.Contains(e.Location) Then
+                    PressHeaderButton(br.Item2, br.Item3)
+                    Return
+                End If
+            Next
             For Each tr In fTabRects
                 If tr.Item1.Contains(e.Location) Then
                     tr.Item2.SelectedTabPage = TryCast(tr.Item3, LayoutGroup)

@@ -431,7 +431,7 @@ Namespace DevExpress.XtraLayout
         Public Property AllowDrawBackground As Boolean = True
         Public ReadOnly Property CaptionImageOptions As New GroupCaptionImageOptions
         Public ReadOnly Property OptionsTableLayoutGroup As New OptionsTableLayoutGroup
-        Public ReadOnly Property CustomHeaderButtons As New HeaderButtonCollection(Of Object)
+        Public ReadOnly Property CustomHeaderButtons As New HeaderButtonCollection(Of DevExpress.XtraEditors.ButtonPanel.IBaseButton)
 
         Public Event CustomButtonClick As DevExpress.XtraBars.Docking2010.BaseButtonEventHandler
         Public Event CustomButtonChecked As DevExpress.XtraBars.Docking2010.BaseButtonEventHandler
