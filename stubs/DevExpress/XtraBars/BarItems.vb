@@ -262,14 +262,8 @@ Namespace DevExpress.XtraBars
             If ImageOptions.Image IsNot Nothing Then Return ImageOptions.Image
             If ImageOptions.SvgImage IsNot Nothing Then
                 Try
-                    Dim svg As Object = ImageOptions.SvgImage
-                    Return CType(svg.ToImage(16), Image)
+                    Return ImageOptions.SvgImage.Render(If(ImageOptions.SvgImageSize.IsEmpty, New Size(16, 16), ImageOptions.SvgImageSize))
                 Catch ex As Exception
-                    Try
-                        Dim svg As Object = ImageOptions.SvgImage
-                        Return CType(svg.ToImage(), Image)
-                    Catch ex2 As Exception
-                    End Try
                 End Try
             End If
             Return ImageOptions.LargeImage
@@ -317,10 +311,7 @@ Namespace DevExpress.XtraBars
             If Alignment = BarItemLinkAlignment.Right OrElse Alignment = BarItemLinkAlignment.Far Then v.Alignment = ToolStripItemAlignment.Right
             Dim mi = TryCast(v, ToolStripMenuItem)
             If mi IsNot Nothing AndAlso ItemShortcut IsNot Nothing AndAlso ItemShortcut.Key <> Keys.None Then
-                Try
-                    mi.ShortcutKeys = ItemShortcut.Key
-                Catch ex As Exception
-                End Try
+                mi.ShortcutKeyDisplayString = New KeysConverter().ConvertToString(ItemShortcut.Key)
             End If
             If link IsNot Nothing AndAlso link.Width > 0 AndAlso Not inMenu Then
                 v.AutoSize = False
@@ -560,29 +551,24 @@ Namespace DevExpress.XtraBars
 
         Private Function CreateEditor() As Control
             If fEdit IsNot Nothing Then
+                Dim ed As DevExpress.XtraEditors.BaseEdit = Nothing
                 Try
-                    Dim ri As Object = fEdit
-                    Dim ed = TryCast(ri.CreateEditor(), DevExpress.XtraEditors.BaseEdit)
-                    If ed IsNot Nothing Then
-                        Try
-                            Dim props As Object = ed.Properties
-                            props.Assign(fEdit)
-                        Catch ex As Exception
-                        End Try
-                        ed.EditValue = fEditValue
-                        AddHandler ed.EditValueChanged, Sub()
-                                                            If fSetting Then Return
-                                                            fSetting = True
-                                                            Try
-                                                                EditValue = ed.EditValue
-                                                            Finally
-                                                                fSetting = False
-                                                            End Try
-                                                        End Sub
-                        Return ed
-                    End If
+                    ed = fEdit.CreateEditor()
                 Catch ex As Exception
                 End Try
+                If ed IsNot Nothing Then
+                    ed.EditValue = fEditValue
+                    AddHandler ed.EditValueChanged, Sub()
+                                                        If fSetting Then Return
+                                                        fSetting = True
+                                                        Try
+                                                            EditValue = ed.EditValue
+                                                        Finally
+                                                            fSetting = False
+                                                        End Try
+                                                    End Sub
+                    Return ed
+                End If
             End If
             Dim tb As New TextBox With {.Text = If(fEditValue Is Nothing, "", fEditValue.ToString())}
             AddHandler tb.TextChanged, Sub()

@@ -154,6 +154,7 @@ Namespace DevExpress.XtraBars.Docking2010
                 Dim p = b.Properties
                 If Not p.Visible Then Continue For
                 Dim img = p.ImageOptions?.Image
+                If img Is Nothing AndAlso p.ImageOptions?.SvgImage IsNot Nothing Then img = p.ImageOptions.SvgImage.Render(If(p.ImageOptions.SvgImageSize.IsEmpty, New Size(16, 16), p.ImageOptions.SvgImageSize))
                 Dim c As ButtonBase
                 If p.Style = ButtonStyle.CheckButton Then
                     c = New CheckBox With {.Appearance = Appearance.Button, .Checked = p.Checked}

@@ -248,8 +248,18 @@ Namespace DevExpress.XtraLayout
         End Sub
 
         ''' <summary>How much of the item's height hidden content frees (a hidden item frees all of it).</summary>
+        Friend Function ShrinkOf(item As BaseLayoutItem) As Integer
+            Return Shrink(item)
+        End Function
+
         Private Function Shrink(item As BaseLayoutItem) As Integer
             If IsHiddenVisibility(item) Then Return item.Size.Height
+            Dim rc = TryCast(TryCast(item, LayoutControlItem)?.Control, DevExpress.Utils.Controls.IXtraResizableControl)
+            If rc IsNot Nothing AndAlso rc.MaxSize.Height > 0 Then
+                Dim want = rc.MaxSize.Height + item.Padding.Top + item.Padding.Bottom
+                If TextShown(item) AndAlso (item.TextLocation = Locations.Top OrElse item.TextLocation = Locations.Bottom) Then want += TextExtent(item).Height + item.TextToControlDistance
+                Return Math.Max(0, item.Size.Height - want)
+            End If
             Dim g = TryCast(item, LayoutGroup)
             If g IsNot Nothing Then
                 If Not g.Expanded AndAlso g.ShowsBorder() Then Return Math.Max(0, item.Size.Height - GroupHeader + 4)
@@ -509,14 +519,7 @@ Namespace DevExpress.XtraLayout
         Public Function CalcHitInfo(hitPoint As Point) As BaseLayoutItemHitInfo
             Dim found As BaseLayoutItem = Nothing
             If fRoot IsNot Nothing Then found = HitItem(fRoot, hitPoint)
-            Dim kind = LayoutItemHitTest.None
-            If found IsNot Nothing Then
-                kind = LayoutItemHitTest.Item
-                Dim ci = TryCast(found, LayoutControlItem)
-                If ci IsNot Nothing AndAlso TextShown(ci) AndAlso TextRect(ci).Contains(hitPoint) Then kind = LayoutItemHitTest.TextArea
-                If ci IsNot Nothing AndAlso ci.Control IsNot Nothing AndAlso ci.Control.Bounds.Contains(hitPoint) Then kind = LayoutItemHitTest.ControlsArea
-            End If
-            Return New BaseLayoutItemHitInfo(found, kind, hitPoint)
+            Return New BaseLayoutItemHitInfo(found, If(found Is Nothing, LayoutItemHitTest.None, LayoutItemHitTest.Item), hitPoint)
         End Function
 
         Private Function HitItem(item As BaseLayoutItem, pt As Point) As BaseLayoutItem

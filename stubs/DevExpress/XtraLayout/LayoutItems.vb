@@ -154,8 +154,20 @@ Namespace DevExpress.XtraLayout
         Public Property CustomizationFormText As String
         Public Property Tag As Object
         Public Property SizeConstraintsType As SizeConstraintsType
-        Public Property MinSize As Size
+        Private fMinSize As Size
         Public Property MaxSize As Size
+
+        ''' <summary>For a group: the height its shown content needs (hidden items and collapsed groups take none).</summary>
+        Public Overridable Property MinSize As Size
+            Get
+                Dim o = Owner
+                If TypeOf Me Is LayoutItemContainer AndAlso o IsNot Nothing Then Return New Size(fMinSize.Width, Math.Max(fMinSize.Height, fSize.Height - o.ShrinkOf(Me)))
+                Return fMinSize
+            End Get
+            Set(value As Size)
+                fMinSize = value
+            End Set
+        End Property
         Public Property Spacing As Padding
         Public ReadOnly Property AppearanceItemCaption As New AppearanceObject
         Public ReadOnly Property OptionsTableLayoutItem As New OptionsTableLayoutItem
@@ -319,12 +331,18 @@ Namespace DevExpress.XtraLayout
                 Return fControl
             End Get
             Set(value As Control)
+                If TypeOf fControl Is DevExpress.Utils.Controls.IXtraResizableControl Then RemoveHandler DirectCast(fControl, DevExpress.Utils.Controls.IXtraResizableControl).Changed, AddressOf ControlSizeChanged
                 fControl = value
+                If TypeOf value Is DevExpress.Utils.Controls.IXtraResizableControl Then AddHandler DirectCast(value, DevExpress.Utils.Controls.IXtraResizableControl).Changed, AddressOf ControlSizeChanged
                 Dim o = Owner
                 If value IsNot Nothing AndAlso o IsNot Nothing AndAlso value.Parent IsNot o Then o.Controls.Add(value)
                 Changed()
             End Set
         End Property
+
+        Private Sub ControlSizeChanged(sender As Object, e As EventArgs)
+            Changed()
+        End Sub
 
         Public Property ControlAlignment As ContentAlignment = ContentAlignment.TopLeft
         Public Property ControlMaxSize As Size
