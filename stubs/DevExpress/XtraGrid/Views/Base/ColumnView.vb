@@ -1598,15 +1598,22 @@ Namespace DevExpress.XtraGrid.Views.Base
                 n.Name = c.Name : n.FieldName = c.FieldName : n.Caption = c.Caption : n.Width = c.Width
                 n.ColumnEdit = c.ColumnEdit : n.UnboundType = c.UnboundType : n.UnboundExpression = c.UnboundExpression
                 n.DisplayFormat.FormatType = c.DisplayFormat.FormatType : n.DisplayFormat.FormatString = c.DisplayFormat.FormatString
-                n.OptionsColumn.AllowEdit = c.OptionsColumn.AllowEdit : n.OptionsColumn.ReadOnly = c.OptionsColumn.ReadOnly
+                Grid.GridView.CopyOptions(c.OptionsColumn, n.OptionsColumn)
+                n.AppearanceCell.Assign(c.AppearanceCell)
+                n.Fixed = c.Fixed
+                n.FilterMode = c.FilterMode
+                n.SortMode = c.SortMode
+                For Each si In c.Summary
+                    n.Summary.Add(New GridColumnSummaryItem(si.SummaryType, si.FieldName, si.DisplayFormat))
+                Next
                 n.Tag = c.Tag
                 Columns.Add(n)
                 n.SetVisibleIndexCore(c.VisibleIndex)
                 n.SortOrder = c.SortOrder : n.GroupIndex = c.GroupIndex
             Next
-            OptionsBehavior.Editable = cv.OptionsBehavior.Editable
-            OptionsBehavior.ReadOnly = cv.OptionsBehavior.ReadOnly
-            OptionsSelection.MultiSelect = cv.OptionsSelection.MultiSelect
+            Grid.GridView.CopyOptions(cv.OptionsBehavior, OptionsBehavior)
+            Grid.GridView.CopyOptions(cv.OptionsSelection, OptionsSelection)
+            Grid.GridView.CopyOptions(cv.OptionsFilter, OptionsFilter)
             EndUpdate()
         End Sub
 

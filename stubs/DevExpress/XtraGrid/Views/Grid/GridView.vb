@@ -19,8 +19,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private fFindPanel As Panel
         Private fFindBox As TextBox
         Private fFooter As Panel
-        Private fDetailHost As Panel
-        Private fDetailSplitter As Splitter
         Private fSyncing As Boolean
         Private fCheckColumn As DataGridViewCheckBoxColumn
         Private fDgvColumns As New List(Of GridColumn)
@@ -28,7 +26,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private fEditorColumn As GridColumn
         Private fEditorRow As Integer
         Private fEditorOldValue As Object
-        Private fExpandedMasters As New Dictionary(Of Integer, BaseView)
+        Private fExpandedMasters As New Dictionary(Of Object, BaseView)
         Private fFindPanelVisible As Boolean
         Private fAutoFillColumn As GridColumn
         Private fRowHeight As Integer = -1
@@ -147,21 +145,21 @@ Namespace DevExpress.XtraGrid.Views.Grid
                                          End Sub
             fFindPanel.Controls.AddRange(New Control() {fFindBox, findButton, clearButton})
             fFooter = New FooterPanel(Me) With {.Dock = DockStyle.Bottom, .Height = 22, .Visible = False}
-            fDetailHost = New Panel With {.Dock = DockStyle.Bottom, .Height = 180, .Visible = False}
-            fDetailSplitter = New Splitter With {.Dock = DockStyle.Bottom, .Visible = False}
             fFilterStrip = New Panel With {.Dock = DockStyle.Top, .Height = 22, .Visible = False}
-            AddHandler fDgv.Scroll, Sub() PlaceFilterBoxes()
+            AddHandler fDgv.Scroll, Sub()
+                                        PlaceFilterBoxes()
+                                        If fExpandedMasters.Count > 0 Then PlaceDetails()
+                                    End Sub
             AddHandler fDgv.ColumnWidthChanged, Sub() PlaceFilterBoxes()
             AddHandler fDgv.SizeChanged, Sub()
                                              ApplyAutoWidth()
                                              PlaceFilterBoxes()
+                                             If fExpandedMasters.Count > 0 Then PlaceDetails()
                                          End Sub
             fHost.Controls.Add(fDgv)
             fHost.Controls.Add(fFilterStrip)
             fHost.Controls.Add(fFindPanel)
             fHost.Controls.Add(fFooter)
-            fHost.Controls.Add(fDetailSplitter)
-            fHost.Controls.Add(fDetailHost)
             If fRowHeight > 0 Then fDgv.RowTemplate.Height = fRowHeight
             RebuildColumns()
             SyncRowCount()
@@ -169,7 +167,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Function
 
         Friend Overrides Sub SetDataSource(grid As GridControl, dataSource As Object, dataMember As String)
-            CollapseAllDetails()
+            For Each row In fExpandedMasters.Keys.ToArray()
+                DropDetail(row)
+            Next
             MyBase.SetDataSource(grid, dataSource, dataMember)
         End Sub
 
@@ -391,6 +391,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Finally
                 fSyncing = False
             End Try
+            If fExpandedMasters.Count > 0 OrElse fDividerRows.Count > 0 Then PlaceDetails()
         End Sub
 
         Private Sub SyncCurrentCell()
@@ -832,7 +833,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If Not IsDataRow(h) OrElse Not IsMasterView() Then Return
             If Not IsMasterRow(h) Then Return
             Dim r = e.RowBounds
-            Dim box As New Rectangle(r.X + 4, r.Y + (r.Height - 9) \ 2, 9, 9)
+            Dim rh = fDgv.RowTemplate.Height
+            Dim box As New Rectangle(r.X + 4, r.Y + (rh - 9) \ 2, 9, 9)
             e.Graphics.FillRectangle(Brushes.White, box)
             e.Graphics.DrawRectangle(SystemPens.ControlDarkDark, box)
             e.Graphics.DrawLine(SystemPens.ControlText, box.Left + 2, box.Top + 4, box.Right - 2, box.Top + 4)
@@ -1313,7 +1315,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Function
 
         Public Function GetMasterRowExpanded(rowHandle As Integer) As Boolean
-            Return fExpandedMasters.ContainsKey(rowHandle)
+            Dim row = GetRow(rowHandle)
+            Return row IsNot Nothing AndAlso fExpandedMasters.ContainsKey(row)
         End Function
 
         Public Function GetMasterRowExpandedEx(rowHandle As Integer, relationIndex As Integer) As Boolean
@@ -1321,8 +1324,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Function
 
         Public Function GetDetailView(rowHandle As Integer, relationIndex As Integer) As BaseView
+            Dim row = GetRow(rowHandle)
             Dim v As BaseView = Nothing
-            fExpandedMasters.TryGetValue(rowHandle, v)
+            If row IsNot Nothing Then fExpandedMasters.TryGetValue(row, v)
             Return v
         End Function
 
@@ -1330,7 +1334,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Return GetDetailView(rowHandle, 0)
         End Function
 
-        ''' <summary>Expands a master row (DevExpress: ExpandMasterRow): its detail view shows under the grid.</summary>
+        ''' <summary>Expands a master row (DevExpress: ExpandMasterRow): its detail view shows under the row.</summary>
         Public Sub BelnorexMasterRow(rowHandle As Integer, Optional relationIndex As Integer = 0)
             SetMasterRowExpandedEx(rowHandle, relationIndex, True)
         End Sub
@@ -1344,25 +1348,45 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Sub
 
         Public Sub CollapseAllDetails()
-            For Each h In fExpandedMasters.Keys.ToArray()
-                SetMasterRowExpandedEx(h, 0, False)
+            For Each row In fExpandedMasters.Keys.ToArray()
+                Dim h = FindRow(row)
+                If IsDataRow(h) Then SetMasterRowExpandedEx(h, 0, False) Else DropDetail(row)
             Next
         End Sub
+
+        Private Sub DropDetail(row As Object)
+            Dim v As BaseView = Nothing
+            If Not fExpandedMasters.TryGetValue(row, v) Then Return
+            fExpandedMasters.Remove(row)
+            If v IsNot Nothing Then
+                v.DetachFromGrid()
+                v.ParentView = Nothing
+            End If
+        End Sub
+
+        ''' <summary>A detail view made from the pattern view (its settings, columns and handlers), or a plain grid view.</summary>
+        Private Function CreateDetailView(pattern As BaseView) As BaseView
+            If pattern Is Nothing Then Return New GridView(GridControl)
+            Try
+                Dim v = CType(Activator.CreateInstance(pattern.GetType()), BaseView)
+                v.GridControl = GridControl
+                v.Assign(pattern, True)
+                Return v
+            Catch ex As MissingMethodException
+                Return pattern
+            End Try
+        End Function
 
         Public Sub SetMasterRowExpandedEx(rowHandle As Integer, relationIndex As Integer, expand As Boolean)
             If Not IsDataRow(rowHandle) Then Return
             If expand = GetMasterRowExpanded(rowHandle) Then Return
+            Dim row = GetRow(rowHandle)
             If Not expand Then
                 Dim c As New MasterRowCanBelnorexEventArgs(rowHandle, relationIndex)
                 RaiseEvent MasterRowCollapsing(Me, c)
                 If Not c.Allow Then Return
-                Dim old = fExpandedMasters(rowHandle)
-                fExpandedMasters.Remove(rowHandle)
-                If old IsNot Nothing Then
-                    old.DetachFromGrid()
-                    old.ParentView = Nothing
-                End If
-                If fDetailHost IsNot Nothing AndAlso fExpandedMasters.Count = 0 Then fDetailHost.Visible = False : fDetailSplitter.Visible = False
+                DropDetail(row)
+                PlaceDetails()
                 RaiseEvent MasterRowCollapsed(Me, New CustomMasterRowEventArgs(rowHandle, relationIndex))
                 OnRowRefresh(rowHandle)
                 Return
@@ -1370,36 +1394,87 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim ex As New MasterRowCanBelnorexEventArgs(rowHandle, relationIndex)
             RaiseEvent MasterRowExpanding(Me, ex)
             If Not ex.Allow Then Return
-            If OptionsDetail.AllowOnlyOneMasterRowExpanded OrElse True Then CollapseAllDetails()
+            If OptionsDetail.AllowOnlyOneMasterRowExpanded Then CollapseAllDetails()
             Dim list = GetChildList(rowHandle, relationIndex)
             Dim name = GetRelationName(rowHandle, relationIndex)
-            Dim dv As BaseView = Nothing
+            Dim pattern As BaseView = Nothing
             Dim node = If(GridControl Is Nothing, Nothing, GridControl.LevelTree.Find(name))
-            If node IsNot Nothing Then dv = node.LevelTemplate
-            Dim lv As New MasterRowGetLevelDefaultViewEventArgs(rowHandle, relationIndex, dv)
+            If node IsNot Nothing Then pattern = node.LevelTemplate
+            Dim lv As New MasterRowGetLevelDefaultViewEventArgs(rowHandle, relationIndex, pattern)
             RaiseEvent MasterRowGetLevelDefaultView(Me, lv)
-            dv = lv.DefaultView
-            If dv Is Nothing Then dv = New GridView(GridControl)
+            Dim dv = CreateDetailView(lv.DefaultView)
             dv.GridControl = GridControl
             dv.ParentView = Me
             dv.SourceRowHandle = rowHandle
-            fExpandedMasters(rowHandle) = dv
-            If fDetailHost IsNot Nothing Then
+            fExpandedMasters(row) = dv
+            If fDgv IsNot Nothing Then
                 Dim host = dv.HostControl
-                host.Dock = DockStyle.Fill
-                fDetailHost.Controls.Clear()
-                fDetailHost.Controls.Add(host)
-                fDetailHost.Visible = True
-                fDetailSplitter.Visible = True
+                host.Dock = DockStyle.None
+                host.Visible = False
+                fDgv.Controls.Add(host)
             End If
             dv.SetDataSource(GridControl, list, "")
+            PlaceDetails()
             RaiseEvent MasterRowExpanded(Me, New CustomMasterRowEventArgs(rowHandle, relationIndex))
             OnRowRefresh(rowHandle)
         End Sub
 
+        Private fDividerRows As New List(Of Integer)
+
+        Private Shared Function DetailHeight(v As BaseView) As Integer
+            Dim cv = TryCast(v, ColumnView)
+            If cv Is Nothing Then Return 150
+            Dim gv = TryCast(v, GridView)
+            Dim h = If(gv Is Nothing OrElse gv.OptionsView.ShowColumnHeaders, 26, 2) + Math.Max(cv.RowCount, 1) * 22 + If(gv IsNot Nothing AndAlso gv.OptionsView.ShowFooter, 24, 0) + 4
+            If gv IsNot Nothing Then h += gv.fExpandedMasters.Values.Sum(Function(d) DetailHeight(d))
+            Return Math.Max(40, Math.Min(h, 400))
+        End Function
+
+        ''' <summary>Puts each expanded detail view under its master row (the row is made taller for it).</summary>
+        Friend Sub PlaceDetails()
+            If fDgv Is Nothing Then Return
+            Dim was = fSyncing
+            fSyncing = True
+            Try
+                For Each i In fDividerRows
+                    If i < fDgv.RowCount Then
+                        fDgv.Rows(i).Height = fDgv.RowTemplate.Height
+                        fDgv.Rows(i).DefaultCellStyle.Padding = Padding.Empty
+                    End If
+                Next
+                fDividerRows.Clear()
+                For Each kv In fExpandedMasters
+                    Dim host = kv.Value.HostControl
+                    Dim di = DisplayIndexOf(FindRow(kv.Key))
+                    If di < 0 OrElse di >= fDgv.RowCount Then
+                        host.Visible = False
+                        Continue For
+                    End If
+                    Dim height = DetailHeight(kv.Value)
+                    fDgv.Rows(di).Height = fDgv.RowTemplate.Height + height
+                    fDgv.Rows(di).DefaultCellStyle.Padding = New Padding(0, 0, 0, height)
+                    fDividerRows.Add(di)
+                    Dim r = fDgv.GetRowDisplayRectangle(di, False)
+                    If r.Height <= height Then
+                        host.Visible = False
+                        Continue For
+                    End If
+                    Dim indent = If(fDgv.RowHeadersVisible, fDgv.RowHeadersWidth, 0) + 12
+                    host.Bounds = New Rectangle(indent, r.Bottom - height, Math.Max(fDgv.ClientSize.Width - indent - SystemInformation.VerticalScrollBarWidth, 50), height - 1)
+                    host.Visible = True
+                Next
+            Finally
+                fSyncing = was
+            End Try
+            If TypeOf ParentView Is GridView Then CType(ParentView, GridView).PlaceDetails()
+        End Sub
+
         Public Overrides Sub RefreshData()
-            If fExpandedMasters.Count > 0 Then CollapseAllDetails()
             MyBase.RefreshData()
+            For Each row In fExpandedMasters.Keys.ToArray()
+                If Not IsDataRow(FindRow(row)) Then DropDetail(row)
+            Next
+            If fExpandedMasters.Count > 0 Then PlaceDetails()
         End Sub
 
         ' ---- export ----
@@ -1525,11 +1600,31 @@ Namespace DevExpress.XtraGrid.Views.Grid
             MyBase.Assign(v, copyEvents)
             Dim gv = TryCast(v, GridView)
             If gv Is Nothing Then Return
-            OptionsView.ShowGroupPanel = gv.OptionsView.ShowGroupPanel
-            OptionsView.ShowFooter = gv.OptionsView.ShowFooter
-            OptionsView.ShowIndicator = gv.OptionsView.ShowIndicator
-            OptionsView.ColumnAutoWidth = gv.OptionsView.ColumnAutoWidth
-            OptionsView.NewItemRowPosition = gv.OptionsView.NewItemRowPosition
+            CopyOptions(gv.OptionsView, OptionsView)
+            CopyOptions(gv.OptionsDetail, OptionsDetail)
+            CopyOptions(gv.OptionsMenu, OptionsMenu)
+            CopyOptions(gv.OptionsNavigation, OptionsNavigation)
+            CopyOptions(gv.OptionsCustomization, OptionsCustomization)
+            CopyOptions(gv.OptionsFind, OptionsFind)
+            For Each p In GetType(GridViewAppearances).GetProperties()
+                CType(p.GetValue(Appearance), AppearanceObject).Assign(CType(p.GetValue(gv.Appearance), AppearanceObject))
+            Next
+            For Each fc In gv.FormatConditions
+                FormatConditions.Add(fc)
+            Next
+            For Each s In gv.GroupSummary
+                GroupSummary.Add(New GridGroupSummaryItem(s.SummaryType, s.FieldName, Nothing, s.DisplayFormat, s.Tag))
+            Next
+            RowHeight = gv.RowHeight
+            PreviewFieldName = gv.PreviewFieldName
+            NewItemRowText = gv.NewItemRowText
+            FocusRectStyle = gv.FocusRectStyle
+        End Sub
+
+        Friend Shared Sub CopyOptions(source As Object, target As Object)
+            For Each p In source.GetType().GetProperties()
+                If p.CanRead AndAlso p.CanWrite AndAlso p.GetIndexParameters().Length = 0 Then p.SetValue(target, p.GetValue(source))
+            Next
         End Sub
 
         Protected Overrides Sub Dispose(disposing As Boolean)
