@@ -464,9 +464,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If fDisplay.Count = 0 AndAlso CustomDrawEmptyForegroundEvent IsNot Nothing Then
                 Dim top = If(fDgv.ColumnHeadersVisible, fDgv.ColumnHeadersHeight, 0)
                 Dim r As New Rectangle(0, top, fDgv.ClientSize.Width, fDgv.ClientSize.Height - top)
-                Using cache As New GraphicsCache(e.Graphics)
-                    RaiseEvent CustomDrawEmptyForeground(Me, New CustomDrawEventArgs(cache, r, Appearance.Empty))
-                End Using
+                DrawInGridCoordinates(e.Graphics, r, Sub(cache, b) RaiseEvent CustomDrawEmptyForeground(Me, New CustomDrawEventArgs(cache, b, Appearance.Empty)))
             End If
         End Sub
 
@@ -772,26 +770,53 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Return CustomDrawCellEvent IsNot Nothing
         End Function
 
+        ''' <summary>Runs a custom-draw handler with the graphics and bounds in the grid control's coordinates.</summary>
+        Private Sub DrawInGridCoordinates(g As Graphics, bounds As Rectangle, draw As Action(Of GraphicsCache, Rectangle))
+            Dim origin = ToGridPoint(Point.Empty)
+            Dim state = g.Save()
+            Try
+                g.TranslateTransform(-origin.X, -origin.Y)
+                bounds.Offset(origin)
+                Using cache As New GraphicsCache(g)
+                    draw(cache, bounds)
+                End Using
+            Finally
+                g.Restore(state)
+            End Try
+        End Sub
+
         Friend Sub OnDgvCellPainting(e As DataGridViewCellPaintingEventArgs)
             If e.RowIndex < 0 Then
                 PaintHeader(e)
                 Return
             End If
             Dim h = HandleAt(e.RowIndex)
+            If e.ColumnIndex < 0 Then
+                If CustomDrawRowIndicatorEvent Is Nothing OrElse Not IsValidRowHandle(h) Then Return
+                Dim ia As New AppearanceObject
+                ia.BackColor = e.CellStyle.BackColor
+                Dim info As New IndicatorObjectInfoArgs With {.IsRowIndicator = True, .Bounds = e.CellBounds}
+                DrawInGridCoordinates(e.Graphics, e.CellBounds, Sub(cache, b)
+                                                                    Dim args As New RowIndicatorCustomDrawEventArgs(cache, b, ia, h, info)
+                                                                    RaiseEvent CustomDrawRowIndicator(Me, args)
+                                                                    If args.Handled Then e.Handled = True
+                                                                End Sub)
+                Return
+            End If
             Dim c = ColumnAt(e.ColumnIndex)
             If c Is Nothing OrElse Not IsDataRow(h) OrElse CustomDrawCellEvent Is Nothing Then Return
+            Dim selected = IsRowSelected(h) OrElse h = fFocused
             Dim app = GetCellAppearance(h, e.RowIndex, c)
-            If IsRowSelected(h) OrElse h = fFocused Then app.BackColor = e.CellStyle.SelectionBackColor : app.ForeColor = e.CellStyle.SelectionForeColor
-            Using cache As New GraphicsCache(e.Graphics)
-                Dim info As New GridCellInfo(h, c, e.CellBounds, New GridDataRowInfo(h, e.CellBounds, Me))
-                Dim args As New RowCellCustomDrawEventArgs(cache, e.CellBounds, app, h, c, GetRowCellValue(h, c), CStr(If(e.FormattedValue, "")), info)
-                Try
-                    RaiseEvent CustomDrawCell(Me, args)
-                Catch ex As NullReferenceException
-                Catch ex As MissingMemberException
-                End Try
-                If args.Handled Then e.Handled = True
-            End Using
+            If selected Then app.BackColor = e.CellStyle.SelectionBackColor : app.ForeColor = e.CellStyle.SelectionForeColor
+            Dim value = GetRowCellValue(h, c)
+            Dim text = GetRowCellDisplayText(h, c)
+            DrawInGridCoordinates(e.Graphics, e.CellBounds, Sub(cache, b)
+                                                                Dim info As New GridCellInfo(h, c, b, New GridDataRowInfo(h, b, Me))
+                                                                Dim args As New RowCellCustomDrawEventArgs(cache, b, app, h, c, value, text, info)
+                                                                RaiseEvent CustomDrawCell(Me, args)
+                                                                If args.Handled Then e.Handled = True
+                                                            End Sub)
+            If Not e.Handled AndAlso Not selected Then ApplyToCellStyle(app, e.CellStyle, False)
         End Sub
 
         Protected Friend Overridable Sub PaintHeader(e As DataGridViewCellPaintingEventArgs)
