@@ -99,6 +99,7 @@ Namespace DevExpress.XtraGrid
                     If Not ViewCollection.Contains(value) Then ViewCollection.Add(value)
                     value.GridControl = Me
                     value.AttachToGrid(Me)
+                    If AllowDrop Then SetAllowDrop(value.HostControl, True)
                     value.SetDataSource(Me, fDataSource, fDataMember)
                 End If
                 fFocusedView = value
@@ -221,6 +222,28 @@ Namespace DevExpress.XtraGrid
                 Case 1 : OnDragOver(e)
                 Case 2 : OnDragDrop(e)
             End Select
+        End Sub
+
+        Public Overrides Property AllowDrop As Boolean
+            Get
+                Return MyBase.AllowDrop
+            End Get
+            Set(value As Boolean)
+                MyBase.AllowDrop = value
+                If fMainView IsNot Nothing Then SetAllowDrop(fMainView.HostControl, value)
+            End Set
+        End Property
+
+        Private Shared Sub SetAllowDrop(c As Control, value As Boolean)
+            c.AllowDrop = value
+            For Each child As Control In c.Controls
+                SetAllowDrop(child, value)
+            Next
+        End Sub
+
+        Protected Overrides Sub OnGotFocus(e As EventArgs)
+            MyBase.OnGotFocus(e)
+            FocusedView?.Focus()
         End Sub
 
         Protected Overrides Sub OnHandleCreated(e As EventArgs)

@@ -264,6 +264,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 fDgv.MultiSelect = OptionsSelection.MultiSelect AndAlso Not CheckBoxSelect
                 fDgv.CellBorderStyle = If(OptionsView.ShowVerticalLines = DefaultBoolean.False OrElse Not OptionsView.ShowVertLines, If(OptionsView.ShowHorizontalLines = DefaultBoolean.False, DataGridViewCellBorderStyle.None, DataGridViewCellBorderStyle.SingleHorizontal), If(OptionsView.ShowHorizontalLines = DefaultBoolean.False, DataGridViewCellBorderStyle.SingleVertical, DataGridViewCellBorderStyle.Single))
                 If ColumnPanelRowHeight > 0 Then fDgv.ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing : fDgv.ColumnHeadersHeight = ColumnPanelRowHeight
+                If Not Appearance.Empty.BackColor.IsEmpty Then fDgv.BackgroundColor = Appearance.Empty.BackColor
+                If Appearance.HeaderPanel.Options.UseFont Then fDgv.ColumnHeadersDefaultCellStyle.Font = Appearance.HeaderPanel.Font
+                If Not Appearance.HeaderPanel.BackColor.IsEmpty Then fDgv.ColumnHeadersDefaultCellStyle.BackColor = Appearance.HeaderPanel.BackColor
+                If Appearance.Row.Options.UseFont Then fDgv.DefaultCellStyle.Font = Appearance.Row.Font
                 AdjustHeaderHeight()
                 ApplyAutoWidth()
                 fDgv.ResumeLayout()
