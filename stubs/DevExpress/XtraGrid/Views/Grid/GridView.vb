@@ -106,10 +106,26 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 Return fRowHeight
             End Get
             Set(value As Integer)
+                If value = fRowHeight Then Return
                 fRowHeight = value
-                If fDgv IsNot Nothing AndAlso value > 0 Then fDgv.RowTemplate.Height = value : LayoutChanged()
+                If fDgv Is Nothing Then Return
+                fDgv.RowTemplate.Height = If(value > 0, value, 22)
+                If fDgv.IsHandleCreated Then fDgv.BeginInvoke(New MethodInvoker(AddressOf ResetRows))
             End Set
         End Property
+
+        ''' <summary>Makes the rows again (after a row height change).</summary>
+        Private Sub ResetRows()
+            If fDgv Is Nothing OrElse fDgv.IsDisposed Then Return
+            fSyncing = True
+            Try
+                fDgv.Rows.Clear()
+            Finally
+                fSyncing = False
+            End Try
+            fDividerRows.Clear()
+            SyncRowCount()
+        End Sub
 
         Public Property AutoFillColumn As GridColumn
             Get
