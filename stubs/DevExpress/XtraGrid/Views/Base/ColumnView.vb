@@ -37,7 +37,8 @@ Namespace DevExpress.XtraGrid.Views.Base
         Friend fDisplay As New List(Of Integer)
         Private fExpanded As New Dictionary(Of String, Boolean)
         Protected fFocused As Integer = GridControl.InvalidRowHandle
-        Private fSelected As New HashSet(Of Integer)
+        Private fSelected As New HashSet(Of Object)(RowComparer.Instance)
+        Private fHandleOfRow As New Dictionary(Of Object, Integer)(RowComparer.Instance)
         Private fSelectedGroups As New HashSet(Of String)
         Private fFilter As CriteriaOperator
         Private fFilterEnabled As Boolean = True
@@ -580,9 +581,13 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Function
 
         Public Function FindRow(row As Object) As Integer
-            If fList Is Nothing OrElse row Is Nothing Then Return GridControl.InvalidRowHandle
-            Dim i = fList.IndexOf(row)
-            Return If(i < 0, GridControl.InvalidRowHandle, GetRowHandle(i))
+            Dim h As Integer
+            If row IsNot Nothing AndAlso fHandleOfRow.TryGetValue(row, h) Then Return h
+            Return GridControl.InvalidRowHandle
+        End Function
+
+        Private Function RowAt(rowHandle As Integer) As Object
+            Return fList(fRows(rowHandle))
         End Function
 
         ' ---- cell values ----
@@ -742,7 +747,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             If Not OptionsSelection.MultiSelect Then
                 fSelected.Clear()
                 fSelectedGroups.Clear()
-                If IsDataRow(value) Then fSelected.Add(fRows(value))
+                If IsDataRow(value) Then fSelected.Add(RowAt(value))
             End If
             If updateUi Then OnFocusedRowMoved()
             RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, value))
@@ -812,7 +817,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             If Not OptionsSelection.MultiSelect Then
                 Return If(IsValidRowHandle(fFocused), {fFocused}, New Integer() {})
             End If
-            Dim result = fSelected.Where(Function(i) fHandleOf.ContainsKey(i)).Select(Function(i) fHandleOf(i)).ToList()
+            Dim result = fSelected.Where(Function(o) fHandleOfRow.ContainsKey(o)).Select(Function(o) fHandleOfRow(o)).ToList()
             result.AddRange(fGroups.Where(Function(g) fSelectedGroups.Contains(g.Key)).Select(Function(g) g.Handle))
             Return result.OrderBy(Function(h) If(fDisplay.IndexOf(h) < 0, Integer.MaxValue, fDisplay.IndexOf(h))).ThenBy(Function(h) h).ToArray()
         End Function
@@ -825,7 +830,7 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public Function IsRowSelected(rowHandle As Integer) As Boolean
             If Not OptionsSelection.MultiSelect Then Return rowHandle = fFocused
-            If IsDataRow(rowHandle) Then Return fSelected.Contains(fRows(rowHandle))
+            If IsDataRow(rowHandle) Then Return fSelected.Contains(RowAt(rowHandle))
             Dim g = GroupOf(rowHandle)
             Return g IsNot Nothing AndAlso fSelectedGroups.Contains(g.Key)
         End Function
@@ -854,7 +859,7 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Private Function ChangeSelection(rowHandle As Integer, selected As Boolean) As Boolean
             If IsDataRow(rowHandle) Then
-                Return If(selected, fSelected.Add(fRows(rowHandle)), fSelected.Remove(fRows(rowHandle)))
+                Return If(selected, fSelected.Add(RowAt(rowHandle)), fSelected.Remove(RowAt(rowHandle)))
             End If
             Dim g = GroupOf(rowHandle)
             If g Is Nothing Then Return False
@@ -864,7 +869,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Sub SelectAll()
             If Not OptionsSelection.MultiSelect Then Return
             For Each i In fRows
-                fSelected.Add(i)
+                fSelected.Add(fList(i))
             Next
             OnSelectionUiChanged()
             RaiseEvent SelectionChanged(Me, New SelectionChangedEventArgs(CollectionChangeAction.Refresh, GridControl.InvalidRowHandle))
@@ -1077,10 +1082,12 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Overrides Sub RefreshData()
             fDirty = False
             Dim focusedIndex = If(IsDataRow(fFocused), fRows(fFocused), -1)
+            Dim focusedRow = If(IsDataRow(fFocused), RowAt(fFocused), Nothing)
             Dim focusedGroup = GroupOf(fFocused)?.Key
             Dim oldCount = fRows.Count
             fRows.Clear()
             fHandleOf.Clear()
+            fHandleOfRow.Clear()
             fGroups.Clear()
             If fList IsNot Nothing Then
                 Dim ev As ExpressionEvaluator = Nothing
@@ -1095,15 +1102,16 @@ Namespace DevExpress.XtraGrid.Views.Base
                 fRows.AddRange(keep)
                 For h = 0 To fRows.Count - 1
                     fHandleOf(fRows(h)) = h
+                    fHandleOfRow(fList(fRows(h))) = h
                 Next
                 BuildGroups()
                 CalcSummaries()
             End If
-            fSelected.RemoveWhere(Function(i) Not fHandleOf.ContainsKey(i))
+            fSelected.RemoveWhere(Function(o) Not fHandleOfRow.ContainsKey(o))
             RebuildDisplay(False)
             Dim nf = GridControl.InvalidRowHandle
-            If focusedIndex >= 0 AndAlso fHandleOf.ContainsKey(focusedIndex) Then
-                nf = fHandleOf(focusedIndex)
+            If focusedRow IsNot Nothing AndAlso fHandleOfRow.ContainsKey(focusedRow) Then
+                nf = fHandleOfRow(focusedRow)
             ElseIf focusedGroup IsNot Nothing Then
                 Dim g = fGroups.FirstOrDefault(Function(x) x.Key = focusedGroup)
                 If g IsNot Nothing Then nf = g.Handle
@@ -1115,10 +1123,10 @@ Namespace DevExpress.XtraGrid.Views.Base
             If fFocused <> GridControl.NewItemRowHandle Then fFocused = nf
             If Not OptionsSelection.MultiSelect Then
                 fSelected.Clear()
-                If IsDataRow(fFocused) Then fSelected.Add(fRows(fFocused))
+                If IsDataRow(fFocused) Then fSelected.Add(RowAt(fFocused))
             End If
             OnRowsRebuilt()
-            If prev <> fFocused OrElse (focusedIndex >= 0 AndAlso IsDataRow(fFocused) AndAlso fRows(fFocused) <> focusedIndex) Then
+            If prev <> fFocused OrElse (focusedRow IsNot Nothing AndAlso IsDataRow(fFocused) AndAlso Not RowComparer.Instance.Equals(RowAt(fFocused), focusedRow)) Then
                 RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, fFocused))
             End If
             If oldCount <> fRows.Count Then RaiseEvent RowCountChanged(Me, EventArgs.Empty)
@@ -1504,6 +1512,10 @@ Namespace DevExpress.XtraGrid.Views.Base
             RaiseEvent CellValueChanging(Me, New CellValueChangedEventArgs(rowHandle, column, value))
         End Sub
 
+        Protected Sub RaiseColumnPositionChanged(column As GridColumn)
+            RaiseEvent ColumnPositionChanged(column, EventArgs.Empty)
+        End Sub
+
         Protected Sub RaiseColumnWidthChanged(column As GridColumn)
             RaiseEvent ColumnWidthChanged(Me, New ColumnEventArgs(column))
         End Sub
@@ -1621,6 +1633,20 @@ Namespace DevExpress.XtraGrid.Views.Base
             If disposing AndAlso fBindingList IsNot Nothing Then RemoveHandler fBindingList.ListChanged, AddressOf List_ListChanged
             MyBase.Dispose(disposing)
         End Sub
+    End Class
+
+    ''' <summary>Compares rows by reference (values such as strings by value).</summary>
+    Friend Class RowComparer
+        Implements IEqualityComparer(Of Object)
+        Public Shared ReadOnly Instance As New RowComparer
+        Public Overloads Function Equals(x As Object, y As Object) As Boolean Implements IEqualityComparer(Of Object).Equals
+            If TypeOf x Is ValueType OrElse TypeOf x Is String Then Return Object.Equals(x, y)
+            Return x Is y
+        End Function
+        Public Overloads Function GetHashCode(obj As Object) As Integer Implements IEqualityComparer(Of Object).GetHashCode
+            If TypeOf obj Is ValueType OrElse TypeOf obj Is String Then Return obj.GetHashCode()
+            Return Runtime.CompilerServices.RuntimeHelpers.GetHashCode(obj)
+        End Function
     End Class
 
     ''' <summary>The active filter of a view (read through ActiveFilter).</summary>

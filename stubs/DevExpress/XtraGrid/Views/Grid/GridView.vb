@@ -26,7 +26,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private fEditorColumn As GridColumn
         Private fEditorRow As Integer
         Private fEditorOldValue As Object
-        Private fExpandedMasters As New Dictionary(Of Object, BaseView)
+        Private fExpandedMasters As New Dictionary(Of Object, BaseView)(RowComparer.Instance)
         Private fFindPanelVisible As Boolean
         Private fAutoFillColumn As GridColumn
         Private fRowHeight As Integer = -1
@@ -477,6 +477,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Finally
                 fColumnSync = False
             End Try
+            If TypeOf dc.Tag Is GridColumn Then RaiseColumnPositionChanged(CType(dc.Tag, GridColumn))
             fFooter?.Invalidate()
         End Sub
 
