@@ -109,7 +109,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 If value = fRowHeight Then Return
                 fRowHeight = value
                 If fDgv Is Nothing Then Return
-                fDgv.RowTemplate.Height = If(value > 0, value, 22)
+                ApplyRowTemplate()
                 If fDgv.IsHandleCreated Then fDgv.BeginInvoke(New MethodInvoker(AddressOf ResetRows))
             End Set
         End Property
@@ -176,7 +176,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
             fHost.Controls.Add(fFilterStrip)
             fHost.Controls.Add(fFindPanel)
             fHost.Controls.Add(fFooter)
-            If fRowHeight > 0 Then fDgv.RowTemplate.Height = fRowHeight
             RebuildColumns()
             SyncRowCount()
             Return fHost
@@ -284,6 +283,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 If Appearance.HeaderPanel.Options.UseFont Then fDgv.ColumnHeadersDefaultCellStyle.Font = Appearance.HeaderPanel.Font
                 If Not Appearance.HeaderPanel.BackColor.IsEmpty Then fDgv.ColumnHeadersDefaultCellStyle.BackColor = Appearance.HeaderPanel.BackColor
                 If Appearance.Row.Options.UseFont Then fDgv.DefaultCellStyle.Font = Appearance.Row.Font
+                Dim oldHeight = fDgv.RowTemplate.Height
+                ApplyRowTemplate()
+                If oldHeight <> fDgv.RowTemplate.Height Then fDgv.Rows.Clear() : fDividerRows.Clear()
                 AdjustHeaderHeight()
                 ApplyAutoWidth()
                 fDgv.ResumeLayout()
@@ -387,7 +389,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private fLayoutSignature As String
 
         Private Function LayoutSignature() As String
-            Return String.Join("|", OptionsView.ShowAutoFilterRow, CheckBoxSelect, OptionsSelection.MultiSelect, OptionsView.ShowColumnHeaders, OptionsView.ShowIndicator, OptionsView.ColumnAutoWidth, OptionsView.ShowGroupedColumns, OptionsView.NewItemRowPosition, OptionsDetail.EnableMasterViewMode)
+            Return String.Join("|", OptionsView.ShowPreview, PreviewFieldName, PreviewLineCount, OptionsView.ShowAutoFilterRow, CheckBoxSelect, OptionsSelection.MultiSelect, OptionsView.ShowColumnHeaders, OptionsView.ShowIndicator, OptionsView.ColumnAutoWidth, OptionsView.ShowGroupedColumns, OptionsView.NewItemRowPosition, OptionsDetail.EnableMasterViewMode)
         End Function
 
         Private Sub SyncRowCount()
@@ -482,6 +484,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Sub
 
         Friend Overridable Sub OnDgvPainted(e As PaintEventArgs)
+            PaintPreviews(e.Graphics)
             If fDisplay.Count = 0 AndAlso CustomDrawEmptyForegroundEvent IsNot Nothing Then
                 Dim top = If(fDgv.ColumnHeadersVisible, fDgv.ColumnHeadersHeight, 0)
                 Dim r As New Rectangle(0, top, fDgv.ClientSize.Width, fDgv.ClientSize.Height - top)
@@ -873,13 +876,72 @@ Namespace DevExpress.XtraGrid.Views.Grid
             e.Handled = True
         End Sub
 
+        ''' <summary>The height of a row's preview section (ShowPreview with PreviewFieldName).</summary>
+        Friend Function PreviewHeight() As Integer
+            If Not OptionsView.ShowPreview OrElse String.IsNullOrEmpty(PreviewFieldName) OrElse fDgv Is Nothing Then Return 0
+            Dim lines = If(PreviewLineCount > 0, PreviewLineCount, 1)
+            Dim f = If(Appearance.Preview.Options.UseFont, Appearance.Preview.Font, fDgv.Font)
+            Return lines * (f.Height + 1) + 4
+        End Function
+
+        ''' <summary>The height of a row without its preview and detail.</summary>
+        Friend Function BaseRowHeight() As Integer
+            Return If(fRowHeight > 0, fRowHeight, 22)
+        End Function
+
+        Private Sub ApplyRowTemplate()
+            Dim preview = PreviewHeight()
+            fDgv.RowTemplate.Height = BaseRowHeight() + preview
+            fDgv.DefaultCellStyle.Padding = New Padding(0, 0, 0, preview)
+        End Sub
+
+        ''' <summary>Draws the preview sections of the shown rows (after the cells are drawn).</summary>
+        Private Sub PaintPreviews(g As Graphics)
+            If PreviewHeight() = 0 OrElse fDgv.RowCount = 0 Then Return
+            Dim first = Math.Max(fDgv.FirstDisplayedScrollingRowIndex, 0)
+            For i = first To Math.Min(fDgv.RowCount - 1, first + fDgv.DisplayedRowCount(True))
+                PaintPreview(g, HandleAt(i), fDgv.GetRowDisplayRectangle(i, False))
+            Next
+        End Sub
+
+        Private Sub PaintPreview(g As Graphics, h As Integer, r As Rectangle)
+            Dim preview = PreviewHeight()
+            If preview > 0 AndAlso IsDataRow(h) Then
+                Dim x = If(fDgv.RowHeadersVisible, fDgv.RowHeadersWidth, 0)
+                Dim total = fDgv.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).Sum(Function(c) c.Width)
+                Dim pr As New Rectangle(x, r.Y + BaseRowHeight(), Math.Max(Math.Min(total - fDgv.HorizontalScrollingOffset, fDgv.ClientSize.Width - x), 10), preview)
+                Dim app As New AppearanceObject
+                app.Assign(Appearance.Preview)
+                Dim selected = h = fFocused OrElse (IsRowSelected(h) AndAlso Not CheckBoxSelect)
+                If Not selected AndAlso CheckBoxSelect AndAlso IsRowSelected(h) AndAlso app.BackColor.IsEmpty Then app.BackColor = If(Appearance.SelectedRow.BackColor.IsEmpty, Color.FromArgb(214, 228, 248), Appearance.SelectedRow.BackColor)
+                Dim handled = False
+                If CustomDrawRowPreviewEvent IsNot Nothing Then
+                    DrawInGridCoordinates(g, pr, Sub(cache, b)
+                                                              Dim args As New RowObjectCustomDrawEventArgs(cache, b, app, h, Nothing, Nothing)
+                                                              RaiseEvent CustomDrawRowPreview(Me, args)
+                                                              handled = args.Handled
+                                                          End Sub)
+                End If
+                If Not handled Then
+                    Dim back = If(app.BackColor.IsEmpty, If(selected, fDgv.DefaultCellStyle.SelectionBackColor, fDgv.DefaultCellStyle.BackColor), app.BackColor)
+                    Dim fore = If(app.ForeColor.IsEmpty, If(selected, fDgv.DefaultCellStyle.SelectionForeColor, Color.RoyalBlue), app.ForeColor)
+                    Using b As New SolidBrush(back)
+                        g.FillRectangle(b, pr)
+                    End Using
+                    Dim text = Convert.ToString(GetRowCellValue(h, PreviewFieldName))
+                    Dim indent = If(PreviewIndent >= 0, PreviewIndent, 12)
+                    TextRenderer.DrawText(g, text, If(app.Options.UseFont, app.Font, fDgv.Font), New Rectangle(pr.X + indent, pr.Y + 1, pr.Width - indent - 2, pr.Height - 2), fore, TextFormatFlags.Left Or TextFormatFlags.WordBreak Or TextFormatFlags.EndEllipsis)
+                End If
+            End If
+        End Sub
+
         Friend Sub OnDgvRowPostPaint(e As DataGridViewRowPostPaintEventArgs)
-            If Not fDgv.RowHeadersVisible Then Return
             Dim h = HandleAt(e.RowIndex)
+            Dim r = e.RowBounds
+            If Not fDgv.RowHeadersVisible Then Return
             If Not IsDataRow(h) OrElse Not IsMasterView() Then Return
             If Not IsMasterRow(h) Then Return
-            Dim r = e.RowBounds
-            Dim rh = fDgv.RowTemplate.Height
+            Dim rh = BaseRowHeight()
             Dim box As New Rectangle(r.X + 4, r.Y + (rh - 9) \ 2, 9, 9)
             e.Graphics.FillRectangle(Brushes.White, box)
             e.Graphics.DrawRectangle(SystemPens.ControlDarkDark, box)
@@ -1201,6 +1263,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             MakeRowVisible(h)
             Dim r = fDgv.GetCellDisplayRectangle(ci, di, False)
             If r.Width <= 0 OrElse r.Height <= 0 Then Return
+            r.Height = Math.Min(r.Height, BaseRowHeight())
             fEditorColumn = c
             fEditorRow = h
             fEditorOldValue = GetRowCellValue(h, c)
@@ -1485,7 +1548,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 For Each i In fDividerRows
                     If i < fDgv.RowCount Then
                         fDgv.Rows(i).Height = fDgv.RowTemplate.Height
-                        fDgv.Rows(i).DefaultCellStyle.Padding = Padding.Empty
+                        fDgv.Rows(i).DefaultCellStyle.Padding = fDgv.DefaultCellStyle.Padding
                     End If
                 Next
                 fDividerRows.Clear()
@@ -1498,7 +1561,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     End If
                     Dim height = DetailHeight(kv.Value)
                     fDgv.Rows(di).Height = fDgv.RowTemplate.Height + height
-                    fDgv.Rows(di).DefaultCellStyle.Padding = New Padding(0, 0, 0, height)
+                    fDgv.Rows(di).DefaultCellStyle.Padding = New Padding(0, 0, 0, height + PreviewHeight())
                     fDividerRows.Add(di)
                     Dim r = fDgv.GetRowDisplayRectangle(di, False)
                     If r.Height <= height Then

@@ -138,6 +138,7 @@ Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
                 Dim r = dgv.GetRowDisplayRectangle(i, False)
                 If r.Height = 0 Then Exit For
                 r.Offset(origin)
+                r.Height = Math.Min(r.Height, View.BaseRowHeight())
                 RowsInfo.Add(New GridDataRowInfo(View.HandleAt(i), r, View))
                 lastBottom = r.Bottom
             Next
@@ -167,9 +168,9 @@ Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
             Return GetGridCellInfo(hitInfo.RowHandle, hitInfo.Column)
         End Function
 
-        ''' <summary>The preview section height of a row (the stand-in draws no preview sections).</summary>
+        ''' <summary>The preview section height of a row.</summary>
         Public Function CalcRowPreviewHeight(rowHandle As Integer) As Integer
-            Return 0
+            Return If(View.IsDataRow(rowHandle), View.PreviewHeight(), 0)
         End Function
     End Class
 
