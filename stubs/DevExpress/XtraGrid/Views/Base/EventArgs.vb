@@ -294,14 +294,14 @@ Namespace DevExpress.XtraGrid.Views.Base
 
     Public Class RowObjectCustomDrawEventArgs
         Inherits CustomDrawEventArgs
-        Public Sub New(cache As GraphicsCache, bounds As Rectangle, appearance As AppearanceObject, rowHandle As Integer, info As ObjectInfoArgs, painter As ObjectPainter)
+        Public Sub New(cache As GraphicsCache, bounds As Rectangle, appearance As AppearanceObject, rowHandle As Integer, info As Grid.ViewInfo.GridRowInfo, painter As ObjectPainter)
             MyBase.New(cache, bounds, appearance)
             Me.RowHandle = rowHandle
             Me.Info = info
             Me.Painter = painter
         End Sub
         Public ReadOnly Property RowHandle As Integer
-        Public ReadOnly Property Info As ObjectInfoArgs
+        Public ReadOnly Property Info As Grid.ViewInfo.GridRowInfo
         Public ReadOnly Property Painter As ObjectPainter
     End Class
     Public Delegate Sub RowObjectCustomDrawEventHandler(sender As Object, e As RowObjectCustomDrawEventArgs)

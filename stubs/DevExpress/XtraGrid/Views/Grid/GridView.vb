@@ -811,6 +811,19 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Friend Sub OnDgvCellPainting(e As DataGridViewCellPaintingEventArgs)
             If e.RowIndex < 0 Then
+                Dim hc = ColumnAt(e.ColumnIndex)
+                If hc IsNot Nothing AndAlso CustomDrawColumnHeaderEvent IsNot Nothing Then
+                    Dim ha As New AppearanceObject
+                    ha.Assign(Appearance.HeaderPanel)
+                    DrawInGridCoordinates(e.Graphics, e.CellBounds, Sub(cache, b)
+                                                                        Dim info As New GridColumnInfoArgs With {.Column = hc, .Bounds = b, .Cache = cache}
+                                                                        info.InnerElements.Add(hc.GetCaption())
+                                                                        Dim args As New ColumnHeaderCustomDrawEventArgs(cache, b, ha, hc, info, New GridColumnHeaderPainter)
+                                                                        RaiseEvent CustomDrawColumnHeader(Me, args)
+                                                                        If args.Handled Then e.Handled = True
+                                                                    End Sub)
+                    If e.Handled Then Return
+                End If
                 PaintHeader(e)
                 Return
             End If
@@ -849,32 +862,78 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Friend Sub OnDgvRowPrePaint(e As DataGridViewRowPrePaintEventArgs)
             Dim h = HandleAt(e.RowIndex)
             If Not IsGroupRow(h) Then Return
-            Dim g = e.Graphics
             Dim r = fDgv.GetRowDisplayRectangle(e.RowIndex, False)
             r = New Rectangle(0, r.Y, fDgv.ClientSize.Width, r.Height)
-            Dim back = If(Appearance.GroupRow.BackColor.IsEmpty, Color.FromArgb(235, 238, 245), Appearance.GroupRow.BackColor)
-            If h = fFocused Then back = SystemColors.Highlight
-            Using b As New SolidBrush(back)
-                g.FillRectangle(b, r)
-            End Using
-            g.DrawLine(SystemPens.ControlDark, r.Left, r.Bottom - 1, r.Right, r.Bottom - 1)
-            Dim indent = (GetRowLevel(h)) * 16 + If(fDgv.RowHeadersVisible, fDgv.RowHeadersWidth, 0) + 4
-            Dim box As New Rectangle(indent, r.Y + (r.Height - 9) \ 2, 9, 9)
-            g.FillRectangle(Brushes.White, box)
-            g.DrawRectangle(SystemPens.ControlDarkDark, box)
-            g.DrawLine(SystemPens.ControlText, box.Left + 2, box.Top + 4, box.Right - 2, box.Top + 4)
-            If Not GetRowExpanded(h) Then g.DrawLine(SystemPens.ControlText, box.Left + 4, box.Top + 2, box.Left + 4, box.Bottom - 2)
-            Dim fore = If(h = fFocused, SystemColors.HighlightText, If(Appearance.GroupRow.ForeColor.IsEmpty, fDgv.ForeColor, Appearance.GroupRow.ForeColor))
-            Dim font = New Font(fDgv.Font, FontStyle.Bold)
-            Dim textRect As New Rectangle(box.Right + 6, r.Y, r.Width - box.Right - 6, r.Height)
-            If CheckBoxSelect Then
-                ControlPaint.DrawCheckBox(g, New Rectangle(textRect.X, r.Y + (r.Height - 13) \ 2, 13, 13), If(IsRowSelected(h), ButtonState.Checked, ButtonState.Normal) Or ButtonState.Flat)
-                textRect.X += 18
+            Dim app As New AppearanceObject
+            app.Assign(Appearance.GroupRow)
+            If app.BackColor.IsEmpty Then app.BackColor = Color.FromArgb(235, 238, 245)
+            If h = fFocused Then
+                app.BackColor = SystemColors.Highlight
+                app.ForeColor = SystemColors.HighlightText
             End If
-            TextRenderer.DrawText(g, GetGroupRowText(h), font, textRect, fore, TextFormatFlags.VerticalCenter Or TextFormatFlags.Left Or TextFormatFlags.EndEllipsis)
-            font.Dispose()
+            Dim rowHeader = If(fDgv.RowHeadersVisible, fDgv.RowHeadersWidth, 0)
+            DrawInGridCoordinates(e.Graphics, r, Sub(cache, b)
+                                                     Dim info As New GridGroupRowInfo(h, b, Me) With {.Cache = cache}
+                                                     info.ButtonBounds = New Rectangle(b.X + GetRowLevel(h) * 16 + rowHeader + 4, b.Y + (b.Height - 9) \ 2, 9, 9)
+                                                     Dim painter As New GridGroupRowPainter(Me, app)
+                                                     Dim args As New RowObjectCustomDrawEventArgs(cache, b, app, h, info, painter)
+                                                     RaiseEvent CustomDrawGroupRow(Me, args)
+                                                     If Not args.Handled Then painter.DrawObject(info)
+                                                 End Sub)
             e.Handled = True
         End Sub
+
+        ''' <summary>Draws a group row: background, expand button, check box (check-box selection) and text.</summary>
+        Private Class GridGroupRowPainter
+            Inherits ObjectPainter
+
+            Private ReadOnly fView As GridView
+            Private ReadOnly fAppearance As AppearanceObject
+
+            Public Sub New(view As GridView, appearance As AppearanceObject)
+                fView = view
+                fAppearance = appearance
+            End Sub
+
+            Public Overrides Sub DrawObject(e As ObjectInfoArgs)
+                Dim info = CType(e, GridGroupRowInfo)
+                Dim g = e.Cache.Graphics
+                Dim r = info.Bounds
+                Using b As New SolidBrush(fAppearance.BackColor)
+                    g.FillRectangle(b, r)
+                End Using
+                g.DrawLine(SystemPens.ControlDark, r.Left, r.Bottom - 1, r.Right, r.Bottom - 1)
+                Dim box = info.ButtonBounds
+                g.FillRectangle(Brushes.White, box)
+                g.DrawRectangle(SystemPens.ControlDarkDark, box)
+                g.DrawLine(SystemPens.ControlText, box.Left + 2, box.Top + 4, box.Right - 2, box.Top + 4)
+                If Not fView.GetRowExpanded(info.RowHandle) Then g.DrawLine(SystemPens.ControlText, box.Left + 4, box.Top + 2, box.Left + 4, box.Bottom - 2)
+                Dim textRect As New Rectangle(box.Right + 6, r.Y, Math.Max(r.Right - box.Right - 6, 1), r.Height)
+                If fView.CheckBoxSelect Then
+                    ControlPaint.DrawCheckBox(g, New Rectangle(textRect.X, r.Y + (r.Height - 13) \ 2, 13, 13), If(fView.IsRowSelected(info.RowHandle), ButtonState.Checked, ButtonState.Normal) Or ButtonState.Flat)
+                    textRect.X += 18
+                End If
+                Dim fore = If(fAppearance.ForeColor.IsEmpty, SystemColors.ControlText, fAppearance.ForeColor)
+                Using f As New Font(If(fAppearance.Options.UseFont, fAppearance.Font, fView.fDgv.Font), FontStyle.Bold)
+                    TextRenderer.DrawText(g, info.GroupText, f, textRect, fore, TextFormatFlags.VerticalCenter Or TextFormatFlags.Left Or TextFormatFlags.EndEllipsis)
+                End Using
+            End Sub
+        End Class
+
+        ''' <summary>Draws a column header: background and border, then the caption and sort mark unless the inner elements were cleared.</summary>
+        Private Class GridColumnHeaderPainter
+            Inherits ObjectPainter
+
+            Public Overrides Sub DrawObject(e As ObjectInfoArgs)
+                Dim info = CType(e, GridColumnInfoArgs)
+                Dim g = e.Cache.Graphics
+                Dim r = info.Bounds
+                g.FillRectangle(SystemBrushes.Control, r)
+                g.DrawRectangle(SystemPens.ControlDark, r.X, r.Y, r.Width - 1, r.Height - 1)
+                If info.InnerElements.Count = 0 OrElse info.Column Is Nothing Then Return
+                TextRenderer.DrawText(g, If(info.Column.OptionsColumn.ShowCaption, info.Column.GetCaption(), ""), SystemFonts.DefaultFont, New Rectangle(r.X + 3, r.Y, r.Width - 6, r.Height), SystemColors.ControlText, TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
+            End Sub
+        End Class
 
         ''' <summary>The height of a row's preview section (ShowPreview with PreviewFieldName).</summary>
         Friend Function PreviewHeight() As Integer

@@ -204,6 +204,7 @@ Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
             End Get
         End Property
         Public ReadOnly Property Appearance As New AppearanceObject
+        Public ReadOnly Property Paint As New RowPaint
     End Class
 
     Public Class GridDataRowInfo
@@ -227,10 +228,10 @@ Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
                 Return View.GroupOf(RowHandle)?.Column
             End Get
         End Property
-        Public ReadOnly Property Paint As New GroupRowPaint
     End Class
 
-    Public Class GroupRowPaint
+    ''' <summary>Fills a row's background in an appearance.</summary>
+    Public Class RowPaint
         Public Sub FillRectangle(cache As GraphicsCache, appearance As AppearanceObject, bounds As Rectangle)
             Using b As New SolidBrush(If(appearance Is Nothing OrElse appearance.BackColor.IsEmpty, SystemColors.Control, appearance.BackColor))
                 cache.Graphics.FillRectangle(b, bounds)
