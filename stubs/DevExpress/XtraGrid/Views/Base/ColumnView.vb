@@ -360,6 +360,7 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public Overrides Function GetRow(rowHandle As Integer) As Object
             If fList Is Nothing Then Return Nothing
+            If rowHandle = GridControl.NewItemRowHandle Then Return fNewRow
             If rowHandle >= 0 AndAlso rowHandle < fRows.Count Then
                 Dim i = fRows(rowHandle)
                 Return If(i < fList.Count, fList(i), Nothing)
@@ -429,7 +430,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Function
 
         Public Function IsValidRowHandle(rowHandle As Integer) As Boolean
-            Return IsDataRow(rowHandle) OrElse IsGroupRow(rowHandle) OrElse (rowHandle = GridControl.NewItemRowHandle AndAlso HasNewItemRow())
+            Return IsDataRow(rowHandle) OrElse IsGroupRow(rowHandle) OrElse (rowHandle = GridControl.NewItemRowHandle AndAlso (HasNewItemRow() OrElse fNewRow IsNot Nothing))
         End Function
 
         Public ReadOnly Property IsFirstRow As Boolean
@@ -595,6 +596,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Function GetRowCellValue(rowHandle As Integer, column As GridColumn) As Object
             If column Is Nothing Then Return Nothing
             If IsGroupRow(rowHandle) Then Return GetGroupRowValue(rowHandle, column)
+            If rowHandle = GridControl.NewItemRowHandle AndAlso fNewRow IsNot Nothing Then Return GetRowValue(fNewRow, fList.IndexOf(fNewRow), column)
             If Not IsDataRow(rowHandle) Then Return Nothing
             Return GetRowValue(GetRow(rowHandle), fRows(rowHandle), column)
         End Function
@@ -614,11 +616,10 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Function
 
         Public Sub SetRowCellValue(rowHandle As Integer, column As GridColumn, value As Object)
-            If column Is Nothing OrElse Not IsDataRow(rowHandle) Then Return
+            If column Is Nothing OrElse Not (IsDataRow(rowHandle) OrElse (rowHandle = GridControl.NewItemRowHandle AndAlso fNewRow IsNot Nothing)) Then Return
             Dim row = GetRow(rowHandle)
-            Dim old = GetRowCellValue(rowHandle, column)
             RaiseEvent CellValueChanging(Me, New CellValueChangedEventArgs(rowHandle, column, value))
-            SetRowValue(row, fRows(rowHandle), column, value)
+            SetRowValue(row, fList.IndexOf(row), column, value)
             fRowModified = True
             fEditingRow = rowHandle
             RaiseEvent CellValueChanged(Me, New CellValueChangedEventArgs(rowHandle, column, GetRowCellValue(rowHandle, column)))
@@ -629,7 +630,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             Dim c = Columns.ColumnByFieldName(fieldName)
             If c IsNot Nothing Then
                 SetRowCellValue(rowHandle, c, value)
-            ElseIf IsDataRow(rowHandle) Then
+            ElseIf GetRow(rowHandle) IsNot Nothing Then
                 SetFieldValue(GetRow(rowHandle), fieldName, value)
                 fRowModified = True
                 OnRowRefresh(rowHandle)
@@ -737,7 +738,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                 Return
             End If
             CloseEditor()
-            If IsDataRow(fFocused) AndAlso fFocused <> value AndAlso Not UpdateCurrentRow() Then
+            If (IsDataRow(fFocused) OrElse fFocused = GridControl.NewItemRowHandle) AndAlso fFocused <> value AndAlso Not UpdateCurrentRow() Then
                 If updateUi Then OnFocusedRowMoved()
                 Return
             End If
@@ -1030,7 +1031,7 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Private Function RowFits(i As Integer, ev As ExpressionEvaluator, words As String(), searchCols As GridColumn()) As Boolean
             Dim row = fList(i)
-            If fNewRow IsNot Nothing AndAlso row Is fNewRow Then Return True
+            If fNewRow IsNot Nothing AndAlso row Is fNewRow Then Return False
             Dim visible = True
             If ev IsNot Nothing Then
                 Try
@@ -1403,11 +1404,11 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Get
         End Property
 
-        ''' <summary>Ends editing of the focused row: ValidateRow, then RowUpdated.</summary>
+        ''' <summary>Ends editing of the focused row: ValidateRow, then RowUpdated. A new row becomes a data row.</summary>
         Public Overrides Function UpdateCurrentRow() As Boolean
             If Not PostEditor() Then Return False
             If Not fRowModified Then Return True
-            Dim h = If(IsDataRow(fEditingRow), fEditingRow, fFocused)
+            Dim h = If(IsDataRow(fEditingRow) OrElse fEditingRow = GridControl.NewItemRowHandle, fEditingRow, fFocused)
             Dim row = GetRow(h)
             Dim e As New ValidateRowEventArgs(h, row)
             RaiseEvent ValidateRow(Me, e)
@@ -1421,9 +1422,17 @@ Namespace DevExpress.XtraGrid.Views.Base
             If row IsNot Nothing AndAlso row Is fNewRow Then
                 fNewRow = Nothing
                 If TypeOf fList Is ICancelAddNew Then CType(fList, ICancelAddNew).EndNew(fList.IndexOf(row))
+                Dim wasFocused = fFocused = GridControl.NewItemRowHandle
+                RefreshData()
+                h = FindRow(row)
+                If wasFocused AndAlso IsDataRow(h) Then
+                    fFocused = h
+                    OnFocusedRowMoved()
+                    RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(GridControl.NewItemRowHandle, h))
+                End If
             End If
             RaiseEvent RowUpdated(Me, New RowObjectEventArgs(h, row))
-            If fNewRow Is Nothing AndAlso (fFilter IsNot Nothing OrElse SortedColumns.Length > 0) Then RefreshData()
+            If fFilter IsNot Nothing OrElse SortedColumns.Length > 0 Then RefreshData()
             Return True
         End Function
 
@@ -1434,6 +1443,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             If row IsNot Nothing AndAlso row Is fNewRow Then
                 fNewRow = Nothing
                 fRowModified = False
+                fEditingRow = GridControl.InvalidRowHandle
                 If TypeOf fList Is ICancelAddNew Then CType(fList, ICancelAddNew).CancelNew(fList.IndexOf(row)) Else fList.Remove(row)
                 RefreshData()
                 Return
@@ -1443,14 +1453,20 @@ Namespace DevExpress.XtraGrid.Views.Base
             OnRowRefresh(fFocused)
         End Sub
 
-        ''' <summary>Adds a row to the data source, focuses it and raises InitNewRow.</summary>
+        ''' <summary>Whether a new row has been added and not yet posted (it has the handle NewItemRowHandle).</summary>
+        Protected Friend ReadOnly Property NewRowPending As Boolean
+            Get
+                Return fNewRow IsNot Nothing
+            End Get
+        End Property
+
+        ''' <summary>Adds a row to the data source; until posted it is the new item row (NewItemRowHandle). Raises InitNewRow.</summary>
         Public Overridable Sub AddNewRow()
             If fList Is Nothing Then Return
             If Not UpdateCurrentRow() Then Return
             Dim item As Object = Nothing
             Dim t = ListBindingHelper.GetListItemType(fList)
             If fBindingList IsNot Nothing AndAlso fBindingList.AllowNew Then
-                fNewRow = Nothing
                 fAddingNew = True
                 Try
                     item = fBindingList.AddNew()
@@ -1462,21 +1478,21 @@ Namespace DevExpress.XtraGrid.Views.Base
                 item = Activator.CreateInstance(t)
                 fList.Add(item)
             End If
+            If item Is Nothing Then Return
             fNewRow = item
             RefreshData()
-            Dim idx = fList.IndexOf(item)
-            Dim h = GetRowHandle(idx)
-            If Not IsDataRow(h) Then RefreshData() : h = GetRowHandle(fList.IndexOf(item))
-            If IsDataRow(h) Then
-                FocusedRowHandle = h
-                fRowModified = True
-                fEditingRow = h
-                RaiseEvent InitNewRow(Me, New Grid.InitNewRowEventArgs(h))
-                OnRowRefresh(h)
-            End If
+            SetFocusedRow(GridControl.NewItemRowHandle, True)
+            fRowModified = True
+            fEditingRow = GridControl.NewItemRowHandle
+            RaiseEvent InitNewRow(Me, New Grid.InitNewRowEventArgs(GridControl.NewItemRowHandle))
+            OnRowRefresh(GridControl.NewItemRowHandle)
         End Sub
 
         Public Overridable Sub DeleteRow(rowHandle As Integer)
+            If rowHandle = GridControl.NewItemRowHandle AndAlso fNewRow IsNot Nothing Then
+                CancelUpdateCurrentRow()
+                Return
+            End If
             If Not IsDataRow(rowHandle) OrElse fList Is Nothing Then Return
             Dim i = fRows(rowHandle)
             If rowHandle = fFocused Then HideEditor()

@@ -189,7 +189,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Sub
 
         Protected Overrides Function HasNewItemRow() As Boolean
-            Return OptionsView.NewItemRowPosition <> NewItemRowPosition.None AndAlso OptionsBehavior.Editable AndAlso Not OptionsBehavior.ReadOnly AndAlso ListSource IsNot Nothing
+            Return (OptionsView.NewItemRowPosition <> NewItemRowPosition.None AndAlso OptionsBehavior.Editable AndAlso Not OptionsBehavior.ReadOnly AndAlso ListSource IsNot Nothing) OrElse NewRowPending
         End Function
 
         ''' <summary>Display row index in the DataGridView for a row handle.</summary>
@@ -647,7 +647,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             app.Assign(Appearance.Row)
             If OptionsView.EnableAppearanceEvenRow AndAlso displayIndex Mod 2 = 0 Then MergeAppearance(app, Appearance.EvenRow)
             If OptionsView.EnableAppearanceOddRow AndAlso displayIndex Mod 2 = 1 Then MergeAppearance(app, Appearance.OddRow)
-            If IsDataRow(rowHandle) Then
+            If IsDataRow(rowHandle) OrElse rowHandle = GridControl.NewItemRowHandle Then
                 For Each fc In FormatConditions
                     If fc.ApplyToRow AndAlso ConditionFits(fc, rowHandle) Then MergeAppearance(app, fc.Appearance)
                 Next
@@ -750,7 +750,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If dc Is fCheckColumn Then Return IsRowSelected(h)
             Dim c = TryCast(dc.Tag, GridColumn)
             If c Is Nothing Then Return Nothing
-            If h = GridControl.NewItemRowHandle Then
+            If h = GridControl.NewItemRowHandle AndAlso Not NewRowPending Then
                 If columnIndex = FirstTextColumnIndex() Then Return If(NewItemRowText <> "", NewItemRowText, "Click here to add a new row")
                 Return If(TypeOf dc Is DataGridViewCheckBoxColumn, CObj(False), "")
             End If
@@ -774,7 +774,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim c = ColumnAt(e.ColumnIndex)
             If c Is Nothing Then Return
             If h = GridControl.NewItemRowHandle Then
-                e.CellStyle.ForeColor = SystemColors.GrayText
+                If Not NewRowPending Then e.CellStyle.ForeColor = SystemColors.GrayText
+                ApplyToCellStyle(GetCellAppearance(h, e.RowIndex, c), e.CellStyle, h = fFocused)
                 Return
             End If
             If Not IsDataRow(h) Then Return
@@ -1190,7 +1191,18 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim h = HandleAt(e.RowIndex)
             Dim col = ColumnAt(e.ColumnIndex)
             If h = GridControl.NewItemRowHandle AndAlso e.Button = MouseButtons.Left Then
-                AddNewRow()
+                If fFocused <> h Then FocusedRowHandle = h
+                If col IsNot Nothing Then FocusedColumn = col
+                RaiseEvent RowClick(Me, New RowClickEventArgs(margs, h))
+                If col IsNot Nothing AndAlso IsCheckColumn(col) AndAlso CanEditCell(h, col) Then
+                    If RaiseShowingEditor() Then
+                        If Not NewRowPending Then AddNewRow()
+                        Dim v = GetRowCellValue(h, col)
+                        SetRowCellValue(h, col, Not (TypeOf v Is Boolean AndAlso CBool(v)))
+                    End If
+                Else
+                    ShowEditor()
+                End If
                 RaiseMouse(3, margs)
                 Return
             End If
@@ -1276,13 +1288,13 @@ Namespace DevExpress.XtraGrid.Views.Grid
         ' ---- in-place editing ----
 
         Friend Function CanEditCell(rowHandle As Integer, column As GridColumn) As Boolean
-            If column Is Nothing OrElse Not IsDataRow(rowHandle) Then Return False
+            If column Is Nothing OrElse Not (IsDataRow(rowHandle) OrElse (rowHandle = GridControl.NewItemRowHandle AndAlso HasNewItemRow())) Then Return False
             If Not OptionsBehavior.Editable OrElse OptionsBehavior.ReadOnly Then Return False
             Return column.OptionsColumn.AllowEdit AndAlso Not column.OptionsColumn.ReadOnly
         End Function
 
         Protected Friend Overrides Function GetRowCellRepositoryItem(rowHandle As Integer, column As GridColumn) As RepositoryItem
-            If CustomRowCellEditEvent Is Nothing OrElse Not IsDataRow(rowHandle) Then Return column.ColumnEdit
+            If CustomRowCellEditEvent Is Nothing OrElse Not (IsDataRow(rowHandle) OrElse rowHandle = GridControl.NewItemRowHandle) Then Return column.ColumnEdit
             Dim e As New CustomRowCellEditEventArgs(rowHandle, column, column.ColumnEdit, GetRowValueSafe(rowHandle, column))
             RaiseEvent CustomRowCellEdit(Me, e)
             Return e.RepositoryItem
@@ -1305,6 +1317,13 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim ci = DgvIndexOf(c)
             If di < 0 OrElse ci < 0 Then Return
             If Not RaiseShowingEditor() Then Return
+            If h = GridControl.NewItemRowHandle AndAlso Not NewRowPending Then
+                AddNewRow()
+                If Not NewRowPending OrElse fFocused <> GridControl.NewItemRowHandle Then Return
+                di = DisplayIndexOf(h)
+                ci = DgvIndexOf(c)
+                If di < 0 OrElse ci < 0 Then Return
+            End If
             Dim ri = GetRowCellRepositoryItem(h, c)
             If CustomRowCellEditForEditingEvent IsNot Nothing Then
                 Dim e As New CustomRowCellEditEventArgs(h, c, ri, GetRowCellValue(h, c))
@@ -1384,7 +1403,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim result As Object = Nothing
             If Not RaiseValidatingEditor(v, result) Then Return False
             v = result
-            If Not Object.Equals(v, fEditorOldValue) AndAlso IsDataRow(fEditorRow) Then
+            If Not Object.Equals(v, fEditorOldValue) AndAlso (IsDataRow(fEditorRow) OrElse fEditorRow = GridControl.NewItemRowHandle) Then
                 Dim old = fEditorOldValue
                 fEditorOldValue = v
                 SetRowCellValue(fEditorRow, fEditorColumn, v)
