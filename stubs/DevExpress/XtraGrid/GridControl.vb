@@ -79,6 +79,7 @@ Namespace DevExpress.XtraGrid
             If reg Is Nothing Then reg = AvailableViews.Item("GridView")
             Dim v = reg.CreateView(Me)
             v.GridControl = Me
+            v.Registrator = reg
             Return v
         End Function
 
@@ -98,6 +99,7 @@ Namespace DevExpress.XtraGrid
                 If value IsNot Nothing Then
                     If Not ViewCollection.Contains(value) Then ViewCollection.Add(value)
                     value.GridControl = Me
+                    AssignRegistrator(value)
                     value.AttachToGrid(Me)
                     If AllowDrop Then SetAllowDrop(value.HostControl, True)
                     value.SetDataSource(Me, fDataSource, fDataMember)
@@ -178,7 +180,16 @@ Namespace DevExpress.XtraGrid
             End If
         End Sub
 
+        ''' <summary>Finds the registration whose view name is the view's class name.</summary>
+        Friend Sub AssignRegistrator(v As BaseView)
+            If v.Registrator IsNot Nothing Then Return
+            For Each reg In AvailableViews
+                If reg.ViewName = v.GetType().Name Then v.Registrator = reg
+            Next
+        End Sub
+
         Friend Sub OnViewRegistered(v As BaseView, added As Boolean)
+            If added Then AssignRegistrator(v)
             If added Then
                 RaiseEvent ViewRegistered(Me, New ViewOperationEventArgs(v))
             Else

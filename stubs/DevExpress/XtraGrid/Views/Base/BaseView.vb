@@ -48,6 +48,9 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Set
         End Property
 
+        ''' <summary>The registration the view kind was created from (it makes the view info).</summary>
+        Friend Property Registrator As DevExpress.XtraGrid.Registrator.BaseInfoRegistrator
+
         ''' <summary>The view this one is a detail of, or Nothing for a top-level view.</summary>
         Public Property ParentView As BaseView
         Public Property SourceRowHandle As Integer = GridControl.InvalidRowHandle
@@ -140,6 +143,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
 
         Public Overridable Function GetViewInfo() As BaseViewInfo
+            If Registrator IsNot Nothing Then Return Registrator.CreateViewInfo(Me)
             Return New BaseViewInfo(Me)
         End Function
 

@@ -407,7 +407,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 SyncSelectionToDgv()
                 fDgv.Invalidate()
                 fFooter.Visible = OptionsView.ShowFooter
-                If FooterPanelHeight > 0 Then fFooter.Height = FooterPanelHeight
+                If fFooter.Visible Then
+                    Dim bvi = TryCast(GetViewInfo(), DevExpress.XtraGrid.Views.BandedGrid.ViewInfo.BandedGridViewInfo)
+                    fFooter.Height = If(bvi IsNot Nothing, bvi.FooterPanelHeight, If(FooterPanelHeight > 0, FooterPanelHeight, 22))
+                End If
                 fFooter.Invalidate()
                 fFindPanel.Visible = fFindPanelVisible OrElse OptionsFind.AlwaysVisible
             Finally
@@ -1709,6 +1712,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         ' ---- view info ----
 
         Public Overrides Function GetViewInfo() As Base.ViewInfo.BaseViewInfo
+            If Registrator IsNot Nothing Then Return Registrator.CreateViewInfo(Me)
             Return New GridViewInfo(Me)
         End Function
 
