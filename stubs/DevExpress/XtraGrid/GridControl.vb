@@ -44,7 +44,36 @@ Namespace DevExpress.XtraGrid
         Public ReadOnly Property RepositoryItems As RepositoryItemCollection
         Public Property ExternalRepository As PersistentRepository
         Public ReadOnly Property EmbeddedNavigator As ControlNavigator
+        Private fNavigator As NavigatorBar
+        Private fUseNavigator As Boolean
+
         Public Property UseEmbeddedNavigator As Boolean
+            Get
+                Return fUseNavigator
+            End Get
+            Set(value As Boolean)
+                fUseNavigator = value
+                If value AndAlso fNavigator Is Nothing Then
+                    fNavigator = New NavigatorBar(Me)
+                    Controls.Add(fNavigator)
+                End If
+                If fNavigator IsNot Nothing Then
+                    fNavigator.Visible = value
+                    If value Then fNavigator.Rebuild()
+                End If
+            End Set
+        End Property
+
+        Friend ReadOnly Property CurrentMainView As BaseView
+            Get
+                Return fMainView
+            End Get
+        End Property
+
+        ''' <summary>Called by the main view when its focused row or row count changes.</summary>
+        Friend Sub OnViewRowsChanged()
+            If fUseNavigator Then fNavigator?.UpdateText()
+        End Sub
         Public Property ShowOnlyPredefinedDetails As Boolean
         Public Property MenuManager As Object
         Public Property ToolTipController As DevExpress.Utils.ToolTipController
@@ -174,6 +203,7 @@ Namespace DevExpress.XtraGrid
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
             fInit -= 1
+            If fInit = 0 AndAlso fUseNavigator Then fNavigator?.Rebuild()
             If fInit = 0 Then
                 Dim v = MainView
                 v?.SetDataSource(Me, fDataSource, fDataMember)
@@ -351,18 +381,22 @@ Namespace DevExpress.XtraGrid
         End Sub
     End Class
 
-    ''' <summary>The navigator bar settings (the stand-in shows no navigator).</summary>
+    ''' <summary>The navigator bar settings and, with UseEmbeddedNavigator, the bar under the view.</summary>
     Public Class ControlNavigator
         Public ReadOnly Property Buttons As New NavigatorButtons
-        Public Property TextStringFormat As String = ""
+        Public Property TextStringFormat As String = "Record {0} of {1}"
     End Class
 
     Public Class NavigatorButtons
+        Public ReadOnly Property First As New NavigatorButton
+        Public ReadOnly Property PrevPage As New NavigatorButton
+        Public ReadOnly Property Prev As New NavigatorButton
+        Public ReadOnly Property [Next] As New NavigatorButton
+        Public ReadOnly Property NextPage As New NavigatorButton
+        Public ReadOnly Property Last As New NavigatorButton
         Public ReadOnly Property Append As New NavigatorButton
         Public ReadOnly Property Remove As New NavigatorButton
         Public ReadOnly Property Edit As New NavigatorButton
-        Public ReadOnly Property NextPage As New NavigatorButton
-        Public ReadOnly Property PrevPage As New NavigatorButton
         Public ReadOnly Property EndEdit As New NavigatorButton
         Public ReadOnly Property CancelEdit As New NavigatorButton
     End Class
@@ -370,6 +404,66 @@ Namespace DevExpress.XtraGrid
     Public Class NavigatorButton
         Public Property Visible As Boolean = True
         Public Property Enabled As Boolean = True
+    End Class
+
+    ''' <summary>The navigator bar: move, append, remove, post and cancel buttons and the record text.</summary>
+    Friend Class NavigatorBar
+        Inherits FlowLayoutPanel
+
+        Private ReadOnly fGrid As GridControl
+        Private ReadOnly fText As New Label With {.AutoSize = True, .Margin = New Padding(6, 5, 0, 0)}
+
+        Public Sub New(grid As GridControl)
+            fGrid = grid
+            Dock = DockStyle.Bottom
+            Height = 26
+            WrapContents = False
+        End Sub
+
+        Private Function View() As ColumnView
+            Return TryCast(fGrid.MainView, ColumnView)
+        End Function
+
+        Public Sub Rebuild()
+            SuspendLayout()
+            Controls.Clear()
+            Dim b = fGrid.EmbeddedNavigator.Buttons
+            Add(b.First, "|<", Sub() View()?.MoveFirst())
+            Add(b.PrevPage, "<<", Sub() View()?.MovePrev())
+            Add(b.Prev, "<", Sub() View()?.MovePrev())
+            Add(b.Next, ">", Sub() View()?.MoveNext())
+            Add(b.NextPage, ">>", Sub() View()?.MoveNext())
+            Add(b.Last, ">|", Sub() View()?.MoveLast())
+            Add(b.Append, "+", Sub() View()?.AddNewRow())
+            Add(b.Remove, "-", Sub()
+                                   Dim v = View()
+                                   If v IsNot Nothing AndAlso v.IsValidRowHandle(v.FocusedRowHandle) Then v.DeleteRow(v.FocusedRowHandle)
+                               End Sub)
+            Add(b.Edit, "Edit", Sub() View()?.ShowEditor())
+            Add(b.EndEdit, "OK", Sub() View()?.UpdateCurrentRow())
+            Add(b.CancelEdit, "X", Sub() View()?.CancelUpdateCurrentRow())
+            Controls.Add(fText)
+            ResumeLayout()
+            UpdateText()
+        End Sub
+
+        Private Sub Add(button As NavigatorButton, caption As String, click As Action)
+            If Not button.Visible Then Return
+            Dim c As New Button With {.Text = caption, .Width = 34, .Height = 22, .Margin = New Padding(1, 1, 0, 0), .Padding = Padding.Empty, .Enabled = button.Enabled, .TextAlign = ContentAlignment.MiddleCenter}
+            AddHandler c.Click, Sub() click()
+            Controls.Add(c)
+        End Sub
+
+        Public Sub UpdateText()
+            Dim v = View()
+            Dim count = If(v Is Nothing, 0, v.DataRowCount)
+            Dim index = If(v Is Nothing OrElse Not v.IsDataRow(v.FocusedRowHandle), 0, v.FocusedRowHandle + 1)
+            Try
+                fText.Text = String.Format(If(fGrid.EmbeddedNavigator.TextStringFormat, ""), index, count)
+            Catch ex As FormatException
+                fText.Text = fGrid.EmbeddedNavigator.TextStringFormat
+            End Try
+        End Sub
     End Class
 
     Public Class ViewFocusEventArgs

@@ -93,6 +93,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             Dim h = HostControl
             h.Dock = DockStyle.Fill
             If h.Parent IsNot grid Then grid.Controls.Add(h)
+            h.BringToFront()
         End Sub
 
         Friend Sub DetachFromGrid()

@@ -753,6 +753,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             If updateUi Then OnFocusedRowMoved()
             RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, value))
             RaiseEvent FocusedRowObjectChanged(Me, EventArgs.Empty)
+            NotifyGrid()
         End Sub
 
         Private Sub EnsureRowShown(rowHandle As Integer)
@@ -1131,6 +1132,11 @@ Namespace DevExpress.XtraGrid.Views.Base
                 RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, fFocused))
             End If
             If oldCount <> fRows.Count Then RaiseEvent RowCountChanged(Me, EventArgs.Empty)
+            NotifyGrid()
+        End Sub
+
+        Private Sub NotifyGrid()
+            If GridControl IsNot Nothing AndAlso GridControl.CurrentMainView Is Me Then GridControl.OnViewRowsChanged()
         End Sub
 
         Private Sub SortRows(keep As List(Of Integer))
