@@ -172,10 +172,13 @@ Namespace DevExpress.XtraGrid.Views.Grid
                                              PlaceFilterBoxes()
                                              If fExpandedMasters.Count > 0 Then PlaceDetails()
                                          End Sub
+            CreatePanels()
             fHost.Controls.Add(fDgv)
             fHost.Controls.Add(fFilterStrip)
+            fHost.Controls.Add(fGroupPanel)
             fHost.Controls.Add(fFindPanel)
             fHost.Controls.Add(fFooter)
+            fHost.Controls.Add(fFilterPanel)
             RebuildColumns()
             SyncRowCount()
             Return fHost
@@ -327,6 +330,56 @@ Namespace DevExpress.XtraGrid.Views.Grid
             End Try
         End Sub
 
+        ' ---- group panel (grouped columns) and filter panel (active filter) ----
+
+        Private fGroupPanel As FlowLayoutPanel
+        Private fFilterPanel As Panel
+
+        Private Sub CreatePanels()
+            fGroupPanel = New FlowLayoutPanel With {.Dock = DockStyle.Top, .Height = 28, .BackColor = SystemColors.ControlDark, .WrapContents = False, .Padding = New Padding(4, 3, 0, 0)}
+            fFilterPanel = New Panel With {.Dock = DockStyle.Bottom, .Height = 25, .Visible = False}
+            Dim enabledBox As New CheckBox With {.Location = New Point(4, 3), .Size = New Size(18, 18), .Checked = True, .Name = "enabled"}
+            Dim text As New Label With {.Location = New Point(24, 5), .AutoSize = True, .Name = "text"}
+            Dim clear As New Button With {.Text = "Clear Filter", .Anchor = AnchorStyles.Right Or AnchorStyles.Top, .Size = New Size(84, 22), .Padding = Padding.Empty, .Name = "clear"}
+            AddHandler enabledBox.CheckedChanged, Sub()
+                                                      If ActiveFilterEnabled <> enabledBox.Checked Then ActiveFilterEnabled = enabledBox.Checked
+                                                  End Sub
+            AddHandler clear.Click, Sub() ClearColumnsFilter()
+            fFilterPanel.Controls.AddRange(New Control() {enabledBox, text, clear})
+            AddHandler fFilterPanel.Resize, Sub() clear.Location = New Point(fFilterPanel.Width - clear.Width - 4, 1)
+        End Sub
+
+        Private Sub UpdatePanels()
+            If fGroupPanel Is Nothing Then Return
+            fGroupPanel.Visible = OptionsView.ShowGroupPanel AndAlso ParentView Is Nothing
+            If fGroupPanel.Visible Then
+                fGroupPanel.SuspendLayout()
+                fGroupPanel.Controls.Clear()
+                Dim grouped = GroupedColumns
+                If grouped.Length = 0 Then
+                    fGroupPanel.Controls.Add(New Label With {.Text = "Drag a column header here to group by that column", .AutoSize = True, .ForeColor = SystemColors.ControlLightLight, .Margin = New Padding(2, 4, 0, 0)})
+                End If
+                For Each c In grouped
+                    Dim col = c
+                    Dim lbl As New Label With {.Text = c.GetCaption() & If(c.SortOrder = ColumnSortOrder.Descending, " ▼", " ▲"), .AutoSize = True, .BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle, .BackColor = SystemColors.Control, .Padding = New Padding(3), .Margin = New Padding(2, 0, 4, 0)}
+                    AddHandler lbl.Click, Sub(s, e)
+                                              If CType(e, MouseEventArgs).Button = MouseButtons.Right Then
+                                                  col.UnGroup()
+                                              Else
+                                                  col.SortOrder = If(col.SortOrder = ColumnSortOrder.Descending, ColumnSortOrder.Ascending, ColumnSortOrder.Descending)
+                                              End If
+                                          End Sub
+                    fGroupPanel.Controls.Add(lbl)
+                Next
+                fGroupPanel.ResumeLayout()
+            End If
+            Dim filterText = ActiveFilterString
+            If fAutoFilter.Count > 0 Then filterText = String.Join(" And ", {filterText}.Where(Function(t) t <> "").Concat(fAutoFilter.Select(Function(kv) "Contains([" & kv.Key.FieldName & "], '" & kv.Value & "')")))
+            fFilterPanel.Visible = OptionsView.ShowFilterPanelMode <> ShowFilterPanelMode.Never AndAlso (filterText <> "" OrElse OptionsView.ShowFilterPanelMode = ShowFilterPanelMode.ShowAlways)
+            fFilterPanel.Controls("text").Text = filterText
+            CType(fFilterPanel.Controls("enabled"), CheckBox).Checked = ActiveFilterEnabled
+        End Sub
+
         ' ---- auto-filter row: a text box over each column; rows whose text contains it stay ----
 
         Private fFilterStrip As Panel
@@ -413,6 +466,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 End If
                 fFooter.Invalidate()
                 fFindPanel.Visible = fFindPanelVisible OrElse OptionsFind.AlwaysVisible
+                UpdatePanels()
             Finally
                 fSyncing = False
             End Try
