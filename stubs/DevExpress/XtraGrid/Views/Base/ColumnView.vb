@@ -821,7 +821,12 @@ Namespace DevExpress.XtraGrid.Views.Base
             End If
             Dim result = fSelected.Where(Function(o) fHandleOfRow.ContainsKey(o)).Select(Function(o) fHandleOfRow(o)).ToList()
             result.AddRange(fGroups.Where(Function(g) fSelectedGroups.Contains(g.Key)).Select(Function(g) g.Handle))
-            Return result.OrderBy(Function(h) If(fDisplay.IndexOf(h) < 0, Integer.MaxValue, fDisplay.IndexOf(h))).ThenBy(Function(h) h).ToArray()
+            Dim pos As New Dictionary(Of Integer, Integer)
+            For i = 0 To fDisplay.Count - 1
+                pos(fDisplay(i)) = i
+            Next
+            Dim p As Integer
+            Return result.OrderBy(Function(h) If(pos.TryGetValue(h, p), p, Integer.MaxValue)).ThenBy(Function(h) h).ToArray()
         End Function
 
         Public ReadOnly Property SelectedRowsCount As Integer
@@ -1169,7 +1174,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                                       Dim c = keys(k).Key
                                       Dim r As Integer
                                       Dim handled = False
-                                      If c.SortMode = ColumnSortMode.Custom OrElse c.GroupIndex >= 0 Then
+                                      If (c.SortMode = ColumnSortMode.Custom AndAlso CustomColumnSortEvent IsNot Nothing) OrElse (c.GroupIndex >= 0 AndAlso CustomColumnGroupEvent IsNot Nothing) Then
                                           Dim e As New CustomColumnSortEventArgs(c, fList(arr(x)), fList(arr(y)), valueOf(arr(x), k), valueOf(arr(y), k), arr(x), arr(y))
                                           If c.GroupIndex >= 0 Then RaiseEvent CustomColumnGroup(Me, e)
                                           If Not e.Handled AndAlso c.SortMode = ColumnSortMode.Custom Then RaiseEvent CustomColumnSort(Me, e)

@@ -453,7 +453,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 Dim n = fDisplay.Count + If(HasNewItemRow(), 1, 0)
                 If fDgv.Columns.Count = 0 Then n = 0
                 If fDgv.RowCount <> n Then
-                    If n = 0 Then fDgv.Rows.Clear() Else fDgv.RowCount = n
+                    If n < fDgv.RowCount Then
+                        fDgv.Rows.Clear()
+                        fDividerRows.Clear()
+                    End If
+                    If n > 0 Then fDgv.RowCount = n
                 End If
                 fRowAppearance.Clear()
                 SyncCurrentCell()
