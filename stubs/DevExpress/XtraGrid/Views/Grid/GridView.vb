@@ -1985,8 +1985,20 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
             fView.OnDgvKeyDown(e)
+            If e.KeyCode = Keys.Enter AndAlso Not e.Control AndAlso Not e.Alt Then e.Handled = True
             If Not e.Handled Then MyBase.OnKeyDown(e)
         End Sub
+
+        ' Enter is the grid's key (open the editor, or the program's own use of it); it does not move the row.
+        Protected Overrides Function ProcessDialogKey(keyData As Keys) As Boolean
+            If (keyData And Keys.KeyCode) = Keys.Enter AndAlso (keyData And (Keys.Control Or Keys.Alt)) = Keys.None Then
+                fView.OnDgvKeyDown(New KeyEventArgs(keyData))
+                Return True
+            End If
+            Return MyBase.ProcessDialogKey(keyData)
+        End Function
+
+
 
         Protected Overrides Sub OnKeyUp(e As KeyEventArgs)
             fView.RaiseKey(1, e)
