@@ -79,7 +79,6 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Event RowCountChanged As EventHandler
         Public Event ColumnPositionChanged As EventHandler
         Public Event ColumnWidthChanged As ColumnEventHandler
-        Public Event DataSourceChanged2 As EventHandler
 
         Public Sub New()
             Columns = CreateColumnCollection()
@@ -347,12 +346,6 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
 
         ' ---- rows ----
-
-        Friend ReadOnly Property NewItemRowVisible As Boolean
-            Get
-                Return HasNewItemRow()
-            End Get
-        End Property
 
         Protected Overridable Function HasNewItemRow() As Boolean
             Return False
@@ -1203,7 +1196,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                 Dim startLevel = -1
                 For lvl = 0 To gcols.Length - 1
                     Dim v = GroupValue(gcols(lvl), GetRowValue(row, fRows(h), gcols(lvl)))
-                    If startLevel < 0 AndAlso (chain(lvl) Is Nothing OrElse Not SameGroup(gcols(lvl), chain(lvl).Value, v, row, fList(fRows(chain(lvl).FirstData)))) Then startLevel = lvl
+                    If startLevel < 0 AndAlso (chain(lvl) Is Nothing OrElse GroupCompare(gcols(lvl), chain(lvl), v, row, fRows(h)) <> 0) Then startLevel = lvl
                     If startLevel >= 0 AndAlso lvl >= startLevel Then
                         Dim parent = If(lvl = 0, Nothing, chain(lvl - 1))
                         Dim g As New GroupRowData With {.Level = lvl, .Column = gcols(lvl), .Value = v, .Parent = parent, .FirstData = h}
@@ -1219,8 +1212,15 @@ Namespace DevExpress.XtraGrid.Views.Base
             RaiseEvent EndGrouping(Me, EventArgs.Empty)
         End Sub
 
-        Private Function SameGroup(c As GridColumn, a As Object, b As Object, rowB As Object, rowA As Object) As Boolean
-            Return CompareValues(a, b) = 0
+        ''' <summary>Whether a row belongs to the current group: CustomColumnGroup decides when handled.</summary>
+        Private Function GroupCompare(c As GridColumn, g As GroupRowData, v As Object, row As Object, listIndex As Integer) As Integer
+            If CustomColumnGroupEvent IsNot Nothing Then
+                Dim first = fRows(g.FirstData)
+                Dim e As New CustomColumnSortEventArgs(c, fList(first), row, g.Value, v, first, listIndex)
+                RaiseEvent CustomColumnGroup(Me, e)
+                If e.Handled Then Return e.Result
+            End If
+            Return CompareValues(g.Value, v)
         End Function
 
         Friend Sub RebuildDisplay(Optional notify As Boolean = True)

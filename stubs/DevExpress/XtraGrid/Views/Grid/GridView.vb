@@ -1356,13 +1356,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Protected Friend Overrides Function GetRowCellRepositoryItem(rowHandle As Integer, column As GridColumn) As RepositoryItem
             If CustomRowCellEditEvent Is Nothing OrElse Not (IsDataRow(rowHandle) OrElse rowHandle = GridControl.NewItemRowHandle) Then Return column.ColumnEdit
-            Dim e As New CustomRowCellEditEventArgs(rowHandle, column, column.ColumnEdit, GetRowValueSafe(rowHandle, column))
+            Dim e As New CustomRowCellEditEventArgs(rowHandle, column, column.ColumnEdit, GetRowCellValue(rowHandle, column))
             RaiseEvent CustomRowCellEdit(Me, e)
             Return e.RepositoryItem
-        End Function
-
-        Private Function GetRowValueSafe(rowHandle As Integer, column As GridColumn) As Object
-            Return GetRowCellValue(rowHandle, column)
         End Function
 
         Public Function GetRowCellEditor(rowHandle As Integer, column As GridColumn) As RepositoryItem
