@@ -86,8 +86,8 @@ Namespace DevExpress.XtraGrid
         Friend Sub New(column As GridColumn)
             fColumn = column
         End Sub
-        Public Sub AddRange(items As GridColumnSummaryItem())
-            For Each i In items : Add(i) : Next
+        Public Sub AddRange(items As GridSummaryItem())
+            For Each i In items : Add(CType(i, GridColumnSummaryItem)) : Next
         End Sub
         Public Overloads Function Add(summaryType As SummaryItemType, fieldName As String, displayFormat As String) As GridColumnSummaryItem
             Dim i As New GridColumnSummaryItem(summaryType, fieldName, displayFormat)
@@ -105,8 +105,8 @@ Namespace DevExpress.XtraGrid
     Public Class GridGroupSummaryItemCollection
         Inherits System.Collections.ObjectModel.Collection(Of GridGroupSummaryItem)
         Friend Property Owner As Views.Base.ColumnView
-        Public Sub AddRange(items As GridGroupSummaryItem())
-            For Each i In items : Add(i) : Next
+        Public Sub AddRange(items As GridSummaryItem())
+            For Each i In items : Add(CType(i, GridGroupSummaryItem)) : Next
         End Sub
         Public Overloads Function Add(summaryType As SummaryItemType, fieldName As String, showInColumn As GridColumn, displayFormat As String) As GridGroupSummaryItem
             Dim i As New GridGroupSummaryItem(summaryType, fieldName, showInColumn, displayFormat)
