@@ -14,12 +14,48 @@ Namespace DevExpress.XtraGrid
             Me.DisplayFormat = displayFormat
             Me.Tag = tag
         End Sub
-        Public Property SummaryType As SummaryItemType = SummaryItemType.None
-        Public Property FieldName As String = ""
-        Public Property DisplayFormat As String = ""
+        Private fSummaryType As SummaryItemType = SummaryItemType.None
+        Private fFieldName As String = ""
+        Private fDisplayFormat As String = ""
+
+        Public Property SummaryType As SummaryItemType
+            Get
+                Return fSummaryType
+            End Get
+            Set(value As SummaryItemType)
+                fSummaryType = value
+                OwnerView?.OnDataSettingsChanged()
+            End Set
+        End Property
+
+        Public Property FieldName As String
+            Get
+                Return fFieldName
+            End Get
+            Set(value As String)
+                fFieldName = If(value, "")
+                OwnerView?.OnDataSettingsChanged()
+            End Set
+        End Property
+
+        Public Property DisplayFormat As String
+            Get
+                Return fDisplayFormat
+            End Get
+            Set(value As String)
+                fDisplayFormat = If(value, "")
+                OwnerView?.InvalidateSummaries()
+            End Set
+        End Property
+
         Public Property Tag As Object
         Public Property Mode As Integer
-        Friend Property Collection As Object
+
+        Friend Overridable ReadOnly Property OwnerView As Views.Base.ColumnView
+            Get
+                Return Nothing
+            End Get
+        End Property
 
         ''' <summary>The value from the last calculation.</summary>
         Public Property SummaryValue As Object
@@ -58,6 +94,13 @@ Namespace DevExpress.XtraGrid
             MyBase.New(summaryType, fieldName, displayFormat, tag)
         End Sub
         Friend Property Column As GridColumn
+
+        Friend Overrides ReadOnly Property OwnerView As Views.Base.ColumnView
+            Get
+                Return Column?.View
+            End Get
+        End Property
+
         Public ReadOnly Property SummaryText As String
             Get
                 Return GetDisplayText(SummaryValue)
@@ -78,6 +121,13 @@ Namespace DevExpress.XtraGrid
             Me.ShowInGroupColumnFooter = showInGroupColumnFooter
         End Sub
         Public Property ShowInGroupColumnFooter As GridColumn
+        Friend Property Owner As Views.Base.ColumnView
+
+        Friend Overrides ReadOnly Property OwnerView As Views.Base.ColumnView
+            Get
+                Return Owner
+            End Get
+        End Property
     End Class
 
     Public Class GridColumnSummaryItemCollection
@@ -114,6 +164,7 @@ Namespace DevExpress.XtraGrid
             Return i
         End Function
         Protected Overrides Sub InsertItem(index As Integer, item As GridGroupSummaryItem)
+            item.Owner = Owner
             MyBase.InsertItem(index, item)
             Owner?.OnDataSettingsChanged()
         End Sub

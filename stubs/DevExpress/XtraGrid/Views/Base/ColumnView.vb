@@ -977,6 +977,10 @@ Namespace DevExpress.XtraGrid.Views.Base
             End If
         End Sub
 
+        Friend Sub InvalidateSummaries()
+            OnRowRefresh(GridControl.InvalidRowHandle)
+        End Sub
+
         Friend Sub OnDataSettingsChanged()
             If fInitializing > 0 OrElse fUpdating > 0 Then
                 fDirty = True
