@@ -1309,7 +1309,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim gp = ToGridPoint(e.Location)
             Dim hi = CalcHitInfoDgv(e.Location)
             If IsGroupRow(hi.RowHandle) AndAlso hi.HitTest <> GridHitTest.RowGroupButton Then SetRowExpanded(hi.RowHandle, Not GetRowExpanded(hi.RowHandle))
-            RaiseMouse(4, New MouseEventArgs(e.Button, 2, gp.X, gp.Y, e.Delta))
+            Dim margs As New MouseEventArgs(e.Button, 2, gp.X, gp.Y, e.Delta)
+            If hi.InRow Then RaiseEvent RowClick(Me, New RowClickEventArgs(margs, hi.RowHandle))
+            If hi.InRowCell AndAlso IsDataRow(hi.RowHandle) AndAlso hi.Column IsNot Nothing Then RaiseEvent RowCellClick(Me, New RowCellClickEventArgs(margs, hi.RowHandle, hi.Column, GetRowCellValue(hi.RowHandle, hi.Column)))
+            RaiseMouse(4, margs)
         End Sub
 
         Friend Sub OnDgvKeyDown(e As KeyEventArgs)
