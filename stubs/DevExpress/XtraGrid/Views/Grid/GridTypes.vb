@@ -358,11 +358,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Sub
         Public ReadOnly Property RowHandle As Integer
         Public Property Handled As Boolean
-        Public ReadOnly Property HitInfo As GridHitInfo
-            Get
-                Return Nothing
-            End Get
-        End Property
     End Class
     Public Delegate Sub RowClickEventHandler(sender As Object, e As RowClickEventArgs)
 
