@@ -676,13 +676,18 @@ Namespace DevExpress.XtraGrid.Views.Grid
             column.Width = Math.Min(w, 600)
         End Sub
 
+        ''' <summary>The column chooser: a list of the columns with check boxes for their visibility.</summary>
         Public Sub ShowCustomization()
-        End Sub
-
-        Public Sub HideCustomization()
-        End Sub
-
-        Public Sub ShowFilterEditor(column As GridColumn)
+            Using f As New Form With {.Text = "Customization", .Size = New Size(240, 320), .StartPosition = FormStartPosition.CenterParent, .FormBorderStyle = FormBorderStyle.SizableToolWindow}
+                Dim list As New CheckedListBox With {.Dock = DockStyle.Fill, .CheckOnClick = True}
+                Dim cols = Columns.Where(Function(c) c.OptionsColumn.ShowInCustomizationForm).ToList()
+                For Each c In cols
+                    list.Items.Add(c.GetCaption(), c.Visible)
+                Next
+                AddHandler list.ItemCheck, Sub(s, e) cols(e.Index).Visible = (e.NewValue = CheckState.Checked)
+                f.Controls.Add(list)
+                f.ShowDialog(GridControl?.FindForm())
+            End Using
         End Sub
 
         ''' <summary>Asks for an unbound column's expression in a plain input box.</summary>
