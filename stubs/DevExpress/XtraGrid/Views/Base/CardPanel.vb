@@ -8,6 +8,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Private ReadOnly fBuild As Func(Of Integer, Control)
         Private ReadOnly fCards As New List(Of Control)
         Public Event CardDoubleClick(rowHandle As Integer)
+        Public Event CardClick(rowHandle As Integer)
 
         Public Sub New(view As ColumnView, build As Func(Of Integer, Control))
             fView = view
@@ -52,7 +53,10 @@ Namespace DevExpress.XtraGrid.Views.Base
                                         fView.RaiseMouse(0, New MouseEventArgs(e.Button, e.Clicks, p.X, p.Y, e.Delta))
                                     End Sub
             AddHandler c.MouseUp, Sub(s, e) fView.RaiseMouse(1, e)
-            AddHandler c.MouseClick, Sub(s, e) fView.RaiseMouse(3, e)
+            AddHandler c.MouseClick, Sub(s, e)
+                                         RaiseEvent CardClick(h)
+                                         fView.RaiseMouse(3, e)
+                                     End Sub
             AddHandler c.MouseDoubleClick, Sub(s, e)
                                                RaiseEvent CardDoubleClick(h)
                                                fView.RaiseMouse(4, e)

@@ -108,7 +108,7 @@ Namespace DevExpress.XtraGrid.Views.Tile
         Protected Overrides Function CreateHostControl() As Control
             fPanel = New CardPanel(Me, AddressOf BuildTile)
             AddHandler fPanel.CardDoubleClick, Sub(h) RaiseEvent ItemDoubleClick(Me, New TileViewItemClickEventArgs(h))
-            AddHandler fPanel.MouseClick, Sub(s, e) RaiseEvent ItemClick(Me, New TileViewItemClickEventArgs(FocusedRowHandle))
+            AddHandler fPanel.CardClick, Sub(h) RaiseEvent ItemClick(Me, New TileViewItemClickEventArgs(h))
             Rebuild()
             Return fPanel
         End Function
