@@ -45,21 +45,26 @@ Namespace DevExpress.XtraGrid.Views.Base
             ShowFocus()
         End Sub
 
+        Private Function ToGrid(sender As Object, e As MouseEventArgs) As MouseEventArgs
+            Dim grid As Control = If(CType(fView.GridControl, Control), Me)
+            Dim p = grid.PointToClient(CType(sender, Control).PointToScreen(e.Location))
+            Return New MouseEventArgs(e.Button, e.Clicks, p.X, p.Y, e.Delta)
+        End Function
+
         Private Sub Hook(c As Control, h As Integer)
             AddHandler c.MouseDown, Sub(s, e)
                                         fView.FocusedRowHandle = h
                                         Focus()
-                                        Dim p = PointToClient(CType(s, Control).PointToScreen(e.Location))
-                                        fView.RaiseMouse(0, New MouseEventArgs(e.Button, e.Clicks, p.X, p.Y, e.Delta))
+                                        fView.RaiseMouse(0, ToGrid(s, e))
                                     End Sub
-            AddHandler c.MouseUp, Sub(s, e) fView.RaiseMouse(1, e)
+            AddHandler c.MouseUp, Sub(s, e) fView.RaiseMouse(1, ToGrid(s, e))
             AddHandler c.MouseClick, Sub(s, e)
                                          RaiseEvent CardClick(h)
-                                         fView.RaiseMouse(3, e)
+                                         fView.RaiseMouse(3, ToGrid(s, e))
                                      End Sub
             AddHandler c.MouseDoubleClick, Sub(s, e)
                                                RaiseEvent CardDoubleClick(h)
-                                               fView.RaiseMouse(4, e)
+                                               fView.RaiseMouse(4, ToGrid(s, e))
                                            End Sub
             For Each child As Control In c.Controls
                 Hook(child, h)
