@@ -37,7 +37,8 @@ Namespace DevExpress.XtraGrid.Views.Base
         Friend fDisplay As New List(Of Integer)
         Private fExpanded As New Dictionary(Of String, Boolean)
         Protected fFocused As Integer = GridControl.InvalidRowHandle
-        Private fSelected As New HashSet(Of Integer)
+        Private fSelected As New HashSet(Of Object)(RowComparer.Instance)
+        Private fHandleOfRow As New Dictionary(Of Object, Integer)(RowComparer.Instance)
         Private fSelectedGroups As New HashSet(Of String)
         Private fFilter As CriteriaOperator
         Private fFilterEnabled As Boolean = True
@@ -78,7 +79,6 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Event RowCountChanged As EventHandler
         Public Event ColumnPositionChanged As EventHandler
         Public Event ColumnWidthChanged As ColumnEventHandler
-        Public Event DataSourceChanged2 As EventHandler
 
         Public Sub New()
             Columns = CreateColumnCollection()
@@ -347,18 +347,13 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         ' ---- rows ----
 
-        Friend ReadOnly Property NewItemRowVisible As Boolean
-            Get
-                Return HasNewItemRow()
-            End Get
-        End Property
-
         Protected Overridable Function HasNewItemRow() As Boolean
             Return False
         End Function
 
         Public Overrides Function GetRow(rowHandle As Integer) As Object
             If fList Is Nothing Then Return Nothing
+            If rowHandle = GridControl.NewItemRowHandle Then Return fNewRow
             If rowHandle >= 0 AndAlso rowHandle < fRows.Count Then
                 Dim i = fRows(rowHandle)
                 Return If(i < fList.Count, fList(i), Nothing)
@@ -428,7 +423,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Function
 
         Public Function IsValidRowHandle(rowHandle As Integer) As Boolean
-            Return IsDataRow(rowHandle) OrElse IsGroupRow(rowHandle) OrElse (rowHandle = GridControl.NewItemRowHandle AndAlso HasNewItemRow())
+            Return IsDataRow(rowHandle) OrElse IsGroupRow(rowHandle) OrElse (rowHandle = GridControl.NewItemRowHandle AndAlso (HasNewItemRow() OrElse fNewRow IsNot Nothing))
         End Function
 
         Public ReadOnly Property IsFirstRow As Boolean
@@ -580,9 +575,13 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Function
 
         Public Function FindRow(row As Object) As Integer
-            If fList Is Nothing OrElse row Is Nothing Then Return GridControl.InvalidRowHandle
-            Dim i = fList.IndexOf(row)
-            Return If(i < 0, GridControl.InvalidRowHandle, GetRowHandle(i))
+            Dim h As Integer
+            If row IsNot Nothing AndAlso fHandleOfRow.TryGetValue(row, h) Then Return h
+            Return GridControl.InvalidRowHandle
+        End Function
+
+        Private Function RowAt(rowHandle As Integer) As Object
+            Return fList(fRows(rowHandle))
         End Function
 
         ' ---- cell values ----
@@ -590,6 +589,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Function GetRowCellValue(rowHandle As Integer, column As GridColumn) As Object
             If column Is Nothing Then Return Nothing
             If IsGroupRow(rowHandle) Then Return GetGroupRowValue(rowHandle, column)
+            If rowHandle = GridControl.NewItemRowHandle AndAlso fNewRow IsNot Nothing Then Return GetRowValue(fNewRow, fList.IndexOf(fNewRow), column)
             If Not IsDataRow(rowHandle) Then Return Nothing
             Return GetRowValue(GetRow(rowHandle), fRows(rowHandle), column)
         End Function
@@ -609,11 +609,10 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Function
 
         Public Sub SetRowCellValue(rowHandle As Integer, column As GridColumn, value As Object)
-            If column Is Nothing OrElse Not IsDataRow(rowHandle) Then Return
+            If column Is Nothing OrElse Not (IsDataRow(rowHandle) OrElse (rowHandle = GridControl.NewItemRowHandle AndAlso fNewRow IsNot Nothing)) Then Return
             Dim row = GetRow(rowHandle)
-            Dim old = GetRowCellValue(rowHandle, column)
             RaiseEvent CellValueChanging(Me, New CellValueChangedEventArgs(rowHandle, column, value))
-            SetRowValue(row, fRows(rowHandle), column, value)
+            SetRowValue(row, fList.IndexOf(row), column, value)
             fRowModified = True
             fEditingRow = rowHandle
             RaiseEvent CellValueChanged(Me, New CellValueChangedEventArgs(rowHandle, column, GetRowCellValue(rowHandle, column)))
@@ -624,7 +623,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             Dim c = Columns.ColumnByFieldName(fieldName)
             If c IsNot Nothing Then
                 SetRowCellValue(rowHandle, c, value)
-            ElseIf IsDataRow(rowHandle) Then
+            ElseIf GetRow(rowHandle) IsNot Nothing Then
                 SetFieldValue(GetRow(rowHandle), fieldName, value)
                 fRowModified = True
                 OnRowRefresh(rowHandle)
@@ -732,7 +731,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                 Return
             End If
             CloseEditor()
-            If IsDataRow(fFocused) AndAlso fFocused <> value AndAlso Not UpdateCurrentRow() Then
+            If (IsDataRow(fFocused) OrElse fFocused = GridControl.NewItemRowHandle) AndAlso fFocused <> value AndAlso Not UpdateCurrentRow() Then
                 If updateUi Then OnFocusedRowMoved()
                 Return
             End If
@@ -742,11 +741,12 @@ Namespace DevExpress.XtraGrid.Views.Base
             If Not OptionsSelection.MultiSelect Then
                 fSelected.Clear()
                 fSelectedGroups.Clear()
-                If IsDataRow(value) Then fSelected.Add(fRows(value))
+                If IsDataRow(value) Then fSelected.Add(RowAt(value))
             End If
             If updateUi Then OnFocusedRowMoved()
             RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, value))
             RaiseEvent FocusedRowObjectChanged(Me, EventArgs.Empty)
+            NotifyGrid()
         End Sub
 
         Private Sub EnsureRowShown(rowHandle As Integer)
@@ -812,9 +812,14 @@ Namespace DevExpress.XtraGrid.Views.Base
             If Not OptionsSelection.MultiSelect Then
                 Return If(IsValidRowHandle(fFocused), {fFocused}, New Integer() {})
             End If
-            Dim result = fSelected.Where(Function(i) fHandleOf.ContainsKey(i)).Select(Function(i) fHandleOf(i)).ToList()
+            Dim result = fSelected.Where(Function(o) fHandleOfRow.ContainsKey(o)).Select(Function(o) fHandleOfRow(o)).ToList()
             result.AddRange(fGroups.Where(Function(g) fSelectedGroups.Contains(g.Key)).Select(Function(g) g.Handle))
-            Return result.OrderBy(Function(h) If(fDisplay.IndexOf(h) < 0, Integer.MaxValue, fDisplay.IndexOf(h))).ThenBy(Function(h) h).ToArray()
+            Dim pos As New Dictionary(Of Integer, Integer)
+            For i = 0 To fDisplay.Count - 1
+                pos(fDisplay(i)) = i
+            Next
+            Dim p As Integer
+            Return result.OrderBy(Function(h) If(pos.TryGetValue(h, p), p, Integer.MaxValue)).ThenBy(Function(h) h).ToArray()
         End Function
 
         Public ReadOnly Property SelectedRowsCount As Integer
@@ -825,7 +830,7 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public Function IsRowSelected(rowHandle As Integer) As Boolean
             If Not OptionsSelection.MultiSelect Then Return rowHandle = fFocused
-            If IsDataRow(rowHandle) Then Return fSelected.Contains(fRows(rowHandle))
+            If IsDataRow(rowHandle) Then Return fSelected.Contains(RowAt(rowHandle))
             Dim g = GroupOf(rowHandle)
             Return g IsNot Nothing AndAlso fSelectedGroups.Contains(g.Key)
         End Function
@@ -854,7 +859,7 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Private Function ChangeSelection(rowHandle As Integer, selected As Boolean) As Boolean
             If IsDataRow(rowHandle) Then
-                Return If(selected, fSelected.Add(fRows(rowHandle)), fSelected.Remove(fRows(rowHandle)))
+                Return If(selected, fSelected.Add(RowAt(rowHandle)), fSelected.Remove(RowAt(rowHandle)))
             End If
             Dim g = GroupOf(rowHandle)
             If g Is Nothing Then Return False
@@ -864,7 +869,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Sub SelectAll()
             If Not OptionsSelection.MultiSelect Then Return
             For Each i In fRows
-                fSelected.Add(i)
+                fSelected.Add(fList(i))
             Next
             OnSelectionUiChanged()
             RaiseEvent SelectionChanged(Me, New SelectionChangedEventArgs(CollectionChangeAction.Refresh, GridControl.InvalidRowHandle))
@@ -972,6 +977,10 @@ Namespace DevExpress.XtraGrid.Views.Base
             End If
         End Sub
 
+        Friend Sub InvalidateSummaries()
+            OnRowRefresh(GridControl.InvalidRowHandle)
+        End Sub
+
         Friend Sub OnDataSettingsChanged()
             If fInitializing > 0 OrElse fUpdating > 0 Then
                 fDirty = True
@@ -1025,7 +1034,7 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Private Function RowFits(i As Integer, ev As ExpressionEvaluator, words As String(), searchCols As GridColumn()) As Boolean
             Dim row = fList(i)
-            If fNewRow IsNot Nothing AndAlso row Is fNewRow Then Return True
+            If fNewRow IsNot Nothing AndAlso row Is fNewRow Then Return False
             Dim visible = True
             If ev IsNot Nothing Then
                 Try
@@ -1077,10 +1086,12 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Overrides Sub RefreshData()
             fDirty = False
             Dim focusedIndex = If(IsDataRow(fFocused), fRows(fFocused), -1)
+            Dim focusedRow = If(IsDataRow(fFocused), RowAt(fFocused), Nothing)
             Dim focusedGroup = GroupOf(fFocused)?.Key
             Dim oldCount = fRows.Count
             fRows.Clear()
             fHandleOf.Clear()
+            fHandleOfRow.Clear()
             fGroups.Clear()
             If fList IsNot Nothing Then
                 Dim ev As ExpressionEvaluator = Nothing
@@ -1095,15 +1106,16 @@ Namespace DevExpress.XtraGrid.Views.Base
                 fRows.AddRange(keep)
                 For h = 0 To fRows.Count - 1
                     fHandleOf(fRows(h)) = h
+                    fHandleOfRow(fList(fRows(h))) = h
                 Next
                 BuildGroups()
                 CalcSummaries()
             End If
-            fSelected.RemoveWhere(Function(i) Not fHandleOf.ContainsKey(i))
+            fSelected.RemoveWhere(Function(o) Not fHandleOfRow.ContainsKey(o))
             RebuildDisplay(False)
             Dim nf = GridControl.InvalidRowHandle
-            If focusedIndex >= 0 AndAlso fHandleOf.ContainsKey(focusedIndex) Then
-                nf = fHandleOf(focusedIndex)
+            If focusedRow IsNot Nothing AndAlso fHandleOfRow.ContainsKey(focusedRow) Then
+                nf = fHandleOfRow(focusedRow)
             ElseIf focusedGroup IsNot Nothing Then
                 Dim g = fGroups.FirstOrDefault(Function(x) x.Key = focusedGroup)
                 If g IsNot Nothing Then nf = g.Handle
@@ -1115,13 +1127,18 @@ Namespace DevExpress.XtraGrid.Views.Base
             If fFocused <> GridControl.NewItemRowHandle Then fFocused = nf
             If Not OptionsSelection.MultiSelect Then
                 fSelected.Clear()
-                If IsDataRow(fFocused) Then fSelected.Add(fRows(fFocused))
+                If IsDataRow(fFocused) Then fSelected.Add(RowAt(fFocused))
             End If
             OnRowsRebuilt()
-            If prev <> fFocused OrElse (focusedIndex >= 0 AndAlso IsDataRow(fFocused) AndAlso fRows(fFocused) <> focusedIndex) Then
+            If prev <> fFocused OrElse (focusedRow IsNot Nothing AndAlso IsDataRow(fFocused) AndAlso Not RowComparer.Instance.Equals(RowAt(fFocused), focusedRow)) Then
                 RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, fFocused))
             End If
             If oldCount <> fRows.Count Then RaiseEvent RowCountChanged(Me, EventArgs.Empty)
+            NotifyGrid()
+        End Sub
+
+        Private Sub NotifyGrid()
+            If GridControl IsNot Nothing AndAlso GridControl.CurrentMainView Is Me Then GridControl.OnViewRowsChanged()
         End Sub
 
         Private Sub SortRows(keep As List(Of Integer))
@@ -1154,7 +1171,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                                       Dim c = keys(k).Key
                                       Dim r As Integer
                                       Dim handled = False
-                                      If c.SortMode = ColumnSortMode.Custom OrElse c.GroupIndex >= 0 Then
+                                      If (c.SortMode = ColumnSortMode.Custom AndAlso CustomColumnSortEvent IsNot Nothing) OrElse (c.GroupIndex >= 0 AndAlso CustomColumnGroupEvent IsNot Nothing) Then
                                           Dim e As New CustomColumnSortEventArgs(c, fList(arr(x)), fList(arr(y)), valueOf(arr(x), k), valueOf(arr(y), k), arr(x), arr(y))
                                           If c.GroupIndex >= 0 Then RaiseEvent CustomColumnGroup(Me, e)
                                           If Not e.Handled AndAlso c.SortMode = ColumnSortMode.Custom Then RaiseEvent CustomColumnSort(Me, e)
@@ -1183,7 +1200,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                 Dim startLevel = -1
                 For lvl = 0 To gcols.Length - 1
                     Dim v = GroupValue(gcols(lvl), GetRowValue(row, fRows(h), gcols(lvl)))
-                    If startLevel < 0 AndAlso (chain(lvl) Is Nothing OrElse Not SameGroup(gcols(lvl), chain(lvl).Value, v, row, fList(fRows(chain(lvl).FirstData)))) Then startLevel = lvl
+                    If startLevel < 0 AndAlso (chain(lvl) Is Nothing OrElse GroupCompare(gcols(lvl), chain(lvl), v, row, fRows(h)) <> 0) Then startLevel = lvl
                     If startLevel >= 0 AndAlso lvl >= startLevel Then
                         Dim parent = If(lvl = 0, Nothing, chain(lvl - 1))
                         Dim g As New GroupRowData With {.Level = lvl, .Column = gcols(lvl), .Value = v, .Parent = parent, .FirstData = h}
@@ -1199,8 +1216,15 @@ Namespace DevExpress.XtraGrid.Views.Base
             RaiseEvent EndGrouping(Me, EventArgs.Empty)
         End Sub
 
-        Private Function SameGroup(c As GridColumn, a As Object, b As Object, rowB As Object, rowA As Object) As Boolean
-            Return CompareValues(a, b) = 0
+        ''' <summary>Whether a row belongs to the current group: CustomColumnGroup decides when handled.</summary>
+        Private Function GroupCompare(c As GridColumn, g As GroupRowData, v As Object, row As Object, listIndex As Integer) As Integer
+            If CustomColumnGroupEvent IsNot Nothing Then
+                Dim first = fRows(g.FirstData)
+                Dim e As New CustomColumnSortEventArgs(c, fList(first), row, g.Value, v, first, listIndex)
+                RaiseEvent CustomColumnGroup(Me, e)
+                If e.Handled Then Return e.Result
+            End If
+            Return CompareValues(g.Value, v)
         End Function
 
         Friend Sub RebuildDisplay(Optional notify As Boolean = True)
@@ -1395,11 +1419,11 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Get
         End Property
 
-        ''' <summary>Ends editing of the focused row: ValidateRow, then RowUpdated.</summary>
+        ''' <summary>Ends editing of the focused row: ValidateRow, then RowUpdated. A new row becomes a data row.</summary>
         Public Overrides Function UpdateCurrentRow() As Boolean
             If Not PostEditor() Then Return False
             If Not fRowModified Then Return True
-            Dim h = If(IsDataRow(fEditingRow), fEditingRow, fFocused)
+            Dim h = If(IsDataRow(fEditingRow) OrElse fEditingRow = GridControl.NewItemRowHandle, fEditingRow, fFocused)
             Dim row = GetRow(h)
             Dim e As New ValidateRowEventArgs(h, row)
             RaiseEvent ValidateRow(Me, e)
@@ -1413,9 +1437,17 @@ Namespace DevExpress.XtraGrid.Views.Base
             If row IsNot Nothing AndAlso row Is fNewRow Then
                 fNewRow = Nothing
                 If TypeOf fList Is ICancelAddNew Then CType(fList, ICancelAddNew).EndNew(fList.IndexOf(row))
+                Dim wasFocused = fFocused = GridControl.NewItemRowHandle
+                RefreshData()
+                h = FindRow(row)
+                If wasFocused AndAlso IsDataRow(h) Then
+                    fFocused = h
+                    OnFocusedRowMoved()
+                    RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(GridControl.NewItemRowHandle, h))
+                End If
             End If
             RaiseEvent RowUpdated(Me, New RowObjectEventArgs(h, row))
-            If fNewRow Is Nothing AndAlso (fFilter IsNot Nothing OrElse SortedColumns.Length > 0) Then RefreshData()
+            If fFilter IsNot Nothing OrElse SortedColumns.Length > 0 Then RefreshData()
             Return True
         End Function
 
@@ -1426,6 +1458,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             If row IsNot Nothing AndAlso row Is fNewRow Then
                 fNewRow = Nothing
                 fRowModified = False
+                fEditingRow = GridControl.InvalidRowHandle
                 If TypeOf fList Is ICancelAddNew Then CType(fList, ICancelAddNew).CancelNew(fList.IndexOf(row)) Else fList.Remove(row)
                 RefreshData()
                 Return
@@ -1435,14 +1468,20 @@ Namespace DevExpress.XtraGrid.Views.Base
             OnRowRefresh(fFocused)
         End Sub
 
-        ''' <summary>Adds a row to the data source, focuses it and raises InitNewRow.</summary>
+        ''' <summary>Whether a new row has been added and not yet posted (it has the handle NewItemRowHandle).</summary>
+        Protected Friend ReadOnly Property NewRowPending As Boolean
+            Get
+                Return fNewRow IsNot Nothing
+            End Get
+        End Property
+
+        ''' <summary>Adds a row to the data source; until posted it is the new item row (NewItemRowHandle). Raises InitNewRow.</summary>
         Public Overridable Sub AddNewRow()
             If fList Is Nothing Then Return
             If Not UpdateCurrentRow() Then Return
             Dim item As Object = Nothing
             Dim t = ListBindingHelper.GetListItemType(fList)
             If fBindingList IsNot Nothing AndAlso fBindingList.AllowNew Then
-                fNewRow = Nothing
                 fAddingNew = True
                 Try
                     item = fBindingList.AddNew()
@@ -1454,21 +1493,21 @@ Namespace DevExpress.XtraGrid.Views.Base
                 item = Activator.CreateInstance(t)
                 fList.Add(item)
             End If
+            If item Is Nothing Then Return
             fNewRow = item
             RefreshData()
-            Dim idx = fList.IndexOf(item)
-            Dim h = GetRowHandle(idx)
-            If Not IsDataRow(h) Then RefreshData() : h = GetRowHandle(fList.IndexOf(item))
-            If IsDataRow(h) Then
-                FocusedRowHandle = h
-                fRowModified = True
-                fEditingRow = h
-                RaiseEvent InitNewRow(Me, New Grid.InitNewRowEventArgs(h))
-                OnRowRefresh(h)
-            End If
+            SetFocusedRow(GridControl.NewItemRowHandle, True)
+            fRowModified = True
+            fEditingRow = GridControl.NewItemRowHandle
+            RaiseEvent InitNewRow(Me, New Grid.InitNewRowEventArgs(GridControl.NewItemRowHandle))
+            OnRowRefresh(GridControl.NewItemRowHandle)
         End Sub
 
         Public Overridable Sub DeleteRow(rowHandle As Integer)
+            If rowHandle = GridControl.NewItemRowHandle AndAlso fNewRow IsNot Nothing Then
+                CancelUpdateCurrentRow()
+                Return
+            End If
             If Not IsDataRow(rowHandle) OrElse fList Is Nothing Then Return
             Dim i = fRows(rowHandle)
             If rowHandle = fFocused Then HideEditor()
@@ -1502,6 +1541,10 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Protected Sub RaiseCellValueChanging(rowHandle As Integer, column As GridColumn, value As Object)
             RaiseEvent CellValueChanging(Me, New CellValueChangedEventArgs(rowHandle, column, value))
+        End Sub
+
+        Protected Sub RaiseColumnPositionChanged(column As GridColumn)
+            RaiseEvent ColumnPositionChanged(column, EventArgs.Empty)
         End Sub
 
         Protected Sub RaiseColumnWidthChanged(column As GridColumn)
@@ -1598,15 +1641,22 @@ Namespace DevExpress.XtraGrid.Views.Base
                 n.Name = c.Name : n.FieldName = c.FieldName : n.Caption = c.Caption : n.Width = c.Width
                 n.ColumnEdit = c.ColumnEdit : n.UnboundType = c.UnboundType : n.UnboundExpression = c.UnboundExpression
                 n.DisplayFormat.FormatType = c.DisplayFormat.FormatType : n.DisplayFormat.FormatString = c.DisplayFormat.FormatString
-                n.OptionsColumn.AllowEdit = c.OptionsColumn.AllowEdit : n.OptionsColumn.ReadOnly = c.OptionsColumn.ReadOnly
+                Grid.GridView.CopyOptions(c.OptionsColumn, n.OptionsColumn)
+                n.AppearanceCell.Assign(c.AppearanceCell)
+                n.Fixed = c.Fixed
+                n.FilterMode = c.FilterMode
+                n.SortMode = c.SortMode
+                For Each si In c.Summary
+                    n.Summary.Add(New GridColumnSummaryItem(si.SummaryType, si.FieldName, si.DisplayFormat))
+                Next
                 n.Tag = c.Tag
                 Columns.Add(n)
                 n.SetVisibleIndexCore(c.VisibleIndex)
                 n.SortOrder = c.SortOrder : n.GroupIndex = c.GroupIndex
             Next
-            OptionsBehavior.Editable = cv.OptionsBehavior.Editable
-            OptionsBehavior.ReadOnly = cv.OptionsBehavior.ReadOnly
-            OptionsSelection.MultiSelect = cv.OptionsSelection.MultiSelect
+            Grid.GridView.CopyOptions(cv.OptionsBehavior, OptionsBehavior)
+            Grid.GridView.CopyOptions(cv.OptionsSelection, OptionsSelection)
+            Grid.GridView.CopyOptions(cv.OptionsFilter, OptionsFilter)
             EndUpdate()
         End Sub
 
@@ -1614,6 +1664,20 @@ Namespace DevExpress.XtraGrid.Views.Base
             If disposing AndAlso fBindingList IsNot Nothing Then RemoveHandler fBindingList.ListChanged, AddressOf List_ListChanged
             MyBase.Dispose(disposing)
         End Sub
+    End Class
+
+    ''' <summary>Compares rows by reference (values such as strings by value).</summary>
+    Friend Class RowComparer
+        Implements IEqualityComparer(Of Object)
+        Public Shared ReadOnly Instance As New RowComparer
+        Public Overloads Function Equals(x As Object, y As Object) As Boolean Implements IEqualityComparer(Of Object).Equals
+            If TypeOf x Is ValueType OrElse TypeOf x Is String Then Return Object.Equals(x, y)
+            Return x Is y
+        End Function
+        Public Overloads Function GetHashCode(obj As Object) As Integer Implements IEqualityComparer(Of Object).GetHashCode
+            If TypeOf obj Is ValueType OrElse TypeOf obj Is String Then Return obj.GetHashCode()
+            Return Runtime.CompilerServices.RuntimeHelpers.GetHashCode(obj)
+        End Function
     End Class
 
     ''' <summary>The active filter of a view (read through ActiveFilter).</summary>

@@ -19,8 +19,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private fFindPanel As Panel
         Private fFindBox As TextBox
         Private fFooter As Panel
-        Private fDetailHost As Panel
-        Private fDetailSplitter As Splitter
         Private fSyncing As Boolean
         Private fCheckColumn As DataGridViewCheckBoxColumn
         Private fDgvColumns As New List(Of GridColumn)
@@ -28,7 +26,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private fEditorColumn As GridColumn
         Private fEditorRow As Integer
         Private fEditorOldValue As Object
-        Private fExpandedMasters As New Dictionary(Of Integer, BaseView)
+        Private fExpandedMasters As New Dictionary(Of Object, BaseView)(RowComparer.Instance)
         Private fFindPanelVisible As Boolean
         Private fAutoFillColumn As GridColumn
         Private fRowHeight As Integer = -1
@@ -108,10 +106,26 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 Return fRowHeight
             End Get
             Set(value As Integer)
+                If value = fRowHeight Then Return
                 fRowHeight = value
-                If fDgv IsNot Nothing AndAlso value > 0 Then fDgv.RowTemplate.Height = value : LayoutChanged()
+                If fDgv Is Nothing Then Return
+                ApplyRowTemplate()
+                If fDgv.IsHandleCreated Then fDgv.BeginInvoke(New MethodInvoker(AddressOf ResetRows))
             End Set
         End Property
+
+        ''' <summary>Makes the rows again (after a row height change).</summary>
+        Private Sub ResetRows()
+            If fDgv Is Nothing OrElse fDgv.IsDisposed Then Return
+            fSyncing = True
+            Try
+                fDgv.Rows.Clear()
+            Finally
+                fSyncing = False
+            End Try
+            fDividerRows.Clear()
+            SyncRowCount()
+        End Sub
 
         Public Property AutoFillColumn As GridColumn
             Get
@@ -147,34 +161,38 @@ Namespace DevExpress.XtraGrid.Views.Grid
                                          End Sub
             fFindPanel.Controls.AddRange(New Control() {fFindBox, findButton, clearButton})
             fFooter = New FooterPanel(Me) With {.Dock = DockStyle.Bottom, .Height = 22, .Visible = False}
-            fDetailHost = New Panel With {.Dock = DockStyle.Bottom, .Height = 180, .Visible = False}
-            fDetailSplitter = New Splitter With {.Dock = DockStyle.Bottom, .Visible = False}
             fFilterStrip = New Panel With {.Dock = DockStyle.Top, .Height = 22, .Visible = False}
-            AddHandler fDgv.Scroll, Sub() PlaceFilterBoxes()
+            AddHandler fDgv.Scroll, Sub()
+                                        PlaceFilterBoxes()
+                                        If fExpandedMasters.Count > 0 Then PlaceDetails()
+                                    End Sub
             AddHandler fDgv.ColumnWidthChanged, Sub() PlaceFilterBoxes()
             AddHandler fDgv.SizeChanged, Sub()
                                              ApplyAutoWidth()
                                              PlaceFilterBoxes()
+                                             If fExpandedMasters.Count > 0 Then PlaceDetails()
                                          End Sub
+            CreatePanels()
             fHost.Controls.Add(fDgv)
             fHost.Controls.Add(fFilterStrip)
+            fHost.Controls.Add(fGroupPanel)
             fHost.Controls.Add(fFindPanel)
             fHost.Controls.Add(fFooter)
-            fHost.Controls.Add(fDetailSplitter)
-            fHost.Controls.Add(fDetailHost)
-            If fRowHeight > 0 Then fDgv.RowTemplate.Height = fRowHeight
+            fHost.Controls.Add(fFilterPanel)
             RebuildColumns()
             SyncRowCount()
             Return fHost
         End Function
 
         Friend Overrides Sub SetDataSource(grid As GridControl, dataSource As Object, dataMember As String)
-            CollapseAllDetails()
+            For Each row In fExpandedMasters.Keys.ToArray()
+                DropDetail(row)
+            Next
             MyBase.SetDataSource(grid, dataSource, dataMember)
         End Sub
 
         Protected Overrides Function HasNewItemRow() As Boolean
-            Return OptionsView.NewItemRowPosition <> NewItemRowPosition.None AndAlso OptionsBehavior.Editable AndAlso Not OptionsBehavior.ReadOnly AndAlso ListSource IsNot Nothing
+            Return (OptionsView.NewItemRowPosition <> NewItemRowPosition.None AndAlso OptionsBehavior.Editable AndAlso Not OptionsBehavior.ReadOnly AndAlso ListSource IsNot Nothing) OrElse NewRowPending
         End Function
 
         ''' <summary>Display row index in the DataGridView for a row handle.</summary>
@@ -264,6 +282,13 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 fDgv.MultiSelect = OptionsSelection.MultiSelect AndAlso Not CheckBoxSelect
                 fDgv.CellBorderStyle = If(OptionsView.ShowVerticalLines = DefaultBoolean.False OrElse Not OptionsView.ShowVertLines, If(OptionsView.ShowHorizontalLines = DefaultBoolean.False, DataGridViewCellBorderStyle.None, DataGridViewCellBorderStyle.SingleHorizontal), If(OptionsView.ShowHorizontalLines = DefaultBoolean.False, DataGridViewCellBorderStyle.SingleVertical, DataGridViewCellBorderStyle.Single))
                 If ColumnPanelRowHeight > 0 Then fDgv.ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing : fDgv.ColumnHeadersHeight = ColumnPanelRowHeight
+                If Not Appearance.Empty.BackColor.IsEmpty Then fDgv.BackgroundColor = Appearance.Empty.BackColor
+                If Appearance.HeaderPanel.Options.UseFont Then fDgv.ColumnHeadersDefaultCellStyle.Font = Appearance.HeaderPanel.Font
+                If Not Appearance.HeaderPanel.BackColor.IsEmpty Then fDgv.ColumnHeadersDefaultCellStyle.BackColor = Appearance.HeaderPanel.BackColor
+                If Appearance.Row.Options.UseFont Then fDgv.DefaultCellStyle.Font = Appearance.Row.Font
+                Dim oldHeight = fDgv.RowTemplate.Height
+                ApplyRowTemplate()
+                If oldHeight <> fDgv.RowTemplate.Height Then fDgv.Rows.Clear() : fDividerRows.Clear()
                 AdjustHeaderHeight()
                 ApplyAutoWidth()
                 fDgv.ResumeLayout()
@@ -303,6 +328,56 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Finally
                 fSyncing = was
             End Try
+        End Sub
+
+        ' ---- group panel (grouped columns) and filter panel (active filter) ----
+
+        Private fGroupPanel As FlowLayoutPanel
+        Private fFilterPanel As Panel
+
+        Private Sub CreatePanels()
+            fGroupPanel = New FlowLayoutPanel With {.Dock = DockStyle.Top, .Height = 28, .BackColor = SystemColors.ControlDark, .WrapContents = False, .Padding = New Padding(4, 3, 0, 0)}
+            fFilterPanel = New Panel With {.Dock = DockStyle.Bottom, .Height = 25, .Visible = False}
+            Dim enabledBox As New CheckBox With {.Location = New Point(4, 3), .Size = New Size(18, 18), .Checked = True, .Name = "enabled"}
+            Dim text As New Label With {.Location = New Point(24, 5), .AutoSize = True, .Name = "text"}
+            Dim clear As New Button With {.Text = "Clear Filter", .Anchor = AnchorStyles.Right Or AnchorStyles.Top, .Size = New Size(84, 22), .Padding = Padding.Empty, .Name = "clear"}
+            AddHandler enabledBox.CheckedChanged, Sub()
+                                                      If ActiveFilterEnabled <> enabledBox.Checked Then ActiveFilterEnabled = enabledBox.Checked
+                                                  End Sub
+            AddHandler clear.Click, Sub() ClearColumnsFilter()
+            fFilterPanel.Controls.AddRange(New Control() {enabledBox, text, clear})
+            AddHandler fFilterPanel.Resize, Sub() clear.Location = New Point(fFilterPanel.Width - clear.Width - 4, 1)
+        End Sub
+
+        Private Sub UpdatePanels()
+            If fGroupPanel Is Nothing Then Return
+            fGroupPanel.Visible = OptionsView.ShowGroupPanel AndAlso ParentView Is Nothing
+            If fGroupPanel.Visible Then
+                fGroupPanel.SuspendLayout()
+                fGroupPanel.Controls.Clear()
+                Dim grouped = GroupedColumns
+                If grouped.Length = 0 Then
+                    fGroupPanel.Controls.Add(New Label With {.Text = "Drag a column header here to group by that column", .AutoSize = True, .ForeColor = SystemColors.ControlLightLight, .Margin = New Padding(2, 4, 0, 0)})
+                End If
+                For Each c In grouped
+                    Dim col = c
+                    Dim lbl As New Label With {.Text = c.GetCaption() & If(c.SortOrder = ColumnSortOrder.Descending, " ▼", " ▲"), .AutoSize = True, .BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle, .BackColor = SystemColors.Control, .Padding = New Padding(3), .Margin = New Padding(2, 0, 4, 0)}
+                    AddHandler lbl.Click, Sub(s, e)
+                                              If CType(e, MouseEventArgs).Button = MouseButtons.Right Then
+                                                  col.UnGroup()
+                                              Else
+                                                  col.SortOrder = If(col.SortOrder = ColumnSortOrder.Descending, ColumnSortOrder.Ascending, ColumnSortOrder.Descending)
+                                              End If
+                                          End Sub
+                    fGroupPanel.Controls.Add(lbl)
+                Next
+                fGroupPanel.ResumeLayout()
+            End If
+            Dim filterText = ActiveFilterString
+            If fAutoFilter.Count > 0 Then filterText = String.Join(" And ", {filterText}.Where(Function(t) t <> "").Concat(fAutoFilter.Select(Function(kv) "Contains([" & kv.Key.FieldName & "], '" & kv.Value & "')")))
+            fFilterPanel.Visible = OptionsView.ShowFilterPanelMode <> ShowFilterPanelMode.Never AndAlso (filterText <> "" OrElse OptionsView.ShowFilterPanelMode = ShowFilterPanelMode.ShowAlways)
+            fFilterPanel.Controls("text").Text = filterText
+            CType(fFilterPanel.Controls("enabled"), CheckBox).Checked = ActiveFilterEnabled
         End Sub
 
         ' ---- auto-filter row: a text box over each column; rows whose text contains it stay ----
@@ -367,7 +442,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private fLayoutSignature As String
 
         Private Function LayoutSignature() As String
-            Return String.Join("|", OptionsView.ShowAutoFilterRow, CheckBoxSelect, OptionsSelection.MultiSelect, OptionsView.ShowColumnHeaders, OptionsView.ShowIndicator, OptionsView.ColumnAutoWidth, OptionsView.ShowGroupedColumns, OptionsView.NewItemRowPosition, OptionsDetail.EnableMasterViewMode)
+            Return String.Join("|", OptionsView.ShowPreview, PreviewFieldName, PreviewLineCount, OptionsView.ShowAutoFilterRow, CheckBoxSelect, OptionsSelection.MultiSelect, OptionsView.ShowColumnHeaders, OptionsView.ShowIndicator, OptionsView.ColumnAutoWidth, OptionsView.ShowGroupedColumns, OptionsView.NewItemRowPosition, OptionsDetail.EnableMasterViewMode)
         End Function
 
         Private Sub SyncRowCount()
@@ -378,19 +453,28 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 Dim n = fDisplay.Count + If(HasNewItemRow(), 1, 0)
                 If fDgv.Columns.Count = 0 Then n = 0
                 If fDgv.RowCount <> n Then
-                    If n = 0 Then fDgv.Rows.Clear() Else fDgv.RowCount = n
+                    If n < fDgv.RowCount Then
+                        fDgv.Rows.Clear()
+                        fDividerRows.Clear()
+                    End If
+                    If n > 0 Then fDgv.RowCount = n
                 End If
                 fRowAppearance.Clear()
                 SyncCurrentCell()
                 SyncSelectionToDgv()
                 fDgv.Invalidate()
                 fFooter.Visible = OptionsView.ShowFooter
-                If FooterPanelHeight > 0 Then fFooter.Height = FooterPanelHeight
+                If fFooter.Visible Then
+                    Dim bvi = TryCast(GetViewInfo(), DevExpress.XtraGrid.Views.BandedGrid.ViewInfo.BandedGridViewInfo)
+                    fFooter.Height = If(bvi IsNot Nothing, bvi.FooterPanelHeight, If(FooterPanelHeight > 0, FooterPanelHeight, 22))
+                End If
                 fFooter.Invalidate()
                 fFindPanel.Visible = fFindPanelVisible OrElse OptionsFind.AlwaysVisible
+                UpdatePanels()
             Finally
                 fSyncing = False
             End Try
+            If fExpandedMasters.Count > 0 OrElse fDividerRows.Count > 0 Then PlaceDetails()
         End Sub
 
         Private Sub SyncCurrentCell()
@@ -456,16 +540,16 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Finally
                 fColumnSync = False
             End Try
+            If TypeOf dc.Tag Is GridColumn Then RaiseColumnPositionChanged(CType(dc.Tag, GridColumn))
             fFooter?.Invalidate()
         End Sub
 
         Friend Overridable Sub OnDgvPainted(e As PaintEventArgs)
+            PaintPreviews(e.Graphics)
             If fDisplay.Count = 0 AndAlso CustomDrawEmptyForegroundEvent IsNot Nothing Then
                 Dim top = If(fDgv.ColumnHeadersVisible, fDgv.ColumnHeadersHeight, 0)
                 Dim r As New Rectangle(0, top, fDgv.ClientSize.Width, fDgv.ClientSize.Height - top)
-                Using cache As New GraphicsCache(e.Graphics)
-                    RaiseEvent CustomDrawEmptyForeground(Me, New CustomDrawEventArgs(cache, r, Appearance.Empty))
-                End Using
+                DrawInGridCoordinates(e.Graphics, r, Sub(cache, b) RaiseEvent CustomDrawEmptyForeground(Me, New CustomDrawEventArgs(cache, b, Appearance.Empty)))
             End If
         End Sub
 
@@ -592,13 +676,18 @@ Namespace DevExpress.XtraGrid.Views.Grid
             column.Width = Math.Min(w, 600)
         End Sub
 
+        ''' <summary>The column chooser: a list of the columns with check boxes for their visibility.</summary>
         Public Sub ShowCustomization()
-        End Sub
-
-        Public Sub HideCustomization()
-        End Sub
-
-        Public Sub ShowFilterEditor(column As GridColumn)
+            Using f As New Form With {.Text = "Customization", .Size = New Size(240, 320), .StartPosition = FormStartPosition.CenterParent, .FormBorderStyle = FormBorderStyle.SizableToolWindow}
+                Dim list As New CheckedListBox With {.Dock = DockStyle.Fill, .CheckOnClick = True}
+                Dim cols = Columns.Where(Function(c) c.OptionsColumn.ShowInCustomizationForm).ToList()
+                For Each c In cols
+                    list.Items.Add(c.GetCaption(), c.Visible)
+                Next
+                AddHandler list.ItemCheck, Sub(s, e) cols(e.Index).Visible = (e.NewValue = CheckState.Checked)
+                f.Controls.Add(list)
+                f.ShowDialog(GridControl?.FindForm())
+            End Using
         End Sub
 
         ''' <summary>Asks for an unbound column's expression in a plain input box.</summary>
@@ -624,7 +713,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             app.Assign(Appearance.Row)
             If OptionsView.EnableAppearanceEvenRow AndAlso displayIndex Mod 2 = 0 Then MergeAppearance(app, Appearance.EvenRow)
             If OptionsView.EnableAppearanceOddRow AndAlso displayIndex Mod 2 = 1 Then MergeAppearance(app, Appearance.OddRow)
-            If IsDataRow(rowHandle) Then
+            If IsDataRow(rowHandle) OrElse rowHandle = GridControl.NewItemRowHandle Then
                 For Each fc In FormatConditions
                     If fc.ApplyToRow AndAlso ConditionFits(fc, rowHandle) Then MergeAppearance(app, fc.Appearance)
                 Next
@@ -727,7 +816,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If dc Is fCheckColumn Then Return IsRowSelected(h)
             Dim c = TryCast(dc.Tag, GridColumn)
             If c Is Nothing Then Return Nothing
-            If h = GridControl.NewItemRowHandle Then
+            If h = GridControl.NewItemRowHandle AndAlso Not NewRowPending Then
                 If columnIndex = FirstTextColumnIndex() Then Return If(NewItemRowText <> "", NewItemRowText, "Click here to add a new row")
                 Return If(TypeOf dc Is DataGridViewCheckBoxColumn, CObj(False), "")
             End If
@@ -751,7 +840,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim c = ColumnAt(e.ColumnIndex)
             If c Is Nothing Then Return
             If h = GridControl.NewItemRowHandle Then
-                e.CellStyle.ForeColor = SystemColors.GrayText
+                If Not NewRowPending Then e.CellStyle.ForeColor = SystemColors.GrayText
+                ApplyToCellStyle(GetCellAppearance(h, e.RowIndex, c), e.CellStyle, h = fFocused)
                 Return
             End If
             If Not IsDataRow(h) Then Return
@@ -771,26 +861,66 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Return CustomDrawCellEvent IsNot Nothing
         End Function
 
+        ''' <summary>Runs a custom-draw handler with the graphics and bounds in the grid control's coordinates.</summary>
+        Private Sub DrawInGridCoordinates(g As Graphics, bounds As Rectangle, draw As Action(Of GraphicsCache, Rectangle))
+            Dim origin = ToGridPoint(Point.Empty)
+            Dim state = g.Save()
+            Try
+                g.TranslateTransform(-origin.X, -origin.Y)
+                bounds.Offset(origin)
+                Using cache As New GraphicsCache(g)
+                    draw(cache, bounds)
+                End Using
+            Finally
+                g.Restore(state)
+            End Try
+        End Sub
+
         Friend Sub OnDgvCellPainting(e As DataGridViewCellPaintingEventArgs)
             If e.RowIndex < 0 Then
+                Dim hc = ColumnAt(e.ColumnIndex)
+                If hc IsNot Nothing AndAlso CustomDrawColumnHeaderEvent IsNot Nothing Then
+                    Dim ha As New AppearanceObject
+                    ha.Assign(Appearance.HeaderPanel)
+                    DrawInGridCoordinates(e.Graphics, e.CellBounds, Sub(cache, b)
+                                                                        Dim info As New GridColumnInfoArgs With {.Column = hc, .Bounds = b, .Cache = cache}
+                                                                        info.InnerElements.Add(hc.GetCaption())
+                                                                        Dim args As New ColumnHeaderCustomDrawEventArgs(cache, b, ha, hc, info, New GridColumnHeaderPainter)
+                                                                        RaiseEvent CustomDrawColumnHeader(Me, args)
+                                                                        If args.Handled Then e.Handled = True
+                                                                    End Sub)
+                    If e.Handled Then Return
+                End If
                 PaintHeader(e)
                 Return
             End If
             Dim h = HandleAt(e.RowIndex)
+            If e.ColumnIndex < 0 Then
+                If CustomDrawRowIndicatorEvent Is Nothing OrElse Not IsValidRowHandle(h) Then Return
+                Dim ia As New AppearanceObject
+                ia.BackColor = e.CellStyle.BackColor
+                Dim info As New IndicatorObjectInfoArgs With {.IsRowIndicator = True, .Bounds = e.CellBounds}
+                DrawInGridCoordinates(e.Graphics, e.CellBounds, Sub(cache, b)
+                                                                    Dim args As New RowIndicatorCustomDrawEventArgs(cache, b, ia, h, info)
+                                                                    RaiseEvent CustomDrawRowIndicator(Me, args)
+                                                                    If args.Handled Then e.Handled = True
+                                                                End Sub)
+                Return
+            End If
             Dim c = ColumnAt(e.ColumnIndex)
             If c Is Nothing OrElse Not IsDataRow(h) OrElse CustomDrawCellEvent Is Nothing Then Return
+            Dim selected = IsRowSelected(h) OrElse h = fFocused
             Dim app = GetCellAppearance(h, e.RowIndex, c)
-            If IsRowSelected(h) OrElse h = fFocused Then app.BackColor = e.CellStyle.SelectionBackColor : app.ForeColor = e.CellStyle.SelectionForeColor
-            Using cache As New GraphicsCache(e.Graphics)
-                Dim info As New GridCellInfo(h, c, e.CellBounds, New GridDataRowInfo(h, e.CellBounds, Me))
-                Dim args As New RowCellCustomDrawEventArgs(cache, e.CellBounds, app, h, c, GetRowCellValue(h, c), CStr(If(e.FormattedValue, "")), info)
-                Try
-                    RaiseEvent CustomDrawCell(Me, args)
-                Catch ex As NullReferenceException
-                Catch ex As MissingMemberException
-                End Try
-                If args.Handled Then e.Handled = True
-            End Using
+            If selected Then app.BackColor = e.CellStyle.SelectionBackColor : app.ForeColor = e.CellStyle.SelectionForeColor
+            Dim value = GetRowCellValue(h, c)
+            Dim text = GetRowCellDisplayText(h, c)
+            DrawInGridCoordinates(e.Graphics, e.CellBounds, Sub(cache, b)
+                                                                Dim info As New GridCellInfo(h, c, b, New GridDataRowInfo(h, b, Me))
+                                                                Dim args As New RowCellCustomDrawEventArgs(cache, b, app, h, c, value, text, info)
+                                                                RaiseEvent CustomDrawCell(Me, args)
+                                                                If args.Handled Then e.Handled = True
+                                                            End Sub)
+            If Not e.Handled AndAlso Not selected Then ApplyToCellStyle(app, e.CellStyle, False)
         End Sub
 
         Protected Friend Overridable Sub PaintHeader(e As DataGridViewCellPaintingEventArgs)
@@ -799,40 +929,146 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Friend Sub OnDgvRowPrePaint(e As DataGridViewRowPrePaintEventArgs)
             Dim h = HandleAt(e.RowIndex)
             If Not IsGroupRow(h) Then Return
-            Dim g = e.Graphics
             Dim r = fDgv.GetRowDisplayRectangle(e.RowIndex, False)
             r = New Rectangle(0, r.Y, fDgv.ClientSize.Width, r.Height)
-            Dim back = If(Appearance.GroupRow.BackColor.IsEmpty, Color.FromArgb(235, 238, 245), Appearance.GroupRow.BackColor)
-            If h = fFocused Then back = SystemColors.Highlight
-            Using b As New SolidBrush(back)
-                g.FillRectangle(b, r)
-            End Using
-            g.DrawLine(SystemPens.ControlDark, r.Left, r.Bottom - 1, r.Right, r.Bottom - 1)
-            Dim indent = (GetRowLevel(h)) * 16 + If(fDgv.RowHeadersVisible, fDgv.RowHeadersWidth, 0) + 4
-            Dim box As New Rectangle(indent, r.Y + (r.Height - 9) \ 2, 9, 9)
-            g.FillRectangle(Brushes.White, box)
-            g.DrawRectangle(SystemPens.ControlDarkDark, box)
-            g.DrawLine(SystemPens.ControlText, box.Left + 2, box.Top + 4, box.Right - 2, box.Top + 4)
-            If Not GetRowExpanded(h) Then g.DrawLine(SystemPens.ControlText, box.Left + 4, box.Top + 2, box.Left + 4, box.Bottom - 2)
-            Dim fore = If(h = fFocused, SystemColors.HighlightText, If(Appearance.GroupRow.ForeColor.IsEmpty, fDgv.ForeColor, Appearance.GroupRow.ForeColor))
-            Dim font = New Font(fDgv.Font, FontStyle.Bold)
-            Dim textRect As New Rectangle(box.Right + 6, r.Y, r.Width - box.Right - 6, r.Height)
-            If CheckBoxSelect Then
-                ControlPaint.DrawCheckBox(g, New Rectangle(textRect.X, r.Y + (r.Height - 13) \ 2, 13, 13), If(IsRowSelected(h), ButtonState.Checked, ButtonState.Normal) Or ButtonState.Flat)
-                textRect.X += 18
+            Dim app As New AppearanceObject
+            app.Assign(Appearance.GroupRow)
+            If app.BackColor.IsEmpty Then app.BackColor = Color.FromArgb(235, 238, 245)
+            If h = fFocused Then
+                app.BackColor = SystemColors.Highlight
+                app.ForeColor = SystemColors.HighlightText
             End If
-            TextRenderer.DrawText(g, GetGroupRowText(h), font, textRect, fore, TextFormatFlags.VerticalCenter Or TextFormatFlags.Left Or TextFormatFlags.EndEllipsis)
-            font.Dispose()
+            Dim rowHeader = If(fDgv.RowHeadersVisible, fDgv.RowHeadersWidth, 0)
+            DrawInGridCoordinates(e.Graphics, r, Sub(cache, b)
+                                                     Dim info As New GridGroupRowInfo(h, b, Me) With {.Cache = cache}
+                                                     info.ButtonBounds = New Rectangle(b.X + GetRowLevel(h) * 16 + rowHeader + 4, b.Y + (b.Height - 9) \ 2, 9, 9)
+                                                     Dim painter As New GridGroupRowPainter(Me, app)
+                                                     Dim args As New RowObjectCustomDrawEventArgs(cache, b, app, h, info, painter)
+                                                     RaiseEvent CustomDrawGroupRow(Me, args)
+                                                     If Not args.Handled Then painter.DrawObject(info)
+                                                 End Sub)
             e.Handled = True
         End Sub
 
+        ''' <summary>Draws a group row: background, expand button, check box (check-box selection) and text.</summary>
+        Private Class GridGroupRowPainter
+            Inherits ObjectPainter
+
+            Private ReadOnly fView As GridView
+            Private ReadOnly fAppearance As AppearanceObject
+
+            Public Sub New(view As GridView, appearance As AppearanceObject)
+                fView = view
+                fAppearance = appearance
+            End Sub
+
+            Public Overrides Sub DrawObject(e As ObjectInfoArgs)
+                Dim info = CType(e, GridGroupRowInfo)
+                Dim g = e.Cache.Graphics
+                Dim r = info.Bounds
+                Using b As New SolidBrush(fAppearance.BackColor)
+                    g.FillRectangle(b, r)
+                End Using
+                g.DrawLine(SystemPens.ControlDark, r.Left, r.Bottom - 1, r.Right, r.Bottom - 1)
+                Dim box = info.ButtonBounds
+                g.FillRectangle(Brushes.White, box)
+                g.DrawRectangle(SystemPens.ControlDarkDark, box)
+                g.DrawLine(SystemPens.ControlText, box.Left + 2, box.Top + 4, box.Right - 2, box.Top + 4)
+                If Not fView.GetRowExpanded(info.RowHandle) Then g.DrawLine(SystemPens.ControlText, box.Left + 4, box.Top + 2, box.Left + 4, box.Bottom - 2)
+                Dim textRect As New Rectangle(box.Right + 6, r.Y, Math.Max(r.Right - box.Right - 6, 1), r.Height)
+                If fView.CheckBoxSelect Then
+                    ControlPaint.DrawCheckBox(g, New Rectangle(textRect.X, r.Y + (r.Height - 13) \ 2, 13, 13), If(fView.IsRowSelected(info.RowHandle), ButtonState.Checked, ButtonState.Normal) Or ButtonState.Flat)
+                    textRect.X += 18
+                End If
+                Dim fore = If(fAppearance.ForeColor.IsEmpty, SystemColors.ControlText, fAppearance.ForeColor)
+                Using f As New Font(If(fAppearance.Options.UseFont, fAppearance.Font, fView.fDgv.Font), FontStyle.Bold)
+                    TextRenderer.DrawText(g, info.GroupText, f, textRect, fore, TextFormatFlags.VerticalCenter Or TextFormatFlags.Left Or TextFormatFlags.EndEllipsis)
+                End Using
+            End Sub
+        End Class
+
+        ''' <summary>Draws a column header: background and border, then the caption and sort mark unless the inner elements were cleared.</summary>
+        Private Class GridColumnHeaderPainter
+            Inherits ObjectPainter
+
+            Public Overrides Sub DrawObject(e As ObjectInfoArgs)
+                Dim info = CType(e, GridColumnInfoArgs)
+                Dim g = e.Cache.Graphics
+                Dim r = info.Bounds
+                g.FillRectangle(SystemBrushes.Control, r)
+                g.DrawRectangle(SystemPens.ControlDark, r.X, r.Y, r.Width - 1, r.Height - 1)
+                If info.InnerElements.Count = 0 OrElse info.Column Is Nothing Then Return
+                TextRenderer.DrawText(g, If(info.Column.OptionsColumn.ShowCaption, info.Column.GetCaption(), ""), SystemFonts.DefaultFont, New Rectangle(r.X + 3, r.Y, r.Width - 6, r.Height), SystemColors.ControlText, TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
+            End Sub
+        End Class
+
+        ''' <summary>The height of a row's preview section (ShowPreview with PreviewFieldName).</summary>
+        Friend Function PreviewHeight() As Integer
+            If Not OptionsView.ShowPreview OrElse String.IsNullOrEmpty(PreviewFieldName) OrElse fDgv Is Nothing Then Return 0
+            Dim lines = If(PreviewLineCount > 0, PreviewLineCount, 1)
+            Dim f = If(Appearance.Preview.Options.UseFont, Appearance.Preview.Font, fDgv.Font)
+            Return lines * (f.Height + 1) + 4
+        End Function
+
+        ''' <summary>The height of a row without its preview and detail.</summary>
+        Friend Function BaseRowHeight() As Integer
+            Return If(fRowHeight > 0, fRowHeight, 22)
+        End Function
+
+        Private Sub ApplyRowTemplate()
+            Dim preview = PreviewHeight()
+            fDgv.RowTemplate.Height = BaseRowHeight() + preview
+            fDgv.DefaultCellStyle.Padding = New Padding(0, 0, 0, preview)
+        End Sub
+
+        ''' <summary>Draws the preview sections of the shown rows (after the cells are drawn).</summary>
+        Private Sub PaintPreviews(g As Graphics)
+            If PreviewHeight() = 0 OrElse fDgv.RowCount = 0 Then Return
+            Dim first = Math.Max(fDgv.FirstDisplayedScrollingRowIndex, 0)
+            For i = first To Math.Min(fDgv.RowCount - 1, first + fDgv.DisplayedRowCount(True))
+                PaintPreview(g, HandleAt(i), fDgv.GetRowDisplayRectangle(i, False))
+            Next
+        End Sub
+
+        Private Sub PaintPreview(g As Graphics, h As Integer, r As Rectangle)
+            Dim preview = PreviewHeight()
+            If preview > 0 AndAlso IsDataRow(h) Then
+                Dim x = If(fDgv.RowHeadersVisible, fDgv.RowHeadersWidth, 0)
+                Dim total = fDgv.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).Sum(Function(c) c.Width)
+                Dim pr As New Rectangle(x, r.Y + BaseRowHeight(), Math.Max(Math.Min(total - fDgv.HorizontalScrollingOffset, fDgv.ClientSize.Width - x), 10), preview)
+                Dim app As New AppearanceObject
+                app.Assign(Appearance.Preview)
+                Dim selected = h = fFocused OrElse (IsRowSelected(h) AndAlso Not CheckBoxSelect)
+                If Not selected AndAlso CheckBoxSelect AndAlso IsRowSelected(h) AndAlso app.BackColor.IsEmpty Then app.BackColor = If(Appearance.SelectedRow.BackColor.IsEmpty, Color.FromArgb(214, 228, 248), Appearance.SelectedRow.BackColor)
+                Dim handled = False
+                If CustomDrawRowPreviewEvent IsNot Nothing Then
+                    DrawInGridCoordinates(g, pr, Sub(cache, b)
+                                                              Dim args As New RowObjectCustomDrawEventArgs(cache, b, app, h, Nothing, Nothing)
+                                                              RaiseEvent CustomDrawRowPreview(Me, args)
+                                                              handled = args.Handled
+                                                          End Sub)
+                End If
+                If Not handled Then
+                    Dim back = If(app.BackColor.IsEmpty, If(selected, fDgv.DefaultCellStyle.SelectionBackColor, fDgv.DefaultCellStyle.BackColor), app.BackColor)
+                    Dim fore = If(app.ForeColor.IsEmpty, If(selected, fDgv.DefaultCellStyle.SelectionForeColor, Color.RoyalBlue), app.ForeColor)
+                    Using b As New SolidBrush(back)
+                        g.FillRectangle(b, pr)
+                    End Using
+                    Dim text = Convert.ToString(GetRowCellValue(h, PreviewFieldName))
+                    Dim indent = If(PreviewIndent >= 0, PreviewIndent, 12)
+                    TextRenderer.DrawText(g, text, If(app.Options.UseFont, app.Font, fDgv.Font), New Rectangle(pr.X + indent, pr.Y + 1, pr.Width - indent - 2, pr.Height - 2), fore, TextFormatFlags.Left Or TextFormatFlags.WordBreak Or TextFormatFlags.EndEllipsis)
+                End If
+            End If
+        End Sub
+
         Friend Sub OnDgvRowPostPaint(e As DataGridViewRowPostPaintEventArgs)
-            If Not fDgv.RowHeadersVisible Then Return
             Dim h = HandleAt(e.RowIndex)
+            Dim r = e.RowBounds
+            If Not fDgv.RowHeadersVisible Then Return
             If Not IsDataRow(h) OrElse Not IsMasterView() Then Return
             If Not IsMasterRow(h) Then Return
-            Dim r = e.RowBounds
-            Dim box As New Rectangle(r.X + 4, r.Y + (r.Height - 9) \ 2, 9, 9)
+            Dim rh = BaseRowHeight()
+            Dim box As New Rectangle(r.X + 4, r.Y + (rh - 9) \ 2, 9, 9)
             e.Graphics.FillRectangle(Brushes.White, box)
             e.Graphics.DrawRectangle(SystemPens.ControlDarkDark, box)
             e.Graphics.DrawLine(SystemPens.ControlText, box.Left + 2, box.Top + 4, box.Right - 2, box.Top + 4)
@@ -1021,7 +1257,18 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim h = HandleAt(e.RowIndex)
             Dim col = ColumnAt(e.ColumnIndex)
             If h = GridControl.NewItemRowHandle AndAlso e.Button = MouseButtons.Left Then
-                AddNewRow()
+                If fFocused <> h Then FocusedRowHandle = h
+                If col IsNot Nothing Then FocusedColumn = col
+                RaiseEvent RowClick(Me, New RowClickEventArgs(margs, h))
+                If col IsNot Nothing AndAlso IsCheckColumn(col) AndAlso CanEditCell(h, col) Then
+                    If RaiseShowingEditor() Then
+                        If Not NewRowPending Then AddNewRow()
+                        Dim v = GetRowCellValue(h, col)
+                        SetRowCellValue(h, col, Not (TypeOf v Is Boolean AndAlso CBool(v)))
+                    End If
+                Else
+                    ShowEditor()
+                End If
                 RaiseMouse(3, margs)
                 Return
             End If
@@ -1067,7 +1314,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim gp = ToGridPoint(e.Location)
             Dim hi = CalcHitInfoDgv(e.Location)
             If IsGroupRow(hi.RowHandle) AndAlso hi.HitTest <> GridHitTest.RowGroupButton Then SetRowExpanded(hi.RowHandle, Not GetRowExpanded(hi.RowHandle))
-            RaiseMouse(4, New MouseEventArgs(e.Button, 2, gp.X, gp.Y, e.Delta))
+            Dim margs As New MouseEventArgs(e.Button, 2, gp.X, gp.Y, e.Delta)
+            If hi.InRow Then RaiseEvent RowClick(Me, New RowClickEventArgs(margs, hi.RowHandle))
+            If hi.InRowCell AndAlso IsDataRow(hi.RowHandle) AndAlso hi.Column IsNot Nothing Then RaiseEvent RowCellClick(Me, New RowCellClickEventArgs(margs, hi.RowHandle, hi.Column, GetRowCellValue(hi.RowHandle, hi.Column)))
+            RaiseMouse(4, margs)
         End Sub
 
         Friend Sub OnDgvKeyDown(e As KeyEventArgs)
@@ -1107,20 +1357,16 @@ Namespace DevExpress.XtraGrid.Views.Grid
         ' ---- in-place editing ----
 
         Friend Function CanEditCell(rowHandle As Integer, column As GridColumn) As Boolean
-            If column Is Nothing OrElse Not IsDataRow(rowHandle) Then Return False
+            If column Is Nothing OrElse Not (IsDataRow(rowHandle) OrElse (rowHandle = GridControl.NewItemRowHandle AndAlso HasNewItemRow())) Then Return False
             If Not OptionsBehavior.Editable OrElse OptionsBehavior.ReadOnly Then Return False
             Return column.OptionsColumn.AllowEdit AndAlso Not column.OptionsColumn.ReadOnly
         End Function
 
         Protected Friend Overrides Function GetRowCellRepositoryItem(rowHandle As Integer, column As GridColumn) As RepositoryItem
-            If CustomRowCellEditEvent Is Nothing OrElse Not IsDataRow(rowHandle) Then Return column.ColumnEdit
-            Dim e As New CustomRowCellEditEventArgs(rowHandle, column, column.ColumnEdit, GetRowValueSafe(rowHandle, column))
+            If CustomRowCellEditEvent Is Nothing OrElse Not (IsDataRow(rowHandle) OrElse rowHandle = GridControl.NewItemRowHandle) Then Return column.ColumnEdit
+            Dim e As New CustomRowCellEditEventArgs(rowHandle, column, column.ColumnEdit, GetRowCellValue(rowHandle, column))
             RaiseEvent CustomRowCellEdit(Me, e)
             Return e.RepositoryItem
-        End Function
-
-        Private Function GetRowValueSafe(rowHandle As Integer, column As GridColumn) As Object
-            Return GetRowCellValue(rowHandle, column)
         End Function
 
         Public Function GetRowCellEditor(rowHandle As Integer, column As GridColumn) As RepositoryItem
@@ -1136,6 +1382,13 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim ci = DgvIndexOf(c)
             If di < 0 OrElse ci < 0 Then Return
             If Not RaiseShowingEditor() Then Return
+            If h = GridControl.NewItemRowHandle AndAlso Not NewRowPending Then
+                AddNewRow()
+                If Not NewRowPending OrElse fFocused <> GridControl.NewItemRowHandle Then Return
+                di = DisplayIndexOf(h)
+                ci = DgvIndexOf(c)
+                If di < 0 OrElse ci < 0 Then Return
+            End If
             Dim ri = GetRowCellRepositoryItem(h, c)
             If CustomRowCellEditForEditingEvent IsNot Nothing Then
                 Dim e As New CustomRowCellEditEventArgs(h, c, ri, GetRowCellValue(h, c))
@@ -1153,6 +1406,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             MakeRowVisible(h)
             Dim r = fDgv.GetCellDisplayRectangle(ci, di, False)
             If r.Width <= 0 OrElse r.Height <= 0 Then Return
+            r.Height = Math.Min(r.Height, BaseRowHeight())
             fEditorColumn = c
             fEditorRow = h
             fEditorOldValue = GetRowCellValue(h, c)
@@ -1214,7 +1468,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim result As Object = Nothing
             If Not RaiseValidatingEditor(v, result) Then Return False
             v = result
-            If Not Object.Equals(v, fEditorOldValue) AndAlso IsDataRow(fEditorRow) Then
+            If Not Object.Equals(v, fEditorOldValue) AndAlso (IsDataRow(fEditorRow) OrElse fEditorRow = GridControl.NewItemRowHandle) Then
                 Dim old = fEditorOldValue
                 fEditorOldValue = v
                 SetRowCellValue(fEditorRow, fEditorColumn, v)
@@ -1313,7 +1567,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Function
 
         Public Function GetMasterRowExpanded(rowHandle As Integer) As Boolean
-            Return fExpandedMasters.ContainsKey(rowHandle)
+            Dim row = GetRow(rowHandle)
+            Return row IsNot Nothing AndAlso fExpandedMasters.ContainsKey(row)
         End Function
 
         Public Function GetMasterRowExpandedEx(rowHandle As Integer, relationIndex As Integer) As Boolean
@@ -1321,8 +1576,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Function
 
         Public Function GetDetailView(rowHandle As Integer, relationIndex As Integer) As BaseView
+            Dim row = GetRow(rowHandle)
             Dim v As BaseView = Nothing
-            fExpandedMasters.TryGetValue(rowHandle, v)
+            If row IsNot Nothing Then fExpandedMasters.TryGetValue(row, v)
             Return v
         End Function
 
@@ -1330,7 +1586,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Return GetDetailView(rowHandle, 0)
         End Function
 
-        ''' <summary>Expands a master row (DevExpress: ExpandMasterRow): its detail view shows under the grid.</summary>
+        ''' <summary>Expands a master row (DevExpress: ExpandMasterRow): its detail view shows under the row.</summary>
         Public Sub BelnorexMasterRow(rowHandle As Integer, Optional relationIndex As Integer = 0)
             SetMasterRowExpandedEx(rowHandle, relationIndex, True)
         End Sub
@@ -1344,25 +1600,45 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Sub
 
         Public Sub CollapseAllDetails()
-            For Each h In fExpandedMasters.Keys.ToArray()
-                SetMasterRowExpandedEx(h, 0, False)
+            For Each row In fExpandedMasters.Keys.ToArray()
+                Dim h = FindRow(row)
+                If IsDataRow(h) Then SetMasterRowExpandedEx(h, 0, False) Else DropDetail(row)
             Next
         End Sub
+
+        Private Sub DropDetail(row As Object)
+            Dim v As BaseView = Nothing
+            If Not fExpandedMasters.TryGetValue(row, v) Then Return
+            fExpandedMasters.Remove(row)
+            If v IsNot Nothing Then
+                v.DetachFromGrid()
+                v.ParentView = Nothing
+            End If
+        End Sub
+
+        ''' <summary>A detail view made from the pattern view (its settings, columns and handlers), or a plain grid view.</summary>
+        Private Function CreateDetailView(pattern As BaseView) As BaseView
+            If pattern Is Nothing Then Return New GridView(GridControl)
+            Try
+                Dim v = CType(Activator.CreateInstance(pattern.GetType()), BaseView)
+                v.GridControl = GridControl
+                v.Assign(pattern, True)
+                Return v
+            Catch ex As MissingMethodException
+                Return pattern
+            End Try
+        End Function
 
         Public Sub SetMasterRowExpandedEx(rowHandle As Integer, relationIndex As Integer, expand As Boolean)
             If Not IsDataRow(rowHandle) Then Return
             If expand = GetMasterRowExpanded(rowHandle) Then Return
+            Dim row = GetRow(rowHandle)
             If Not expand Then
                 Dim c As New MasterRowCanBelnorexEventArgs(rowHandle, relationIndex)
                 RaiseEvent MasterRowCollapsing(Me, c)
                 If Not c.Allow Then Return
-                Dim old = fExpandedMasters(rowHandle)
-                fExpandedMasters.Remove(rowHandle)
-                If old IsNot Nothing Then
-                    old.DetachFromGrid()
-                    old.ParentView = Nothing
-                End If
-                If fDetailHost IsNot Nothing AndAlso fExpandedMasters.Count = 0 Then fDetailHost.Visible = False : fDetailSplitter.Visible = False
+                DropDetail(row)
+                PlaceDetails()
                 RaiseEvent MasterRowCollapsed(Me, New CustomMasterRowEventArgs(rowHandle, relationIndex))
                 OnRowRefresh(rowHandle)
                 Return
@@ -1370,36 +1646,87 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim ex As New MasterRowCanBelnorexEventArgs(rowHandle, relationIndex)
             RaiseEvent MasterRowExpanding(Me, ex)
             If Not ex.Allow Then Return
-            If OptionsDetail.AllowOnlyOneMasterRowExpanded OrElse True Then CollapseAllDetails()
+            If OptionsDetail.AllowOnlyOneMasterRowExpanded Then CollapseAllDetails()
             Dim list = GetChildList(rowHandle, relationIndex)
             Dim name = GetRelationName(rowHandle, relationIndex)
-            Dim dv As BaseView = Nothing
+            Dim pattern As BaseView = Nothing
             Dim node = If(GridControl Is Nothing, Nothing, GridControl.LevelTree.Find(name))
-            If node IsNot Nothing Then dv = node.LevelTemplate
-            Dim lv As New MasterRowGetLevelDefaultViewEventArgs(rowHandle, relationIndex, dv)
+            If node IsNot Nothing Then pattern = node.LevelTemplate
+            Dim lv As New MasterRowGetLevelDefaultViewEventArgs(rowHandle, relationIndex, pattern)
             RaiseEvent MasterRowGetLevelDefaultView(Me, lv)
-            dv = lv.DefaultView
-            If dv Is Nothing Then dv = New GridView(GridControl)
+            Dim dv = CreateDetailView(lv.DefaultView)
             dv.GridControl = GridControl
             dv.ParentView = Me
             dv.SourceRowHandle = rowHandle
-            fExpandedMasters(rowHandle) = dv
-            If fDetailHost IsNot Nothing Then
+            fExpandedMasters(row) = dv
+            If fDgv IsNot Nothing Then
                 Dim host = dv.HostControl
-                host.Dock = DockStyle.Fill
-                fDetailHost.Controls.Clear()
-                fDetailHost.Controls.Add(host)
-                fDetailHost.Visible = True
-                fDetailSplitter.Visible = True
+                host.Dock = DockStyle.None
+                host.Visible = False
+                fDgv.Controls.Add(host)
             End If
             dv.SetDataSource(GridControl, list, "")
+            PlaceDetails()
             RaiseEvent MasterRowExpanded(Me, New CustomMasterRowEventArgs(rowHandle, relationIndex))
             OnRowRefresh(rowHandle)
         End Sub
 
+        Private fDividerRows As New List(Of Integer)
+
+        Private Shared Function DetailHeight(v As BaseView) As Integer
+            Dim cv = TryCast(v, ColumnView)
+            If cv Is Nothing Then Return 150
+            Dim gv = TryCast(v, GridView)
+            Dim h = If(gv Is Nothing OrElse gv.OptionsView.ShowColumnHeaders, 26, 2) + Math.Max(cv.RowCount, 1) * 22 + If(gv IsNot Nothing AndAlso gv.OptionsView.ShowFooter, 24, 0) + 4
+            If gv IsNot Nothing Then h += gv.fExpandedMasters.Values.Sum(Function(d) DetailHeight(d))
+            Return Math.Max(40, Math.Min(h, 400))
+        End Function
+
+        ''' <summary>Puts each expanded detail view under its master row (the row is made taller for it).</summary>
+        Friend Sub PlaceDetails()
+            If fDgv Is Nothing Then Return
+            Dim was = fSyncing
+            fSyncing = True
+            Try
+                For Each i In fDividerRows
+                    If i < fDgv.RowCount Then
+                        fDgv.Rows(i).Height = fDgv.RowTemplate.Height
+                        fDgv.Rows(i).DefaultCellStyle.Padding = fDgv.DefaultCellStyle.Padding
+                    End If
+                Next
+                fDividerRows.Clear()
+                For Each kv In fExpandedMasters
+                    Dim host = kv.Value.HostControl
+                    Dim di = DisplayIndexOf(FindRow(kv.Key))
+                    If di < 0 OrElse di >= fDgv.RowCount Then
+                        host.Visible = False
+                        Continue For
+                    End If
+                    Dim height = DetailHeight(kv.Value)
+                    fDgv.Rows(di).Height = fDgv.RowTemplate.Height + height
+                    fDgv.Rows(di).DefaultCellStyle.Padding = New Padding(0, 0, 0, height + PreviewHeight())
+                    fDividerRows.Add(di)
+                    Dim r = fDgv.GetRowDisplayRectangle(di, False)
+                    If r.Height <= height Then
+                        host.Visible = False
+                        Continue For
+                    End If
+                    Dim indent = If(fDgv.RowHeadersVisible, fDgv.RowHeadersWidth, 0) + 12
+                    host.Bounds = New Rectangle(indent, r.Bottom - height, Math.Max(fDgv.ClientSize.Width - indent - SystemInformation.VerticalScrollBarWidth, 50), height - 1)
+                    host.Visible = True
+                Next
+            Finally
+                fSyncing = was
+            End Try
+            If TypeOf ParentView Is GridView Then CType(ParentView, GridView).PlaceDetails()
+        End Sub
+
         Public Overrides Sub RefreshData()
-            If fExpandedMasters.Count > 0 Then CollapseAllDetails()
             MyBase.RefreshData()
+            For Each row In fExpandedMasters.Keys.ToArray()
+                If Not IsDataRow(FindRow(row)) Then DropDetail(row)
+            Next
+            If fExpandedMasters.Count > 0 Then PlaceDetails()
         End Sub
 
         ' ---- export ----
@@ -1447,6 +1774,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         ' ---- view info ----
 
         Public Overrides Function GetViewInfo() As Base.ViewInfo.BaseViewInfo
+            If Registrator IsNot Nothing Then Return Registrator.CreateViewInfo(Me)
             Return New GridViewInfo(Me)
         End Function
 
@@ -1525,11 +1853,31 @@ Namespace DevExpress.XtraGrid.Views.Grid
             MyBase.Assign(v, copyEvents)
             Dim gv = TryCast(v, GridView)
             If gv Is Nothing Then Return
-            OptionsView.ShowGroupPanel = gv.OptionsView.ShowGroupPanel
-            OptionsView.ShowFooter = gv.OptionsView.ShowFooter
-            OptionsView.ShowIndicator = gv.OptionsView.ShowIndicator
-            OptionsView.ColumnAutoWidth = gv.OptionsView.ColumnAutoWidth
-            OptionsView.NewItemRowPosition = gv.OptionsView.NewItemRowPosition
+            CopyOptions(gv.OptionsView, OptionsView)
+            CopyOptions(gv.OptionsDetail, OptionsDetail)
+            CopyOptions(gv.OptionsMenu, OptionsMenu)
+            CopyOptions(gv.OptionsNavigation, OptionsNavigation)
+            CopyOptions(gv.OptionsCustomization, OptionsCustomization)
+            CopyOptions(gv.OptionsFind, OptionsFind)
+            For Each p In GetType(GridViewAppearances).GetProperties()
+                CType(p.GetValue(Appearance), AppearanceObject).Assign(CType(p.GetValue(gv.Appearance), AppearanceObject))
+            Next
+            For Each fc In gv.FormatConditions
+                FormatConditions.Add(fc)
+            Next
+            For Each s In gv.GroupSummary
+                GroupSummary.Add(New GridGroupSummaryItem(s.SummaryType, s.FieldName, Nothing, s.DisplayFormat, s.Tag))
+            Next
+            RowHeight = gv.RowHeight
+            PreviewFieldName = gv.PreviewFieldName
+            NewItemRowText = gv.NewItemRowText
+            FocusRectStyle = gv.FocusRectStyle
+        End Sub
+
+        Friend Shared Sub CopyOptions(source As Object, target As Object)
+            For Each p In source.GetType().GetProperties()
+                If p.CanRead AndAlso p.CanWrite AndAlso p.GetIndexParameters().Length = 0 Then p.SetValue(target, p.GetValue(source))
+            Next
         End Sub
 
         Protected Overrides Sub Dispose(disposing As Boolean)
@@ -1641,8 +1989,20 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
             fView.OnDgvKeyDown(e)
+            If e.KeyCode = Keys.Enter AndAlso Not e.Control AndAlso Not e.Alt Then e.Handled = True
             If Not e.Handled Then MyBase.OnKeyDown(e)
         End Sub
+
+        ' Enter is the grid's key (open the editor, or the program's own use of it); it does not move the row.
+        Protected Overrides Function ProcessDialogKey(keyData As Keys) As Boolean
+            If (keyData And Keys.KeyCode) = Keys.Enter AndAlso (keyData And (Keys.Control Or Keys.Alt)) = Keys.None Then
+                fView.OnDgvKeyDown(New KeyEventArgs(keyData))
+                Return True
+            End If
+            Return MyBase.ProcessDialogKey(keyData)
+        End Function
+
+
 
         Protected Overrides Sub OnKeyUp(e As KeyEventArgs)
             fView.RaiseKey(1, e)
