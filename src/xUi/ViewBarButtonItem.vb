@@ -72,7 +72,7 @@ Public Class ViewBarButtonItem
     ''' Not part of IColumnInfo, so code holding only the interface cannot read it. Defaults to
     ''' None.
     ''' </summary>
-    Public Overloads Property Summary() As DevExpress.Data.SummaryItemType
+    Public Overloads Property Summary() As DevExpress.Data.SummaryItemType Implements IColumnInfo.Summary
         Get
             Return fSummary
         End Get

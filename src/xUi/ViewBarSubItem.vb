@@ -123,7 +123,7 @@ Public Class ViewBarSubItem
     ''' <summary>
     ''' Not part of IColumnInfo, so code holding only the interface cannot read it.
     ''' </summary>
-    Public Overloads Property Summary() As DevExpress.Data.SummaryItemType
+    Public Overloads Property Summary() As DevExpress.Data.SummaryItemType Implements IColumnInfo.Summary
         Get
             Return fSummary
         End Get
