@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A kind of job action; timed kinds record start and end.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class ActionCategory
         Inherits BaseObjectWithID
 
@@ -41,16 +42,8 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
-            Public ReadOnly Property IsTimed As OperandProperty
-                Get
-                    Return P("IsTimed")
-                End Get
-            End Property
+            Public ReadOnly Title As OperandProperty = P("Title")
+            Public ReadOnly IsTimed As OperandProperty = P("IsTimed")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -80,29 +80,37 @@ Namespace Data.Objects
             End Get
         End Property
 
-        <PersistentAlias("[Emails][[IsPrimary] = True].Max([EmailAddress])")>
-        Public ReadOnly Property PrimaryEmail As String
+        Private fPrimaryEmail As ContactEmail
+        Public Property PrimaryEmail As ContactEmail
             Get
-                Return CType(EvaluateAlias(NameOf(PrimaryEmail)), String)
+                Return fPrimaryEmail
             End Get
+            Set(value As ContactEmail)
+                SetPropertyValue(NameOf(PrimaryEmail), fPrimaryEmail, value)
+            End Set
         End Property
 
-        <PersistentAlias("[Phones][[IsPrimary] = True].Max([Number])")>
-        Public ReadOnly Property PrimaryPhone As String
+        Private fPrimaryPhone As ContactPhone
+        Public Property PrimaryPhone As ContactPhone
             Get
-                Return CType(EvaluateAlias(NameOf(PrimaryPhone)), String)
+                Return fPrimaryPhone
             End Get
+            Set(value As ContactPhone)
+                SetPropertyValue(NameOf(PrimaryPhone), fPrimaryPhone, value)
+            End Set
         End Property
 
+        <PersistentAlias("[PrimaryEmail.EmailAddress]")>
         Public ReadOnly Property EmailAddress As String
             Get
-                Return If(PrimaryEmail, Emails.Select(Function(e) e.EmailAddress).FirstOrDefault())
+                Return CType(EvaluateAlias(NameOf(EmailAddress)), String)
             End Get
         End Property
 
+        <PersistentAlias("[PrimaryPhone.Number]")>
         Public ReadOnly Property PhoneNumber As String
             Get
-                Return If(PrimaryPhone, Phones.Select(Function(p) p.Number).FirstOrDefault())
+                Return CType(EvaluateAlias(NameOf(PhoneNumber)), String)
             End Get
         End Property
 
@@ -122,56 +130,28 @@ Namespace Data.Objects
                     Return New Entity.FieldsClass(GetNestedName("Entity"))
                 End Get
             End Property
-            Public ReadOnly Property FullName As OperandProperty
-                Get
-                    Return P("FullName")
-                End Get
-            End Property
-            Public ReadOnly Property Position As OperandProperty
-                Get
-                    Return P("Position")
-                End Get
-            End Property
-            Public ReadOnly Property Comment As OperandProperty
-                Get
-                    Return P("Comment")
-                End Get
-            End Property
+            Public ReadOnly FullName As OperandProperty = P("FullName")
+            Public ReadOnly Position As OperandProperty = P("Position")
+            Public ReadOnly Comment As OperandProperty = P("Comment")
             Public ReadOnly Property ReportsTo As Contact.FieldsClass
                 Get
                     Return New Contact.FieldsClass(GetNestedName("ReportsTo"))
                 End Get
             End Property
-            Public ReadOnly Property Emails As OperandProperty
+            Public ReadOnly Emails As OperandProperty = P("Emails")
+            Public ReadOnly Phones As OperandProperty = P("Phones")
+            Public ReadOnly Property PrimaryEmail As ContactEmail.FieldsClass
                 Get
-                    Return P("Emails")
+                    Return New ContactEmail.FieldsClass(GetNestedName("PrimaryEmail"))
                 End Get
             End Property
-            Public ReadOnly Property Phones As OperandProperty
+            Public ReadOnly Property PrimaryPhone As ContactPhone.FieldsClass
                 Get
-                    Return P("Phones")
+                    Return New ContactPhone.FieldsClass(GetNestedName("PrimaryPhone"))
                 End Get
             End Property
-            Public ReadOnly Property PrimaryEmail As OperandProperty
-                Get
-                    Return P("PrimaryEmail")
-                End Get
-            End Property
-            Public ReadOnly Property PrimaryPhone As OperandProperty
-                Get
-                    Return P("PrimaryPhone")
-                End Get
-            End Property
-            Public ReadOnly Property EmailAddress As OperandProperty
-                Get
-                    Return P("EmailAddress")
-                End Get
-            End Property
-            Public ReadOnly Property PhoneNumber As OperandProperty
-                Get
-                    Return P("PhoneNumber")
-                End Get
-            End Property
+            Public ReadOnly EmailAddress As OperandProperty = P("EmailAddress")
+            Public ReadOnly PhoneNumber As OperandProperty = P("PhoneNumber")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A delivery/service zone of suburbs.</summary>
     <ComponentModel.DefaultProperty("Display")>
+    <SortField("Display")>
     Public Class Geozone
         Inherits BaseObjectWithID
 
@@ -31,11 +32,7 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Display As OperandProperty
-                Get
-                    Return P("Display")
-                End Get
-            End Property
+            Public ReadOnly Display As OperandProperty = P("Display")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

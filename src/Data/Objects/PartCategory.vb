@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A kind of part.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class PartCategory
         Inherits BaseObjectWithID
 
@@ -24,6 +25,13 @@ Namespace Data.Objects
             End Set
         End Property
 
+        <Association("Part-Categories")>
+        Public ReadOnly Property Parts As XPCollection(Of Part)
+            Get
+                Return GetCollection(Of Part)(NameOf(Parts))
+            End Get
+        End Property
+
         Public Shadows Class FieldsClass
             Inherits BaseObjectWithID.FieldsClass
             Public Sub New()
@@ -31,11 +39,8 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
+            Public ReadOnly Title As OperandProperty = P("Title")
+            Public ReadOnly Parts As OperandProperty = P("Parts")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A kind of agreement payment; DefaultPercent of the agreement revenue.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class PaymentCategory
         Inherits BaseObjectWithID
 
@@ -41,16 +42,8 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
-            Public ReadOnly Property DefaultPercent As OperandProperty
-                Get
-                    Return P("DefaultPercent")
-                End Get
-            End Property
+            Public ReadOnly Title As OperandProperty = P("Title")
+            Public ReadOnly DefaultPercent As OperandProperty = P("DefaultPercent")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -23,12 +23,12 @@ Namespace Data.Objects
             End Set
         End Property
 
-        Private fStatus As String
-        Public Property Status As String
+        Private fStatus As PurchaseOrderStatus
+        Public Property Status As PurchaseOrderStatus
             Get
                 Return fStatus
             End Get
-            Set(value As String)
+            Set(value As PurchaseOrderStatus)
                 SetPropertyValue(NameOf(Status), fStatus, value)
             End Set
         End Property
@@ -65,21 +65,13 @@ Namespace Data.Objects
                     Return New Supplier.FieldsClass(GetNestedName("Supplier"))
                 End Get
             End Property
-            Public ReadOnly Property Status As OperandProperty
+            Public ReadOnly Property Status As PurchaseOrderStatus.FieldsClass
                 Get
-                    Return P("Status")
+                    Return New PurchaseOrderStatus.FieldsClass(GetNestedName("Status"))
                 End Get
             End Property
-            Public ReadOnly Property Reference As OperandProperty
-                Get
-                    Return P("Reference")
-                End Get
-            End Property
-            Public ReadOnly Property EtaComment As OperandProperty
-                Get
-                    Return P("EtaComment")
-                End Get
-            End Property
+            Public ReadOnly Reference As OperandProperty = P("Reference")
+            Public ReadOnly EtaComment As OperandProperty = P("EtaComment")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

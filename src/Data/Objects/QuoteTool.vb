@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A pricing tool (TBSPT) clients and quotes are kept in.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class QuoteTool
         Inherits BaseObjectWithID
 
@@ -21,6 +22,16 @@ Namespace Data.Objects
             End Get
             Set(value As String)
                 SetPropertyValue(NameOf(Title), fTitle, value)
+            End Set
+        End Property
+
+        Private fToolType As QuoteTool.ToolTypeEnum
+        Public Property ToolType As QuoteTool.ToolTypeEnum
+            Get
+                Return fToolType
+            End Get
+            Set(value As QuoteTool.ToolTypeEnum)
+                SetPropertyValue(NameOf(ToolType), fToolType, value)
             End Set
         End Property
 
@@ -45,6 +56,11 @@ Namespace Data.Objects
             End Set
         End Property
 
+        Public Enum ToolTypeEnum
+            Folder = 0
+            BMSTBSPT = 1
+        End Enum
+
         Public Shadows Class FieldsClass
             Inherits BaseObjectWithID.FieldsClass
             Public Sub New()
@@ -52,16 +68,9 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
-            Public ReadOnly Property FolderLocation As OperandProperty
-                Get
-                    Return P("FolderLocation")
-                End Get
-            End Property
+            Public ReadOnly Title As OperandProperty = P("Title")
+            Public ReadOnly ToolType As OperandProperty = P("ToolType")
+            Public ReadOnly FolderLocation As OperandProperty = P("FolderLocation")
             Public ReadOnly Property Manufacturer As Vendor.FieldsClass
                 Get
                     Return New Vendor.FieldsClass(GetNestedName("Manufacturer"))

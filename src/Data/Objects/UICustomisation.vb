@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A saved layout of a screen (by Key), owned by a user and possibly shared.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class UICustomisation
         Inherits BaseObjectWithID
 
@@ -96,6 +97,19 @@ Namespace Data.Objects
             Owner = CurrentUser
         End Sub
 
+        ''' <summary>
+        ''' True for the owner, super users and holders of a write share (for the user, the user's
+        ''' dealer or one of the user's dealer groups).
+        ''' </summary>
+        Public Function CanWrite(userId As Integer) As Boolean
+            If Owner IsNot Nothing AndAlso Owner.ID = userId Then Return True
+            Dim info = UserSessionInfo.Get(Session, userId, False)
+            If info.IsSuperUser Then Return True
+            Return SharedWith.Any(Function(v) v.CanWrite AndAlso ((v.User IsNot Nothing AndAlso v.User.ID = userId) OrElse
+                                                                 (v.Dealer IsNot Nothing AndAlso v.Dealer.ID = info.DealerId) OrElse
+                                                                 (v.DealerGroup IsNot Nothing AndAlso info.DealerGroupIds.Contains(v.DealerGroup.ID))))
+        End Function
+
         Public Shadows Class FieldsClass
             Inherits BaseObjectWithID.FieldsClass
             Public Sub New()
@@ -103,46 +117,18 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Key As OperandProperty
-                Get
-                    Return P("Key")
-                End Get
-            End Property
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
-            Public ReadOnly Property Data As OperandProperty
-                Get
-                    Return P("Data")
-                End Get
-            End Property
+            Public ReadOnly Key As OperandProperty = P("Key")
+            Public ReadOnly Title As OperandProperty = P("Title")
+            Public ReadOnly Data As OperandProperty = P("Data")
             Public ReadOnly Property Owner As User.FieldsClass
                 Get
                     Return New User.FieldsClass(GetNestedName("Owner"))
                 End Get
             End Property
-            Public ReadOnly Property GlobalDefault As OperandProperty
-                Get
-                    Return P("GlobalDefault")
-                End Get
-            End Property
-            Public ReadOnly Property StartupDefault As OperandProperty
-                Get
-                    Return P("StartupDefault")
-                End Get
-            End Property
-            Public ReadOnly Property SharedWith As OperandProperty
-                Get
-                    Return P("SharedWith")
-                End Get
-            End Property
-            Public ReadOnly Property UserDefaults As OperandProperty
-                Get
-                    Return P("UserDefaults")
-                End Get
-            End Property
+            Public ReadOnly GlobalDefault As OperandProperty = P("GlobalDefault")
+            Public ReadOnly StartupDefault As OperandProperty = P("StartupDefault")
+            Public ReadOnly SharedWith As OperandProperty = P("SharedWith")
+            Public ReadOnly UserDefaults As OperandProperty = P("UserDefaults")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -7,6 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A vendor (manufacturer or carrier) whose products are sold.</summary>
     <ComponentModel.DefaultProperty("Title")>
+    <SortField("Title")>
     Public Class Vendor
         Inherits BaseObjectWithID
 
@@ -38,16 +39,8 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Property Title As OperandProperty
-                Get
-                    Return P("Title")
-                End Get
-            End Property
-            Public ReadOnly Property QuoteTools As OperandProperty
-                Get
-                    Return P("QuoteTools")
-                End Get
-            End Property
+            Public ReadOnly Title As OperandProperty = P("Title")
+            Public ReadOnly QuoteTools As OperandProperty = P("QuoteTools")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class
