@@ -71,10 +71,13 @@ Namespace Resources
             Return New Rectangle(x, y, w, h)
         End Function
 
-        ''' <summary>Draws the image into the bounds; an SvgImage that is no placeholder draws nothing.</summary>
+        ''' <summary>Draws the image into the bounds; an SvgImage that is no placeholder draws as it renders itself.</summary>
         Public Shared Sub Draw(g As Graphics, img As SvgImage, bounds As Rectangle)
             Dim p = Find(img)
-            If p Is Nothing Then Return
+            If p Is Nothing Then
+                If img IsNot Nothing AndAlso bounds.Width > 0 Then g.DrawImage(img.Render(bounds.Size), bounds)
+                Return
+            End If
             If p.Base IsNot Nothing Then Draw(g, p.Base, bounds)
             If p.Color <> Color.Empty Then
                 Dim inner = Rectangle.Inflate(bounds, -Math.Max(1, bounds.Width \ 16), -Math.Max(1, bounds.Height \ 16))
