@@ -92,6 +92,26 @@ Namespace Extensions
             Return CLng(bytes).ToFileSizeDisplay
         End Function
 
+        ''' <summary>Each item converted, as an array (e.g. ids to OperandValues for an InOperator).</summary>
+        <Extension>
+        Public Function ConvertTo(Of T, TResult)(items As IEnumerable(Of T), converter As Func(Of T, TResult)) As TResult()
+            Return items.Select(converter).ToArray
+        End Function
+
+        ''' <summary>
+        ''' An Australian phone number grouped for reading: mobiles and 1300/1800 numbers as
+        ''' "0412 345 678" / "1300 123 456", landlines as "(02) 9876 5432"; anything else unchanged.
+        ''' </summary>
+        <Extension>
+        Public Function ToPhoneDisplay(phone As String) As String
+            If String.IsNullOrWhiteSpace(phone) Then Return phone
+            Dim d = New String(phone.Where(Function(c) Char.IsDigit(c)).ToArray)
+            If d.Length = 10 AndAlso (d.StartsWith("04") OrElse d.StartsWith("1")) Then Return $"{d.Substring(0, 4)} {d.Substring(4, 3)} {d.Substring(7)}"
+            If d.Length = 10 AndAlso d.StartsWith("0") Then Return $"({d.Substring(0, 2)}) {d.Substring(2, 4)} {d.Substring(6)}"
+            If d.Length = 8 Then Return $"{d.Substring(0, 4)} {d.Substring(4)}"
+            Return phone
+        End Function
+
         ''' <summary>The MD5 hash of the text's UTF-8 bytes as 32 lower-case hex digits.</summary>
         <Extension>
         Public Function ToMD5Hash(text As String) As String

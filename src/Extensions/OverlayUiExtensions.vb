@@ -44,5 +44,16 @@ Namespace Extensions
             End SyncLock
         End Sub
 
+        ''' <summary>The form called as a plain function from inside a control or form: ShowBusyOverlay(target, lockControl).</summary>
+        <Extension>
+        Public Sub ShowBusyOverlay(caller As Control, target As Control, Optional lockControl As Boolean = True)
+            ShowBusyOverlay(target, lockControl)
+        End Sub
+
+        <Extension>
+        Public Sub HideBusyOverlay(caller As Control, target As Control)
+            HideBusyOverlay(target)
+        End Sub
+
     End Module
 End Namespace
