@@ -47,6 +47,13 @@ Namespace Extensions
             Return SvgPlaceholder.AddOverlay(svg, overlay, alignment, scale)
         End Function
 
+        ''' <summary>A copy of the image with another image drawn over one corner.</summary>
+        <Extension>
+        Public Function AddOverlay(svg As SvgImage, overlay As SvgImage, Optional alignment As ContentAlignment = ContentAlignment.BottomRight, Optional scale As Double = 0.55) As SvgImage
+            If svg Is Nothing OrElse overlay Is Nothing Then Return svg
+            Return SvgPlaceholder.AddOverlay(svg, overlay, alignment, scale)
+        End Function
+
         ''' <summary>The colour moved the given percentage of the way to white.</summary>
         <Extension>
         Public Function Lighter(color As Color, percent As Integer) As Color
