@@ -20,5 +20,10 @@ Namespace Core
             Return If(version Is Nothing, "", version.ToString(3))
         End Function
 
+        ''' <summary>Whether the signed-in user may do what the permission guards (super users may do all).</summary>
+        Public Function Allowed(item As Security.SecurityItem) As Boolean
+            Return Security.SecuritySystem.IsAllowed(item, Data.DataModule.CurrentUserId)
+        End Function
+
     End Module
 End Namespace
