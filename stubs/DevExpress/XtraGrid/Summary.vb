@@ -139,6 +139,11 @@ Namespace DevExpress.XtraGrid
         Public Sub AddRange(items As GridSummaryItem())
             For Each i In items : Add(CType(i, GridColumnSummaryItem)) : Next
         End Sub
+        Default Public Overloads ReadOnly Property Item(key As String) As GridColumnSummaryItem
+            Get
+                Return Me.FirstOrDefault(Function(i) Object.Equals(i.Tag, key) OrElse i.FieldName = key)
+            End Get
+        End Property
         Public Overloads Function Add(summaryType As SummaryItemType, fieldName As String, displayFormat As String) As GridColumnSummaryItem
             Dim i As New GridColumnSummaryItem(summaryType, fieldName, displayFormat)
             Add(i)
@@ -158,6 +163,11 @@ Namespace DevExpress.XtraGrid
         Public Sub AddRange(items As GridSummaryItem())
             For Each i In items : Add(CType(i, GridGroupSummaryItem)) : Next
         End Sub
+        Default Public Overloads ReadOnly Property Item(key As String) As GridGroupSummaryItem
+            Get
+                Return Me.FirstOrDefault(Function(i) Object.Equals(i.Tag, key) OrElse i.FieldName = key)
+            End Get
+        End Property
         Public Overloads Function Add(summaryType As SummaryItemType, fieldName As String, showInColumn As GridColumn, displayFormat As String) As GridGroupSummaryItem
             Dim i As New GridGroupSummaryItem(summaryType, fieldName, showInColumn, displayFormat)
             Add(i)

@@ -379,7 +379,7 @@ Namespace DevExpress.XtraGrid.Columns
 
         Default Public Overloads ReadOnly Property Item(fieldName As String) As GridColumn
             Get
-                Return ColumnByFieldName(fieldName)
+                Return If(ColumnByFieldName(fieldName), ColumnByName(fieldName))
             End Get
         End Property
 

@@ -44,7 +44,7 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
         End Property
         Default Public Shadows ReadOnly Property Item(fieldName As String) As BandedGridColumn
             Get
-                Return CType(ColumnByFieldName(fieldName), BandedGridColumn)
+                Return CType(If(ColumnByFieldName(fieldName), MyBase.ColumnByName(fieldName)), BandedGridColumn)
             End Get
         End Property
         Public Shadows Function ColumnByName(name As String) As BandedGridColumn
@@ -71,6 +71,12 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
         Public Sub AddRange(columns As BandedGridColumn())
             For Each c In columns : Add(c) : Next
         End Sub
+
+        Default Public Overloads ReadOnly Property Item(name As String) As BandedGridColumn
+            Get
+                Return Me.FirstOrDefault(Function(c) c.Name = name OrElse c.FieldName = name)
+            End Get
+        End Property
 
         Public Function MoveTo(newIndex As Integer, column As BandedGridColumn) As Boolean
             If Not Contains(column) Then Return False
@@ -178,6 +184,12 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
         Public Sub AddRange(bands As GridBand())
             For Each b In bands : Add(b) : Next
         End Sub
+
+        Default Public Overloads ReadOnly Property Item(name As String) As GridBand
+            Get
+                Return Me.FirstOrDefault(Function(b) b.Name = name OrElse b.Caption = name)
+            End Get
+        End Property
 
         Public Overloads Function Add() As GridBand
             Dim b As New GridBand
