@@ -254,7 +254,9 @@ Namespace DevExpress.XtraGrid.Views.Base
                 target = GetFieldValue(target, parts(i))
                 If target Is Nothing Then Return Nothing
             Next
-            Return FindDescriptor(target, parts(parts.Length - 1).Replace("!Key", "").TrimEnd("!"c), parts.Length = 1)
+            Dim last = parts(parts.Length - 1)
+            Dim exact = TypeDescriptor.GetProperties(target).Find(last, True)
+            Return If(exact, FindDescriptor(target, last.Replace("!Key", "").TrimEnd("!"c), parts.Length = 1))
         End Function
 
         Friend Shared Function ConvertTo(value As Object, t As Type) As Object
