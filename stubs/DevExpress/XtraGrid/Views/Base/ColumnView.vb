@@ -156,6 +156,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                 fPathCache.Clear()
             End If
             If e.ListChangedType = ListChangedType.ItemChanged AndAlso fUpdating = 0 AndAlso e.NewIndex >= 0 AndAlso fHandleOf.ContainsKey(e.NewIndex) AndAlso Columns.All(Function(c) c.SortOrder = ColumnSortOrder.None) AndAlso fFilter Is Nothing Then
+                RecalcSummaries()
                 OnRowRefresh(fHandleOf(e.NewIndex))
                 Return
             End If
@@ -618,6 +619,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             fRowModified = True
             fEditingRow = rowHandle
             RaiseEvent CellValueChanged(Me, New CellValueChangedEventArgs(rowHandle, column, GetRowCellValue(rowHandle, column)))
+            RecalcSummaries()
             OnRowRefresh(rowHandle)
         End Sub
 
@@ -1301,6 +1303,10 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Select
             Return Nothing
         End Function
+
+        Private Sub RecalcSummaries()
+            If GroupSummary.Count > 0 OrElse Columns.Any(Function(c) c.Summary.Count > 0) Then CalcSummaries()
+        End Sub
 
         Private Sub CalcSummaries()
             For Each c In Columns
