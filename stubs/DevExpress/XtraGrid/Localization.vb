@@ -14,6 +14,18 @@ Namespace DevExpress.XtraGrid.Localization
         MenuColumnColumnCustomization = 39
         MenuGroupPanelFullExpand = 40
         MenuGroupPanelFullCollapse = 41
+        MenuColumnAutoFilterRowShow = 42
+        MenuColumnAutoFilterRowHide = 43
+        MenuFooterShow = 44
+        MenuFooterHide = 45
+        MenuColumnGroupBox = 46
+        MenuColumnGroupBoxHide = 47
+        MenuFooterSum = 48
+        MenuFooterMin = 49
+        MenuFooterMax = 50
+        MenuFooterCount = 51
+        MenuFooterAverage = 52
+        MenuFooterNone = 53
     End Enum
 
     Public Class GridLocalizer
@@ -42,6 +54,18 @@ Namespace DevExpress.XtraGrid.Localization
                 Case GridStringId.MenuColumnColumnCustomization : Return "Column Chooser"
                 Case GridStringId.MenuGroupPanelFullExpand : Return "Full Expand"
                 Case GridStringId.MenuGroupPanelFullCollapse : Return "Full Collapse"
+                Case GridStringId.MenuColumnAutoFilterRowShow : Return "Show Auto Filter Row"
+                Case GridStringId.MenuColumnAutoFilterRowHide : Return "Hide Auto Filter Row"
+                Case GridStringId.MenuFooterShow : Return "Show Footer"
+                Case GridStringId.MenuFooterHide : Return "Hide Footer"
+                Case GridStringId.MenuColumnGroupBox : Return "Show Group By Box"
+                Case GridStringId.MenuColumnGroupBoxHide : Return "Hide Group By Box"
+                Case GridStringId.MenuFooterSum : Return "Sum"
+                Case GridStringId.MenuFooterMin : Return "Min"
+                Case GridStringId.MenuFooterMax : Return "Max"
+                Case GridStringId.MenuFooterCount : Return "Count"
+                Case GridStringId.MenuFooterAverage : Return "Average"
+                Case GridStringId.MenuFooterNone : Return "None"
             End Select
             Return id.ToString()
         End Function

@@ -1286,7 +1286,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             Dim values As New List(Of Object)
             For h = first To first + count - 1
                 Dim v = If(col Is Nothing, GetFieldValue(GetRow(h), item.FieldName), GetRowCellValue(h, col))
-                If v IsNot Nothing AndAlso Not TypeOf v Is DBNull Then values.Add(v)
+                If v IsNot Nothing AndAlso Not TypeOf v Is DBNull AndAlso (IsNumber(v) OrElse (item.SummaryType <> SummaryItemType.Sum AndAlso item.SummaryType <> SummaryItemType.Average)) Then values.Add(v)
             Next
             Select Case item.SummaryType
                 Case SummaryItemType.Sum, SummaryItemType.Average

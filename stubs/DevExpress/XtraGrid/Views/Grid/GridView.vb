@@ -1219,8 +1219,51 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 menu.Items.Add(New DXMenuItem(loc.GetLocalizedString(Localization.GridStringId.MenuColumnColumnCustomization), Sub() ShowCustomization()))
                 menu.Items.Add(New DXMenuItem(loc.GetLocalizedString(Localization.GridStringId.MenuColumnBestFit), Sub() column.BestFit()) With {.BeginGroup = True})
             End If
+            If OptionsMenu.ShowAutoFilterRowItem Then
+                menu.Items.Add(New DXMenuItem(loc.GetLocalizedString(If(OptionsView.ShowAutoFilterRow, Localization.GridStringId.MenuColumnAutoFilterRowHide, Localization.GridStringId.MenuColumnAutoFilterRowShow)), Sub() ToggleOption(Sub() OptionsView.ShowAutoFilterRow = Not OptionsView.ShowAutoFilterRow)) With {.BeginGroup = True})
+            End If
+            If OptionsMenu.ShowFooterItem Then
+                menu.Items.Add(New DXMenuItem(loc.GetLocalizedString(If(OptionsView.ShowFooter, Localization.GridStringId.MenuFooterHide, Localization.GridStringId.MenuFooterShow)), Sub() ToggleOption(Sub() OptionsView.ShowFooter = Not OptionsView.ShowFooter)))
+            End If
+            menu.Items.Add(New DXMenuItem(loc.GetLocalizedString(If(OptionsView.ShowGroupPanel, Localization.GridStringId.MenuColumnGroupBoxHide, Localization.GridStringId.MenuColumnGroupBox)), Sub() ToggleOption(Sub() OptionsView.ShowGroupPanel = Not OptionsView.ShowGroupPanel)))
             If ActiveFilterCriteria IsNot Nothing OrElse fAutoFilter.Count > 0 Then menu.Items.Add(New DXMenuItem(loc.GetLocalizedString(Localization.GridStringId.MenuColumnClearFilter), Sub() ClearColumnsFilter()))
             menu.Items.Add(New DXMenuItem(loc.GetLocalizedString(Localization.GridStringId.MenuColumnFindFilterShow), Sub() ShowFindPanel()) With {.BeginGroup = True})
+        End Sub
+
+        Private Sub ToggleOption(change As Action)
+            change()
+            LayoutChanged()
+        End Sub
+
+        ''' <summary>The footer menu: the summary type of the column under the mouse.</summary>
+        Friend Sub ShowFooterMenu(column As GridColumn, location As Point, owner As Control)
+            Dim loc = Localization.GridLocalizer.Active
+            Dim menu As New DXPopupMenu
+            If column IsNot Nothing Then
+                Dim current = If(column.Summary.Count = 0, SummaryItemType.None, column.Summary(0).SummaryType)
+                Dim numeric = DevExpress.XtraPrinting.Native.PSNativeMethods.IsFloatType(column.ColumnType) OrElse DevExpress.XtraPrinting.Native.PSNativeMethods.IsIntegerType(column.ColumnType)
+                Dim kinds As New List(Of KeyValuePair(Of SummaryItemType, Localization.GridStringId))
+                If numeric Then kinds.Add(New KeyValuePair(Of SummaryItemType, Localization.GridStringId)(SummaryItemType.Sum, Localization.GridStringId.MenuFooterSum))
+                kinds.Add(New KeyValuePair(Of SummaryItemType, Localization.GridStringId)(SummaryItemType.Min, Localization.GridStringId.MenuFooterMin))
+                kinds.Add(New KeyValuePair(Of SummaryItemType, Localization.GridStringId)(SummaryItemType.Max, Localization.GridStringId.MenuFooterMax))
+                kinds.Add(New KeyValuePair(Of SummaryItemType, Localization.GridStringId)(SummaryItemType.Count, Localization.GridStringId.MenuFooterCount))
+                If numeric Then kinds.Add(New KeyValuePair(Of SummaryItemType, Localization.GridStringId)(SummaryItemType.Average, Localization.GridStringId.MenuFooterAverage))
+                kinds.Add(New KeyValuePair(Of SummaryItemType, Localization.GridStringId)(SummaryItemType.None, Localization.GridStringId.MenuFooterNone))
+                For Each k In kinds
+                    Dim kind = k.Key
+                    menu.Items.Add(New DXMenuCheckItem(loc.GetLocalizedString(k.Value), current = kind, Nothing, Sub()
+                                                                                                          column.SummaryItem.FieldName = column.FieldName
+                                                                                                          column.SummaryItem.SummaryType = kind
+                                                                                                      End Sub))
+                Next
+            End If
+            Dim hi As New GridHitInfo With {.View = Me, .Column = column, .HitTest = GridHitTest.Footer, .HitPoint = location}
+            Dim args As New PopupMenuShowingEventArgs(GridMenuType.Summary, menu, hi, location)
+            RaiseEvent PopupMenuShowing(Me, args)
+            If args.Allow AndAlso args.Menu IsNot Nothing AndAlso args.Menu.Items.Count > 0 Then
+                Dim std As New DXPopupStandardMenu(args.Menu)
+                std.Show(owner, location)
+            End If
         End Sub
 
         Private Sub BuildGroupMenu(menu As DXPopupMenu)
@@ -2069,6 +2112,17 @@ Namespace DevExpress.XtraGrid.Views.Grid
             fView = view
             DoubleBuffered = True
             BackColor = SystemColors.Control
+        End Sub
+
+        Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
+            MyBase.OnMouseUp(e)
+            If e.Button <> MouseButtons.Right OrElse fView.DataView Is Nothing Then Return
+            Dim column As GridColumn = Nothing
+            For i = 0 To fView.DataView.Columns.Count - 1
+                Dim r = fView.DataView.GetColumnDisplayRectangle(i, False)
+                If e.X >= r.Left AndAlso e.X < r.Right Then column = fView.ColumnAt(i)
+            Next
+            fView.ShowFooterMenu(column, e.Location, Me)
         End Sub
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
