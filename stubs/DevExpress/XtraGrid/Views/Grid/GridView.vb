@@ -1656,16 +1656,24 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If v IsNot Nothing Then
                 v.DetachFromGrid()
                 v.ParentView = Nothing
+                If fClones.Remove(v) Then v.Dispose()
             End If
         End Sub
 
         ''' <summary>A detail view made from the pattern view (its settings, columns and handlers), or a plain grid view.</summary>
+        Private ReadOnly fClones As New HashSet(Of BaseView)
+
         Private Function CreateDetailView(pattern As BaseView) As BaseView
-            If pattern Is Nothing Then Return New GridView(GridControl)
+            If pattern Is Nothing Then
+                Dim plain As New GridView(GridControl)
+                fClones.Add(plain)
+                Return plain
+            End If
             Try
                 Dim v = CType(Activator.CreateInstance(pattern.GetType()), BaseView)
                 v.GridControl = GridControl
                 v.Assign(pattern, True)
+                fClones.Add(v)
                 Return v
             Catch ex As MissingMethodException
                 Return pattern
