@@ -156,6 +156,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                 fPathCache.Clear()
             End If
             If e.ListChangedType = ListChangedType.ItemChanged AndAlso fUpdating = 0 AndAlso e.NewIndex >= 0 AndAlso fHandleOf.ContainsKey(e.NewIndex) AndAlso Columns.All(Function(c) c.SortOrder = ColumnSortOrder.None) AndAlso fFilter Is Nothing Then
+                RecalcSummaries()
                 OnRowRefresh(fHandleOf(e.NewIndex))
                 Return
             End If
@@ -254,7 +255,9 @@ Namespace DevExpress.XtraGrid.Views.Base
                 target = GetFieldValue(target, parts(i))
                 If target Is Nothing Then Return Nothing
             Next
-            Return FindDescriptor(target, parts(parts.Length - 1).Replace("!Key", "").TrimEnd("!"c), parts.Length = 1)
+            Dim last = parts(parts.Length - 1)
+            Dim exact = TypeDescriptor.GetProperties(target).Find(last, True)
+            Return If(exact, FindDescriptor(target, last.Replace("!Key", "").TrimEnd("!"c), parts.Length = 1))
         End Function
 
         Friend Shared Function ConvertTo(value As Object, t As Type) As Object
@@ -616,6 +619,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             fRowModified = True
             fEditingRow = rowHandle
             RaiseEvent CellValueChanged(Me, New CellValueChangedEventArgs(rowHandle, column, GetRowCellValue(rowHandle, column)))
+            RecalcSummaries()
             OnRowRefresh(rowHandle)
         End Sub
 
@@ -1282,7 +1286,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             Dim values As New List(Of Object)
             For h = first To first + count - 1
                 Dim v = If(col Is Nothing, GetFieldValue(GetRow(h), item.FieldName), GetRowCellValue(h, col))
-                If v IsNot Nothing AndAlso Not TypeOf v Is DBNull Then values.Add(v)
+                If v IsNot Nothing AndAlso Not TypeOf v Is DBNull AndAlso (IsNumber(v) OrElse (item.SummaryType <> SummaryItemType.Sum AndAlso item.SummaryType <> SummaryItemType.Average)) Then values.Add(v)
             Next
             Select Case item.SummaryType
                 Case SummaryItemType.Sum, SummaryItemType.Average
@@ -1299,6 +1303,10 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Select
             Return Nothing
         End Function
+
+        Private Sub RecalcSummaries()
+            If GroupSummary.Count > 0 OrElse Columns.Any(Function(c) c.Summary.Count > 0) Then CalcSummaries()
+        End Sub
 
         Private Sub CalcSummaries()
             For Each c In Columns
