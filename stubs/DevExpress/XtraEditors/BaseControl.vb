@@ -849,6 +849,11 @@ Namespace DevExpress.XtraEditors
         End Function
     End Class
 
+    ''' <summary>Elements of a tile item (kept as a plain list).</summary>
+    Public Class TileItemElementCollection
+        Inherits System.Collections.ObjectModel.Collection(Of Object)
+    End Class
+
     Public Enum SplitFixedPanel
         None = 0
         Panel1

@@ -124,12 +124,16 @@ Namespace DevExpress.XtraEditors
         Public Property IncrementalSearch As Boolean
         Public Property SortOrder As SortOrder
 
+        Private fFullSource As Object
+        Private fUnfiltered As List(Of Object)
+
         Public Property DataSource As Object
             Get
-                Return fList.DataSource
+                Return If(fFullSource, fList.DataSource)
             End Get
             Set(value As Object)
-                If fList.DataSource Is value Then Return
+                If DataSource Is value Then Return
+                fFullSource = Nothing
                 fList.DataSource = value
                 If value Is Nothing Then
                     fList.Items.Clear()
@@ -346,6 +350,40 @@ Namespace DevExpress.XtraEditors
             TextRenderer.DrawText(e.Graphics, fList.GetItemText(item), font, e.Bounds, fore, TextFormatFlags.VerticalCenter Or TextFormatFlags.Left Or TextFormatFlags.EndEllipsis)
         End Sub
 
+        ''' <summary>Shows only the items whose text contains text (all of them for an empty text).</summary>
+        Public Overridable Sub ApplySearchFilter(text As String)
+            text = If(text, String.Empty).Trim().Trim(""""c)
+            Dim matches = Function(o As Object) text = String.Empty OrElse fList.GetItemText(o).IndexOf(text, StringComparison.CurrentCultureIgnoreCase) >= 0
+            Dim src = DataSource
+            Dim saved = SaveItemStates()
+            If src Is Nothing Then
+                If fUnfiltered Is Nothing Then fUnfiltered = Items.ToList()
+                fList.BeginUpdate()
+                fList.Items.Clear()
+                For Each i In fUnfiltered.Where(matches) : fList.Items.Add(i) : Next
+                fList.EndUpdate()
+                If text = String.Empty Then fUnfiltered = Nothing
+            Else
+                Dim dm = fList.DisplayMember, vm = fList.ValueMember
+                If text = String.Empty Then
+                    fFullSource = Nothing
+                    fList.DataSource = src
+                Else
+                    fFullSource = src
+                    fList.DataSource = LookUpListHelper.GetList(src).Cast(Of Object).Where(matches).ToList()
+                End If
+                fList.DisplayMember = dm : fList.ValueMember = vm
+            End If
+            RestoreItemStates(saved)
+        End Sub
+
+        Protected Overridable Function SaveItemStates() As Object
+            Return Nothing
+        End Function
+
+        Protected Overridable Sub RestoreItemStates(saved As Object)
+        End Sub
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
         Public Sub EndInit() Implements ISupportInitialize.EndInit
@@ -436,6 +474,33 @@ Namespace DevExpress.XtraEditors
             End If
         End Sub
 
+        Private ReadOnly fStates As New Dictionary(Of Object, CheckState)
+
+        Protected Overrides Function SaveItemStates() As Object
+            For i = 0 To Clb.Items.Count - 1
+                Dim row = Clb.Items(i)
+                If row IsNot Nothing Then fStates(row) = Clb.GetItemCheckState(i)
+            Next
+            Return fStates
+        End Function
+
+        Protected Overrides Sub RestoreItemStates(saved As Object)
+            fSyncing = True
+            Try
+                For i = 0 To Clb.Items.Count - 1
+                    Dim st As CheckState
+                    If Clb.Items(i) IsNot Nothing AndAlso fStates.TryGetValue(Clb.Items(i), st) Then Clb.SetItemCheckState(i, st)
+                Next
+            Finally
+                fSyncing = False
+            End Try
+        End Sub
+
+        Protected Overrides Sub OnDataSourceChanged(e As EventArgs)
+            fStates.Clear()
+            MyBase.OnDataSourceChanged(e)
+        End Sub
+
         Public Function GetItemChecked(index As Integer) As Boolean
             Return Clb.GetItemChecked(index)
         End Function
@@ -507,8 +572,6 @@ Namespace DevExpress.XtraEditors
         Inherits MRUEdit
 
         Private ReadOnly fTimer As New Timer
-        Private fUnfiltered As IList
-
         Public Sub New()
             AddHandler fTimer.Tick, Sub()
                                         fTimer.Stop()
@@ -558,14 +621,7 @@ Namespace DevExpress.XtraEditors
             If TypeOf Client Is ISearchControlClient Then
                 DirectCast(Client, ISearchControlClient).ApplyFindFilter(text)
             ElseIf TypeOf Client Is BaseListBoxControl Then
-                Dim lb = DirectCast(Client, BaseListBoxControl)
-                If lb.DataSource Is Nothing Then
-                    If fUnfiltered Is Nothing Then fUnfiltered = lb.Items.ToList()
-                    lb.Items.Clear()
-                    For Each i In fUnfiltered.Cast(Of Object).Where(Function(o) text = String.Empty OrElse Convert.ToString(o).IndexOf(text.Trim(""""c), StringComparison.CurrentCultureIgnoreCase) >= 0)
-                        lb.Items.Add(i)
-                    Next
-                End If
+                DirectCast(Client, BaseListBoxControl).ApplySearchFilter(text)
             End If
         End Sub
 
