@@ -112,6 +112,22 @@ Namespace Extensions
             Return phone
         End Function
 
+        ''' <summary>Each word with a capital first letter and the rest small ("ACME PTY LTD" gives "Acme Pty Ltd").</summary>
+        <Extension>
+        Public Function ToCamelCase(text As String) As String
+            If String.IsNullOrEmpty(text) Then Return text
+            Return Globalization.CultureInfo.CurrentCulture.TextInfo.ToTitleCase(text.ToLower)
+        End Function
+
+        ''' <summary>Makes a property path (e.g. CreatedBy.Fullname) one of the columns a grid bound to the collection can show.</summary>
+        <Extension>
+        Public Sub EnsureDisplayable(collection As DevExpress.Xpo.XPBaseCollection, path As OperandProperty)
+            Dim props = If(collection.DisplayableProperties, "").Split({";"c}, StringSplitOptions.RemoveEmptyEntries).ToList
+            If props.Contains(path.PropertyName) Then Return
+            props.Add(path.PropertyName)
+            collection.DisplayableProperties = String.Join(";", props)
+        End Sub
+
         ''' <summary>The MD5 hash of the text's UTF-8 bytes as 32 lower-case hex digits.</summary>
         <Extension>
         Public Function ToMD5Hash(text As String) As String
