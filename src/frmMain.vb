@@ -1,27 +1,171 @@
+Imports DevExpress.XtraBars
+Imports Belnorex.Communication
+Imports Belnorex.Data.Objects
+Imports Belnorex.xUi
+
 ''' <summary>
 ''' The program's main window: its menu opens the monitors and the dialogs that nothing else opens.
 ''' </summary>
 Public Class frmMain
-    Inherits DevExpress.XtraEditors.XtraForm
+    Inherits BaseForm
 
-    Friend WithEvents mnuMain As New MenuStrip
-    Friend WithEvents mnuFile As New ToolStripMenuItem("&File")
-    Friend WithEvents mnuExit As New ToolStripMenuItem("E&xit")
+    Friend WithEvents barManager As BarManager
+    Friend WithEvents barMenu As Bar
+    Friend WithEvents mnuFile As BarSubItem
+    Friend WithEvents mnuRecords As BarSubItem
+    Friend WithEvents mnuTools As BarSubItem
+    Friend WithEvents mnuRecentClients As BarSubItem
+    Friend WithEvents mnuRecentSales As BarSubItem
+    Friend WithEvents mnuRecentJobs As BarSubItem
+    Friend WithEvents dockManager As DevExpress.XtraBars.Docking.DockManager
 
     Public Sub New()
-        Text = "Belnorex"
-        Name = "frmMain"
-        Size = New Size(1024, 720)
-        StartPosition = FormStartPosition.CenterScreen
-        IsMdiContainer = True
-        mnuFile.DropDownItems.Add(mnuExit)
-        mnuMain.Items.Add(mnuFile)
-        MainMenuStrip = mnuMain
-        Controls.Add(mnuMain)
+        MyBase.New()
+        InitializeComponent()
     End Sub
 
-    Private Sub mnuExit_Click(sender As Object, e As EventArgs) Handles mnuExit.Click
-        Close()
+    Private Sub InitializeComponent()
+        barManager = New BarManager()
+        barMenu = New Bar(barManager, "Main Menu") With {.DockStyle = BarDockStyle.Top}
+        barManager.MainMenu = barMenu
+        dockManager = New DevExpress.XtraBars.Docking.DockManager() With {.Form = Me}
+        mnuFile = AddMenu(barMenu, "&File")
+        mnuRecords = AddMenu(barMenu, "&Records")
+        mnuTools = AddMenu(barMenu, "&Tools")
+        AddButton(mnuRecords, "Clients", Sub() DefaultFormHandler.Handler.OpenMonitor(Of Entity)())
+        AddButton(mnuRecords, "Sales", Sub() DefaultFormHandler.Handler.OpenMonitor(Of Sale)())
+        AddButton(mnuRecords, "Jobs", Sub() DefaultFormHandler.Handler.OpenMonitor(Of Job)())
+        AddButton(mnuRecords, "Reminders", Sub() DefaultFormHandler.Handler.OpenMonitor(Of Note)())
+        mnuRecentClients = AddMenu(mnuRecords, "Recent Clients")
+        mnuRecentSales = AddMenu(mnuRecords, "Recent Sales")
+        mnuRecentJobs = AddMenu(mnuRecords, "Recent Jobs")
+        AddButton(mnuFile, "New Client", Sub() OpenNamed("frmNewClient", FormHandlerBase.OpenFormType.Normal))
+        AddButton(mnuTools, "Select Dealer", Sub() OpenNamed("frmSelectDealer", FormHandlerBase.OpenFormType.Modal))
+        AddButton(mnuTools, "Part Search", Sub() OpenNamed("frmSelectPart", FormHandlerBase.OpenFormType.Modal))
+        AddButton(mnuTools, "Purchase Orders", Sub() OpenNamed("frmSelectPurchaseOrder", FormHandlerBase.OpenFormType.Modal))
+        AddButton(mnuTools, "Product Catalogue", Sub() ShowControl("Product Catalogue", CreateNamed("BelnorexGridVendorServiceProduct")))
+        AddButton(mnuTools, "ABR Lookup", AddressOf ShowAbrLookup)
+        AddButton(mnuTools, "Saved Views", Sub() OpenNamed("frmUICustomisationManage", FormHandlerBase.OpenFormType.Modal, "frmSaleMonitorgrdvMain"))
+        AddButton(mnuTools, "User Roles", AddressOf ShowRoles)
+        AddButton(mnuTools, "User Quote Tools", Sub() ShowControl("User Quote Tools", CreateNamed("SecurityUserQuoteTool")))
+        AddButton(mnuTools, "Remote Site Test", AddressOf ShowRemoteSiteTest)
+        AddButton(mnuTools, "Pricing Tool Remote Desktop", AddressOf ShowPricingToolDesktop)
+        AddButton(mnuTools, "Download a File", AddressOf ShowDownload)
+        AddButton(mnuTools, "KIA Import", Sub() OpenNamed("frmKIAImport", FormHandlerBase.OpenFormType.Normal))
+        AddButton(mnuTools, "Chat", AddressOf ShowChat)
+        AddButton(mnuFile, "E&xit", Sub() Close())
+        Text = "Belnorex"
+        Name = "frmMain"
+        Size = New Size(1200, 850)
+        StartPosition = FormStartPosition.CenterScreen
+        IsMdiContainer = True
+        barManager.Form = Me
+    End Sub
+
+    Private Function AddMenu(parent As Object, caption As String) As BarSubItem
+        Dim item As New BarSubItem(barManager, caption)
+        If TypeOf parent Is Bar Then DirectCast(parent, Bar).AddItem(item) Else DirectCast(parent, BarSubItem).AddItem(item)
+        Return item
+    End Function
+
+    Private Sub AddButton(parent As BarSubItem, caption As String, action As System.Action)
+        Dim item As New BarButtonItem(barManager, caption)
+        AddHandler item.ItemClick, Sub(s, e) action.Invoke()
+        parent.AddItem(item)
+    End Sub
+
+    ''' <summary>
+    ''' A form or control of the program by name (the menu stays in the build while one of them is
+    ''' not); Nothing, after telling the user, when it is not part of this build.
+    ''' </summary>
+    Private Function CreateNamed(name As String, ParamArray args As Object()) As Object
+        Dim t = FormHandler.ProgramType(name)
+        If t Is Nothing Then
+            DevExpress.XtraEditors.XtraMessageBox.Show($"{name} is not part of this build.", "Not Available")
+            Return Nothing
+        End If
+        Return Activator.CreateInstance(t, args)
+    End Function
+
+    Private Sub OpenNamed(name As String, mode As FormHandlerBase.OpenFormType, ParamArray args As Object())
+        Dim frm = TryCast(CreateNamed(name, args), Form)
+        If frm IsNot Nothing Then DefaultFormHandler.Handler.OpenForm(frm, mode)
+    End Sub
+
+    ''' <summary>Shows a control of the program in a window of its own.</summary>
+    Private Function ShowControl(title As String, control As Control) As Form
+        If control Is Nothing Then Return Nothing
+        Dim frm As New DevExpress.XtraEditors.XtraForm With {.Text = title, .Size = New Size(900, 600)}
+        control.Dock = DockStyle.Fill
+        frm.Controls.Add(control)
+        DefaultFormHandler.Handler.OpenForm(frm, FormHandlerBase.OpenFormType.Normal)
+        Return frm
+    End Function
+
+    ''' <summary>The business register look-up fills these four fields.</summary>
+    Private Sub ShowAbrLookup()
+        Dim edits = {"ABN", "ACN", "Trading Name", "Legal Name"}.Select(Function(n) New DevExpress.XtraEditors.TextEdit With {.Name = n, .Dock = DockStyle.Top}).ToArray
+        Dim panel As New Panel
+        Dim search As New DevExpress.XtraEditors.SimpleButton With {.Text = "Search ABR", .Dock = DockStyle.Top}
+        AddHandler search.Click, Sub() OpenNamed("frmABRSearch", FormHandlerBase.OpenFormType.Modal, edits(0), edits(1), edits(2), edits(3))
+        panel.Controls.Add(search)
+        For Each e In edits.Reverse
+            panel.Controls.Add(e)
+            panel.Controls.Add(New Label With {.Text = e.Name, .Dock = DockStyle.Top})
+        Next
+        ShowControl("ABR Lookup", panel)
+    End Sub
+
+    ''' <summary>The role editor on the role picked from the list.</summary>
+    Private Sub ShowRoles()
+        Dim editor = CreateNamed("BelnorexRoleEditor")
+        If editor Is Nothing Then Return
+        Dim session = Data.DataModule.CreateSession("Roles")
+        Dim roles As New ListBox With {.Dock = DockStyle.Left, .Width = 200, .DisplayMember = "Title"}
+        AddHandler roles.SelectedIndexChanged, Sub() editor.CurrentRole = roles.SelectedItem
+        Dim frm = ShowControl("User Roles", editor)
+        frm.Controls.Add(roles)
+        AddHandler frm.FormClosed, Sub() session.Dispose()
+        roles.DataSource = session.GetCollection(Of UserRole)(Nothing).ToList
+    End Sub
+
+    Private Sub ShowRemoteSiteTest()
+        Dim diag = CreateNamed("RemoteServerDiagControl")
+        If diag Is Nothing Then Return
+        diag.Settings = New Core.Setting.MemoryRemoteSiteSetting With {.ServerAddress = "localhost", .ServerPort = 80}
+        ShowControl("Remote Site Test", diag)
+        diag.StartTest()
+    End Sub
+
+    Private Sub ShowPricingToolDesktop()
+        Dim rdp = CreateNamed("RDPClient8")
+        If rdp Is Nothing Then Return
+        ShowControl("Pricing Tool Remote Desktop", rdp)
+        rdp.Server = "localhost"
+        rdp.Connect()
+    End Sub
+
+    Private Sub ShowDownload()
+        Dim remote = DevExpress.XtraEditors.XtraInputBox.Show("File on the file server:", "Download a File", String.Empty)
+        If String.IsNullOrEmpty(remote) Then Return
+        Using dlg As New SaveFileDialog With {.FileName = IO.Path.GetFileName(remote)}
+            If dlg.ShowDialog(Me) = DialogResult.OK Then OpenNamed("frmDownloadFile", FormHandlerBase.OpenFormType.Modal, remote, dlg.FileName)
+        End Using
+    End Sub
+
+    Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim handler = DefaultFormHandler.Handler
+        handler.RecentItemHandlers(GetType(Entity)) = New RecentItemHandler(GetType(Entity), mnuRecentClients)
+        handler.RecentItemHandlers(GetType(Sale)) = New RecentItemHandler(GetType(Sale), mnuRecentSales)
+        handler.RecentItemHandlers(GetType(Job)) = New RecentItemHandler(GetType(Job), mnuRecentJobs)
+        Dim chat = TryCast(handler.Chat, xUi.Chat.ChatController)
+        If chat IsNot Nothing Then chat.ChatContainer = New xUi.Chat.ChatContainerDock(dockManager)
+    End Sub
+
+    ''' <summary>Starts a chat with another signed-in user.</summary>
+    Private Sub ShowChat()
+        Dim user = DevExpress.XtraEditors.XtraInputBox.Show("Chat with which user?", "Chat", String.Empty)
+        If Not String.IsNullOrEmpty(user) Then DefaultFormHandler.Handler.Chat?.StartChat(user)
     End Sub
 
 End Class

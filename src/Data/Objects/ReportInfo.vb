@@ -25,6 +25,16 @@ Namespace Data.Objects
             End Set
         End Property
 
+        Private fDescription As String
+        Public Property Description As String
+            Get
+                Return fDescription
+            End Get
+            Set(value As String)
+                SetPropertyValue(NameOf(Description), fDescription, value)
+            End Set
+        End Property
+
         Private fDataType As String
         Public Property DataType As String
             Get

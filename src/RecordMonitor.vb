@@ -1,0 +1,78 @@
+Imports DevExpress.Data.Filtering
+Imports DevExpress.XtraGrid
+Imports DevExpress.XtraGrid.Columns
+Imports DevExpress.XtraGrid.Views.Grid
+Imports Belnorex.Data
+Imports Belnorex.xUi
+
+''' <summary>
+''' The monitors of the program's records: filters (date, list, field values and a filter
+''' editor) beside a list of the records and a pivot of the same list.
+''' </summary>
+Public Class RecordMonitor
+    Inherits BaseMonitor
+
+    Friend WithEvents grdMain As GridControl
+    Friend WithEvents grdvMain As GridView
+    Friend WithEvents FilterDate As BelnorexFilterDate
+    Friend WithEvents FilterList As BelnorexFilterList
+    Friend WithEvents FilterDetail As BelnorexFilterDetail
+    Friend WithEvents FilterControl As BelnorexFilterControl
+    Friend WithEvents PivotGrid As BelnorexPivotGrid
+    Private ListField As OperandProperty
+
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+    Private Sub InitializeComponent()
+        grdMain = New GridControl With {.Name = "grdMain", .Height = 500}
+        grdvMain = New GridView(grdMain) With {.Name = "grdvMain"}
+        grdMain.MainView = grdvMain
+        grdMain.ViewCollection.AddRange({grdvMain})
+        FilterDate = New BelnorexFilterDate With {.Name = "FilterDate", .Dock = DockStyle.Top}
+        FilterList = New BelnorexFilterList With {.Name = "FilterList", .Dock = DockStyle.Top, .Height = 160}
+        FilterDetail = New BelnorexFilterDetail With {.Name = "FilterDetail", .Dock = DockStyle.Top}
+        FilterControl = New BelnorexFilterControl With {.Name = "FilterControl", .Dock = DockStyle.Fill}
+        PivotGrid = New BelnorexPivotGrid With {.Name = "PivotGrid", .Height = 500}
+        Dim filters As New Panel With {.Name = "pnlFilters", .Dock = DockStyle.Left, .Width = 260}
+        filters.Controls.AddRange({FilterControl, FilterDetail, FilterList, FilterDate})
+        Controls.Add(filters)
+        filters.BringToFront()
+        Dim layout = CreateLayout(Me)
+        Dim tabs = layout.Root.AddTabbedGroup()
+        AddPage(tabs, "List", grdMain)
+        AddPage(tabs, "Pivot", PivotGrid)
+        GridControl = grdMain
+    End Sub
+
+    ''' <summary>The list's columns, by field path.</summary>
+    Protected Sub AddColumns(ParamArray fields As String())
+        For Each f In fields
+            grdvMain.Columns.Add(New GridColumn With {.FieldName = f, .Caption = f.Replace(".", " "), .Visible = True})
+        Next
+    End Sub
+
+    ''' <summary>The date field the date filter works on.</summary>
+    Protected Sub SetDateField(field As OperandProperty)
+        FilterDate.FilterBy.Add(field)
+        FilterDate.SetFilterBy(field)
+    End Sub
+
+    ''' <summary>The records the list filter offers, and the field (a key path) they filter.</summary>
+    Protected Sub SetListFilter(dataType As Type, field As OperandProperty)
+        ListField = field
+        FilterList.LoadData(dataType)
+    End Sub
+
+    Public Overrides Function GetCriteria() As xResult(Of CriteriaOperator)
+        Return New xResult(Of CriteriaOperator)(GroupOperator.Combine(GroupOperatorType.And,
+            FilterDate.GetCriteria(), If(ListField Is Nothing, Nothing, FilterList.GetCriteria(ListField)), FilterDetail.GetCriteria(), FilterControl.FilterCriteria))
+    End Function
+
+    Public Overrides Sub FormLoaded()
+        PivotGrid.GridCustomisation = GridCustomisation
+    End Sub
+
+End Class
