@@ -79,6 +79,11 @@ Namespace Data
             Return SessionCore.Count(Me, type, criteria, includeInactive)
         End Function
 
+        ''' <summary>The records matching the criteria, in one sort order.</summary>
+        Public Function GetCollection(Of T)(criteria As CriteriaOperator, includeInactive As Boolean, sorting As SortProperty) As XPCollection(Of T)
+            Return GetCollection(Of T)(criteria, includeInactive, {sorting})
+        End Function
+
         Public Function GetCollection(Of T)(criteria As CriteriaOperator, Optional includeInactive As Boolean = False, Optional sorting As SortProperty() = Nothing, Optional inTransaction As Boolean = False, Optional loadNow As Boolean = False) As XPCollection(Of T) Implements IBelnorexSession.GetCollection
             Return SessionCore.GetCollection(Of T)(Me, criteria, includeInactive, sorting)
         End Function

@@ -720,6 +720,11 @@ Namespace DevExpress.Xpo
     Public Class UnitOfWork
         Inherits Session
 
+        ''' <summary>Drops the changes not yet committed.</summary>
+        Public Sub DropChanges()
+            RollbackTransaction()
+        End Sub
+
         Public Sub New()
         End Sub
 
@@ -867,9 +872,6 @@ Namespace DevExpress.Xpo
             FinishSave(saved)
         End Sub
 
-        Public Sub DropChanges()
-            RollbackTransaction()
-        End Sub
     End Class
 
 End Namespace
