@@ -119,12 +119,13 @@ Namespace Extensions
             Return Globalization.CultureInfo.CurrentCulture.TextInfo.ToTitleCase(text.ToLower)
         End Function
 
-        ''' <summary>Makes a property path (e.g. CreatedBy.Fullname) one of the columns a grid bound to the collection can show.</summary>
+        ''' <summary>Makes property paths (e.g. CreatedBy.Fullname) columns a grid bound to the collection can show.</summary>
         <Extension>
-        Public Sub EnsureDisplayable(collection As DevExpress.Xpo.XPBaseCollection, path As OperandProperty)
+        Public Sub EnsureDisplayable(collection As DevExpress.Xpo.XPBaseCollection, ParamArray paths As OperandProperty())
             Dim props = If(collection.DisplayableProperties, "").Split({";"c}, StringSplitOptions.RemoveEmptyEntries).ToList
-            If props.Contains(path.PropertyName) Then Return
-            props.Add(path.PropertyName)
+            For Each path In paths
+                If Not props.Contains(path.PropertyName) Then props.Add(path.PropertyName)
+            Next
             collection.DisplayableProperties = String.Join(";", props)
         End Sub
 
