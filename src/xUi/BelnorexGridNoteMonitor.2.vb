@@ -19,16 +19,16 @@ Namespace xUi
             End If
             Dim view = TryCast(gcReminder.FocusedView, GridView)
             If view Is Nothing Then Return
-            Dim handles = view.GetSelectedRows.Where(Function(h) view.IsDataRow(h)).ToList
-            If handles.Count = 0 AndAlso view.IsDataRow(view.FocusedRowHandle) Then handles.Add(view.FocusedRowHandle)
-            If handles.Count = 0 Then Return
+            Dim rowHandles = view.GetSelectedRows.Where(Function(h) view.IsDataRow(h)).ToList
+            If rowHandles.Count = 0 AndAlso view.IsDataRow(view.FocusedRowHandle) Then rowHandles.Add(view.FocusedRowHandle)
+            If rowHandles.Count = 0 Then Return
             Dim toUser = Session.GetObjectByKey(Of User)(userId)
             prgTransfer.Visibility = BarItemVisibility.Always
-            For i = 0 To handles.Count - 1
-                Dim row = TryCast(view.GetRow(handles(i)), ViewRecord)
-                Dim note = If(row Is Nothing, Nothing, Session.GetObjectByKey(Of Note)(row(Note.Fields.ID.PropertyName)))
-                If note IsNot Nothing Then note.ReminderFor = toUser
-                prgTransfer.EditValue = CInt((i + 1) * 100 / handles.Count)
+            For i = 0 To rowHandles.Count - 1
+                Dim row = TryCast(view.GetRow(rowHandles(i)), ViewRecord)
+                Dim reminderNote = If(row Is Nothing, Nothing, Session.GetObjectByKey(Of Note)(row(Note.Fields.ID.PropertyName)))
+                If reminderNote IsNot Nothing Then reminderNote.ReminderFor = toUser
+                prgTransfer.EditValue = CInt((i + 1) * 100 / rowHandles.Count)
             Next
             Session.CommitChanges()
             prgTransfer.Visibility = BarItemVisibility.Never
@@ -43,9 +43,9 @@ Namespace xUi
             If row Is Nothing Then Return
             e.Menu.Items.Add(New DXMenuItem("Open", Sub(o, a) ReminderUiHelper.OpenReminder(DefaultFormHandler.Handler, row, Me)))
             e.Menu.Items.Add(New DXMenuItem("Mark Done", Sub(o, a)
-                                                              Dim note = Session?.GetObjectByKey(Of Note)(row(Note.Fields.ID.PropertyName))
-                                                              If note Is Nothing Then Return
-                                                              note.ReminderDone = True
+                                                              Dim reminderNote = Session?.GetObjectByKey(Of Note)(row(Note.Fields.ID.PropertyName))
+                                                              If reminderNote Is Nothing Then Return
+                                                              reminderNote.ReminderDone = True
                                                               Session.CommitChanges()
                                                               LoadData()
                                                           End Sub) With {.BeginGroup = True})

@@ -11,8 +11,8 @@ Namespace xUi
         Private Async Function LoadFamiliesAsync() As Task
             Dim view As New XPView(fSession.This, GetType(VendorServiceProductDescriptor)) With {
                 .Criteria = New BinaryOperator(VendorServiceProductDescriptor.Fields.ServiceType, New OperandValue(ServiceType), BinaryOperatorType.Equal)}
-            For Each name In {"ID", "Description", "UiConfig", "Data1Title", "Data2Title", "Data3Title", "Data4Title", "Data5Title"}
-                view.AddProperty(name)
+            For Each propertyName In {"ID", "Description", "UiConfig", "Data1Title", "Data2Title", "Data3Title", "Data4Title", "Data5Title"}
+                view.AddProperty(propertyName)
             Next
             view.Sorting.Add(New SortProperty("Description", DevExpress.Xpo.DB.SortingDirection.Ascending))
             Await Task.Run(Sub() view.Count.ToString())
