@@ -78,6 +78,15 @@ Namespace DevExpress.Utils.Drawing
         Public Sub DrawString(s As String, font As Font, brush As Brush, r As Rectangle, format As StringFormat)
             Graphics.DrawString(s, font, brush, r, format)
         End Sub
+        Public Sub DrawString(s As String, font As Font, brush As Brush, r As RectangleF)
+            Graphics.DrawString(s, font, brush, r)
+        End Sub
+        Public Sub DrawString(s As String, font As Font, brush As Brush, r As RectangleF, format As StringFormat)
+            Graphics.DrawString(s, font, brush, r, format)
+        End Sub
+        Public Sub DrawString(s As String, font As Font, color As Color, r As Rectangle)
+            TextRenderer.DrawText(Graphics, s, font, r, color)
+        End Sub
         Public Function CalcTextSize(s As String, font As Font) As SizeF
             Return Graphics.MeasureString(s, font)
         End Function

@@ -573,3 +573,16 @@ Namespace DevExpress.XtraEditors.ButtonsPanelControl
         Public Property Checked As Boolean
     End Class
 End Namespace
+
+Namespace DevExpress.XtraEditors
+    ''' <summary>A button's settings object (Caption, Checked, Visible, ...): its Properties member when it has one, else the button itself.</summary>
+    Public Module BaseButtonExtensions
+        <System.Runtime.CompilerServices.Extension>
+        Public Function Properties(button As DevExpress.XtraEditors.ButtonPanel.IBaseButton) As Object
+            If button Is Nothing Then Return Nothing
+            Dim p = button.GetType().GetProperty("Properties")
+            Return If(p IsNot Nothing, p.GetValue(button, Nothing), button)
+        End Function
+    End Module
+
+End Namespace
