@@ -291,6 +291,8 @@ Namespace DevExpress.XtraEditors
 
         Private Sub AdjustSize()
             If fAutoSizeMode = LabelAutoSizeMode.None OrElse Dock = DockStyle.Fill Then Return
+            ' A layout control sizes its labels itself.
+            If StyleController IsNot Nothing AndAlso fAutoSizeMode = LabelAutoSizeMode.Default Then Return
             Dim s = GetPreferredSize(Size)
             If fAutoSizeMode = LabelAutoSizeMode.Vertical Then s.Width = Width
             Size = s

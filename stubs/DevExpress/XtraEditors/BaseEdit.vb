@@ -377,16 +377,63 @@ Namespace DevExpress.XtraEditors
             End Get
         End Property
 
+        Private fPendingTimer As Timer
+        Private fPending As Boolean
+
         Private Sub Box_TextChanged(sender As Object, e As EventArgs)
             If fUpdating Then Return
+            If Properties.EditValueChangedFiringMode = EditValueChangedFiringMode.Buffered Then
+                ' Buffered: the typed text becomes EditValue after EditValueChangedDelay without typing (or on Enter/leave).
+                fPending = True
+                If fPendingTimer Is Nothing Then
+                    fPendingTimer = New Timer
+                    AddHandler fPendingTimer.Tick, Sub() FlushPendingText()
+                End If
+                fPendingTimer.Stop()
+                fPendingTimer.Interval = If(Properties.EditValueChangedDelay > 0, Properties.EditValueChangedDelay, 300)
+                fPendingTimer.Start()
+            Else
+                CommitText()
+            End If
+            OnTextChanged(EventArgs.Empty)
+        End Sub
+
+        Private Sub CommitText()
             fTyping = True
             Try
                 OnBoxTextChanged(fBox.Text)
             Finally
                 fTyping = False
             End Try
-            OnTextChanged(EventArgs.Empty)
         End Sub
+
+        ''' <summary>Turns text typed in Buffered mode into EditValue now.</summary>
+        Public Sub FlushPendingText()
+            fPendingTimer?.Stop()
+            If Not fPending Then Return
+            fPending = False
+            CommitText()
+        End Sub
+
+        Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+            If e.KeyCode = Keys.Enter Then FlushPendingText()
+            MyBase.OnKeyDown(e)
+        End Sub
+
+        Protected Overrides Sub OnLeave(e As EventArgs)
+            FlushPendingText()
+            MyBase.OnLeave(e)
+        End Sub
+
+        Protected Overrides Sub OnValidating(e As CancelEventArgs)
+            FlushPendingText()
+            MyBase.OnValidating(e)
+        End Sub
+
+        Public Overrides Function DoValidate(closeMode As PopupCloseMode) As Boolean
+            FlushPendingText()
+            Return MyBase.DoValidate(closeMode)
+        End Function
 
         ''' <summary>Typed text: ParseEditValue may convert it, otherwise the text is parsed to the value type.</summary>
         Protected Overridable Sub OnBoxTextChanged(text As String)
