@@ -37,6 +37,12 @@ Namespace DevExpress.XtraEditors
             End Get
         End Property
 
+        Protected Overrides ReadOnly Property DefaultSize As Size
+            Get
+                Return New Size(100, 20)
+            End Get
+        End Property
+
         <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)>
         Public ReadOnly Property Properties As RepositoryItem
             Get
@@ -634,28 +640,66 @@ Namespace DevExpress.XtraEditors
         End Sub
     End Class
 
-    ''' <summary>A small button of a ButtonEdit.</summary>
+    ''' <summary>A small button of a ButtonEdit: the caption or image, else a drawn glyph for its Kind.</summary>
     Friend Class EditorButtonControl
         Inherits Button
         Public Sub New(button As EditorButton)
             Me.EditorButton = button
             TabStop = False
-            FlatStyle = FlatStyle.Standard
+            SetStyle(ControlStyles.Selectable, False)
             Margin = Padding.Empty
             Padding = Padding.Empty
             Refresh(button)
         End Sub
         Public ReadOnly Property EditorButton As EditorButton
+        Private ReadOnly Property ShowsGlyph As Boolean
+            Get
+                Return Image Is Nothing AndAlso Text = String.Empty
+            End Get
+        End Property
         Public Overloads Sub Refresh(b As EditorButton)
-            Text = b.GetDisplayText()
             Image = b.ImageOptions.GetImage()
+            Text = If(b.Kind = ButtonPredefines.Glyph, b.Caption, If(b.Kind = ButtonPredefines.OK AndAlso Image Is Nothing, If(b.Caption = String.Empty, "OK", b.Caption), String.Empty))
             TextImageRelation = If(Image IsNot Nothing AndAlso Text <> String.Empty, TextImageRelation.ImageBeforeText, TextImageRelation.Overlay)
             Enabled = b.Enabled
-            Width = If(b.Width > 0, b.Width, DevExpress.XtraEditors.Drawing.EditorButtonPainter.CalcObjectMinBounds(New DevExpress.XtraEditors.Drawing.EditorButtonObjectInfoArgs(b, Nothing)).Width + 4)
+            Dim w = If(Image IsNot Nothing, Image.Width + 6, 0) + If(Text <> String.Empty, TextRenderer.MeasureText(Text, Font).Width + 8, 0)
+            Width = If(b.Width > 0, b.Width, Math.Max(18, w))
             Dock = If(b.IsLeft, DockStyle.Left, DockStyle.Right)
+            Invalidate()
         End Sub
-        Protected Overrides Sub OnGotFocus(e As EventArgs)
-            MyBase.OnGotFocus(e)
+        Protected Overrides Sub OnPaint(e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            If Not ShowsGlyph Then Return
+            Dim g = e.Graphics
+            g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+            Dim c = If(Enabled, SystemColors.ControlText, SystemColors.GrayText)
+            Dim cx = Width \ 2, cy = Height \ 2
+            Using p As New Pen(c, 1.6F), b As New SolidBrush(c)
+                Select Case EditorButton.Kind
+                    Case ButtonPredefines.Combo, ButtonPredefines.Down, ButtonPredefines.DropDown, ButtonPredefines.SpinDown
+                        g.FillPolygon(b, {New Point(cx - 4, cy - 2), New Point(cx + 4, cy - 2), New Point(cx, cy + 3)})
+                    Case ButtonPredefines.Up, ButtonPredefines.SpinUp
+                        g.FillPolygon(b, {New Point(cx - 4, cy + 2), New Point(cx + 4, cy + 2), New Point(cx, cy - 3)})
+                    Case ButtonPredefines.Left, ButtonPredefines.SpinLeft
+                        g.FillPolygon(b, {New Point(cx + 2, cy - 4), New Point(cx + 2, cy + 4), New Point(cx - 3, cy)})
+                    Case ButtonPredefines.Right, ButtonPredefines.SpinRight
+                        g.FillPolygon(b, {New Point(cx - 2, cy - 4), New Point(cx - 2, cy + 4), New Point(cx + 3, cy)})
+                    Case ButtonPredefines.Close, ButtonPredefines.Delete, ButtonPredefines.Clear
+                        g.DrawLine(p, cx - 3, cy - 3, cx + 3, cy + 3) : g.DrawLine(p, cx - 3, cy + 3, cx + 3, cy - 3)
+                    Case ButtonPredefines.Plus
+                        g.DrawLine(p, cx - 4, cy, cx + 4, cy) : g.DrawLine(p, cx, cy - 4, cx, cy + 4)
+                    Case ButtonPredefines.Minus
+                        g.DrawLine(p, cx - 4, cy, cx + 4, cy)
+                    Case ButtonPredefines.Search
+                        g.DrawEllipse(p, cx - 4, cy - 4, 6, 6) : g.DrawLine(p, cx + 1, cy + 1, cx + 4, cy + 4)
+                    Case ButtonPredefines.Info, ButtonPredefines.Help
+                        g.FillEllipse(b, cx - 1, cy - 5, 2, 2) : g.DrawLine(p, cx, cy - 1, cx, cy + 4)
+                    Case ButtonPredefines.Undo, ButtonPredefines.Redo
+                        g.DrawArc(p, cx - 4, cy - 3, 8, 7, 180, If(EditorButton.Kind = ButtonPredefines.Undo, 200, -200))
+                    Case ButtonPredefines.Ellipsis
+                        For i = -1 To 1 : g.FillEllipse(b, cx + i * 4 - 1, cy + 1, 2.5F, 2.5F) : Next
+                End Select
+            End Using
         End Sub
     End Class
 

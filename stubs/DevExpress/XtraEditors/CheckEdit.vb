@@ -20,6 +20,12 @@ Namespace DevExpress.XtraEditors
             Height = 19
         End Sub
 
+        Protected Overrides ReadOnly Property DefaultSize As Size
+            Get
+                Return New Size(75, 19)
+            End Get
+        End Property
+
         <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)>
         Public Shadows ReadOnly Property Properties As RepositoryItemCheckEdit
             Get

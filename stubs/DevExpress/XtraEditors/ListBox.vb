@@ -111,6 +111,12 @@ Namespace DevExpress.XtraEditors
             AddHandler fList.DoubleClick, Sub(s, e) OnDoubleClick(e)
         End Sub
 
+        Protected Overrides ReadOnly Property DefaultSize As Size
+            Get
+                Return New Size(120, 95)
+            End Get
+        End Property
+
         Protected Overridable Function CreateList() As ListBox
             Return New ListBox
         End Function
