@@ -24,6 +24,17 @@ Namespace DevExpress.XtraEditors.Repository
             AddHandler DisplayFormat.Changed, Sub() OnPropertiesChanged()
         End Sub
 
+        Private Shared ReadOnly fEventKeys As New List(Of Object)
+
+        ''' <summary>A key for an event kept in Events; Assign copies the handlers of these keys.</summary>
+        Protected Shared Function NewEventKey() As Object
+            Dim k As New Object
+            SyncLock fEventKeys
+                fEventKeys.Add(k)
+            End SyncLock
+            Return k
+        End Function
+
         Friend Sub SetOwnerEdit(owner As BaseEdit)
             fOwner = owner
         End Sub
@@ -158,7 +169,16 @@ Namespace DevExpress.XtraEditors.Repository
                 Appearance.Assign(item.Appearance) : AppearanceFocused.Assign(item.AppearanceFocused)
                 AppearanceReadOnly.Assign(item.AppearanceReadOnly) : AppearanceDisabled.Assign(item.AppearanceDisabled)
                 DisplayFormat.Assign(item.DisplayFormat) : EditFormat.Assign(item.EditFormat)
-                Events.AddHandlers(item.Events)
+                SyncLock fEventKeys
+                    For Each k In fEventKeys
+                        Dim d = TryCast(item.Events(k), [Delegate])
+                        If d Is Nothing Then Continue For
+                        For Each h In d.GetInvocationList()
+                            Events.RemoveHandler(k, h)
+                            Events.AddHandler(k, h)
+                        Next
+                    Next
+                End SyncLock
             Finally
                 EndUpdate()
             End Try
@@ -210,7 +230,7 @@ Namespace DevExpress.XtraEditors.Repository
             Return value
         End Function
 
-        Private Shared ReadOnly evEditValueChanged As New Object
+        Private Shared ReadOnly evEditValueChanged As Object = NewEventKey()
         Public Custom Event EditValueChanged As EventHandler
             AddHandler(value As EventHandler)
                 Events.AddHandler(evEditValueChanged, value)
@@ -225,7 +245,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseEditValueChanged(e As EventArgs)
             RaiseEvent EditValueChanged(EventSender, e)
         End Sub
-        Private Shared ReadOnly evEditValueChanging As New Object
+        Private Shared ReadOnly evEditValueChanging As Object = NewEventKey()
         Public Custom Event EditValueChanging As ChangingEventHandler
             AddHandler(value As ChangingEventHandler)
                 Events.AddHandler(evEditValueChanging, value)
@@ -240,7 +260,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseEditValueChanging(e As ChangingEventArgs)
             RaiseEvent EditValueChanging(EventSender, e)
         End Sub
-        Private Shared ReadOnly evCustomDisplayText As New Object
+        Private Shared ReadOnly evCustomDisplayText As Object = NewEventKey()
         Public Custom Event CustomDisplayText As CustomDisplayTextEventHandler
             AddHandler(value As CustomDisplayTextEventHandler)
                 Events.AddHandler(evCustomDisplayText, value)
@@ -255,7 +275,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseCustomDisplayText(e As CustomDisplayTextEventArgs)
             RaiseEvent CustomDisplayText(EventSender, e)
         End Sub
-        Private Shared ReadOnly evParseEditValue As New Object
+        Private Shared ReadOnly evParseEditValue As Object = NewEventKey()
         Public Custom Event ParseEditValue As ConvertEditValueEventHandler
             AddHandler(value As ConvertEditValueEventHandler)
                 Events.AddHandler(evParseEditValue, value)
@@ -270,7 +290,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseParseEditValue(e As ConvertEditValueEventArgs)
             RaiseEvent ParseEditValue(EventSender, e)
         End Sub
-        Private Shared ReadOnly evFormatEditValue As New Object
+        Private Shared ReadOnly evFormatEditValue As Object = NewEventKey()
         Public Custom Event FormatEditValue As ConvertEditValueEventHandler
             AddHandler(value As ConvertEditValueEventHandler)
                 Events.AddHandler(evFormatEditValue, value)
@@ -285,7 +305,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseFormatEditValue(e As ConvertEditValueEventArgs)
             RaiseEvent FormatEditValue(EventSender, e)
         End Sub
-        Private Shared ReadOnly evModified As New Object
+        Private Shared ReadOnly evModified As Object = NewEventKey()
         Public Custom Event Modified As EventHandler
             AddHandler(value As EventHandler)
                 Events.AddHandler(evModified, value)
@@ -300,7 +320,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseModified(e As EventArgs)
             RaiseEvent Modified(EventSender, e)
         End Sub
-        Private Shared ReadOnly evClick As New Object
+        Private Shared ReadOnly evClick As Object = NewEventKey()
         Public Custom Event Click As EventHandler
             AddHandler(value As EventHandler)
                 Events.AddHandler(evClick, value)
@@ -315,7 +335,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseClick(e As EventArgs)
             RaiseEvent Click(EventSender, e)
         End Sub
-        Private Shared ReadOnly evDoubleClick As New Object
+        Private Shared ReadOnly evDoubleClick As Object = NewEventKey()
         Public Custom Event DoubleClick As EventHandler
             AddHandler(value As EventHandler)
                 Events.AddHandler(evDoubleClick, value)
@@ -330,7 +350,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseDoubleClick(e As EventArgs)
             RaiseEvent DoubleClick(EventSender, e)
         End Sub
-        Private Shared ReadOnly evKeyDown As New Object
+        Private Shared ReadOnly evKeyDown As Object = NewEventKey()
         Public Custom Event KeyDown As KeyEventHandler
             AddHandler(value As KeyEventHandler)
                 Events.AddHandler(evKeyDown, value)
@@ -345,7 +365,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseKeyDown(e As KeyEventArgs)
             RaiseEvent KeyDown(EventSender, e)
         End Sub
-        Private Shared ReadOnly evKeyUp As New Object
+        Private Shared ReadOnly evKeyUp As Object = NewEventKey()
         Public Custom Event KeyUp As KeyEventHandler
             AddHandler(value As KeyEventHandler)
                 Events.AddHandler(evKeyUp, value)
@@ -360,7 +380,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseKeyUp(e As KeyEventArgs)
             RaiseEvent KeyUp(EventSender, e)
         End Sub
-        Private Shared ReadOnly evKeyPress As New Object
+        Private Shared ReadOnly evKeyPress As Object = NewEventKey()
         Public Custom Event KeyPress As KeyPressEventHandler
             AddHandler(value As KeyPressEventHandler)
                 Events.AddHandler(evKeyPress, value)
@@ -375,7 +395,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseKeyPress(e As KeyPressEventArgs)
             RaiseEvent KeyPress(EventSender, e)
         End Sub
-        Private Shared ReadOnly evMouseDown As New Object
+        Private Shared ReadOnly evMouseDown As Object = NewEventKey()
         Public Custom Event MouseDown As MouseEventHandler
             AddHandler(value As MouseEventHandler)
                 Events.AddHandler(evMouseDown, value)
@@ -390,7 +410,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseMouseDown(e As MouseEventArgs)
             RaiseEvent MouseDown(EventSender, e)
         End Sub
-        Private Shared ReadOnly evMouseUp As New Object
+        Private Shared ReadOnly evMouseUp As Object = NewEventKey()
         Public Custom Event MouseUp As MouseEventHandler
             AddHandler(value As MouseEventHandler)
                 Events.AddHandler(evMouseUp, value)
@@ -405,7 +425,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseMouseUp(e As MouseEventArgs)
             RaiseEvent MouseUp(EventSender, e)
         End Sub
-        Private Shared ReadOnly evEnter As New Object
+        Private Shared ReadOnly evEnter As Object = NewEventKey()
         Public Custom Event Enter As EventHandler
             AddHandler(value As EventHandler)
                 Events.AddHandler(evEnter, value)
@@ -420,7 +440,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseEnter(e As EventArgs)
             RaiseEvent Enter(EventSender, e)
         End Sub
-        Private Shared ReadOnly evLeave As New Object
+        Private Shared ReadOnly evLeave As Object = NewEventKey()
         Public Custom Event Leave As EventHandler
             AddHandler(value As EventHandler)
                 Events.AddHandler(evLeave, value)
@@ -435,7 +455,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseLeave(e As EventArgs)
             RaiseEvent Leave(EventSender, e)
         End Sub
-        Private Shared ReadOnly evValidating As New Object
+        Private Shared ReadOnly evValidating As Object = NewEventKey()
         Public Custom Event Validating As CancelEventHandler
             AddHandler(value As CancelEventHandler)
                 Events.AddHandler(evValidating, value)
@@ -450,7 +470,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseValidating(e As CancelEventArgs)
             RaiseEvent Validating(EventSender, e)
         End Sub
-        Private Shared ReadOnly evPropertiesChanged As New Object
+        Private Shared ReadOnly evPropertiesChanged As Object = NewEventKey()
         Public Custom Event PropertiesChanged As EventHandler
             AddHandler(value As EventHandler)
                 Events.AddHandler(evPropertiesChanged, value)
@@ -648,7 +668,7 @@ Namespace DevExpress.XtraEditors.Repository
             fTextEditStyle = src.fTextEditStyle : ButtonsStyle = src.ButtonsStyle
         End Sub
 
-        Private Shared ReadOnly evButtonClick As New Object
+        Private Shared ReadOnly evButtonClick As Object = NewEventKey()
         Public Custom Event ButtonClick As ButtonPressedEventHandler
             AddHandler(value As ButtonPressedEventHandler)
                 Events.AddHandler(evButtonClick, value)
@@ -663,7 +683,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseButtonClick(e As ButtonPressedEventArgs)
             RaiseEvent ButtonClick(EventSender, e)
         End Sub
-        Private Shared ReadOnly evButtonPressed As New Object
+        Private Shared ReadOnly evButtonPressed As Object = NewEventKey()
         Public Custom Event ButtonPressed As ButtonPressedEventHandler
             AddHandler(value As ButtonPressedEventHandler)
                 Events.AddHandler(evButtonPressed, value)
@@ -692,7 +712,7 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property Caption As String
         Public Property SingleClick As Boolean
         Public Property LinkColor As Color = Color.Blue
-        Private Shared ReadOnly evOpenLink As New Object
+        Private Shared ReadOnly evOpenLink As Object = NewEventKey()
         Public Custom Event OpenLink As OpenLinkEventHandler
             AddHandler(value As OpenLinkEventHandler)
                 Events.AddHandler(evOpenLink, value)
@@ -715,7 +735,7 @@ Namespace DevExpress.XtraEditors.Repository
             Buttons.Add(New EditorButton(ButtonPredefines.SpinUp))
             Buttons.Add(New EditorButton(ButtonPredefines.SpinDown))
         End Sub
-        Private Shared ReadOnly evSpin As New Object
+        Private Shared ReadOnly evSpin As Object = NewEventKey()
         Public Custom Event Spin As SpinEventHandler
             AddHandler(value As SpinEventHandler)
                 Events.AddHandler(evSpin, value)
@@ -777,7 +797,7 @@ Namespace DevExpress.XtraEditors.Repository
             ActionButtonIndex = src.ActionButtonIndex : PopupSizeable = src.PopupSizeable : PopupFormSize = src.PopupFormSize
             PopupFormMinSize = src.PopupFormMinSize : CloseOnOuterMouseClick = src.CloseOnOuterMouseClick : ShowDropDown = src.ShowDropDown
         End Sub
-        Private Shared ReadOnly evQueryPopUp As New Object
+        Private Shared ReadOnly evQueryPopUp As Object = NewEventKey()
         Public Custom Event QueryPopUp As CancelEventHandler
             AddHandler(value As CancelEventHandler)
                 Events.AddHandler(evQueryPopUp, value)
@@ -792,7 +812,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseQueryPopUp(e As CancelEventArgs)
             RaiseEvent QueryPopUp(EventSender, e)
         End Sub
-        Private Shared ReadOnly evPopup As New Object
+        Private Shared ReadOnly evPopup As Object = NewEventKey()
         Public Custom Event Popup As EventHandler
             AddHandler(value As EventHandler)
                 Events.AddHandler(evPopup, value)
@@ -807,7 +827,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaisePopup(e As EventArgs)
             RaiseEvent Popup(EventSender, e)
         End Sub
-        Private Shared ReadOnly evQueryCloseUp As New Object
+        Private Shared ReadOnly evQueryCloseUp As Object = NewEventKey()
         Public Custom Event QueryCloseUp As CancelEventHandler
             AddHandler(value As CancelEventHandler)
                 Events.AddHandler(evQueryCloseUp, value)
@@ -822,7 +842,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseQueryCloseUp(e As CancelEventArgs)
             RaiseEvent QueryCloseUp(EventSender, e)
         End Sub
-        Private Shared ReadOnly evCloseUp As New Object
+        Private Shared ReadOnly evCloseUp As Object = NewEventKey()
         Public Custom Event CloseUp As CloseUpEventHandler
             AddHandler(value As CloseUpEventHandler)
                 Events.AddHandler(evCloseUp, value)
@@ -837,7 +857,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseCloseUp(e As CloseUpEventArgs)
             RaiseEvent CloseUp(EventSender, e)
         End Sub
-        Private Shared ReadOnly evClosed As New Object
+        Private Shared ReadOnly evClosed As Object = NewEventKey()
         Public Custom Event Closed As ClosedEventHandler
             AddHandler(value As ClosedEventHandler)
                 Events.AddHandler(evClosed, value)
@@ -977,7 +997,7 @@ Namespace DevExpress.XtraEditors.Repository
             If src Is Nothing Then Return
             Items.Assign(src.Items) : Sorted = src.Sorted : DropDownRows = src.DropDownRows
         End Sub
-        Private Shared ReadOnly evSelectedIndexChanged As New Object
+        Private Shared ReadOnly evSelectedIndexChanged As Object = NewEventKey()
         Public Custom Event SelectedIndexChanged As EventHandler
             AddHandler(value As EventHandler)
                 Events.AddHandler(evSelectedIndexChanged, value)
@@ -992,7 +1012,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseSelectedIndexChanged(e As EventArgs)
             RaiseEvent SelectedIndexChanged(EventSender, e)
         End Sub
-        Private Shared ReadOnly evSelectedValueChanged As New Object
+        Private Shared ReadOnly evSelectedValueChanged As Object = NewEventKey()
         Public Custom Event SelectedValueChanged As EventHandler
             AddHandler(value As EventHandler)
                 Events.AddHandler(evSelectedValueChanged, value)
@@ -1188,7 +1208,7 @@ Namespace DevExpress.XtraEditors.Repository
             PopupWidthMode = src.PopupWidthMode
             DataSource = src.DataSource
         End Sub
-        Private Shared ReadOnly evProcessNewValue As New Object
+        Private Shared ReadOnly evProcessNewValue As Object = NewEventKey()
         Public Custom Event ProcessNewValue As ProcessNewValueEventHandler
             AddHandler(value As ProcessNewValueEventHandler)
                 Events.AddHandler(evProcessNewValue, value)
@@ -1203,7 +1223,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseProcessNewValue(e As ProcessNewValueEventArgs)
             RaiseEvent ProcessNewValue(EventSender, e)
         End Sub
-        Private Shared ReadOnly evListChanged As New Object
+        Private Shared ReadOnly evListChanged As Object = NewEventKey()
         Public Custom Event ListChanged As EventHandler
             AddHandler(value As EventHandler)
                 Events.AddHandler(evListChanged, value)
@@ -1351,7 +1371,7 @@ Namespace DevExpress.XtraEditors.Repository
             RaiseCustomDisplayText(c)
             Return c.DisplayText
         End Function
-        Private Shared ReadOnly evQueryResultValue As New Object
+        Private Shared ReadOnly evQueryResultValue As Object = NewEventKey()
         Public Custom Event QueryResultValue As QueryResultValueEventHandler
             AddHandler(value As QueryResultValueEventHandler)
                 Events.AddHandler(evQueryResultValue, value)
@@ -1366,7 +1386,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseQueryResultValue(e As QueryResultValueEventArgs)
             RaiseEvent QueryResultValue(EventSender, e)
         End Sub
-        Private Shared ReadOnly evQueryDisplayText As New Object
+        Private Shared ReadOnly evQueryDisplayText As Object = NewEventKey()
         Public Custom Event QueryDisplayText As QueryDisplayTextEventHandler
             AddHandler(value As QueryDisplayTextEventHandler)
                 Events.AddHandler(evQueryDisplayText, value)
@@ -1505,7 +1525,7 @@ Namespace DevExpress.XtraEditors.Repository
             RaiseCustomDisplayText(e)
             Return e.DisplayText
         End Function
-        Private Shared ReadOnly evItemCheck As New Object
+        Private Shared ReadOnly evItemCheck As Object = NewEventKey()
         Public Custom Event ItemCheck As ItemCheckEventHandler
             AddHandler(value As ItemCheckEventHandler)
                 Events.AddHandler(evItemCheck, value)
@@ -1579,7 +1599,7 @@ Namespace DevExpress.XtraEditors.Repository
             ValueGrayed = src.ValueGrayed : NullStyle = src.NullStyle : AllowGrayed = src.AllowGrayed
             RadioGroupIndex = src.RadioGroupIndex : AutoWidth = src.AutoWidth : GlyphAlignment = src.GlyphAlignment
         End Sub
-        Private Shared ReadOnly evCheckedChanged As New Object
+        Private Shared ReadOnly evCheckedChanged As Object = NewEventKey()
         Public Custom Event CheckedChanged As EventHandler
             AddHandler(value As EventHandler)
                 Events.AddHandler(evCheckedChanged, value)
@@ -1594,7 +1614,7 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Friend Overridable Sub RaiseCheckedChanged(e As EventArgs)
             RaiseEvent CheckedChanged(EventSender, e)
         End Sub
-        Private Shared ReadOnly evCheckStateChanged As New Object
+        Private Shared ReadOnly evCheckStateChanged As Object = NewEventKey()
         Public Custom Event CheckStateChanged As EventHandler
             AddHandler(value As EventHandler)
                 Events.AddHandler(evCheckStateChanged, value)
@@ -1655,7 +1675,7 @@ Namespace DevExpress.XtraEditors.Repository
             If src Is Nothing Then Return
             Items.Assign(src.Items) : Columns = src.Columns
         End Sub
-        Private Shared ReadOnly evSelectedIndexChanged As New Object
+        Private Shared ReadOnly evSelectedIndexChanged As Object = NewEventKey()
         Public Custom Event SelectedIndexChanged As EventHandler
             AddHandler(value As EventHandler)
                 Events.AddHandler(evSelectedIndexChanged, value)
@@ -1786,7 +1806,7 @@ Namespace DevExpress.XtraEditors.Repository
             If src Is Nothing Then Return
             Minimum = src.Minimum : Maximum = src.Maximum : SmallChange = src.SmallChange : LargeChange = src.LargeChange
         End Sub
-        Private Shared ReadOnly evValueChanged As New Object
+        Private Shared ReadOnly evValueChanged As Object = NewEventKey()
         Public Custom Event ValueChanged As EventHandler
             AddHandler(value As EventHandler)
                 Events.AddHandler(evValueChanged, value)
