@@ -57,6 +57,13 @@ Namespace DevExpress.XtraEditors
             Return False
         End Function
 
+        ''' <summary>A dictionary key for a lookup value: numbers and enums by their decimal value.</summary>
+        Public Function NormalizeKey(o As Object) As Object
+            If o Is Nothing OrElse TypeOf o Is DBNull Then Return Nothing
+            If IsNumber(o) OrElse TypeOf o Is [Enum] Then Return Convert.ToDecimal(o)
+            Return o
+        End Function
+
         Private Function IsNumber(o As Object) As Boolean
             Return TypeOf o Is Integer OrElse TypeOf o Is Long OrElse TypeOf o Is Short OrElse TypeOf o Is Byte OrElse TypeOf o Is Decimal OrElse TypeOf o Is Double OrElse TypeOf o Is Single OrElse TypeOf o Is UInteger OrElse TypeOf o Is ULong
         End Function

@@ -1116,11 +1116,13 @@ Namespace DevExpress.XtraEditors.Repository
         End Property
 
         Private Sub Source_ListChanged(sender As Object, e As ListChangedEventArgs)
+            fKeyIndex = Nothing
             RaiseListChanged(EventArgs.Empty)
             OnPropertiesChanged()
         End Sub
 
         Protected Overridable Sub OnDataSourceChanged()
+            fKeyIndex = Nothing
             OnPropertiesChanged()
         End Sub
 
@@ -1138,7 +1140,7 @@ Namespace DevExpress.XtraEditors.Repository
                 Return fValueMember
             End Get
             Set(value As String)
-                fValueMember = If(value, String.Empty) : OnPropertiesChanged()
+                fValueMember = If(value, String.Empty) : fKeyIndex = Nothing : OnPropertiesChanged()
             End Set
         End Property
 
@@ -1160,13 +1162,35 @@ Namespace DevExpress.XtraEditors.Repository
             Return GetRowValue(row, ValueMember)
         End Function
 
+        Private fKeyIndex As Dictionary(Of Object, Object)
+        Private fKeyIndexCount As Integer = -1
+
+        ''' <summary>The row whose ValueMember equals keyValue (rows are indexed by key for long lists).</summary>
         Public Overridable Function GetDataSourceRowByKeyValue(keyValue As Object) As Object
             If IsNullValue(keyValue) Then Return Nothing
-            For Each r In GetRows()
-                If LookUpListHelper.ValuesEqual(GetKeyValue(r), keyValue) Then Return r
-            Next
-            Return Nothing
+            Dim rows = GetRows()
+            If rows.Count < 32 Then
+                For Each r In rows
+                    If LookUpListHelper.ValuesEqual(GetKeyValue(r), keyValue) Then Return r
+                Next
+                Return Nothing
+            End If
+            If fKeyIndex Is Nothing OrElse fKeyIndexCount <> rows.Count Then
+                fKeyIndex = New Dictionary(Of Object, Object)
+                For Each r In rows
+                    Dim k = LookUpListHelper.NormalizeKey(GetKeyValue(r))
+                    If k IsNot Nothing AndAlso Not fKeyIndex.ContainsKey(k) Then fKeyIndex.Add(k, r)
+                Next
+                fKeyIndexCount = rows.Count
+            End If
+            Dim found As Object = Nothing
+            fKeyIndex.TryGetValue(LookUpListHelper.NormalizeKey(keyValue), found)
+            Return found
         End Function
+
+        Protected Sub ResetKeyIndex()
+            fKeyIndex = Nothing
+        End Sub
 
         Public Function GetDataSourceRowByDisplayValue(displayValue As Object) As Object
             For Each r In GetRows()
