@@ -20,6 +20,12 @@ Namespace DevExpress.XtraEditors.DXErrorProvider
         Public Property ErrorType As ErrorType
     End Class
 
+    ''' <summary>An object that reports errors of its properties (read by DXErrorProvider for the controls bound to it).</summary>
+    Public Interface IDXDataErrorInfo
+        Sub GetPropertyError(propertyName As String, info As ErrorInfo)
+        Sub GetError(info As ErrorInfo)
+    End Interface
+
     ''' <summary>Shows an error icon beside controls; HasErrors says whether any is set.</summary>
     Public Class DXErrorProvider
         Inherits Component
@@ -46,14 +52,54 @@ Namespace DevExpress.XtraEditors.DXErrorProvider
             End Set
         End Property
 
+        Private fDataSource As Object
+
+        ''' <summary>The object whose errors (IDXDataErrorInfo, else IDataErrorInfo) are shown beside the controls bound to it.</summary>
         Public Property DataSource As Object
             Get
-                Return fProvider.DataSource
+                Return fDataSource
             End Get
             Set(value As Object)
-                fProvider.DataSource = value
+                If TypeOf fDataSource Is INotifyPropertyChanged Then RemoveHandler DirectCast(fDataSource, INotifyPropertyChanged).PropertyChanged, AddressOf Source_PropertyChanged
+                fDataSource = value
+                If TypeOf value Is IDXDataErrorInfo Then
+                    If TypeOf value Is INotifyPropertyChanged Then AddHandler DirectCast(value, INotifyPropertyChanged).PropertyChanged, AddressOf Source_PropertyChanged
+                    RefreshErrors()
+                Else
+                    ClearErrors()
+                    Try
+                        fProvider.DataSource = value
+                    Catch ex As ArgumentException
+                    End Try
+                End If
             End Set
         End Property
+
+        Private Sub Source_PropertyChanged(sender As Object, e As PropertyChangedEventArgs)
+            RefreshErrors()
+        End Sub
+
+        ''' <summary>Sets the error of every control bound to DataSource from its IDXDataErrorInfo.</summary>
+        Public Sub RefreshErrors()
+            Dim src = TryCast(fDataSource, IDXDataErrorInfo)
+            If src Is Nothing OrElse ContainerControl Is Nothing Then Return
+            For Each c In AllControls(ContainerControl)
+                For Each b As Binding In c.DataBindings
+                    If b.DataSource IsNot fDataSource Then Continue For
+                    Dim member = b.BindingMemberInfo.BindingField.Replace("!Key", "").TrimEnd("!"c)
+                    Dim info As New ErrorInfo
+                    src.GetPropertyError(member, info)
+                    SetError(c, info.ErrorText, info.ErrorType)
+                Next
+            Next
+        End Sub
+
+        Private Shared Iterator Function AllControls(root As Control) As IEnumerable(Of Control)
+            For Each c As Control In root.Controls
+                Yield c
+                For Each d In AllControls(c) : Yield d : Next
+            Next
+        End Function
 
         Public Property DataMember As String
             Get
@@ -104,7 +150,7 @@ Namespace DevExpress.XtraEditors.DXErrorProvider
         End Function
 
         Public Sub UpdateBinding()
-            fProvider.UpdateBinding()
+            If TypeOf fDataSource Is IDXDataErrorInfo Then RefreshErrors() Else fProvider.UpdateBinding()
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
@@ -113,7 +159,10 @@ Namespace DevExpress.XtraEditors.DXErrorProvider
         End Sub
 
         Protected Overrides Sub Dispose(disposing As Boolean)
-            If disposing Then fProvider.Dispose()
+            If disposing Then
+                If TypeOf fDataSource Is INotifyPropertyChanged Then RemoveHandler DirectCast(fDataSource, INotifyPropertyChanged).PropertyChanged, AddressOf Source_PropertyChanged
+                fProvider.Dispose()
+            End If
             MyBase.Dispose(disposing)
         End Sub
     End Class
