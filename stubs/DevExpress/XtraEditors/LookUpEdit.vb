@@ -315,7 +315,7 @@ Namespace DevExpress.XtraEditors
         End Property
 
         Friend Overrides Function GetPopupColumns() As List(Of LookUpPopupColumn)
-            Dim cols = Properties.Columns.Where(Function(c) c.Visible).Select(Function(c) New LookUpPopupColumn With {.FieldName = c.FieldName, .Caption = c.DisplayCaption, .Width = Math.Max(40, c.Width * 4), .Format = c.FormatInfo}).ToList()
+            Dim cols = Properties.Columns.Where(Function(c) c.Visible).Select(Function(c) New LookUpPopupColumn With {.FieldName = c.FieldName, .Caption = c.DisplayCaption, .Width = Math.Max(40, c.Width), .Format = c.FormatInfo}).ToList()
             If cols.Count = 0 Then Return MyBase.GetPopupColumns()
             Dim total = cols.Sum(Function(c) c.Width)
             If total < Width Then cols.Last().Width += Width - total - 4
