@@ -83,6 +83,7 @@ Namespace DevExpress.XtraEditors
         Public Property Caption As String
         Public Property Width As Integer
         Public Property Format As FormatInfo
+        Public Property SortOrder As DevExpress.Data.ColumnSortOrder
     End Class
 
     ''' <summary>The lookup drop-down: a list view of the data source rows, filtered by typed text.</summary>
@@ -119,7 +120,16 @@ Namespace DevExpress.XtraEditors
             List.Items.Clear()
             Dim props = fEdit.Properties
             Dim selectedRow = props.GetDataSourceRowByKeyValue(fEdit.EditValue)
-            For Each row In props.GetRows()
+            Dim rows As IEnumerable(Of Object) = props.GetRows().Cast(Of Object)()
+            Dim sortCol = fColumns.FirstOrDefault(Function(c) c.SortOrder <> DevExpress.Data.ColumnSortOrder.None)
+            If sortCol IsNot Nothing Then
+                Dim keyOf = Function(r As Object) As Object
+                                Dim v = props.GetRowValue(r, sortCol.FieldName)
+                                Return If(TypeOf v Is IComparable, v, Convert.ToString(v))
+                            End Function
+                rows = If(sortCol.SortOrder = DevExpress.Data.ColumnSortOrder.Descending, rows.OrderByDescending(keyOf, Comparer(Of Object).Default), rows.OrderBy(keyOf, Comparer(Of Object).Default)).ToList()
+            End If
+            For Each row In rows
                 Dim texts = fColumns.Select(Function(c) c.Format.GetDisplayText(props.GetRowValue(row, c.FieldName))).ToArray()
                 If filter <> String.Empty AndAlso Not texts.Any(Function(t) t IsNot Nothing AndAlso t.IndexOf(filter, StringComparison.CurrentCultureIgnoreCase) >= 0) Then Continue For
                 Dim item As New ListViewItem(texts) With {.Tag = row}
@@ -315,7 +325,7 @@ Namespace DevExpress.XtraEditors
         End Property
 
         Friend Overrides Function GetPopupColumns() As List(Of LookUpPopupColumn)
-            Dim cols = Properties.Columns.Where(Function(c) c.Visible).Select(Function(c) New LookUpPopupColumn With {.FieldName = c.FieldName, .Caption = c.DisplayCaption, .Width = Math.Max(40, c.Width), .Format = c.FormatInfo}).ToList()
+            Dim cols = Properties.Columns.Where(Function(c) c.Visible).Select(Function(c) New LookUpPopupColumn With {.FieldName = c.FieldName, .Caption = c.DisplayCaption, .Width = Math.Max(40, c.Width), .Format = c.FormatInfo, .SortOrder = c.SortOrder}).ToList()
             If cols.Count = 0 Then Return MyBase.GetPopupColumns()
             Dim total = cols.Sum(Function(c) c.Width)
             If total < Width Then cols.Last().Width += Width - total - 4
