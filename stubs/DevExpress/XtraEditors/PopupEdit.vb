@@ -56,11 +56,16 @@ Namespace DevExpress.XtraEditors.Popup
         End Sub
     End Class
 
+    ''' <summary>The drop-down of a PopupContainerEdit: its content handles Enter; Escape cancels.</summary>
     Public Class PopupContainerForm
         Inherits PopupBaseForm
         Public Sub New(ownerEdit As PopupBaseEdit)
             MyBase.New(ownerEdit)
         End Sub
+        Protected Overrides Function ProcessDialogKey(keyData As Keys) As Boolean
+            If keyData = Keys.Enter AndAlso TypeOf OwnerEdit Is PopupContainerEdit AndAlso Not TypeOf OwnerEdit Is CheckedComboBoxEdit Then Return False
+            Return MyBase.ProcessDialogKey(keyData)
+        End Function
     End Class
 
 End Namespace
