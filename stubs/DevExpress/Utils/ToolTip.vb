@@ -169,7 +169,13 @@ Namespace DevExpress.Utils
             container?.Add(Me)
         End Sub
 
-        Public Shared ReadOnly Property DefaultController As New ToolTipController
+        Private Shared fDefaultController As ToolTipController
+        Public Shared ReadOnly Property DefaultController As ToolTipController
+            Get
+                If fDefaultController Is Nothing Then fDefaultController = New ToolTipController
+                Return fDefaultController
+            End Get
+        End Property
 
         Public Property AllowHtmlText As Boolean
         Public Property Active As Boolean = True

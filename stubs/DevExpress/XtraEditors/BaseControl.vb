@@ -140,7 +140,20 @@ Namespace DevExpress.XtraEditors
         Inherits Control
 
         Private fToolTip As String = String.Empty
-        Private Shared ReadOnly fSharedTip As New System.Windows.Forms.ToolTip
+        Private fTip As System.Windows.Forms.ToolTip
+
+        Private Sub SetTipText(text As String)
+            If fTip Is Nothing Then
+                If String.IsNullOrEmpty(text) Then Return
+                fTip = New System.Windows.Forms.ToolTip
+            End If
+            fTip.SetToolTip(Me, text)
+        End Sub
+
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing AndAlso fTip IsNot Nothing Then fTip.Dispose() : fTip = Nothing
+            MyBase.Dispose(disposing)
+        End Sub
 
         Public Sub New()
             LookAndFeel = New UserLookAndFeel(Me)
@@ -158,7 +171,7 @@ Namespace DevExpress.XtraEditors
             End Get
             Set(value As String)
                 fToolTip = If(value, String.Empty)
-                fSharedTip.SetToolTip(Me, fToolTip)
+                SetTipText(fToolTip)
             End Set
         End Property
 
@@ -168,7 +181,7 @@ Namespace DevExpress.XtraEditors
             End Get
             Set(value As SuperToolTip)
                 fSuperTip = value
-                If value IsNot Nothing Then fSharedTip.SetToolTip(Me, value.ToString())
+                If value IsNot Nothing Then SetTipText(value.ToString())
             End Set
         End Property
         Private fSuperTip As SuperToolTip

@@ -11,7 +11,7 @@ Namespace DevExpress.XtraEditors
     Public Class BaseEdit
         Inherits BaseControl
 
-        Private Shared ReadOnly fErrorProvider As New ErrorProvider With {.BlinkStyle = ErrorBlinkStyle.NeverBlink}
+        Private fErrorProvider As ErrorProvider
         Private fEditValue As Object
         Private ReadOnly fProperties As RepositoryItem
         Private fErrorText As String = String.Empty
@@ -200,6 +200,10 @@ Namespace DevExpress.XtraEditors
             End Get
             Set(value As String)
                 fErrorText = If(value, String.Empty)
+                If fErrorProvider Is Nothing Then
+                    If fErrorText = String.Empty Then Return
+                    fErrorProvider = New ErrorProvider With {.BlinkStyle = ErrorBlinkStyle.NeverBlink}
+                End If
                 fErrorProvider.SetError(Me, fErrorText)
             End Set
         End Property
@@ -318,7 +322,10 @@ Namespace DevExpress.XtraEditors
         End Sub
 
         Protected Overrides Sub Dispose(disposing As Boolean)
-            If disposing Then fErrorProvider.SetError(Me, String.Empty)
+            If disposing AndAlso fErrorProvider IsNot Nothing Then
+                fErrorProvider.Dispose()
+                fErrorProvider = Nothing
+            End If
             MyBase.Dispose(disposing)
         End Sub
     End Class
