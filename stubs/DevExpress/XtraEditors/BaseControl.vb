@@ -212,7 +212,8 @@ Namespace DevExpress.XtraEditors
         End Sub
 
         Protected Overridable Sub OnAppearanceChanged()
-            If Not Appearance.GetBackColor().IsEmpty Then MyBase.BackColor = Appearance.GetBackColor()
+            Dim back = Appearance.GetBackColor()
+            If Not back.IsEmpty AndAlso (back.A = 255 OrElse GetStyle(ControlStyles.SupportsTransparentBackColor)) Then MyBase.BackColor = back
             If Not Appearance.ForeColor.IsEmpty Then MyBase.ForeColor = Appearance.ForeColor
             If Appearance.Options.UseFont Then MyBase.Font = Appearance.Font
             Invalidate()
@@ -585,7 +586,8 @@ Namespace DevExpress.XtraEditors
             LookAndFeel = New UserLookAndFeel(Me)
             MyBase.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
             AddHandler Appearance.Changed, Sub()
-                                               If Not Appearance.GetBackColor().IsEmpty Then BackColor = Appearance.GetBackColor()
+                                               Dim back = Appearance.GetBackColor()
+                                               If Not back.IsEmpty AndAlso (back.A = 255 OrElse GetStyle(ControlStyles.SupportsTransparentBackColor)) Then BackColor = back
                                                If Not Appearance.ForeColor.IsEmpty Then ForeColor = Appearance.ForeColor
                                                If Appearance.Options.UseFont Then Font = Appearance.Font
                                                Invalidate()

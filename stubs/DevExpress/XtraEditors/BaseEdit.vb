@@ -519,11 +519,11 @@ Namespace DevExpress.XtraEditors
             fBox.CharacterCasing = Properties.CharacterCasing
             fBox.BorderStyle = If(Properties.BorderStyle = BorderStyles.NoBorder, System.Windows.Forms.BorderStyle.None, System.Windows.Forms.BorderStyle.FixedSingle)
             Dim a = Properties.Appearance
-            If Not a.GetBackColor().IsEmpty Then fBox.BackColor = a.GetBackColor()
+            If Not a.GetBackColor().IsEmpty AndAlso a.GetBackColor().A = 255 Then fBox.BackColor = a.GetBackColor()
             If Not a.ForeColor.IsEmpty Then fBox.ForeColor = a.ForeColor
             If a.Options.UseFont Then fBox.Font = a.Font
             fBox.TextAlign = If(a.TextOptions.HAlignment = HorzAlignment.Far, HorizontalAlignment.Right, If(a.TextOptions.HAlignment = HorzAlignment.Center, HorizontalAlignment.Center, HorizontalAlignment.Left))
-            If Properties.ReadOnly AndAlso Properties.UseReadOnlyAppearance AndAlso Not Properties.AppearanceReadOnly.GetBackColor().IsEmpty Then fBox.BackColor = Properties.AppearanceReadOnly.GetBackColor()
+            If Properties.ReadOnly AndAlso Properties.UseReadOnlyAppearance AndAlso Properties.AppearanceReadOnly.GetBackColor().A = 255 Then fBox.BackColor = Properties.AppearanceReadOnly.GetBackColor()
         End Sub
 
         Protected Overridable ReadOnly Property IsTextReadOnly As Boolean

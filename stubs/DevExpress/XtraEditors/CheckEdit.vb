@@ -352,7 +352,7 @@ Namespace DevExpress.XtraEditors
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)
             Dim bc = Properties.Appearance.GetBackColor()
-            If Not bc.IsEmpty Then e.Graphics.Clear(bc)
+            If bc.A = 255 Then e.Graphics.Clear(bc)
             Dim img = Image
             If img IsNot Nothing Then
                 Dim r = ClientRectangle
