@@ -171,11 +171,16 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
 
+        Private fSelectionMode As SelectionMode = SelectionMode.One
+
+        ''' <summary>The selection mode (a checked list selects one item at a time; its checks are the multiple choice).</summary>
         Public Property SelectionMode As SelectionMode
             Get
-                Return fList.SelectionMode
+                Return fSelectionMode
             End Get
             Set(value As SelectionMode)
+                fSelectionMode = value
+                If TypeOf fList Is CheckedListBox AndAlso value <> SelectionMode.None Then value = SelectionMode.One
                 fList.SelectionMode = value
             End Set
         End Property
