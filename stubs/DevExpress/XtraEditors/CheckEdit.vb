@@ -424,7 +424,8 @@ Namespace DevExpress.XtraEditors
             MyBase.OnPaint(e)
             Dim range = Math.Max(1, Properties.Maximum - Properties.Minimum)
             Dim frac = Math.Max(0.0, Math.Min(1.0, (Position - Properties.Minimum) / range))
-            ProgressBarRenderer.DrawHorizontalBar(e.Graphics, ClientRectangle)
+            e.Graphics.FillRectangle(SystemBrushes.ControlLight, ClientRectangle)
+            ControlPaint.DrawBorder(e.Graphics, ClientRectangle, SystemColors.ControlDark, ButtonBorderStyle.Solid)
             Dim r = ClientRectangle
             r.Inflate(-2, -2)
             r.Width = CInt(r.Width * frac)
@@ -467,7 +468,8 @@ Namespace DevExpress.XtraEditors
         End Sub
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)
-            ProgressBarRenderer.DrawHorizontalBar(e.Graphics, ClientRectangle)
+            e.Graphics.FillRectangle(SystemBrushes.ControlLight, ClientRectangle)
+            ControlPaint.DrawBorder(e.Graphics, ClientRectangle, SystemColors.ControlDark, ButtonBorderStyle.Solid)
             If Not Properties.Stopped Then
                 Using b As New SolidBrush(If(Properties.StartColor.IsEmpty, Color.SteelBlue, Properties.StartColor))
                     e.Graphics.FillRectangle(b, New Rectangle(fPos - 60, 2, 60, Math.Max(1, Height - 4)))
