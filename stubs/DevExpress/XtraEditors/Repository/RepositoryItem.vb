@@ -574,6 +574,26 @@ Namespace DevExpress.XtraEditors.Repository
             HideSelection = src.HideSelection
         End Sub
 
+        ''' <summary>Without a DisplayFormat a numeric or date mask formats the value (e.g. n2, c2, d/M/yy).</summary>
+        Public Overrides Function GetDisplayText(format As FormatInfo, editValue As Object) As String
+            If (format Is Nothing OrElse format Is DisplayFormat) AndAlso DisplayFormat.IsEmpty() AndAlso Not String.IsNullOrEmpty(Mask.EditMask) AndAlso TypeOf editValue Is IFormattable Then
+                Dim isNumber = Mask.MaskType = MaskType.Numeric AndAlso Not TypeOf editValue Is Date
+                Dim isDate = (Mask.MaskType = MaskType.DateTime OrElse Mask.MaskType = MaskType.DateTimeAdvancingCaret) AndAlso TypeOf editValue Is Date
+                If isNumber OrElse isDate Then
+                    Dim text As String
+                    Try
+                        text = DirectCast(editValue, IFormattable).ToString(Mask.EditMask, Globalization.CultureInfo.CurrentCulture)
+                    Catch ex As FormatException
+                        text = editValue.ToString()
+                    End Try
+                    Dim e As New CustomDisplayTextEventArgs(editValue, text)
+                    RaiseCustomDisplayText(e)
+                    Return e.DisplayText
+                End If
+            End If
+            Return MyBase.GetDisplayText(format, editValue)
+        End Function
+
         ''' <summary>Typed text as a value: the Mask type (numeric or date) decides the value type.</summary>
         Public Overridable Function ParseText(text As String, oldValue As Object) As Object
             If String.IsNullOrEmpty(text) Then Return If(oldValue Is Nothing, Nothing, If(TypeOf oldValue Is String, CObj(String.Empty), Nothing))
