@@ -75,8 +75,18 @@ Namespace DevExpress.XtraSplashScreen
             Close()
         End Sub
 
+        ''' <summary>Runs action on the UI thread (the thread of the open forms) when called from another thread.</summary>
+        Private Shared Sub OnUi(action As Action)
+            Dim ui = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.IsHandleCreated AndAlso Not f.IsDisposed)
+            If ui IsNot Nothing AndAlso ui.InvokeRequired Then ui.Invoke(action) Else action()
+        End Sub
+
         Private Sub Show(formType As Type, caption As String, description As String)
-            Close()
+            OnUi(Sub() ShowCore(formType, caption, description))
+        End Sub
+
+        Private Sub ShowCore(formType As Type, caption As String, description As String)
+            CloseCore()
             Dim f = DirectCast(Activator.CreateInstance(formType), Form)
             Dim wf = TryCast(f, WaitForm)
             If wf IsNot Nothing Then
@@ -99,6 +109,10 @@ Namespace DevExpress.XtraSplashScreen
         End Sub
 
         Private Sub Close()
+            OnUi(AddressOf CloseCore)
+        End Sub
+
+        Private Sub CloseCore()
             If fForm IsNot Nothing Then
                 If Not fForm.IsDisposed Then fForm.Close() : fForm.Dispose()
                 fForm = Nothing
@@ -107,13 +121,17 @@ Namespace DevExpress.XtraSplashScreen
         End Sub
 
         Public Sub SetWaitFormCaption(caption As String)
-            TryCast(fForm, WaitForm)?.SetCaption(caption)
-            fForm?.Refresh()
+            OnUi(Sub()
+                     TryCast(fForm, WaitForm)?.SetCaption(caption)
+                     fForm?.Refresh()
+                 End Sub)
         End Sub
 
         Public Sub SetWaitFormDescription(description As String)
-            TryCast(fForm, WaitForm)?.SetDescription(description)
-            fForm?.Refresh()
+            OnUi(Sub()
+                     TryCast(fForm, WaitForm)?.SetDescription(description)
+                     fForm?.Refresh()
+                 End Sub)
         End Sub
 
         Public Sub SendCommand(cmd As [Enum], arg As Object)
@@ -196,7 +214,7 @@ Namespace DevExpress.XtraSplashScreen
                 If throwExceptionIfNotShown Then Throw New InvalidOperationException("Splash form is not shown.")
                 Return
             End If
-            f.SetProgress(value)
+            OnUi(Sub() f.SetProgress(value))
         End Sub
 
         Public Shared Sub SetDefaultSplashScreenStatus(throwExceptionIfNotShown As Boolean, status As String)
@@ -231,6 +249,14 @@ Namespace DevExpress.XtraSplashScreen
 
             Public Sub New(target As Control)
                 If target Is Nothing Then Return
+                If target.InvokeRequired Then
+                    target.Invoke(New Action(Sub() Attach(target)))
+                Else
+                    Attach(target)
+                End If
+            End Sub
+
+            Private Sub Attach(target As Control)
                 Dim p As New OverlayPanel With {.Dock = DockStyle.Fill}
                 target.Controls.Add(p)
                 p.BringToFront()
