@@ -160,9 +160,18 @@ Namespace DevExpress.XtraEditors
         Public Shared Property SmartTextWrap As Boolean
 
         Public Shared Function Show(args As XtraMessageBoxArgs) As DialogResult
+            Dim ui = UiForm()
+            If ui IsNot Nothing Then Return DirectCast(ui.Invoke(New Func(Of DialogResult)(Function() Show(args))), DialogResult)
             Using f As New XtraMessageBoxForm
                 Return f.ShowMessageBoxDialog(args)
             End Using
+        End Function
+
+        ''' <summary>The UI form to run a dialog on when it is asked from a thread-pool (worker) thread.</summary>
+        Friend Shared Function UiForm() As Form
+            If Not Threading.Thread.CurrentThread.IsThreadPoolThread Then Return Nothing
+            Dim f = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.IsHandleCreated AndAlso Not x.IsDisposed)
+            Return If(f IsNot Nothing AndAlso f.InvokeRequired, f, Nothing)
         End Function
 
         Private Shared Function Core(owner As IWin32Window, text As String, caption As String, buttons As MessageBoxButtons, icon As MessageBoxIcon, defaultButton As MessageBoxDefaultButton, allowHtml As DefaultBoolean) As DialogResult
@@ -272,6 +281,8 @@ Namespace DevExpress.XtraEditors
         End Sub
 
         Public Shared Function Show(args As XtraInputBoxArgs) As Object
+            Dim ui = XtraMessageBox.UiForm()
+            If ui IsNot Nothing Then Return ui.Invoke(New Func(Of Object)(Function() Show(args)))
             Using f As New XtraInputBoxForm
                 f.Text = args.Caption
                 Dim edit = If(args.Editor, New TextEdit())

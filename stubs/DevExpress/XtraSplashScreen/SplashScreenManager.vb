@@ -75,9 +75,9 @@ Namespace DevExpress.XtraSplashScreen
             Close()
         End Sub
 
-        ''' <summary>Runs action on the UI thread (the thread of the open forms) when called from another thread.</summary>
+        ''' <summary>Runs action on the UI thread (the thread of the open forms) when called from a worker thread.</summary>
         Private Shared Sub OnUi(action As Action)
-            Dim ui = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.IsHandleCreated AndAlso Not f.IsDisposed)
+            Dim ui = If(Threading.Thread.CurrentThread.IsThreadPoolThread, Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.IsHandleCreated AndAlso Not f.IsDisposed), Nothing)
             If ui IsNot Nothing AndAlso ui.InvokeRequired Then ui.Invoke(action) Else action()
         End Sub
 
