@@ -75,11 +75,12 @@ Namespace DevExpress.Utils.Drawing
         Public Sub DrawString(s As String, font As Font, brush As Brush, r As Rectangle)
             Graphics.DrawString(s, font, brush, r)
         End Sub
+        Public Sub DrawString(s As String, font As Font, brush As Brush, r As RectangleF)
+            DrawString(s, font, brush, Rectangle.Round(r))
+        End Sub
+
         Public Sub DrawString(s As String, font As Font, brush As Brush, r As Rectangle, format As StringFormat)
             Graphics.DrawString(s, font, brush, r, format)
-        End Sub
-        Public Sub DrawString(s As String, font As Font, brush As Brush, r As RectangleF)
-            Graphics.DrawString(s, font, brush, r)
         End Sub
         Public Sub DrawString(s As String, font As Font, brush As Brush, r As RectangleF, format As StringFormat)
             Graphics.DrawString(s, font, brush, r, format)
