@@ -75,8 +75,18 @@ Namespace DevExpress.Utils.Drawing
         Public Sub DrawString(s As String, font As Font, brush As Brush, r As Rectangle)
             Graphics.DrawString(s, font, brush, r)
         End Sub
+        Public Sub DrawString(s As String, font As Font, brush As Brush, r As RectangleF)
+            DrawString(s, font, brush, Rectangle.Round(r))
+        End Sub
+
         Public Sub DrawString(s As String, font As Font, brush As Brush, r As Rectangle, format As StringFormat)
             Graphics.DrawString(s, font, brush, r, format)
+        End Sub
+        Public Sub DrawString(s As String, font As Font, brush As Brush, r As RectangleF, format As StringFormat)
+            Graphics.DrawString(s, font, brush, r, format)
+        End Sub
+        Public Sub DrawString(s As String, font As Font, color As Color, r As Rectangle)
+            TextRenderer.DrawText(Graphics, s, font, r, color)
         End Sub
         Public Function CalcTextSize(s As String, font As Font) As SizeF
             Return Graphics.MeasureString(s, font)
@@ -91,6 +101,12 @@ Namespace DevExpress.Utils.Drawing
     End Class
 
     Public Class GraphicsPaint
+        Public Sub FillRectangle(cache As GraphicsCache, appearance As AppearanceObject, bounds As Rectangle)
+            appearance?.FillRectangle(cache, bounds)
+        End Sub
+        Public Sub DrawString(cache As GraphicsCache, text As String, font As Font, brush As Brush, bounds As Rectangle, format As StringFormat)
+            cache.Graphics.DrawString(text, font, brush, bounds, format)
+        End Sub
         ''' <summary>Draws image number index of an ImageList, ImageCollection or Image list.</summary>
         Public Sub DrawImage(cache As GraphicsCache, images As Object, index As Integer, r As Rectangle, enabled As Boolean)
             Dim img As Image = Nothing
@@ -154,6 +170,7 @@ Namespace DevExpress.Utils.Drawing
         Public Property Cache As GraphicsCache
         Public Property Bounds As Rectangle
         Public Property State As ObjectState
+        Public ReadOnly Property Paint As New GraphicsPaint
         Public ReadOnly Property Graphics As Graphics
             Get
                 Return Cache?.Graphics

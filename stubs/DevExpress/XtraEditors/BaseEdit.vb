@@ -11,7 +11,7 @@ Namespace DevExpress.XtraEditors
     Public Class BaseEdit
         Inherits BaseControl
 
-        Private Shared ReadOnly fErrorProvider As New ErrorProvider With {.BlinkStyle = ErrorBlinkStyle.NeverBlink}
+        Private fErrorProvider As ErrorProvider
         Private fEditValue As Object
         Private ReadOnly fProperties As RepositoryItem
         Private fErrorText As String = String.Empty
@@ -34,6 +34,12 @@ Namespace DevExpress.XtraEditors
         Public Overridable ReadOnly Property EditorTypeName As String
             Get
                 Return "BaseEdit"
+            End Get
+        End Property
+
+        Protected Overrides ReadOnly Property DefaultSize As Size
+            Get
+                Return New Size(100, 20)
             End Get
         End Property
 
@@ -194,6 +200,10 @@ Namespace DevExpress.XtraEditors
             End Get
             Set(value As String)
                 fErrorText = If(value, String.Empty)
+                If fErrorProvider Is Nothing Then
+                    If fErrorText = String.Empty Then Return
+                    fErrorProvider = New ErrorProvider With {.BlinkStyle = ErrorBlinkStyle.NeverBlink}
+                End If
                 fErrorProvider.SetError(Me, fErrorText)
             End Set
         End Property
@@ -312,7 +322,10 @@ Namespace DevExpress.XtraEditors
         End Sub
 
         Protected Overrides Sub Dispose(disposing As Boolean)
-            If disposing Then fErrorProvider.SetError(Me, String.Empty)
+            If disposing AndAlso fErrorProvider IsNot Nothing Then
+                fErrorProvider.Dispose()
+                fErrorProvider = Nothing
+            End If
             MyBase.Dispose(disposing)
         End Sub
     End Class
@@ -377,16 +390,63 @@ Namespace DevExpress.XtraEditors
             End Get
         End Property
 
+        Private fPendingTimer As Timer
+        Private fPending As Boolean
+
         Private Sub Box_TextChanged(sender As Object, e As EventArgs)
             If fUpdating Then Return
+            If Properties.EditValueChangedFiringMode = EditValueChangedFiringMode.Buffered Then
+                ' Buffered: the typed text becomes EditValue after EditValueChangedDelay without typing (or on Enter/leave).
+                fPending = True
+                If fPendingTimer Is Nothing Then
+                    fPendingTimer = New Timer
+                    AddHandler fPendingTimer.Tick, Sub() FlushPendingText()
+                End If
+                fPendingTimer.Stop()
+                fPendingTimer.Interval = If(Properties.EditValueChangedDelay > 0, Properties.EditValueChangedDelay, 300)
+                fPendingTimer.Start()
+            Else
+                CommitText()
+            End If
+            OnTextChanged(EventArgs.Empty)
+        End Sub
+
+        Private Sub CommitText()
             fTyping = True
             Try
                 OnBoxTextChanged(fBox.Text)
             Finally
                 fTyping = False
             End Try
-            OnTextChanged(EventArgs.Empty)
         End Sub
+
+        ''' <summary>Turns text typed in Buffered mode into EditValue now.</summary>
+        Public Sub FlushPendingText()
+            fPendingTimer?.Stop()
+            If Not fPending Then Return
+            fPending = False
+            CommitText()
+        End Sub
+
+        Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+            If e.KeyCode = Keys.Enter Then FlushPendingText()
+            MyBase.OnKeyDown(e)
+        End Sub
+
+        Protected Overrides Sub OnLeave(e As EventArgs)
+            FlushPendingText()
+            MyBase.OnLeave(e)
+        End Sub
+
+        Protected Overrides Sub OnValidating(e As CancelEventArgs)
+            FlushPendingText()
+            MyBase.OnValidating(e)
+        End Sub
+
+        Public Overrides Function DoValidate(closeMode As PopupCloseMode) As Boolean
+            FlushPendingText()
+            Return MyBase.DoValidate(closeMode)
+        End Function
 
         ''' <summary>Typed text: ParseEditValue may convert it, otherwise the text is parsed to the value type.</summary>
         Protected Overridable Sub OnBoxTextChanged(text As String)
@@ -459,11 +519,11 @@ Namespace DevExpress.XtraEditors
             fBox.CharacterCasing = Properties.CharacterCasing
             fBox.BorderStyle = If(Properties.BorderStyle = BorderStyles.NoBorder, System.Windows.Forms.BorderStyle.None, System.Windows.Forms.BorderStyle.FixedSingle)
             Dim a = Properties.Appearance
-            If Not a.GetBackColor().IsEmpty Then fBox.BackColor = a.GetBackColor()
+            If Not a.GetBackColor().IsEmpty AndAlso a.GetBackColor().A = 255 Then fBox.BackColor = a.GetBackColor()
             If Not a.ForeColor.IsEmpty Then fBox.ForeColor = a.ForeColor
             If a.Options.UseFont Then fBox.Font = a.Font
             fBox.TextAlign = If(a.TextOptions.HAlignment = HorzAlignment.Far, HorizontalAlignment.Right, If(a.TextOptions.HAlignment = HorzAlignment.Center, HorizontalAlignment.Center, HorizontalAlignment.Left))
-            If Properties.ReadOnly AndAlso Properties.UseReadOnlyAppearance AndAlso Not Properties.AppearanceReadOnly.GetBackColor().IsEmpty Then fBox.BackColor = Properties.AppearanceReadOnly.GetBackColor()
+            If Properties.ReadOnly AndAlso Properties.UseReadOnlyAppearance AndAlso Properties.AppearanceReadOnly.GetBackColor().A = 255 Then fBox.BackColor = Properties.AppearanceReadOnly.GetBackColor()
         End Sub
 
         Protected Overridable ReadOnly Property IsTextReadOnly As Boolean
@@ -587,28 +647,66 @@ Namespace DevExpress.XtraEditors
         End Sub
     End Class
 
-    ''' <summary>A small button of a ButtonEdit.</summary>
+    ''' <summary>A small button of a ButtonEdit: the caption or image, else a drawn glyph for its Kind.</summary>
     Friend Class EditorButtonControl
         Inherits Button
         Public Sub New(button As EditorButton)
             Me.EditorButton = button
             TabStop = False
-            FlatStyle = FlatStyle.Standard
+            SetStyle(ControlStyles.Selectable, False)
             Margin = Padding.Empty
             Padding = Padding.Empty
             Refresh(button)
         End Sub
         Public ReadOnly Property EditorButton As EditorButton
+        Private ReadOnly Property ShowsGlyph As Boolean
+            Get
+                Return Image Is Nothing AndAlso Text = String.Empty
+            End Get
+        End Property
         Public Overloads Sub Refresh(b As EditorButton)
-            Text = b.GetDisplayText()
             Image = b.ImageOptions.GetImage()
+            Text = If(b.Kind = ButtonPredefines.Glyph, b.Caption, If(b.Kind = ButtonPredefines.OK AndAlso Image Is Nothing, If(b.Caption = String.Empty, "OK", b.Caption), String.Empty))
             TextImageRelation = If(Image IsNot Nothing AndAlso Text <> String.Empty, TextImageRelation.ImageBeforeText, TextImageRelation.Overlay)
             Enabled = b.Enabled
-            Width = If(b.Width > 0, b.Width, DevExpress.XtraEditors.Drawing.EditorButtonPainter.CalcObjectMinBounds(New DevExpress.XtraEditors.Drawing.EditorButtonObjectInfoArgs(b, Nothing)).Width + 4)
+            Dim w = If(Image IsNot Nothing, Image.Width + 6, 0) + If(Text <> String.Empty, TextRenderer.MeasureText(Text, Font).Width + 8, 0)
+            Width = If(b.Width > 0, b.Width, Math.Max(18, w))
             Dock = If(b.IsLeft, DockStyle.Left, DockStyle.Right)
+            Invalidate()
         End Sub
-        Protected Overrides Sub OnGotFocus(e As EventArgs)
-            MyBase.OnGotFocus(e)
+        Protected Overrides Sub OnPaint(e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            If Not ShowsGlyph Then Return
+            Dim g = e.Graphics
+            g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+            Dim c = If(Enabled, SystemColors.ControlText, SystemColors.GrayText)
+            Dim cx = Width \ 2, cy = Height \ 2
+            Using p As New Pen(c, 1.6F), b As New SolidBrush(c)
+                Select Case EditorButton.Kind
+                    Case ButtonPredefines.Combo, ButtonPredefines.Down, ButtonPredefines.DropDown, ButtonPredefines.SpinDown
+                        g.FillPolygon(b, {New Point(cx - 4, cy - 2), New Point(cx + 4, cy - 2), New Point(cx, cy + 3)})
+                    Case ButtonPredefines.Up, ButtonPredefines.SpinUp
+                        g.FillPolygon(b, {New Point(cx - 4, cy + 2), New Point(cx + 4, cy + 2), New Point(cx, cy - 3)})
+                    Case ButtonPredefines.Left, ButtonPredefines.SpinLeft
+                        g.FillPolygon(b, {New Point(cx + 2, cy - 4), New Point(cx + 2, cy + 4), New Point(cx - 3, cy)})
+                    Case ButtonPredefines.Right, ButtonPredefines.SpinRight
+                        g.FillPolygon(b, {New Point(cx - 2, cy - 4), New Point(cx - 2, cy + 4), New Point(cx + 3, cy)})
+                    Case ButtonPredefines.Close, ButtonPredefines.Delete, ButtonPredefines.Clear
+                        g.DrawLine(p, cx - 3, cy - 3, cx + 3, cy + 3) : g.DrawLine(p, cx - 3, cy + 3, cx + 3, cy - 3)
+                    Case ButtonPredefines.Plus
+                        g.DrawLine(p, cx - 4, cy, cx + 4, cy) : g.DrawLine(p, cx, cy - 4, cx, cy + 4)
+                    Case ButtonPredefines.Minus
+                        g.DrawLine(p, cx - 4, cy, cx + 4, cy)
+                    Case ButtonPredefines.Search
+                        g.DrawEllipse(p, cx - 4, cy - 4, 6, 6) : g.DrawLine(p, cx + 1, cy + 1, cx + 4, cy + 4)
+                    Case ButtonPredefines.Info, ButtonPredefines.Help
+                        g.FillEllipse(b, cx - 1, cy - 5, 2, 2) : g.DrawLine(p, cx, cy - 1, cx, cy + 4)
+                    Case ButtonPredefines.Undo, ButtonPredefines.Redo
+                        g.DrawArc(p, cx - 4, cy - 3, 8, 7, 180, If(EditorButton.Kind = ButtonPredefines.Undo, 200, -200))
+                    Case ButtonPredefines.Ellipsis
+                        For i = -1 To 1 : g.FillEllipse(b, cx + i * 4 - 1, cy + 1, 2.5F, 2.5F) : Next
+                End Select
+            End Using
         End Sub
     End Class
 

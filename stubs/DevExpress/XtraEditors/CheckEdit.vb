@@ -20,6 +20,12 @@ Namespace DevExpress.XtraEditors
             Height = 19
         End Sub
 
+        Protected Overrides ReadOnly Property DefaultSize As Size
+            Get
+                Return New Size(75, 19)
+            End Get
+        End Property
+
         <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)>
         Public Shadows ReadOnly Property Properties As RepositoryItemCheckEdit
             Get
@@ -346,7 +352,7 @@ Namespace DevExpress.XtraEditors
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)
             Dim bc = Properties.Appearance.GetBackColor()
-            If Not bc.IsEmpty Then e.Graphics.Clear(bc)
+            If bc.A = 255 Then e.Graphics.Clear(bc)
             Dim img = Image
             If img IsNot Nothing Then
                 Dim r = ClientRectangle
@@ -418,7 +424,8 @@ Namespace DevExpress.XtraEditors
             MyBase.OnPaint(e)
             Dim range = Math.Max(1, Properties.Maximum - Properties.Minimum)
             Dim frac = Math.Max(0.0, Math.Min(1.0, (Position - Properties.Minimum) / range))
-            ProgressBarRenderer.DrawHorizontalBar(e.Graphics, ClientRectangle)
+            e.Graphics.FillRectangle(SystemBrushes.ControlLight, ClientRectangle)
+            ControlPaint.DrawBorder(e.Graphics, ClientRectangle, SystemColors.ControlDark, ButtonBorderStyle.Solid)
             Dim r = ClientRectangle
             r.Inflate(-2, -2)
             r.Width = CInt(r.Width * frac)
@@ -461,7 +468,8 @@ Namespace DevExpress.XtraEditors
         End Sub
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)
-            ProgressBarRenderer.DrawHorizontalBar(e.Graphics, ClientRectangle)
+            e.Graphics.FillRectangle(SystemBrushes.ControlLight, ClientRectangle)
+            ControlPaint.DrawBorder(e.Graphics, ClientRectangle, SystemColors.ControlDark, ButtonBorderStyle.Solid)
             If Not Properties.Stopped Then
                 Using b As New SolidBrush(If(Properties.StartColor.IsEmpty, Color.SteelBlue, Properties.StartColor))
                     e.Graphics.FillRectangle(b, New Rectangle(fPos - 60, 2, 60, Math.Max(1, Height - 4)))

@@ -57,6 +57,13 @@ Namespace DevExpress.XtraEditors
             Return False
         End Function
 
+        ''' <summary>A dictionary key for a lookup value: numbers and enums by their decimal value.</summary>
+        Public Function NormalizeKey(o As Object) As Object
+            If o Is Nothing OrElse TypeOf o Is DBNull Then Return Nothing
+            If IsNumber(o) OrElse TypeOf o Is [Enum] Then Return Convert.ToDecimal(o)
+            Return o
+        End Function
+
         Private Function IsNumber(o As Object) As Boolean
             Return TypeOf o Is Integer OrElse TypeOf o Is Long OrElse TypeOf o Is Short OrElse TypeOf o Is Byte OrElse TypeOf o Is Decimal OrElse TypeOf o Is Double OrElse TypeOf o Is Single OrElse TypeOf o Is UInteger OrElse TypeOf o Is ULong
         End Function
@@ -76,6 +83,7 @@ Namespace DevExpress.XtraEditors
         Public Property Caption As String
         Public Property Width As Integer
         Public Property Format As FormatInfo
+        Public Property SortOrder As DevExpress.Data.ColumnSortOrder
     End Class
 
     ''' <summary>The lookup drop-down: a list view of the data source rows, filtered by typed text.</summary>
@@ -112,7 +120,16 @@ Namespace DevExpress.XtraEditors
             List.Items.Clear()
             Dim props = fEdit.Properties
             Dim selectedRow = props.GetDataSourceRowByKeyValue(fEdit.EditValue)
-            For Each row In props.GetRows()
+            Dim rows As IEnumerable(Of Object) = props.GetRows().Cast(Of Object)()
+            Dim sortCol = fColumns.FirstOrDefault(Function(c) c.SortOrder <> DevExpress.Data.ColumnSortOrder.None)
+            If sortCol IsNot Nothing Then
+                Dim keyOf = Function(r As Object) As Object
+                                Dim v = props.GetRowValue(r, sortCol.FieldName)
+                                Return If(TypeOf v Is IComparable, v, Convert.ToString(v))
+                            End Function
+                rows = If(sortCol.SortOrder = DevExpress.Data.ColumnSortOrder.Descending, rows.OrderByDescending(keyOf, Comparer(Of Object).Default), rows.OrderBy(keyOf, Comparer(Of Object).Default)).ToList()
+            End If
+            For Each row In rows
                 Dim texts = fColumns.Select(Function(c) c.Format.GetDisplayText(props.GetRowValue(row, c.FieldName))).ToArray()
                 If filter <> String.Empty AndAlso Not texts.Any(Function(t) t IsNot Nothing AndAlso t.IndexOf(filter, StringComparison.CurrentCultureIgnoreCase) >= 0) Then Continue For
                 Dim item As New ListViewItem(texts) With {.Tag = row}
@@ -308,7 +325,7 @@ Namespace DevExpress.XtraEditors
         End Property
 
         Friend Overrides Function GetPopupColumns() As List(Of LookUpPopupColumn)
-            Dim cols = Properties.Columns.Where(Function(c) c.Visible).Select(Function(c) New LookUpPopupColumn With {.FieldName = c.FieldName, .Caption = c.DisplayCaption, .Width = Math.Max(40, c.Width * 4), .Format = c.FormatInfo}).ToList()
+            Dim cols = Properties.Columns.Where(Function(c) c.Visible).Select(Function(c) New LookUpPopupColumn With {.FieldName = c.FieldName, .Caption = c.DisplayCaption, .Width = Math.Max(40, c.Width), .Format = c.FormatInfo, .SortOrder = c.SortOrder}).ToList()
             If cols.Count = 0 Then Return MyBase.GetPopupColumns()
             Dim total = cols.Sum(Function(c) c.Width)
             If total < Width Then cols.Last().Width += Width - total - 4
