@@ -154,6 +154,11 @@ Namespace DevExpress.XtraLayout
             Return Items.OfType(Of LayoutControlItem)().FirstOrDefault(Function(i) i.Control Is control)
         End Function
 
+        Protected Overrides Sub OnResize(e As EventArgs)
+            MyBase.OnResize(e)
+            If fRoot IsNot Nothing AndAlso IsHandleCreated Then RequestLayout()
+        End Sub
+
         Protected Overrides Sub OnVisibleChanged(e As EventArgs)
             MyBase.OnVisibleChanged(e)
             If Visible Then RequestLayout()
@@ -181,7 +186,7 @@ Namespace DevExpress.XtraLayout
             Next
             Dim sz = fRoot.Size
             If sz.IsEmpty Then sz = ClientSize
-            Arrange(fRoot, New Rectangle(0, 0, sz.Width, sz.Height), True)
+            Arrange(fRoot, New Rectangle(0, 0, Math.Max(sz.Width, ClientSize.Width), sz.Height), True)
             Invalidate()
         End Sub
 
@@ -215,7 +220,8 @@ Namespace DevExpress.XtraLayout
                 Dim free = FreeBands(g.Items)
                 For Each c In g.Items
                     Dim up = Measure(free, 0, c.Location.Y)
-                    Arrange(c, New Rectangle(client.X + c.Location.X, client.Y + c.Location.Y - up, c.Size.Width, c.Size.Height - Shrink(c)), item.Shown AndAlso g.Expanded)
+                    Dim cr = Stretch(c, client.X + c.Location.X, client.Width - (r.Width - item.Size.Width), client.Width)
+                    Arrange(c, New Rectangle(cr.X, client.Y + c.Location.Y - up, cr.Y, c.Size.Height - Shrink(c)), item.Shown AndAlso g.Expanded)
                 Next
                 Return
             End If
@@ -242,10 +248,18 @@ Namespace DevExpress.XtraLayout
                     End Using
                 End If
                 For Each p In t.TabPages
-                    Arrange(p, New Rectangle(box.X + 3 + p.Location.X, box.Y + top + p.Location.Y, p.Size.Width, p.Size.Height), item.Shown AndAlso p Is sel)
+                    Arrange(p, New Rectangle(box.X + 3 + p.Location.X, box.Y + top + p.Location.Y, p.Size.Width + (r.Width - item.Size.Width), p.Size.Height), item.Shown AndAlso p Is sel)
                 Next
             End If
         End Sub
+
+        ''' <summary>Extra width (the control wider than the designer's layout) goes to items that reach the group's right edge; one held by MaxSize moves right instead.</summary>
+        Private Shared Function Stretch(c As BaseLayoutItem, x As Integer, designClientWidth As Integer, clientWidth As Integer) As Point
+            Dim dx = clientWidth - designClientWidth
+            If dx <= 0 OrElse c.Location.X + c.Size.Width < designClientWidth - 1 Then Return New Point(x, c.Size.Width)
+            If c.SizeConstraintsType = SizeConstraintsType.Custom AndAlso c.MaxSize.Width > 0 AndAlso c.MaxSize.Width <= c.Size.Width Then Return New Point(x + dx, c.Size.Width)
+            Return New Point(x, c.Size.Width + dx)
+        End Function
 
         ''' <summary>How much of the item's height hidden content frees (a hidden item frees all of it).</summary>
         Friend Function ShrinkOf(item As BaseLayoutItem) As Integer
