@@ -56,6 +56,7 @@ Namespace DevExpress.XtraLayout
         Private fPending As Boolean
         Private ReadOnly fTabRects As New List(Of Tuple(Of Rectangle, TabbedGroup, BaseLayoutItem))
         Private ReadOnly fButtonRects As New List(Of Tuple(Of Rectangle, BaseLayoutItem, Object))
+        Private ReadOnly fDisabledByGroup As New HashSet(Of Control)
 
         Public Event GroupBelnorexChanged As LayoutGroupEventHandler
 
@@ -327,7 +328,12 @@ Namespace DevExpress.XtraLayout
                 If Not p.Enabled Then enabled = False
                 p = p.Parent
             End While
-            If Not enabled Then ci.Control.Enabled = False
+            If Not enabled AndAlso ci.Control.Enabled Then
+                ci.Control.Enabled = False
+                fDisabledByGroup.Add(ci.Control)
+            ElseIf enabled AndAlso fDisabledByGroup.Remove(ci.Control) Then
+                ci.Control.Enabled = True
+            End If
         End Sub
 
         Private Function GroupClient(g As LayoutGroup, r As Rectangle) As Rectangle
