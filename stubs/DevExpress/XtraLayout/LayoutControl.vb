@@ -234,19 +234,17 @@ Namespace DevExpress.XtraLayout
                 Dim sel = t.SelectedTabPage
                 If item.Shown AndAlso t.HeaderShown() Then
                     Dim x = box.X
-                    Using gr = CreateGraphics()
-                        For Each p In t.VisiblePages()
-                            Dim w = CInt(gr.MeasureString(p.DisplayText(), Font).Width) + 16
-                            fTabRects.Add(Tuple.Create(New Rectangle(x, box.Y, w, TabHeader), t, p))
-                            x += w
-                        Next
-                        Dim bx = box.Right
-                        For Each b In t.CustomHeaderButtons.Where(Function(cb) cb.Visible).Reverse()
-                            Dim bw = CInt(gr.MeasureString(If(b.Caption, ""), Font).Width) + 12
-                            bx -= bw
-                            fButtonRects.Add(Tuple.Create(New Rectangle(bx, box.Y + 1, bw, TabHeader - 2), item, CObj(b)))
-                        Next
-                    End Using
+                    For Each p In t.VisiblePages()
+                        Dim w = TextRenderer.MeasureText(p.DisplayText(), Font).Width + 16
+                        fTabRects.Add(Tuple.Create(New Rectangle(x, box.Y, w, TabHeader), t, p))
+                        x += w
+                    Next
+                    Dim bx = box.Right
+                    For Each b In t.CustomHeaderButtons.Where(Function(cb) cb.Visible).Reverse()
+                        Dim bw = TextRenderer.MeasureText(If(b.Caption, ""), Font).Width + 12
+                        bx -= bw
+                        fButtonRects.Add(Tuple.Create(New Rectangle(bx, box.Y + 1, bw, TabHeader - 2), item, CObj(b)))
+                    Next
                 End If
                 For Each p In t.TabPages
                     Arrange(p, New Rectangle(box.X + 3 + p.Location.X, box.Y + top + p.Location.Y, p.Size.Width + (r.Width - item.Size.Width), p.Size.Height), item.Shown AndAlso p Is sel)
