@@ -265,9 +265,17 @@ Namespace DevExpress.XtraBars.Navigation
             Invalidate()
         End Sub
 
-        Protected Overrides Sub OnResize(e As EventArgs)
-            MyBase.OnResize(e)
-            LayoutPages()
+        Private fArranging As Boolean
+
+        Protected Overrides Sub OnLayout(e As LayoutEventArgs)
+            MyBase.OnLayout(e)
+            If fArranging Then Return
+            fArranging = True
+            Try
+                LayoutPages()
+            Finally
+                fArranging = False
+            End Try
         End Sub
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)

@@ -170,13 +170,26 @@ Namespace DevExpress.XtraLayout
             RequestLayout()
         End Sub
 
+        ''' <summary>Placing runs again after any layout pass (form scaling moves the controls).</summary>
         Protected Overrides Sub OnLayout(e As LayoutEventArgs)
             MyBase.OnLayout(e)
-            If fLock = 0 AndAlso fPending Then RequestLayout()
+            If fLock = 0 AndAlso Not fArranging Then RequestLayout()
         End Sub
 
 #Region "Arranging"
+        Private fArranging As Boolean
+
         Private Sub ArrangeItems()
+            If fArranging Then Return
+            fArranging = True
+            Try
+                ArrangeAll()
+            Finally
+                fArranging = False
+            End Try
+        End Sub
+
+        Private Sub ArrangeAll()
             fTabRects.Clear()
             fButtonRects.Clear()
             If fRoot Is Nothing Then Return

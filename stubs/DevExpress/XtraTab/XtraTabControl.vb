@@ -240,9 +240,17 @@ Namespace DevExpress.XtraTab
             Invalidate()
         End Sub
 
-        Protected Overrides Sub OnResize(e As EventArgs)
-            MyBase.OnResize(e)
-            LayoutPages()
+        Private fArranging As Boolean
+
+        Protected Overrides Sub OnLayout(e As LayoutEventArgs)
+            MyBase.OnLayout(e)
+            If fArranging Then Return
+            fArranging = True
+            Try
+                LayoutPages()
+            Finally
+                fArranging = False
+            End Try
         End Sub
 
         Protected Overrides Sub OnControlAdded(e As ControlEventArgs)

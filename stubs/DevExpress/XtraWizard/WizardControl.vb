@@ -481,9 +481,17 @@ Namespace DevExpress.XtraWizard
             Invalidate()
         End Sub
 
-        Protected Overrides Sub OnResize(e As EventArgs)
-            MyBase.OnResize(e)
-            LayoutWizard()
+        Private fArranging As Boolean
+
+        Protected Overrides Sub OnLayout(e As LayoutEventArgs)
+            MyBase.OnLayout(e)
+            If fArranging Then Return
+            fArranging = True
+            Try
+                LayoutWizard()
+            Finally
+                fArranging = False
+            End Try
         End Sub
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
