@@ -179,6 +179,7 @@ Namespace DevExpress.XtraBars
                 If TypeOf dock Is StandaloneBarDockControl Then Strip.Dock = System.Windows.Forms.DockStyle.Fill
                 Strip.Text = Text
                 Strip.Tag = Me
+                Strip.Font = If(fManager.Form?.Font, Control.DefaultFont)
             End If
             If Strip.Parent IsNot dock Then dock.Controls.Add(Strip)
             dock.OrderStrips()
