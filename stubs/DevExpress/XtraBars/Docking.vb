@@ -180,6 +180,7 @@ Namespace DevExpress.XtraBars.Docking
         End Sub
 
         Public Shadows Sub Show()
+            If fManager IsNot Nothing AndAlso fManager.ClosedPanels.Contains(Me) Then fManager.RestorePanel(Me)
             If fVisibility = DockVisibility.Hidden Then Visibility = DockVisibility.Visible
             If fVisibility = DockVisibility.AutoHide Then ShowSliding()
             fFloat?.Show()
@@ -190,19 +191,20 @@ Namespace DevExpress.XtraBars.Docking
             Visibility = DockVisibility.Hidden
         End Sub
 
-        ''' <summary>Closes the panel unless a ClosingPanel handler cancels; a closed panel leaves its manager.</summary>
+        ''' <summary>Closes the panel unless a ClosingPanel handler cancels: it leaves the manager's Panels for ClosedPanels until shown again.</summary>
         Public Sub Close()
             Dim e As New DockPanelCancelEventArgs(Me)
             RaiseEvent ClosingPanel(Me, e)
             If Not e.Cancel AndAlso fManager IsNot Nothing Then fManager.RaiseClosingPanel(e)
             If e.Cancel Then Return
+            fVisibility = DockVisibility.Hidden
             Dim m = fManager
             m?.RemovePanel(Me)
+            m?.ClosedPanels.Add(Me)
             Parent?.Controls.Remove(Me)
-            fFloat?.Close()
+            fFloat?.Hide()
             RaiseEvent ClosedPanel(Me, New DockPanelEventArgs(Me))
             m?.RaiseClosedPanel(Me)
-            Dispose()
         End Sub
 
         Protected Overrides Sub OnTextChanged(e As EventArgs)
@@ -313,8 +315,16 @@ Namespace DevExpress.XtraBars.Docking
             Return AddPanel(DockingStyle.Float, p)
         End Function
 
+        Public ReadOnly Property ClosedPanels As New List(Of DockPanel)
+
+        Friend Sub RestorePanel(panel As DockPanel)
+            ClosedPanels.Remove(panel)
+            If Not fPanels.Contains(panel) Then fPanels.Add(panel)
+        End Sub
+
         Public Sub RemovePanel(panel As DockPanel)
             fPanels.Remove(panel)
+            ClosedPanels.Remove(panel)
             If fActive Is panel Then fActive = Nothing
         End Sub
 
