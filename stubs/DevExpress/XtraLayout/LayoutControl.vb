@@ -459,7 +459,14 @@ Namespace DevExpress.XtraLayout
                     g.FillRectangle(SystemBrushes.ControlLight, hr)
                     Dim caption = If(grp.BelnorexButtonVisible, If(grp.Expanded, "▾ ", "▸ "), "") & grp.DisplayText()
                     Dim a = grp.AppearanceItemCaption
-                    TextRenderer.DrawText(g, caption, If(a.Options.UseFont, a.Font, New Font(Font, FontStyle.Bold)), New Rectangle(hr.X + 4, hr.Y, hr.Width - 8, hr.Height), If(a.ForeColor.IsEmpty, ForeColor, a.ForeColor), TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis Or TextFormatFlags.NoPrefix)
+                    Dim tx = hr.X + 4
+                    Dim img = grp.CaptionImageOptions.Image
+                    If img Is Nothing AndAlso grp.CaptionImageOptions.SvgImage IsNot Nothing Then img = grp.CaptionImageOptions.SvgImage.Render(If(grp.CaptionImageOptions.SvgImageSize.IsEmpty, New Size(16, 16), grp.CaptionImageOptions.SvgImageSize))
+                    If img IsNot Nothing Then
+                        g.DrawImage(img, tx, hr.Y + 2, 16, 16)
+                        tx += 20
+                    End If
+                    TextRenderer.DrawText(g, caption, If(a.Options.UseFont, a.Font, New Font(Font, FontStyle.Bold)), New Rectangle(tx, hr.Y, hr.Right - tx - 4, hr.Height), If(a.ForeColor.IsEmpty, ForeColor, a.ForeColor), TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis Or TextFormatFlags.NoPrefix)
                 End If
             End If
             Dim t = TryCast(item, TabbedGroup)
@@ -517,8 +524,65 @@ Namespace DevExpress.XtraLayout
             Invalidate()
         End Sub
 
+        Private fSplitter As SplitterItem
+        Private fSplitFrom As Point
+
+        Private Shared Function IsVerticalSplitter(s As SplitterItem) As Boolean
+            Return s.Size.Height >= s.Size.Width
+        End Function
+
+        ''' <summary>Moves a splitter by d: items that end at it grow, items that start after it move and shrink.</summary>
+        Private Sub MoveSplitter(s As SplitterItem, d As Integer)
+            Dim g = s.Parent
+            If g Is Nothing OrElse d = 0 Then Return
+            Dim vert = IsVerticalSplitter(s)
+            Dim before = g.Items.Where(Function(i) i IsNot s AndAlso If(vert, i.Location.X + i.Size.Width = s.Location.X, i.Location.Y + i.Size.Height = s.Location.Y)).ToList()
+            Dim after = g.Items.Where(Function(i) i IsNot s AndAlso If(vert, i.Location.X = s.Location.X + s.Size.Width, i.Location.Y = s.Location.Y + s.Size.Height)).ToList()
+            If before.Any(Function(i) If(vert, i.Size.Width, i.Size.Height) + d < 20) OrElse after.Any(Function(i) If(vert, i.Size.Width, i.Size.Height) - d < 20) Then Return
+            BeginUpdate()
+            For Each i In before
+                i.Size = If(vert, New Size(i.Size.Width + d, i.Size.Height), New Size(i.Size.Width, i.Size.Height + d))
+            Next
+            For Each i In after.Concat({s})
+                i.Location = If(vert, New Point(i.Location.X + d, i.Location.Y), New Point(i.Location.X, i.Location.Y + d))
+            Next
+            For Each i In after
+                i.Size = If(vert, New Size(i.Size.Width - d, i.Size.Height), New Size(i.Size.Width, i.Size.Height - d))
+            Next
+            EndUpdate()
+        End Sub
+
+        Private fSplitCursor As Boolean
+
+        Protected Overrides Sub OnMouseMove(e As MouseEventArgs)
+            If fSplitter IsNot Nothing Then
+                Dim d = If(IsVerticalSplitter(fSplitter), e.X - fSplitFrom.X, e.Y - fSplitFrom.Y)
+                Dim before = fSplitter.Location
+                MoveSplitter(fSplitter, d)
+                If fSplitter.Location <> before Then fSplitFrom = e.Location
+            Else
+                Dim sp = TryCast(CalcHitInfo(e.Location).Item, SplitterItem)
+                If sp IsNot Nothing Then
+                    Cursor = If(IsVerticalSplitter(sp), Cursors.VSplit, Cursors.HSplit)
+                    fSplitCursor = True
+                ElseIf fSplitCursor Then
+                    Cursor = Cursors.Default
+                    fSplitCursor = False
+                End If
+            End If
+            MyBase.OnMouseMove(e)
+        End Sub
+
+        Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
+            MyBase.OnMouseUp(e)
+            fSplitter = Nothing
+        End Sub
+
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
             MyBase.OnMouseDown(e)
+            fSplitter = TryCast(CalcHitInfo(e.Location).Item, SplitterItem)
+            fSplitFrom = e.Location
+            If fSplitter IsNot Nothing Then Return
             For Each br In fButtonRects
                 If br.Item1.Contains(e.Location) Then
                     PressHeaderButton(br.Item2, br.Item3)
