@@ -184,6 +184,7 @@ Namespace DevExpress.XtraBars.Navigation
         End Sub
 
         Protected Overrides Sub InsertItem(index As Integer, item As NavigationPageBase)
+            If Contains(item) Then Return
             MyBase.InsertItem(index, item)
             Owner.OnPageAdded(item)
         End Sub

@@ -130,6 +130,7 @@ Namespace DevExpress.XtraTab
         End Function
 
         Protected Overrides Sub InsertItem(index As Integer, item As XtraTabPage)
+            If Contains(item) Then Return
             MyBase.InsertItem(index, item)
             If item.Parent IsNot fOwner Then fOwner.Controls.Add(item)
             fOwner.LayoutPages()

@@ -200,6 +200,7 @@ Namespace DevExpress.XtraWizard
         End Sub
 
         Protected Overrides Sub InsertItem(index As Integer, item As BaseWizardPage)
+            If Contains(item) Then Return
             MyBase.InsertItem(index, item)
             If item.Parent IsNot fOwner Then fOwner.Controls.Add(item)
             fOwner.LayoutWizard()
