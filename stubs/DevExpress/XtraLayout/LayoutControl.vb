@@ -56,6 +56,7 @@ Namespace DevExpress.XtraLayout
         Private fPending As Boolean
         Private ReadOnly fTabRects As New List(Of Tuple(Of Rectangle, TabbedGroup, BaseLayoutItem))
         Private ReadOnly fButtonRects As New List(Of Tuple(Of Rectangle, BaseLayoutItem, Object))
+        Private ReadOnly fDisabledByGroup As New HashSet(Of Control)
 
         Public Event GroupBelnorexChanged As LayoutGroupEventHandler
 
@@ -154,6 +155,11 @@ Namespace DevExpress.XtraLayout
             Return Items.OfType(Of LayoutControlItem)().FirstOrDefault(Function(i) i.Control Is control)
         End Function
 
+        Protected Overrides Sub OnResize(e As EventArgs)
+            MyBase.OnResize(e)
+            If fRoot IsNot Nothing AndAlso IsHandleCreated Then RequestLayout()
+        End Sub
+
         Protected Overrides Sub OnVisibleChanged(e As EventArgs)
             MyBase.OnVisibleChanged(e)
             If Visible Then RequestLayout()
@@ -164,13 +170,26 @@ Namespace DevExpress.XtraLayout
             RequestLayout()
         End Sub
 
+        ''' <summary>Placing runs again after any layout pass (form scaling moves the controls).</summary>
         Protected Overrides Sub OnLayout(e As LayoutEventArgs)
             MyBase.OnLayout(e)
-            If fLock = 0 AndAlso fPending Then RequestLayout()
+            If fLock = 0 AndAlso Not fArranging Then RequestLayout()
         End Sub
 
 #Region "Arranging"
+        Private fArranging As Boolean
+
         Private Sub ArrangeItems()
+            If fArranging Then Return
+            fArranging = True
+            Try
+                ArrangeAll()
+            Finally
+                fArranging = False
+            End Try
+        End Sub
+
+        Private Sub ArrangeAll()
             fTabRects.Clear()
             fButtonRects.Clear()
             If fRoot Is Nothing Then Return
@@ -181,7 +200,7 @@ Namespace DevExpress.XtraLayout
             Next
             Dim sz = fRoot.Size
             If sz.IsEmpty Then sz = ClientSize
-            Arrange(fRoot, New Rectangle(0, 0, sz.Width, sz.Height), True)
+            Arrange(fRoot, New Rectangle(0, 0, Math.Max(sz.Width, ClientSize.Width), sz.Height), True)
             Invalidate()
         End Sub
 
@@ -215,7 +234,8 @@ Namespace DevExpress.XtraLayout
                 Dim free = FreeBands(g.Items)
                 For Each c In g.Items
                     Dim up = Measure(free, 0, c.Location.Y)
-                    Arrange(c, New Rectangle(client.X + c.Location.X, client.Y + c.Location.Y - up, c.Size.Width, c.Size.Height - Shrink(c)), item.Shown AndAlso g.Expanded)
+                    Dim cr = Stretch(c, client.X + c.Location.X, client.Width - (r.Width - item.Size.Width), client.Width)
+                    Arrange(c, New Rectangle(cr.X, client.Y + c.Location.Y - up, cr.Y, c.Size.Height - Shrink(c)), item.Shown AndAlso g.Expanded)
                 Next
                 Return
             End If
@@ -227,25 +247,31 @@ Namespace DevExpress.XtraLayout
                 Dim sel = t.SelectedTabPage
                 If item.Shown AndAlso t.HeaderShown() Then
                     Dim x = box.X
-                    Using gr = CreateGraphics()
-                        For Each p In t.VisiblePages()
-                            Dim w = CInt(gr.MeasureString(p.DisplayText(), Font).Width) + 16
-                            fTabRects.Add(Tuple.Create(New Rectangle(x, box.Y, w, TabHeader), t, p))
-                            x += w
-                        Next
-                        Dim bx = box.Right
-                        For Each b In t.CustomHeaderButtons.Where(Function(cb) cb.Visible).Reverse()
-                            Dim bw = CInt(gr.MeasureString(If(b.Caption, ""), Font).Width) + 12
-                            bx -= bw
-                            fButtonRects.Add(Tuple.Create(New Rectangle(bx, box.Y + 1, bw, TabHeader - 2), item, CObj(b)))
-                        Next
-                    End Using
+                    For Each p In t.VisiblePages()
+                        Dim w = TextRenderer.MeasureText(p.DisplayText(), Font).Width + 16
+                        fTabRects.Add(Tuple.Create(New Rectangle(x, box.Y, w, TabHeader), t, p))
+                        x += w
+                    Next
+                    Dim bx = box.Right
+                    For Each b In t.CustomHeaderButtons.Where(Function(cb) cb.Visible).Reverse()
+                        Dim bw = TextRenderer.MeasureText(If(b.Caption, ""), Font).Width + 12
+                        bx -= bw
+                        fButtonRects.Add(Tuple.Create(New Rectangle(bx, box.Y + 1, bw, TabHeader - 2), item, CObj(b)))
+                    Next
                 End If
                 For Each p In t.TabPages
-                    Arrange(p, New Rectangle(box.X + 3 + p.Location.X, box.Y + top + p.Location.Y, p.Size.Width, p.Size.Height), item.Shown AndAlso p Is sel)
+                    Arrange(p, New Rectangle(box.X + 3 + p.Location.X, box.Y + top + p.Location.Y, p.Size.Width + (r.Width - item.Size.Width), p.Size.Height), item.Shown AndAlso p Is sel)
                 Next
             End If
         End Sub
+
+        ''' <summary>Extra width (the control wider than the designer's layout) goes to items that reach the group's right edge; one held by MaxSize moves right instead.</summary>
+        Private Shared Function Stretch(c As BaseLayoutItem, x As Integer, designClientWidth As Integer, clientWidth As Integer) As Point
+            Dim dx = clientWidth - designClientWidth
+            If dx <= 0 OrElse c.Location.X + c.Size.Width < designClientWidth - 1 Then Return New Point(x, c.Size.Width)
+            If c.SizeConstraintsType = SizeConstraintsType.Custom AndAlso c.MaxSize.Width > 0 AndAlso c.MaxSize.Width <= c.Size.Width Then Return New Point(x + dx, c.Size.Width)
+            Return New Point(x, c.Size.Width + dx)
+        End Function
 
         ''' <summary>How much of the item's height hidden content frees (a hidden item frees all of it).</summary>
         Friend Function ShrinkOf(item As BaseLayoutItem) As Integer
@@ -313,7 +339,12 @@ Namespace DevExpress.XtraLayout
                 If Not p.Enabled Then enabled = False
                 p = p.Parent
             End While
-            If Not enabled Then ci.Control.Enabled = False
+            If Not enabled AndAlso ci.Control.Enabled Then
+                ci.Control.Enabled = False
+                fDisabledByGroup.Add(ci.Control)
+            ElseIf enabled AndAlso fDisabledByGroup.Remove(ci.Control) Then
+                ci.Control.Enabled = True
+            End If
         End Sub
 
         Private Function GroupClient(g As LayoutGroup, r As Rectangle) As Rectangle
@@ -428,7 +459,14 @@ Namespace DevExpress.XtraLayout
                     g.FillRectangle(SystemBrushes.ControlLight, hr)
                     Dim caption = If(grp.BelnorexButtonVisible, If(grp.Expanded, "▾ ", "▸ "), "") & grp.DisplayText()
                     Dim a = grp.AppearanceItemCaption
-                    TextRenderer.DrawText(g, caption, If(a.Options.UseFont, a.Font, New Font(Font, FontStyle.Bold)), New Rectangle(hr.X + 4, hr.Y, hr.Width - 8, hr.Height), If(a.ForeColor.IsEmpty, ForeColor, a.ForeColor), TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis Or TextFormatFlags.NoPrefix)
+                    Dim tx = hr.X + 4
+                    Dim img = grp.CaptionImageOptions.Image
+                    If img Is Nothing AndAlso grp.CaptionImageOptions.SvgImage IsNot Nothing Then img = grp.CaptionImageOptions.SvgImage.Render(If(grp.CaptionImageOptions.SvgImageSize.IsEmpty, New Size(16, 16), grp.CaptionImageOptions.SvgImageSize))
+                    If img IsNot Nothing Then
+                        g.DrawImage(img, tx, hr.Y + 2, 16, 16)
+                        tx += 20
+                    End If
+                    TextRenderer.DrawText(g, caption, If(a.Options.UseFont, a.Font, New Font(Font, FontStyle.Bold)), New Rectangle(tx, hr.Y, hr.Right - tx - 4, hr.Height), If(a.ForeColor.IsEmpty, ForeColor, a.ForeColor), TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis Or TextFormatFlags.NoPrefix)
                 End If
             End If
             Dim t = TryCast(item, TabbedGroup)
@@ -486,8 +524,65 @@ Namespace DevExpress.XtraLayout
             Invalidate()
         End Sub
 
+        Private fSplitter As SplitterItem
+        Private fSplitFrom As Point
+
+        Private Shared Function IsVerticalSplitter(s As SplitterItem) As Boolean
+            Return s.Size.Height >= s.Size.Width
+        End Function
+
+        ''' <summary>Moves a splitter by d: items that end at it grow, items that start after it move and shrink.</summary>
+        Private Sub MoveSplitter(s As SplitterItem, d As Integer)
+            Dim g = s.Parent
+            If g Is Nothing OrElse d = 0 Then Return
+            Dim vert = IsVerticalSplitter(s)
+            Dim before = g.Items.Where(Function(i) i IsNot s AndAlso If(vert, i.Location.X + i.Size.Width = s.Location.X, i.Location.Y + i.Size.Height = s.Location.Y)).ToList()
+            Dim after = g.Items.Where(Function(i) i IsNot s AndAlso If(vert, i.Location.X = s.Location.X + s.Size.Width, i.Location.Y = s.Location.Y + s.Size.Height)).ToList()
+            If before.Any(Function(i) If(vert, i.Size.Width, i.Size.Height) + d < 20) OrElse after.Any(Function(i) If(vert, i.Size.Width, i.Size.Height) - d < 20) Then Return
+            BeginUpdate()
+            For Each i In before
+                i.Size = If(vert, New Size(i.Size.Width + d, i.Size.Height), New Size(i.Size.Width, i.Size.Height + d))
+            Next
+            For Each i In after.Concat({s})
+                i.Location = If(vert, New Point(i.Location.X + d, i.Location.Y), New Point(i.Location.X, i.Location.Y + d))
+            Next
+            For Each i In after
+                i.Size = If(vert, New Size(i.Size.Width - d, i.Size.Height), New Size(i.Size.Width, i.Size.Height - d))
+            Next
+            EndUpdate()
+        End Sub
+
+        Private fSplitCursor As Boolean
+
+        Protected Overrides Sub OnMouseMove(e As MouseEventArgs)
+            If fSplitter IsNot Nothing Then
+                Dim d = If(IsVerticalSplitter(fSplitter), e.X - fSplitFrom.X, e.Y - fSplitFrom.Y)
+                Dim before = fSplitter.Location
+                MoveSplitter(fSplitter, d)
+                If fSplitter.Location <> before Then fSplitFrom = e.Location
+            Else
+                Dim sp = TryCast(CalcHitInfo(e.Location).Item, SplitterItem)
+                If sp IsNot Nothing Then
+                    Cursor = If(IsVerticalSplitter(sp), Cursors.VSplit, Cursors.HSplit)
+                    fSplitCursor = True
+                ElseIf fSplitCursor Then
+                    Cursor = Cursors.Default
+                    fSplitCursor = False
+                End If
+            End If
+            MyBase.OnMouseMove(e)
+        End Sub
+
+        Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
+            MyBase.OnMouseUp(e)
+            fSplitter = Nothing
+        End Sub
+
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
             MyBase.OnMouseDown(e)
+            fSplitter = TryCast(CalcHitInfo(e.Location).Item, SplitterItem)
+            fSplitFrom = e.Location
+            If fSplitter IsNot Nothing Then Return
             For Each br In fButtonRects
                 If br.Item1.Contains(e.Location) Then
                     PressHeaderButton(br.Item2, br.Item3)

@@ -130,6 +130,7 @@ Namespace DevExpress.XtraTab
         End Function
 
         Protected Overrides Sub InsertItem(index As Integer, item As XtraTabPage)
+            If Contains(item) Then Return
             MyBase.InsertItem(index, item)
             If item.Parent IsNot fOwner Then fOwner.Controls.Add(item)
             fOwner.LayoutPages()
@@ -240,9 +241,17 @@ Namespace DevExpress.XtraTab
             Invalidate()
         End Sub
 
-        Protected Overrides Sub OnResize(e As EventArgs)
-            MyBase.OnResize(e)
-            LayoutPages()
+        Private fArranging As Boolean
+
+        Protected Overrides Sub OnLayout(e As LayoutEventArgs)
+            MyBase.OnLayout(e)
+            If fArranging Then Return
+            fArranging = True
+            Try
+                LayoutPages()
+            Finally
+                fArranging = False
+            End Try
         End Sub
 
         Protected Overrides Sub OnControlAdded(e As ControlEventArgs)
