@@ -140,7 +140,20 @@ Namespace DevExpress.XtraEditors
         Inherits Control
 
         Private fToolTip As String = String.Empty
-        Private Shared ReadOnly fSharedTip As New System.Windows.Forms.ToolTip
+        Private fTip As System.Windows.Forms.ToolTip
+
+        Private Sub SetTipText(text As String)
+            If fTip Is Nothing Then
+                If String.IsNullOrEmpty(text) Then Return
+                fTip = New System.Windows.Forms.ToolTip
+            End If
+            fTip.SetToolTip(Me, text)
+        End Sub
+
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing AndAlso fTip IsNot Nothing Then fTip.Dispose() : fTip = Nothing
+            MyBase.Dispose(disposing)
+        End Sub
 
         Public Sub New()
             LookAndFeel = New UserLookAndFeel(Me)
@@ -158,7 +171,7 @@ Namespace DevExpress.XtraEditors
             End Get
             Set(value As String)
                 fToolTip = If(value, String.Empty)
-                fSharedTip.SetToolTip(Me, fToolTip)
+                SetTipText(fToolTip)
             End Set
         End Property
 
@@ -168,7 +181,7 @@ Namespace DevExpress.XtraEditors
             End Get
             Set(value As SuperToolTip)
                 fSuperTip = value
-                If value IsNot Nothing Then fSharedTip.SetToolTip(Me, value.ToString())
+                If value IsNot Nothing Then SetTipText(value.ToString())
             End Set
         End Property
         Private fSuperTip As SuperToolTip
@@ -199,7 +212,8 @@ Namespace DevExpress.XtraEditors
         End Sub
 
         Protected Overridable Sub OnAppearanceChanged()
-            If Not Appearance.GetBackColor().IsEmpty Then MyBase.BackColor = Appearance.GetBackColor()
+            Dim back = Appearance.GetBackColor()
+            If Not back.IsEmpty AndAlso (back.A = 255 OrElse GetStyle(ControlStyles.SupportsTransparentBackColor)) Then MyBase.BackColor = back
             If Not Appearance.ForeColor.IsEmpty Then MyBase.ForeColor = Appearance.ForeColor
             If Appearance.Options.UseFont Then MyBase.Font = Appearance.Font
             Invalidate()
@@ -291,6 +305,8 @@ Namespace DevExpress.XtraEditors
 
         Private Sub AdjustSize()
             If fAutoSizeMode = LabelAutoSizeMode.None OrElse Dock = DockStyle.Fill Then Return
+            ' A layout control sizes its labels itself.
+            If StyleController IsNot Nothing AndAlso fAutoSizeMode = LabelAutoSizeMode.Default Then Return
             Dim s = GetPreferredSize(Size)
             If fAutoSizeMode = LabelAutoSizeMode.Vertical Then s.Width = Width
             Size = s
@@ -570,7 +586,8 @@ Namespace DevExpress.XtraEditors
             LookAndFeel = New UserLookAndFeel(Me)
             MyBase.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
             AddHandler Appearance.Changed, Sub()
-                                               If Not Appearance.GetBackColor().IsEmpty Then BackColor = Appearance.GetBackColor()
+                                               Dim back = Appearance.GetBackColor()
+                                               If Not back.IsEmpty AndAlso (back.A = 255 OrElse GetStyle(ControlStyles.SupportsTransparentBackColor)) Then BackColor = back
                                                If Not Appearance.ForeColor.IsEmpty Then ForeColor = Appearance.ForeColor
                                                If Appearance.Options.UseFont Then Font = Appearance.Font
                                                Invalidate()

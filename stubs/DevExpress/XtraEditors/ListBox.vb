@@ -111,6 +111,12 @@ Namespace DevExpress.XtraEditors
             AddHandler fList.DoubleClick, Sub(s, e) OnDoubleClick(e)
         End Sub
 
+        Protected Overrides ReadOnly Property DefaultSize As Size
+            Get
+                Return New Size(120, 95)
+            End Get
+        End Property
+
         Protected Overridable Function CreateList() As ListBox
             Return New ListBox
         End Function
@@ -165,11 +171,16 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
 
+        Private fSelectionMode As SelectionMode = SelectionMode.One
+
+        ''' <summary>The selection mode (a checked list selects one item at a time; its checks are the multiple choice).</summary>
         Public Property SelectionMode As SelectionMode
             Get
-                Return fList.SelectionMode
+                Return fSelectionMode
             End Get
             Set(value As SelectionMode)
+                fSelectionMode = value
+                If TypeOf fList Is CheckedListBox AndAlso value <> SelectionMode.None Then value = SelectionMode.One
                 fList.SelectionMode = value
             End Set
         End Property
