@@ -547,7 +547,12 @@ Namespace DevExpress.Xpo
             End Try
         End Function
 
-        Public ReadOnly Property Count As Integer Implements ICollection.Count
+        ''' <summary>A method, as the code calls it as a statement to load the view ("view.Count()").</summary>
+        Public Function Count() As Integer
+            Return Rows.Count
+        End Function
+
+        Private ReadOnly Property ICollection_Count As Integer Implements ICollection.Count
             Get
                 Return Rows.Count
             End Get

@@ -1,0 +1,116 @@
+Imports System.Threading
+Imports Belnorex.Communication
+Imports Belnorex.Data
+Imports Belnorex.Data.Objects
+Imports Belnorex.xUi
+
+''' <summary>The routes of the program's form handler, each with the seed data in a fresh data file.</summary>
+Public Class FormHandlerTests
+    Inherits DataTestBase
+
+    Private ReadOnly Handler As New FormHandler
+
+    Public Sub New()
+        DataModule.SignIn("admin")
+        CommunicationModule.Connect(DataModule.CurrentUserId, "admin", "Alex Admin")
+        DefaultFormHandler.RegisterHandler(Handler)
+    End Sub
+
+    ''' <summary>A form any test can open by type.</summary>
+    Public Class PlainForm
+        Inherits Form
+    End Class
+
+    ''' <summary>Lets the form's message loop run until the condition holds (10 s at most).</summary>
+    Private Shared Sub WaitFor(condition As Func(Of Boolean))
+        Dim until = Date.Now.AddSeconds(10)
+        Do Until condition() OrElse Date.Now > until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        Assert.True(condition(), "timed out")
+    End Sub
+
+    Private Shared Function Loaded(f As Form) As BaseObject
+        Dim detail = DirectCast(f, IDetailForm)
+        WaitFor(Function() detail.DetailItem IsNot Nothing)
+        Return detail.DetailItem
+    End Function
+
+    Private Sub CloseAll()
+        For Each f In Handler.OpenForms.ToList
+            If TypeOf f Is IDetailForm Then DirectCast(f, IDetailForm).IgnoreChangesOnClose = True
+            f.Close()
+            f.Dispose()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ADetailFormOpensByIdAndIsBroughtForwardWhenOpenedAgain()
+        RunSta(Sub()
+                   Dim f = Handler.OpenDetailForm(Of Entity)(42)
+                   Dim client = DirectCast(Loaded(f), Entity)
+                   Assert.Equal("Harbour Cafe", client.TradingName)
+                   Assert.Same(f, Handler.OpenDetailForm(Of Entity)(42))
+                   Assert.Single(Handler.OpenForms.OfType(Of IDetailForm))
+                   CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ADetailFormOpensOnARecordItIsHanded()
+        RunSta(Sub()
+                   Using s = DataModule.CreateSession()
+                       Dim sale = s.GetObjectByKey(Of Sale)(73)
+                       Dim f = Handler.OpenDetailForm(sale)
+                       Assert.Same(sale, Loaded(f))
+                       Assert.Equal(73, DirectCast(f, IDetailForm).GetId())
+                       CloseAll()
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ANestedFormCommitsIntoItsParentOrRollsBack()
+        RunSta(Sub()
+                   Dim parent As New BaseForm
+                   Dim plan = parent.Session.GetObjectByKey(Of CallPlan)(96)
+                   Dim child = DirectCast(Handler.OpenNestedDetailForm(plan, parent), BaseDetailForm)
+                   Dim nested = DirectCast(Loaded(child), CallPlan)
+                   Assert.NotSame(plan, nested)
+                   nested.ProductDescription = "Saved in the child"
+                   Assert.True(child.Save())
+                   Assert.Equal("Saved in the child", plan.ProductDescription)
+
+                   nested.ProductDescription = "Dropped"
+                   child.Cancel()
+                   Assert.Equal("Saved in the child", plan.ProductDescription)
+                   Assert.Contains(child, parent.ChildForms)
+                   CloseAll()
+                   parent.Dispose()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ASingleInstanceFormIsActivatedInsteadOfOpenedTwice()
+        RunSta(Sub()
+                   Dim first = Handler.OpenForm(Of PlainForm)(True)
+                   Dim second = Handler.OpenForm(Of PlainForm)(True)
+                   Assert.Same(first, second)
+                   Assert.Single(Handler.OpenForms.OfType(Of PlainForm))
+                   CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AMonitorOpensByRecordTypeOnce()
+        RunSta(Sub()
+                   Handler.OpenMonitor(Of Sale)()
+                   Handler.OpenMonitor(Of Sale)()
+                   Dim monitor = Handler.OpenForms.OfType(Of BaseMonitor).Single()
+                   Assert.Equal(GetType(Sale), monitor.MonitorType())
+                   CloseAll()
+               End Sub)
+    End Sub
+
+End Class
