@@ -18,7 +18,7 @@ Public Class RecordMonitor
     Friend WithEvents FilterList As BelnorexFilterList
     Friend WithEvents FilterDetail As BelnorexFilterDetail
     Friend WithEvents FilterControl As BelnorexFilterControl
-    Friend WithEvents PivotGrid As BelnorexPivotGrid
+    Friend PivotGrid As Control
     Private ListField As OperandProperty
 
     Public Sub New()
@@ -35,7 +35,8 @@ Public Class RecordMonitor
         FilterList = New BelnorexFilterList With {.Name = "FilterList", .Dock = DockStyle.Top, .Height = 160}
         FilterDetail = New BelnorexFilterDetail With {.Name = "FilterDetail", .Dock = DockStyle.Top}
         FilterControl = New BelnorexFilterControl With {.Name = "FilterControl", .Dock = DockStyle.Fill}
-        PivotGrid = New BelnorexPivotGrid With {.Name = "PivotGrid", .Height = 500}
+        PivotGrid = NewControl("BelnorexPivotGrid")
+        PivotGrid.Height = 500
         Dim filters As New Panel With {.Name = "pnlFilters", .Dock = DockStyle.Left, .Width = 260}
         filters.Controls.AddRange({FilterControl, FilterDetail, FilterList, FilterDate})
         Controls.Add(filters)
@@ -72,7 +73,7 @@ Public Class RecordMonitor
     End Function
 
     Public Overrides Sub FormLoaded()
-        PivotGrid.GridCustomisation = GridCustomisation
+        SetMember(PivotGrid, "GridCustomisation", GridCustomisation)
     End Sub
 
 End Class

@@ -1,5 +1,4 @@
 Imports DevExpress.Xpo
-Imports DevExpress.XtraLayout
 Imports Belnorex.Actions
 Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
@@ -8,18 +7,18 @@ Imports Belnorex.xUi
 Public Class frmClient
     Inherits BaseDetailForm
 
-    Friend WithEvents ClientView As BelnorexClientView
-    Friend WithEvents Address As BelnorexAddress
-    Friend WithEvents TBSPTLink As TBSPTLinkEdit
-    Friend WithEvents GridContact As BelnorexGridContact
-    Friend WithEvents GridAsset As BelnorexGridAsset
-    Friend WithEvents GridRemoteAccess As BelnorexGridClientRemoteAccess
-    Friend WithEvents GridSiteNote As BelnorexGridClientSiteNote
-    Friend WithEvents GridInterestLevels As BelnorexGridInterestLevels
-    Friend WithEvents GridSaleMonitor As BelnorexGridSaleMonitor
-    Friend WithEvents ClientPart As BelnorexClientPart
-    Friend WithEvents GridNoteList As BelnorexGridNoteList
-    Friend WithEvents GridAttachment As BelnorexGridAttachment
+    Friend ClientView As Control
+    Friend Address As Control
+    Friend TBSPTLink As Control
+    Friend GridContact As Control
+    Friend GridAsset As Control
+    Friend GridRemoteAccess As Control
+    Friend GridSiteNote As Control
+    Friend GridInterestLevels As Control
+    Friend GridSaleMonitor As Control
+    Friend ClientPart As Control
+    Friend GridNoteList As Control
+    Friend GridAttachment As Control
 
     Public Sub New(ID As Object, OpenActions As FormActionCollection)
         MyBase.New(ID, OpenActions)
@@ -27,18 +26,19 @@ Public Class frmClient
     End Sub
 
     Private Sub InitializeComponent()
-        ClientView = New BelnorexClientView With {.Name = "ClientView"}
-        Address = New BelnorexAddress With {.Name = "Address"}
-        TBSPTLink = New TBSPTLinkEdit With {.Name = "TBSPTLink", .Tag = "TBSPT"}
-        GridContact = New BelnorexGridContact With {.Name = "GridContact"}
-        GridAsset = New BelnorexGridAsset With {.Name = "GridAsset"}
-        GridRemoteAccess = New BelnorexGridClientRemoteAccess With {.Name = "GridRemoteAccess"}
-        GridSiteNote = New BelnorexGridClientSiteNote With {.Name = "GridSiteNote"}
-        GridInterestLevels = New BelnorexGridInterestLevels With {.Name = "GridInterestLevels"}
-        GridSaleMonitor = New BelnorexGridSaleMonitor With {.Name = "GridSaleMonitor"}
-        ClientPart = New BelnorexClientPart With {.Name = "ClientPart"}
-        GridNoteList = New BelnorexGridNoteList With {.Name = "GridNoteList"}
-        GridAttachment = New BelnorexGridAttachment With {.Name = "GridAttachment"}
+        ClientView = NewControl("BelnorexClientView")
+        Address = NewControl("BelnorexAddress")
+        TBSPTLink = NewControl("xUi.TBSPTLinkEdit")
+        TBSPTLink.Tag = "TBSPT"
+        GridContact = NewControl("BelnorexGridContact")
+        GridAsset = NewControl("BelnorexGridAsset")
+        GridRemoteAccess = NewControl("BelnorexGridClientRemoteAccess")
+        GridSiteNote = NewControl("BelnorexGridClientSiteNote")
+        GridInterestLevels = NewControl("BelnorexGridInterestLevels")
+        GridSaleMonitor = NewControl("BelnorexGridSaleMonitor")
+        ClientPart = NewControl("BelnorexClientPart")
+        GridNoteList = NewControl("BelnorexGridNoteList")
+        GridAttachment = NewControl("BelnorexGridAttachment")
         Name = "frmClient"
         Size = New Size(1000, 700)
         CommitChangesOnSave = True
@@ -65,18 +65,18 @@ Public Class frmClient
     Protected Overrides Sub BindControls()
         Dim client = TryCast(DetailItem, Entity)
         If client Is Nothing Then Return
-        ClientView.Client = client
-        Address.BindObject(client, Entity.Fields.Street, Entity.Fields.Street2, Entity.Fields.Suburb, Entity.Fields.State, Entity.Fields.PostCode, Entity.Fields.Country)
-        TBSPTLink.EditValue = client
-        GridContact.Collection = client.Contacts
-        GridAsset.Collection = client.Assets
-        GridRemoteAccess.Collection = client.RemoteAccess
-        GridSiteNote.Collection = client.SiteNotes
-        GridInterestLevels.Collection = client.InterestLevels
-        GridSaleMonitor.ClientID = client.ID
-        ClientPart.Client = client
-        GridNoteList.Collection = New XPCollection(Of Note)(Session.This, Note.Fields.LinkType = CInt(NotePageType.Client) And Note.Fields.LinkID = client.ID)
-        GridAttachment.DetailItem = client
+        SetMember(ClientView, "Client", client)
+        If Not TypeOf Address Is Label Then DirectCast(Address, Object).BindObject(client, Entity.Fields.Street, Entity.Fields.Street2, Entity.Fields.Suburb, Entity.Fields.State, Entity.Fields.PostCode, Entity.Fields.Country)
+        SetMember(TBSPTLink, "EditValue", client)
+        SetMember(GridContact, "Collection", client.Contacts)
+        SetMember(GridAsset, "Collection", client.Assets)
+        SetMember(GridRemoteAccess, "Collection", client.RemoteAccess)
+        SetMember(GridSiteNote, "Collection", client.SiteNotes)
+        SetMember(GridInterestLevels, "Collection", client.InterestLevels)
+        SetMember(GridSaleMonitor, "ClientID", client.ID)
+        SetMember(ClientPart, "Client", client)
+        SetMember(GridNoteList, "Collection", New XPCollection(Of Note)(Session.This, Note.Fields.LinkType = CInt(NotePageType.Client) And Note.Fields.LinkID = client.ID))
+        SetMember(GridAttachment, "DetailItem", client)
     End Sub
 
 End Class

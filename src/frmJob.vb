@@ -10,11 +10,11 @@ Public Class frmJob
 
     Friend WithEvents txtTitle As TextEdit
     Friend WithEvents dteCallDate As DateEdit
-    Friend WithEvents GridMaterial As BelnorexGridMaterial
-    Friend WithEvents GridAction As BelnorexGridAction
-    Friend WithEvents GridExpense As BelnorexGridExpense
-    Friend WithEvents GridNoteList As BelnorexGridNoteList
-    Friend WithEvents GridAttachment As BelnorexGridAttachment
+    Friend GridMaterial As Control
+    Friend GridAction As Control
+    Friend GridExpense As Control
+    Friend GridNoteList As Control
+    Friend GridAttachment As Control
 
     Public Sub New(ID As Object, OpenActions As FormActionCollection)
         MyBase.New(ID, OpenActions)
@@ -24,11 +24,11 @@ Public Class frmJob
     Private Sub InitializeComponent()
         txtTitle = New TextEdit With {.Name = "txtTitle", .Tag = "Title"}
         dteCallDate = New DateEdit With {.Name = "dteCallDate", .Tag = "Call Date"}
-        GridMaterial = New BelnorexGridMaterial With {.Name = "GridMaterial"}
-        GridAction = New BelnorexGridAction With {.Name = "GridAction"}
-        GridExpense = New BelnorexGridExpense With {.Name = "GridExpense"}
-        GridNoteList = New BelnorexGridNoteList With {.Name = "GridNoteList"}
-        GridAttachment = New BelnorexGridAttachment With {.Name = "GridAttachment"}
+        GridMaterial = NewControl("BelnorexGridMaterial")
+        GridAction = NewControl("BelnorexGridAction")
+        GridExpense = NewControl("BelnorexGridExpense")
+        GridNoteList = NewControl("BelnorexGridNoteList")
+        GridAttachment = NewControl("BelnorexGridAttachment")
         Name = "frmJob"
         Size = New Size(1000, 700)
         CommitChangesOnSave = True
@@ -52,11 +52,11 @@ Public Class frmJob
         Bind(dteCallDate, Job.Fields.CallDate)
         Dim rec = TryCast(DetailItem, Job)
         If rec Is Nothing Then Return
-        GridMaterial.Collection = rec.Materials
-        GridAction.Collection = rec.Actions
-        GridExpense.Collection = rec.Expenses
-        GridNoteList.Collection = New XPCollection(Of Note)(Session.This, Note.Fields.LinkType = CInt(NotePageType.Job) And Note.Fields.LinkID = rec.ID)
-        GridAttachment.DetailItem = rec
+        SetMember(GridMaterial, "Collection", rec.Materials)
+        SetMember(GridAction, "Collection", rec.Actions)
+        SetMember(GridExpense, "Collection", rec.Expenses)
+        SetMember(GridNoteList, "Collection", New XPCollection(Of Note)(Session.This, Note.Fields.LinkType = CInt(NotePageType.Job) And Note.Fields.LinkID = rec.ID))
+        SetMember(GridAttachment, "DetailItem", rec)
     End Sub
 
 End Class

@@ -5,11 +5,12 @@ Imports Belnorex.xUi
 Public Class frmReminderMonitor
     Inherits BaseMonitor
 
-    Friend WithEvents GridNoteMonitor As BelnorexGridNoteMonitor
+    Friend GridNoteMonitor As Control
 
     Public Sub New()
         MyBase.New()
-        GridNoteMonitor = New BelnorexGridNoteMonitor With {.Name = "GridNoteMonitor", .Dock = DockStyle.Fill}
+        GridNoteMonitor = NewControl("xUi.BelnorexGridNoteMonitor")
+        GridNoteMonitor.Dock = DockStyle.Fill
         Name = "frmReminderMonitor"
         Text = "Reminders"
         Controls.Add(GridNoteMonitor)
@@ -21,7 +22,7 @@ Public Class frmReminderMonitor
     End Function
 
     Public Overrides Sub LoadData()
-        GridNoteMonitor.LoadData()
+        If Not TypeOf GridNoteMonitor Is Label Then DirectCast(GridNoteMonitor, Object).LoadData()
     End Sub
 
 End Class

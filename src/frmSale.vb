@@ -7,19 +7,19 @@ Imports Belnorex.xUi
 Public Class frmSale
     Inherits BaseDetailForm
 
-    Friend WithEvents ClientView As BelnorexClientView
+    Friend ClientView As Control
     Friend WithEvents txtClientReference As TextEdit
     Friend WithEvents dteSaleDate As DateEdit
-    Friend WithEvents GridVendorService As BelnorexGridVendorService
-    Friend WithEvents GridQualification As BelnorexGridVendorServiceQualification
-    Friend WithEvents GridCallPlan As BelnorexGridCallPlan
-    Friend WithEvents GridMobileContract As BelnorexGridSaleMobileContract
-    Friend WithEvents GridPayment As BelnorexGridSalePayment
-    Friend WithEvents GridFee As BelnorexGridSaleFee
-    Friend WithEvents GridMaterial As BelnorexGridMaterial
-    Friend WithEvents GridItemValue As BelnorexGridItemValue
-    Friend WithEvents GridNoteList As BelnorexGridNoteList
-    Friend WithEvents GridAttachment As BelnorexGridAttachment
+    Friend GridVendorService As Control
+    Friend GridQualification As Control
+    Friend GridCallPlan As Control
+    Friend GridMobileContract As Control
+    Friend GridPayment As Control
+    Friend GridFee As Control
+    Friend GridMaterial As Control
+    Friend GridItemValue As Control
+    Friend GridNoteList As Control
+    Friend GridAttachment As Control
 
     Public Sub New(ID As Object, OpenActions As FormActionCollection)
         MyBase.New(ID, OpenActions)
@@ -27,19 +27,19 @@ Public Class frmSale
     End Sub
 
     Private Sub InitializeComponent()
-        ClientView = New BelnorexClientView With {.Name = "ClientView"}
+        ClientView = NewControl("BelnorexClientView")
         txtClientReference = New TextEdit With {.Name = "txtClientReference", .Tag = "Client Reference"}
         dteSaleDate = New DateEdit With {.Name = "dteSaleDate", .Tag = "Sale Date"}
-        GridVendorService = New BelnorexGridVendorService With {.Name = "GridVendorService"}
-        GridQualification = New BelnorexGridVendorServiceQualification With {.Name = "GridQualification"}
-        GridCallPlan = New BelnorexGridCallPlan With {.Name = "GridCallPlan"}
-        GridMobileContract = New BelnorexGridSaleMobileContract With {.Name = "GridMobileContract"}
-        GridPayment = New BelnorexGridSalePayment With {.Name = "GridPayment"}
-        GridFee = New BelnorexGridSaleFee With {.Name = "GridFee"}
-        GridMaterial = New BelnorexGridMaterial With {.Name = "GridMaterial"}
-        GridItemValue = New BelnorexGridItemValue With {.Name = "GridItemValue"}
-        GridNoteList = New BelnorexGridNoteList With {.Name = "GridNoteList"}
-        GridAttachment = New BelnorexGridAttachment With {.Name = "GridAttachment"}
+        GridVendorService = NewControl("BelnorexGridVendorService")
+        GridQualification = NewControl("BelnorexGridVendorServiceQualification")
+        GridCallPlan = NewControl("BelnorexGridCallPlan")
+        GridMobileContract = NewControl("BelnorexGridSaleMobileContract")
+        GridPayment = NewControl("BelnorexGridSalePayment")
+        GridFee = NewControl("BelnorexGridSaleFee")
+        GridMaterial = NewControl("BelnorexGridMaterial")
+        GridItemValue = NewControl("xUi.BelnorexGridItemValue")
+        GridNoteList = NewControl("BelnorexGridNoteList")
+        GridAttachment = NewControl("BelnorexGridAttachment")
         Name = "frmSale"
         Size = New Size(1000, 700)
         CommitChangesOnSave = True
@@ -69,16 +69,16 @@ Public Class frmSale
         Bind(dteSaleDate, Sale.Fields.SaleDate)
         Dim rec = TryCast(DetailItem, Sale)
         If rec Is Nothing Then Return
-        ClientView.Client = rec.Client
-        GridVendorService.Collection = rec.VendorServices
-        GridQualification.Collection = rec.Qualifications
-        GridCallPlan.Collection = rec.CallPlans
-        GridMobileContract.Collection = rec.MobileContracts
-        GridPayment.Collection = rec.Payments
-        GridFee.Collection = rec.Fees
-        GridMaterial.Collection = rec.Materials
-        GridNoteList.Collection = rec.Notes
-        GridAttachment.DetailItem = rec
+        SetMember(ClientView, "Client", rec.Client)
+        SetMember(GridVendorService, "Collection", rec.VendorServices)
+        SetMember(GridQualification, "Collection", rec.Qualifications)
+        SetMember(GridCallPlan, "Collection", rec.CallPlans)
+        SetMember(GridMobileContract, "Collection", rec.MobileContracts)
+        SetMember(GridPayment, "Collection", rec.Payments)
+        SetMember(GridFee, "Collection", rec.Fees)
+        SetMember(GridMaterial, "Collection", rec.Materials)
+        SetMember(GridNoteList, "Collection", rec.Notes)
+        SetMember(GridAttachment, "DetailItem", rec)
     End Sub
 
 End Class
