@@ -6,11 +6,20 @@ Imports DevExpress.XtraLayout
 ''' </summary>
 Friend Module DetailLayout
 
-    Function CreateLayout(owner As Control) As LayoutControl
+    ''' <summary>The layout, filling the owner; its design size is what the pages get (wider windows widen them).</summary>
+    Function CreateLayout(owner As Control, designSize As Size) As LayoutControl
         Dim layout As New LayoutControl With {.Name = "layoutMain", .Dock = DockStyle.Fill}
+        layout.Root = New LayoutControlGroup With {.Name = "Root", .TextVisible = False, .Size = designSize}
         owner.Controls.Add(layout)
         layout.BringToFront()
         Return layout
+    End Function
+
+    ''' <summary>The layout's tabs, filling its root.</summary>
+    Function AddTabs(layout As LayoutControl) As TabbedControlGroup
+        Dim tabs = layout.Root.AddTabbedGroup()
+        tabs.Size = New Size(layout.Root.Size.Width - 20, layout.Root.Size.Height - 20)
+        Return tabs
     End Function
 
     ''' <summary>
@@ -28,15 +37,23 @@ Friend Module DetailLayout
     ''' <summary>Sets a member of a control made by NewControl (nothing when the control is not part of the build).</summary>
     Sub SetMember(control As Control, member As String, value As Object)
         If TypeOf control Is Label Then Return
+        ' A control whose code file is not yet in the build (only its designer part) lacks the member.
+        If control.GetType.GetProperty(member) Is Nothing Then
+            Logging.xWarning($"{control.GetType.Name}.{member} is not part of this build.")
+            Return
+        End If
         CallByName(control, member, CallType.Let, value)
     End Sub
 
     Function AddPage(tabs As TabbedControlGroup, caption As String, ParamArray items As Control()) As LayoutControlGroup
         Dim page = tabs.AddTabPage(caption)
         ' An editor's caption is its Tag; grids and views go in without one.
+        Dim last As LayoutControlItem = Nothing
         For Each c In items
-            page.AddItem(TryCast(c.Tag, String), c)
+            last = page.AddItem(TryCast(c.Tag, String), c)
         Next
+        ' The last control (a grid, as a rule) takes the rest of the page.
+        If last IsNot Nothing Then last.Size = New Size(last.Size.Width, Math.Max(last.Size.Height, page.Size.Height - last.Location.Y - 24))
         Return page
     End Function
 

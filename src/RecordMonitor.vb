@@ -31,9 +31,9 @@ Public Class RecordMonitor
         grdvMain = New GridView(grdMain) With {.Name = "grdvMain"}
         grdMain.MainView = grdvMain
         grdMain.ViewCollection.AddRange({grdvMain})
-        FilterDate = New BelnorexFilterDate With {.Name = "FilterDate", .Dock = DockStyle.Top}
+        FilterDate = New BelnorexFilterDate With {.Name = "FilterDate", .Dock = DockStyle.Top, .Height = 110}
         FilterList = New BelnorexFilterList With {.Name = "FilterList", .Dock = DockStyle.Top, .Height = 160}
-        FilterDetail = New BelnorexFilterDetail With {.Name = "FilterDetail", .Dock = DockStyle.Top}
+        FilterDetail = New BelnorexFilterDetail With {.Name = "FilterDetail", .Dock = DockStyle.Top, .Height = 120}
         FilterControl = New BelnorexFilterControl With {.Name = "FilterControl", .Dock = DockStyle.Fill}
         PivotGrid = NewControl("BelnorexPivotGrid")
         PivotGrid.Height = 500
@@ -41,10 +41,11 @@ Public Class RecordMonitor
         filters.Controls.AddRange({FilterControl, FilterDetail, FilterList, FilterDate})
         Controls.Add(filters)
         filters.BringToFront()
-        Dim layout = CreateLayout(Me)
-        Dim tabs = layout.Root.AddTabbedGroup()
+        Dim layout = CreateLayout(Me, New Size(820, 580))
+        Dim tabs = AddTabs(layout)
         AddPage(tabs, "List", grdMain)
         AddPage(tabs, "Pivot", PivotGrid)
+        Size = New Size(1100, 700)
         GridControl = grdMain
     End Sub
 

@@ -24,8 +24,8 @@ Public Class frmCallPlan
         Name = "frmCallPlan"
         Size = New Size(600, 400)
         CommitChangesOnSave = True
-        Dim layout = CreateLayout(Me)
-        Dim tabs = layout.Root.AddTabbedGroup()
+        Dim layout = CreateLayout(Me, New Size(560, 240))
+        Dim tabs = AddTabs(layout)
         AddPage(tabs, "Call Plan", txtProductDescription, dteStartDate, spnPeriod, calUpfrontAmount)
         LayoutControl = layout
         LayoutControlTabGroup = tabs

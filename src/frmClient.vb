@@ -42,8 +42,8 @@ Public Class frmClient
         Name = "frmClient"
         Size = New Size(1000, 700)
         CommitChangesOnSave = True
-        Dim layout = CreateLayout(Me)
-        Dim tabs = layout.Root.AddTabbedGroup()
+        Dim layout = CreateLayout(Me, New Size(960, 520))
+        Dim tabs = AddTabs(layout)
         AddPage(tabs, "Client", ClientView, Address, TBSPTLink)
         AddPage(tabs, "Contacts", GridContact)
         AddPage(tabs, "Assets", GridAsset)

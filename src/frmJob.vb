@@ -32,8 +32,8 @@ Public Class frmJob
         Name = "frmJob"
         Size = New Size(1000, 700)
         CommitChangesOnSave = True
-        Dim layout = CreateLayout(Me)
-        Dim tabs = layout.Root.AddTabbedGroup()
+        Dim layout = CreateLayout(Me, New Size(960, 520))
+        Dim tabs = AddTabs(layout)
         AddPage(tabs, "Job", txtTitle, dteCallDate, GridMaterial)
         AddPage(tabs, "Actions", GridAction)
         AddPage(tabs, "Expenses", GridExpense)

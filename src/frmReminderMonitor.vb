@@ -12,6 +12,7 @@ Public Class frmReminderMonitor
         GridNoteMonitor = NewControl("xUi.BelnorexGridNoteMonitor")
         GridNoteMonitor.Dock = DockStyle.Fill
         Name = "frmReminderMonitor"
+        Size = New Size(1100, 700)
         Text = "Reminders"
         Controls.Add(GridNoteMonitor)
         GridNoteMonitor.BringToFront()

@@ -43,8 +43,8 @@ Public Class frmSale
         Name = "frmSale"
         Size = New Size(1000, 700)
         CommitChangesOnSave = True
-        Dim layout = CreateLayout(Me)
-        Dim tabs = layout.Root.AddTabbedGroup()
+        Dim layout = CreateLayout(Me, New Size(960, 520))
+        Dim tabs = AddTabs(layout)
         AddPage(tabs, "Sale", ClientView, txtClientReference, dteSaleDate)
         AddPage(tabs, "Services", GridVendorService)
         AddPage(tabs, "Qualifications", GridQualification)

@@ -22,8 +22,8 @@ Public Class frmVendorService
         Name = "frmVendorService"
         Size = New Size(600, 400)
         CommitChangesOnSave = True
-        Dim layout = CreateLayout(Me)
-        Dim tabs = layout.Root.AddTabbedGroup()
+        Dim layout = CreateLayout(Me, New Size(560, 240))
+        Dim tabs = AddTabs(layout)
         AddPage(tabs, "Vendor Service", txtServiceNumber, spnQuantity, memComment)
         LayoutControl = layout
         LayoutControlTabGroup = tabs

@@ -135,7 +135,7 @@ Partial Public Class BaseDetailForm
     ''' <summary>
     ''' Each queued action receives the form itself as its argument rather than capturing it.
     ''' </summary>
-    Private ActionsToPerformWhenItemLoaded As List(Of Action(Of BaseDetailForm))
+    Private ActionsToPerformWhenItemLoaded As New List(Of Action(Of BaseDetailForm))
 
     Private AwaitingUsers As AwaitingUsersResult
 
