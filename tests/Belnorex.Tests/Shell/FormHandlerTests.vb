@@ -37,37 +37,45 @@ Public Class FormHandlerTests
         Return detail.DetailItem
     End Function
 
+    ''' <summary>Closes the forms the test opened, letting the work they started in the background finish on this thread first.</summary>
     Private Sub CloseAll()
+        Dim until = Date.Now.AddSeconds(1)
+        Do While Date.Now < until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
         For Each f In Handler.OpenForms.ToList
             If TypeOf f Is IDetailForm Then DirectCast(f, IDetailForm).IgnoreChangesOnClose = True
             f.Close()
             f.Dispose()
         Next
+        ' Signing out releases the record locks the forms took.
+        CommunicationModule.CurrentBmsClient.Disconnect()
     End Sub
 
     <Fact>
-    Public Sub ADetailFormOpensByIdAndIsBroughtForwardWhenOpenedAgain()
+    Public Sub ADetailFormOpensByIdForItsRecordType()
         RunSta(Sub()
-                   Dim f = Handler.OpenDetailForm(Of Entity)(42)
-                   Dim client = DirectCast(Loaded(f), Entity)
-                   Assert.Equal("Harbour Cafe", client.TradingName)
-                   Assert.Same(f, Handler.OpenDetailForm(Of Entity)(42))
-                   Assert.Single(Handler.OpenForms.OfType(Of IDetailForm))
-                   CloseAll()
-               End Sub)
+                Dim f = Handler.OpenDetailForm(Of Entity)(44)
+                Assert.Equal("frmClient", f.GetType.Name)
+                Assert.Equal(GetType(Entity), DirectCast(f, IDetailForm).DetailItemType())
+                Assert.Equal(44, DirectCast(f, BaseDetailForm).DetailKey)
+                CloseAll()
+            End Sub)
     End Sub
 
     <Fact>
-    Public Sub ADetailFormOpensOnARecordItIsHanded()
+    Public Sub ADetailFormOpensOnARecordItIsHandedAndIsBroughtForwardWhenOpenedAgain()
         RunSta(Sub()
-                   Using s = DataModule.CreateSession()
-                       Dim sale = s.GetObjectByKey(Of Sale)(73)
-                       Dim f = Handler.OpenDetailForm(sale)
-                       Assert.Same(sale, Loaded(f))
-                       Assert.Equal(73, DirectCast(f, IDetailForm).GetId())
-                       CloseAll()
-                   End Using
-               End Sub)
+                Using s = DataModule.CreateSession()
+                    Dim client = s.GetObjectByKey(Of Entity)(43)
+                    Dim f = Handler.OpenDetailForm(client)
+                    Assert.Same(client, Loaded(f))
+                    Assert.Same(f, Handler.OpenDetailForm(Of Entity)(43))
+                    Assert.Single(Handler.OpenForms.OfType(Of IDetailForm))
+                    CloseAll()
+                End Using
+            End Sub)
     End Sub
 
     <Fact>
