@@ -47,19 +47,30 @@ Public Class RecordMonitor
         AddPage(tabs, "Pivot", PivotGrid)
         Size = New Size(1100, 700)
         GridControl = grdMain
+        ' Both filters count from the start, so the first load waits for the list filter's items.
+        RegisterFilterControl(FilterDate)
+        RegisterFilterControl(FilterList)
+        LoadDataOnOpen = True
     End Sub
 
-    ''' <summary>The list's columns, by field path.</summary>
+    Private ReadOnly DefaultColumns As New List(Of String)
+
+    ''' <summary>The list's columns in the default view, by field path.</summary>
     Protected Sub AddColumns(ParamArray fields As String())
-        For Each f In fields
-            grdvMain.Columns.Add(New GridColumn With {.FieldName = f, .Caption = f.Replace(".", " "), .Visible = True})
+        DefaultColumns.AddRange(fields)
+    End Sub
+
+    Protected Overrides Sub SetupDefaultView()
+        For Each f In DefaultColumns
+            GridCustomisation.AddColumn(New OperandProperty(f))
         Next
     End Sub
 
-    ''' <summary>The date field the date filter works on.</summary>
+    ''' <summary>The date field the date filter works on (all dates at first).</summary>
     Protected Sub SetDateField(field As OperandProperty)
         FilterDate.FilterBy.Add(field)
         FilterDate.SetFilterBy(field)
+        FilterDate.SetDateFilter(BelnorexFilterDate.FilterDateType.ShowAll)
     End Sub
 
     ''' <summary>The records the list filter offers, and the field (a key path) they filter.</summary>

@@ -27,7 +27,9 @@ Public Class frmClient
 
     Private Sub InitializeComponent()
         ClientView = NewControl("BelnorexClientView")
+        ClientView.Height = 110
         Address = NewControl("BelnorexAddress")
+        Address.Height = 120
         TBSPTLink = NewControl("xUi.TBSPTLinkEdit")
         TBSPTLink.Tag = "TBSPT"
         GridContact = NewControl("BelnorexGridContact")

@@ -28,6 +28,7 @@ Public Class frmSale
 
     Private Sub InitializeComponent()
         ClientView = NewControl("BelnorexClientView")
+        ClientView.Height = 110
         txtClientReference = New TextEdit With {.Name = "txtClientReference", .Tag = "Client Reference"}
         dteSaleDate = New DateEdit With {.Name = "dteSaleDate", .Tag = "Sale Date"}
         GridVendorService = NewControl("BelnorexGridVendorService")
