@@ -52,8 +52,8 @@ Friend Module DetailLayout
         For Each c In items
             last = page.AddItem(TryCast(c.Tag, String), c)
         Next
-        ' The last control (a grid, as a rule) takes the rest of the page.
-        If last IsNot Nothing Then last.Size = New Size(last.Size.Width, Math.Max(last.Size.Height, page.Size.Height - last.Location.Y - 24))
+        ' The last control, unless an editor, takes the rest of the page.
+        If last IsNot Nothing AndAlso Not TypeOf last.Control Is DevExpress.XtraEditors.BaseEdit Then last.Size = New Size(last.Size.Width, Math.Max(last.Size.Height, page.Size.Height - last.Location.Y - 24))
         Return page
     End Function
 

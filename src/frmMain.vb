@@ -16,7 +16,6 @@ Public Class frmMain
     Friend WithEvents mnuTools As BarSubItem
     Friend WithEvents mnuRecentClients As BarSubItem
     Friend WithEvents mnuRecentSales As BarSubItem
-    Friend WithEvents mnuRecentJobs As BarSubItem
     Friend WithEvents dockManager As DevExpress.XtraBars.Docking.DockManager
 
     Public Sub New()
@@ -38,7 +37,6 @@ Public Class frmMain
         AddButton(mnuRecords, "Reminders", Sub() DefaultFormHandler.Handler.OpenMonitor(Of Note)())
         mnuRecentClients = AddMenu(mnuRecords, "Recent Clients")
         mnuRecentSales = AddMenu(mnuRecords, "Recent Sales")
-        mnuRecentJobs = AddMenu(mnuRecords, "Recent Jobs")
         AddButton(mnuFile, "New Client", Sub() OpenNamed("frmNewClient", FormHandlerBase.OpenFormType.Normal))
         AddButton(mnuTools, "Select Dealer", Sub() OpenNamed("frmSelectDealer", FormHandlerBase.OpenFormType.Modal))
         AddButton(mnuTools, "Part Search", Sub() OpenNamed("frmSelectPart", FormHandlerBase.OpenFormType.Modal))
@@ -157,7 +155,6 @@ Public Class frmMain
         Dim handler = DefaultFormHandler.Handler
         handler.RecentItemHandlers(GetType(Entity)) = New RecentItemHandler(GetType(Entity), mnuRecentClients)
         handler.RecentItemHandlers(GetType(Sale)) = New RecentItemHandler(GetType(Sale), mnuRecentSales)
-        handler.RecentItemHandlers(GetType(Job)) = New RecentItemHandler(GetType(Job), mnuRecentJobs)
         Dim chat = TryCast(handler.Chat, xUi.Chat.ChatController)
         If chat IsNot Nothing Then chat.ChatContainer = New xUi.Chat.ChatContainerDock(dockManager)
     End Sub
