@@ -40,7 +40,7 @@ Public Class frmMain
         AddButton(mnuFile, "New Client", Sub() OpenNamed("frmNewClient", FormHandlerBase.OpenFormType.Normal))
         AddButton(mnuTools, "Select Dealer", Sub() OpenNamed("frmSelectDealer", FormHandlerBase.OpenFormType.Modal))
         AddButton(mnuTools, "Part Search", Sub() OpenNamed("frmSelectPart", FormHandlerBase.OpenFormType.Modal))
-        AddButton(mnuTools, "Purchase Orders", Sub() OpenNamed("frmSelectPurchaseOrder", FormHandlerBase.OpenFormType.Modal))
+        AddButton(mnuTools, "Purchase Orders", Sub() OpenNamed("xUi.frmSelectPurchaseOrder", FormHandlerBase.OpenFormType.Modal))
         AddButton(mnuTools, "Product Catalogue", Sub() ShowControl("Product Catalogue", CreateNamed("BelnorexGridVendorServiceProduct")))
         AddButton(mnuTools, "ABR Lookup", AddressOf ShowAbrLookup)
         AddButton(mnuTools, "Saved Views", Sub() OpenNamed("frmUICustomisationManage", FormHandlerBase.OpenFormType.Modal, "frmSaleMonitorgrdvMain"))
@@ -49,7 +49,7 @@ Public Class frmMain
         AddButton(mnuTools, "Remote Site Test", AddressOf ShowRemoteSiteTest)
         AddButton(mnuTools, "Pricing Tool Remote Desktop", AddressOf ShowPricingToolDesktop)
         AddButton(mnuTools, "Download a File", AddressOf ShowDownload)
-        AddButton(mnuTools, "KIA Import", Sub() OpenNamed("frmKIAImport", FormHandlerBase.OpenFormType.Normal))
+        AddButton(mnuTools, "KIA Import", Sub() OpenNamed("Data.KiaImporter.frmKIAImport", FormHandlerBase.OpenFormType.Normal))
         AddButton(mnuTools, "Chat", AddressOf ShowChat)
         AddButton(mnuFile, "E&xit", Sub() Close())
         Text = "Belnorex"
@@ -116,7 +116,7 @@ Public Class frmMain
 
     ''' <summary>The role editor on the role picked from the list.</summary>
     Private Sub ShowRoles()
-        Dim editor = CreateNamed("BelnorexRoleEditor")
+        Dim editor = CreateNamed("xUi.BelnorexRoleEditor")
         If editor Is Nothing Then Return
         Dim session = Data.DataModule.CreateSession("Roles")
         Dim roles As New ListBox With {.Dock = DockStyle.Left, .Width = 200, .DisplayMember = "Title"}
@@ -147,7 +147,7 @@ Public Class frmMain
         Dim remote = DevExpress.XtraEditors.XtraInputBox.Show("File on the file server:", "Download a File", String.Empty)
         If String.IsNullOrEmpty(remote) Then Return
         Using dlg As New SaveFileDialog With {.FileName = IO.Path.GetFileName(remote)}
-            If dlg.ShowDialog(Me) = DialogResult.OK Then OpenNamed("frmDownloadFile", FormHandlerBase.OpenFormType.Modal, remote, dlg.FileName)
+            If dlg.ShowDialog(Me) = DialogResult.OK Then OpenNamed("xUi.frmDownloadFile", FormHandlerBase.OpenFormType.Modal, remote, dlg.FileName)
         End Using
     End Sub
 
