@@ -141,6 +141,33 @@ Namespace DevExpress.XtraEditors
             List.EndUpdate()
         End Sub
 
+        Private fFilter As String = String.Empty
+
+        ''' <summary>Typed text that filters the list (shown in the editor's box).</summary>
+        Public Property FilterText As String
+            Get
+                Return fFilter
+            End Get
+            Set(value As String)
+                fFilter = If(value, String.Empty)
+                Fill(fFilter)
+            End Set
+        End Property
+
+        Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
+            MyBase.OnKeyPress(e)
+            If SearchBox IsNot Nothing OrElse e.Handled Then Return
+            If e.KeyChar = ChrW(Keys.Back) Then
+                If fFilter.Length > 0 Then FilterText = fFilter.Substring(0, fFilter.Length - 1)
+            ElseIf Not Char.IsControl(e.KeyChar) Then
+                FilterText = fFilter & e.KeyChar
+            Else
+                Return
+            End If
+            fEdit.ShowTypedText(fFilter)
+            e.Handled = True
+        End Sub
+
         Public ReadOnly Property SelectedRow As Object
             Get
                 Return If(List.SelectedItems.Count > 0, List.SelectedItems(0).Tag, Nothing)
@@ -248,7 +275,22 @@ Namespace DevExpress.XtraEditors
 
         Protected Overrides Sub OnPopupShown(form As PopupBaseForm)
             Dim f = DirectCast(form, LookUpPopupForm)
-            If f.SearchBox IsNot Nothing Then f.SearchBox.Focus()
+            If f.SearchBox IsNot Nothing Then
+                f.SearchBox.Text = fPendingFilter
+                f.SearchBox.Focus()
+                f.SearchBox.SelectionStart = f.SearchBox.TextLength
+            Else
+                If fPendingFilter <> String.Empty Then f.FilterText = fPendingFilter
+                f.List.Focus()
+            End If
+            fPendingFilter = String.Empty
+        End Sub
+
+        Private fPendingFilter As String = String.Empty
+
+        ''' <summary>Shows typed filter text in the box without treating it as a new value.</summary>
+        Friend Sub ShowTypedText(text As String)
+            SetBoxText(text)
         End Sub
 
         Protected Overrides Function GetPopupResultValue() As Object
@@ -263,12 +305,13 @@ Namespace DevExpress.XtraEditors
                 SetEditValue(Nothing, True)
                 Return
             End If
-            If Not IsPopupOpen AndAlso Properties.ImmediatePopup Then
+            If IsPopupOpen Then
+                DirectCast(PopupForm, LookUpPopupForm).FilterText = text
+            ElseIf Properties.ImmediatePopup OrElse TypeOf MyBase.Properties Is RepositoryItemLookUpEdit AndAlso DirectCast(MyBase.Properties, RepositoryItemLookUpEdit).SearchMode = SearchMode.AutoFilter Then
+                ' Typing opens the list filtered by the text; further typing goes on in the list.
+                fPendingFilter = text
                 ShowPopup()
-                fBox.Focus()
-                fBox.SelectionStart = fBox.TextLength
             End If
-            If IsPopupOpen Then DirectCast(PopupForm, LookUpPopupForm).Fill(text)
         End Sub
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
