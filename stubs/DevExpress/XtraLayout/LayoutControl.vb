@@ -155,6 +155,12 @@ Namespace DevExpress.XtraLayout
             Return Items.OfType(Of LayoutControlItem)().FirstOrDefault(Function(i) i.Control Is control)
         End Function
 
+        ''' <summary>The root's designer size less the height that hidden items and collapsed groups free.</summary>
+        Public Overrides Function GetPreferredSize(proposedSize As Size) As Size
+            If fRoot Is Nothing OrElse fRoot.Size.IsEmpty Then Return MyBase.GetPreferredSize(proposedSize)
+            Return New Size(fRoot.Size.Width, fRoot.Size.Height - Shrink(fRoot))
+        End Function
+
         Protected Overrides Sub OnResize(e As EventArgs)
             MyBase.OnResize(e)
             If fRoot IsNot Nothing AndAlso IsHandleCreated Then RequestLayout()
@@ -222,7 +228,7 @@ Namespace DevExpress.XtraLayout
             End If
             Dim g = TryCast(item, LayoutGroup)
             If g IsNot Nothing Then
-                If item.Shown AndAlso g.ShowsBorder() AndAlso g.TextVisible AndAlso g.CustomHeaderButtons.Count > 0 Then
+                If item.Shown AndAlso HasBorder(g) AndAlso g.TextVisible AndAlso g.CustomHeaderButtons.Count > 0 Then
                     Dim bx = r.Right - 6
                     For Each b In g.CustomHeaderButtons.Where(Function(cb) cb.Visible).Reverse()
                         Dim bw = TextRenderer.MeasureText(If(b.Caption, ""), Font).Width + 12
@@ -288,7 +294,7 @@ Namespace DevExpress.XtraLayout
             End If
             Dim g = TryCast(item, LayoutGroup)
             If g IsNot Nothing Then
-                If Not g.Expanded AndAlso g.ShowsBorder() Then Return Math.Max(0, item.Size.Height - GroupHeader + 4)
+                If Not g.Expanded AndAlso HasBorder(g) Then Return Math.Max(0, item.Size.Height - GroupHeader + 4)
                 Return Math.Min(item.Size.Height, Measure(FreeBands(g.Items), Integer.MinValue, Integer.MaxValue))
             End If
             Dim t = TryCast(item, TabbedGroup)
@@ -347,8 +353,13 @@ Namespace DevExpress.XtraLayout
             End If
         End Sub
 
+        ''' <summary>A captionless root draws no border.</summary>
+        Private Function HasBorder(g As LayoutGroup) As Boolean
+            Return g.ShowsBorder() AndAlso Not (g Is fRoot AndAlso Not g.TextVisible)
+        End Function
+
         Private Function GroupClient(g As LayoutGroup, r As Rectangle) As Rectangle
-            If g.ShowsBorder() Then
+            If HasBorder(g) Then
                 Dim pad = If(g.PaddingSet, New Padding(g.Padding.Left + 7, g.Padding.Right + 7, g.Padding.Top + 25, g.Padding.Bottom + 7), New Padding(GroupSide, GroupSide, GroupHeader, GroupSide))
                 If Not g.TextVisible Then pad.Top = pad.Left
                 Return New Rectangle(r.X + pad.Left, r.Y + pad.Top, r.Width - pad.Left - pad.Right, r.Height - pad.Top - pad.Bottom)
@@ -451,7 +462,7 @@ Namespace DevExpress.XtraLayout
                 Return
             End If
             Dim grp = TryCast(item, LayoutGroup)
-            If grp IsNot Nothing AndAlso grp.ShowsBorder() Then
+            If grp IsNot Nothing AndAlso HasBorder(grp) Then
                 Dim box = New Rectangle(r.X + 2, r.Y + 2, r.Width - 5, r.Height - 5)
                 g.DrawRectangle(SystemPens.ControlDark, box)
                 If grp.TextVisible Then
@@ -597,7 +608,7 @@ Namespace DevExpress.XtraLayout
             Next
             Dim hit = CalcHitInfo(e.Location)
             Dim grp = TryCast(hit.Item, LayoutGroup)
-            If grp IsNot Nothing AndAlso grp.BelnorexButtonVisible AndAlso grp.ShowsBorder() AndAlso e.Y < grp.ViewBounds.Y + 24 Then
+            If grp IsNot Nothing AndAlso grp.BelnorexButtonVisible AndAlso HasBorder(grp) AndAlso e.Y < grp.ViewBounds.Y + 24 Then
                 grp.Expanded = Not grp.Expanded
                 Return
             End If
