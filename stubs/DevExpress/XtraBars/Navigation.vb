@@ -184,6 +184,7 @@ Namespace DevExpress.XtraBars.Navigation
         End Sub
 
         Protected Overrides Sub InsertItem(index As Integer, item As NavigationPageBase)
+            If Contains(item) Then Return
             MyBase.InsertItem(index, item)
             Owner.OnPageAdded(item)
         End Sub
@@ -265,9 +266,17 @@ Namespace DevExpress.XtraBars.Navigation
             Invalidate()
         End Sub
 
-        Protected Overrides Sub OnResize(e As EventArgs)
-            MyBase.OnResize(e)
-            LayoutPages()
+        Private fArranging As Boolean
+
+        Protected Overrides Sub OnLayout(e As LayoutEventArgs)
+            MyBase.OnLayout(e)
+            If fArranging Then Return
+            fArranging = True
+            Try
+                LayoutPages()
+            Finally
+                fArranging = False
+            End Try
         End Sub
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)

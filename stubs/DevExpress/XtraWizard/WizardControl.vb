@@ -200,6 +200,7 @@ Namespace DevExpress.XtraWizard
         End Sub
 
         Protected Overrides Sub InsertItem(index As Integer, item As BaseWizardPage)
+            If Contains(item) Then Return
             MyBase.InsertItem(index, item)
             If item.Parent IsNot fOwner Then fOwner.Controls.Add(item)
             fOwner.LayoutWizard()
@@ -481,9 +482,17 @@ Namespace DevExpress.XtraWizard
             Invalidate()
         End Sub
 
-        Protected Overrides Sub OnResize(e As EventArgs)
-            MyBase.OnResize(e)
-            LayoutWizard()
+        Private fArranging As Boolean
+
+        Protected Overrides Sub OnLayout(e As LayoutEventArgs)
+            MyBase.OnLayout(e)
+            If fArranging Then Return
+            fArranging = True
+            Try
+                LayoutWizard()
+            Finally
+                fArranging = False
+            End Try
         End Sub
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
