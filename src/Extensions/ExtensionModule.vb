@@ -112,6 +112,23 @@ Namespace Extensions
             Return phone
         End Function
 
+        ''' <summary>Each word with a capital first letter and the rest small ("ACME PTY LTD" gives "Acme Pty Ltd").</summary>
+        <Extension>
+        Public Function ToCamelCase(text As String) As String
+            If String.IsNullOrEmpty(text) Then Return text
+            Return Globalization.CultureInfo.CurrentCulture.TextInfo.ToTitleCase(text.ToLower)
+        End Function
+
+        ''' <summary>Makes property paths (e.g. CreatedBy.Fullname) columns a grid bound to the collection can show.</summary>
+        <Extension>
+        Public Sub EnsureDisplayable(collection As DevExpress.Xpo.XPBaseCollection, ParamArray paths As OperandProperty())
+            Dim props = If(collection.DisplayableProperties, "").Split({";"c}, StringSplitOptions.RemoveEmptyEntries).ToList
+            For Each path In paths
+                If Not props.Contains(path.PropertyName) Then props.Add(path.PropertyName)
+            Next
+            collection.DisplayableProperties = String.Join(";", props)
+        End Sub
+
         ''' <summary>The MD5 hash of the text's UTF-8 bytes as 32 lower-case hex digits.</summary>
         <Extension>
         Public Function ToMD5Hash(text As String) As String
