@@ -86,6 +86,7 @@ Namespace DevExpress.XtraBars.Navigation
                 If fSelected Is value Then Return
                 fSelected = value
                 Invalidate()
+                If fInitializing Then Return
                 RaiseEvent SelectedItemChanged(Me, New NavigationBarItemEventArgs(value))
             End Set
         End Property
@@ -112,10 +113,14 @@ Namespace DevExpress.XtraBars.Navigation
             SelectedItem = hit.Item2
         End Sub
 
+        Private fInitializing As Boolean
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            fInitializing = True
         End Sub
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
+            fInitializing = False
             Invalidate()
         End Sub
     End Class

@@ -130,11 +130,15 @@ Namespace DevExpress.XtraLayout
             If fLock = 0 Then RequestLayout()
         End Sub
 
+        Friend IsInitializing As Boolean
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            IsInitializing = True
             BeginUpdate()
         End Sub
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
+            IsInitializing = False
             EndUpdate()
         End Sub
 
@@ -148,6 +152,7 @@ Namespace DevExpress.XtraLayout
         End Sub
 
         Friend Sub OnGroupBelnorexChanged(group As LayoutGroup)
+            If IsInitializing Then Return
             RaiseEvent GroupBelnorexChanged(Me, New LayoutGroupEventArgs(group))
         End Sub
 

@@ -607,6 +607,8 @@ Namespace DevExpress.XtraLayout
                 If prev Is value Then Return
                 fSelected = value
                 Changed()
+                Dim o = Owner
+                If o Is Nothing OrElse o.IsInitializing Then Return
                 RaiseEvent SelectedPageChanged(Me, New LayoutTabPageChangedEventArgs(prev, value))
             End Set
         End Property

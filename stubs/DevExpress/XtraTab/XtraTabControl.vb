@@ -203,6 +203,7 @@ Namespace DevExpress.XtraTab
                 Dim prev = fSelected
                 fSelected = value
                 LayoutPages()
+                If fInitializing Then Return
                 RaiseEvent SelectedPageChanged(Me, New TabPageChangedEventArgs(prev, value))
             End Set
         End Property
@@ -307,10 +308,14 @@ Namespace DevExpress.XtraTab
             Next
         End Sub
 
+        Private fInitializing As Boolean
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            fInitializing = True
         End Sub
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
+            fInitializing = False
             LayoutPages()
         End Sub
     End Class
