@@ -368,6 +368,9 @@ Namespace DevExpress.XtraEditors
             AddHandler fBox.TextChanged, AddressOf Box_TextChanged
             ForwardEvents(fBox)
             AddHandler fBox.Leave, Sub() If Not ContainsFocus Then UpdateDisplay()
+            AddHandler fBox.TextChanged, Sub() UpdatePrompt()
+            AddHandler fBox.GotFocus, Sub() UpdatePrompt()
+            AddHandler fBox.LostFocus, Sub() UpdatePrompt()
             ApplyProperties()
         End Sub
 
@@ -509,8 +512,27 @@ Namespace DevExpress.XtraEditors
             ApplyProperties()
         End Sub
 
+        Private fPrompt As Label
+
+        ''' <summary>Shows NullValuePrompt in grey while the box is empty (and, unless ShowNullValuePromptWhenFocused, not focused).</summary>
+        Private Sub UpdatePrompt()
+            If fBox Is Nothing OrElse Not TypeOf MyBase.Properties Is RepositoryItemTextEdit Then Return
+            Dim show = Properties.NullValuePrompt <> String.Empty AndAlso fBox.Text = String.Empty AndAlso fBox.Visible AndAlso (Not fBox.Focused OrElse Properties.ShowNullValuePromptWhenFocused)
+            If show AndAlso fPrompt Is Nothing Then
+                fPrompt = New Label With {.ForeColor = SystemColors.GrayText, .BackColor = fBox.BackColor, .AutoSize = False, .Location = New Point(2, 1), .UseMnemonic = False, .Cursor = Cursors.IBeam}
+                AddHandler fPrompt.Click, Sub() fBox.Focus()
+                fBox.Controls.Add(fPrompt)
+            End If
+            If fPrompt Is Nothing Then Return
+            fPrompt.Text = Properties.NullValuePrompt
+            fPrompt.Font = fBox.Font
+            fPrompt.Size = New Size(Math.Max(0, fBox.ClientSize.Width - 4), Math.Max(0, fBox.ClientSize.Height - 2))
+            fPrompt.Visible = show
+        End Sub
+
         Protected Overridable Sub ApplyProperties()
             If fBox Is Nothing Then Return
+            UpdatePrompt()
             fBox.UseSystemPasswordChar = Properties.UseSystemPasswordChar
             If Properties.PasswordChar <> Nothing Then fBox.PasswordChar = Properties.PasswordChar
             fBox.ReadOnly = Properties.ReadOnly OrElse IsTextReadOnly
