@@ -625,6 +625,22 @@ Namespace DevExpress.XtraEditors
             End Get
         End Property
 
+        ''' <summary>The clear button empties the search, the search button searches now.</summary>
+        Protected Overrides Sub PerformButtonClick(button As EditorButton)
+            If button.Kind = ButtonPredefines.Clear OrElse button.Kind = ButtonPredefines.Search Then
+                If button.Kind = ButtonPredefines.Clear Then MaskBox.Text = String.Empty
+                fTimer.Stop()
+                ApplyFilter()
+            End If
+            MyBase.PerformButtonClick(button)
+        End Sub
+
+        Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+            If e.KeyCode = Keys.Enter Then fTimer.Stop() : ApplyFilter()
+            If e.KeyCode = Keys.Escape AndAlso MaskBox.Text <> String.Empty Then MaskBox.Text = String.Empty : e.Handled = True
+            MyBase.OnKeyDown(e)
+        End Sub
+
         ''' <summary>Filters the client now with the current text.</summary>
         Public Sub ApplyFilter()
             Dim p = Properties.QueryCriteriaParams()
