@@ -180,7 +180,7 @@ Partial Public Class BelnorexGridVendorService
                     If Not Me.SitesCollection.Contains(o) Then SitesCollection.Add(o)
                 Next
             End If
-            For Each site In Me.SitesCollection.ToList
+            For Each site As Data.Objects.Entity In Me.SitesCollection.ToList
                 If site IsNot Sale.Client Then
                     If sitecollection Is Nothing OrElse Not sitecollection.Contains(site) Then
                         SitesCollection.Remove(site)

@@ -233,7 +233,7 @@ Public Class frmSelectPart
       ' as a category ID.
       .Add(-1, "Uncategorised")
 
-      For Each Category In Session.GetCollection(Of PartCategory)(Nothing, False, New SortProperty() {New SortProperty(PartCategory.Fields.Title, DevExpress.Xpo.DB.SortingDirection.Ascending)}, False, False)
+      For Each Category As PartCategory In Session.GetCollection(Of PartCategory)(Nothing, False, New SortProperty() {New SortProperty(PartCategory.Fields.Title, DevExpress.Xpo.DB.SortingDirection.Ascending)}, False, False)
         .Add(Category.ID, Category.Title)
       Next
     End With
