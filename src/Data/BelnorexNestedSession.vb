@@ -60,6 +60,14 @@ Namespace Data
             Return FindObject(Of T)(criteria)
         End Function
 
+        Private Function IGetObjectByKey(type As Type, key As Object) As Object Implements IBelnorexSession.GetObjectByKey
+            Return GetObjectByKey(type, key)
+        End Function
+
+        Private Function IFindObject(type As Type, criteria As CriteriaOperator) As Object Implements IBelnorexSession.FindObject
+            Return FindObject(type, criteria)
+        End Function
+
         Public Overloads Function Evaluate(Of T)(expression As CriteriaOperator, criteria As CriteriaOperator, Optional includeInactive As Boolean = True, Optional inTransaction As Boolean = False) As Object Implements IBelnorexSession.Evaluate
             Return Evaluate(GetType(T), expression, SessionCore.WithActive(GetType(T), criteria, includeInactive))
         End Function

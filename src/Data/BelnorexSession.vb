@@ -63,6 +63,14 @@ Namespace Data
             Return FindObject(Of T)(criteria)
         End Function
 
+        Private Function IGetObjectByKey(type As Type, key As Object) As Object Implements IBelnorexSession.GetObjectByKey
+            Return GetObjectByKey(type, key)
+        End Function
+
+        Private Function IFindObject(type As Type, criteria As CriteriaOperator) As Object Implements IBelnorexSession.FindObject
+            Return FindObject(type, criteria)
+        End Function
+
         Public Overloads Function Evaluate(Of T)(expression As CriteriaOperator, criteria As CriteriaOperator, Optional includeInactive As Boolean = True, Optional inTransaction As Boolean = False) As Object Implements IBelnorexSession.Evaluate
             Return Evaluate(GetType(T), expression, SessionCore.WithActive(GetType(T), criteria, includeInactive))
         End Function
@@ -76,6 +84,10 @@ Namespace Data
         End Function
 
         Public Function GetCollection(Of T)(criteria As CriteriaOperator, Optional includeInactive As Boolean = False, Optional sorting As SortProperty() = Nothing, Optional inTransaction As Boolean = False, Optional loadNow As Boolean = False) As XPCollection(Of T) Implements IBelnorexSession.GetCollection
+            Return SessionCore.GetCollection(Of T)(Me, criteria, includeInactive, sorting)
+        End Function
+
+        Public Function GetCollection(Of T)(criteria As CriteriaOperator, includeInactive As Boolean, ParamArray sorting As SortProperty()) As XPCollection(Of T)
             Return SessionCore.GetCollection(Of T)(Me, criteria, includeInactive, sorting)
         End Function
 

@@ -20,6 +20,8 @@ Namespace Data
         Sub CommitChanges()
         Function GetObjectByKey(Of T)(key As Object) As T
         Function FindObject(Of T)(criteria As CriteriaOperator) As T
+        Function GetObjectByKey(type As Type, key As Object) As Object
+        Function FindObject(type As Type, criteria As CriteriaOperator) As Object
         Function Evaluate(Of T)(expression As CriteriaOperator, criteria As CriteriaOperator, Optional includeInactive As Boolean = True, Optional inTransaction As Boolean = False) As Object
         Function GetObjectCount(Of T)(criteria As CriteriaOperator, Optional includeInactive As Boolean = False, Optional inTransaction As Boolean = False) As Integer
         Function GetObjectCount(type As Type, criteria As CriteriaOperator, Optional includeInactive As Boolean = False, Optional inTransaction As Boolean = False) As Integer

@@ -7,7 +7,7 @@ Namespace Data.Objects
 
     ''' <summary>A payment received against a call plan agreement.</summary>
     Public Class AgreementPayment
-        Inherits BaseObjectWithID
+        Inherits Payment
 
         Public Sub New(session As Session)
             MyBase.New(session)
@@ -34,26 +34,6 @@ Namespace Data.Objects
             End Set
         End Property
 
-        Private fPaymentDate As Date
-        Public Property PaymentDate As Date
-            Get
-                Return fPaymentDate
-            End Get
-            Set(value As Date)
-                SetPropertyValue(NameOf(PaymentDate), fPaymentDate, value)
-            End Set
-        End Property
-
-        Private fAmount As Decimal
-        Public Property Amount As Decimal
-            Get
-                Return fAmount
-            End Get
-            Set(value As Decimal)
-                SetPropertyValue(NameOf(Amount), fAmount, value)
-            End Set
-        End Property
-
         Private fComment As String
         Public Property Comment As String
             Get
@@ -65,7 +45,7 @@ Namespace Data.Objects
         End Property
 
         Public Shadows Class FieldsClass
-            Inherits BaseObjectWithID.FieldsClass
+            Inherits Payment.FieldsClass
             Public Sub New()
             End Sub
             Public Sub New(propertyName As String)
@@ -81,8 +61,6 @@ Namespace Data.Objects
                     Return New PaymentCategory.FieldsClass(GetNestedName("Category"))
                 End Get
             End Property
-            Public ReadOnly PaymentDate As OperandProperty = P("PaymentDate")
-            Public ReadOnly Amount As OperandProperty = P("Amount")
             Public ReadOnly Comment As OperandProperty = P("Comment")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()

@@ -176,6 +176,11 @@ Namespace Data.Objects
             End Get
         End Property
 
+        ''' <summary>The IDs of the quote tools set on the dealer's vendors.</summary>
+        Public Function GetQuoteToolIds() As Integer()
+            Return Vendors.Where(Function(v) v.TBSPT IsNot Nothing).Select(Function(v) v.TBSPT.ID).Distinct().ToArray()
+        End Function
+
         Public Overrides Function ToString() As String
             Return DisplayName
         End Function

@@ -36,9 +36,9 @@ Namespace Data.Objects
         End Property
 
         <Association("ItemValueTemplate-Values")>
-        Public ReadOnly Property Values As BelnorexAssociationCollection(Of ItemValue)
+        Public ReadOnly Property Tasks As BelnorexAssociationCollection(Of ItemValue)
             Get
-                Return GetAssociation(Of ItemValue)(NameOf(Values))
+                Return GetAssociation(Of ItemValue)(NameOf(Tasks))
             End Get
         End Property
 
@@ -51,7 +51,7 @@ Namespace Data.Objects
             End Sub
             Public ReadOnly Title As OperandProperty = P("Title")
             Public ReadOnly LinkType As OperandProperty = P("LinkType")
-            Public ReadOnly Values As OperandProperty = P("Values")
+            Public ReadOnly Tasks As OperandProperty = P("Tasks")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -5,9 +5,7 @@ Imports Belnorex.Attributes.Data
 
 Namespace Data.Objects
 
-    ''' <summary>A kind of payment.</summary>
-    <ComponentModel.DefaultProperty("Title")>
-    <SortField("Title")>
+    ''' <summary>A payment received: the amount and date the payment records share.</summary>
     Public Class Payment
         Inherits BaseObjectWithID
 
@@ -15,13 +13,23 @@ Namespace Data.Objects
             MyBase.New(session)
         End Sub
 
-        Private fTitle As String
-        Public Property Title As String
+        Private fPaymentDate As Date
+        Public Property PaymentDate As Date
             Get
-                Return fTitle
+                Return fPaymentDate
             End Get
-            Set(value As String)
-                SetPropertyValue(NameOf(Title), fTitle, value)
+            Set(value As Date)
+                SetPropertyValue(NameOf(PaymentDate), fPaymentDate, value)
+            End Set
+        End Property
+
+        Private fAmount As Decimal
+        Public Property Amount As Decimal
+            Get
+                Return fAmount
+            End Get
+            Set(value As Decimal)
+                SetPropertyValue(NameOf(Amount), fAmount, value)
             End Set
         End Property
 
@@ -32,7 +40,8 @@ Namespace Data.Objects
             Public Sub New(propertyName As String)
                 MyBase.New(propertyName)
             End Sub
-            Public ReadOnly Title As OperandProperty = P("Title")
+            Public ReadOnly PaymentDate As OperandProperty = P("PaymentDate")
+            Public ReadOnly Amount As OperandProperty = P("Amount")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

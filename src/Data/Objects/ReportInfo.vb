@@ -25,6 +25,17 @@ Namespace Data.Objects
             End Set
         End Property
 
+        ''' <summary>Shown as the report's menu tooltip.</summary>
+        Private fDescription As String
+        Public Property Description As String
+            Get
+                Return fDescription
+            End Get
+            Set(value As String)
+                SetPropertyValue(NameOf(Description), fDescription, value)
+            End Set
+        End Property
+
         Private fDataType As String
         Public Property DataType As String
             Get

@@ -299,12 +299,13 @@ Namespace Data.Objects
             End Set
         End Property
 
-        Private fTBSPTSite As EntityTBSPTLink
-        Public Property TBSPTSite As EntityTBSPTLink
+        ''' <summary>The ID of the TBSPT site chosen for the sale.</summary>
+        Private fTBSPTSite As Integer
+        Public Property TBSPTSite As Integer
             Get
                 Return fTBSPTSite
             End Get
-            Set(value As EntityTBSPTLink)
+            Set(value As Integer)
                 SetPropertyValue(NameOf(TBSPTSite), fTBSPTSite, value)
             End Set
         End Property
@@ -382,7 +383,7 @@ Namespace Data.Objects
             End Get
         End Property
 
-        <PersistentAlias("[DealerAssignments][[Split] > 0].Max([SalePerson])")>
+        <PersistentAlias("[DealerAssignments][[AssignmentPercent] > 0].Max([SalePerson])")>
         Public ReadOnly Property SalePerson As User
             Get
                 Return CType(EvaluateAlias(NameOf(SalePerson)), User)
@@ -487,14 +488,14 @@ Namespace Data.Objects
             End Get
         End Property
 
-        <PersistentAlias("[TotalGrossProfit] * IsNull([DealerAssignments].Max([Split]), 100) / 100")>
+        <PersistentAlias("[TotalGrossProfit] * IsNull([DealerAssignments].Max([AssignmentPercent]), 100) / 100")>
         Public ReadOnly Property Rep1TotalGrossProfit As Decimal
             Get
                 Return If(EvaluateAlias(NameOf(Rep1TotalGrossProfit)), 0)
             End Get
         End Property
 
-        <PersistentAlias("[TotalRepGrossProfit] * IsNull([DealerAssignments].Max([Split]), 100) / 100")>
+        <PersistentAlias("[TotalRepGrossProfit] * IsNull([DealerAssignments].Max([AssignmentPercent]), 100) / 100")>
         Public ReadOnly Property Rep1ContractGrossProfit As Decimal
             Get
                 Return If(EvaluateAlias(NameOf(Rep1ContractGrossProfit)), 0)
@@ -509,7 +510,7 @@ Namespace Data.Objects
         ''' <summary>The assignment with the largest split (the first one on a tie).</summary>
         Public ReadOnly Property PrimaryDealerAssignment As SaleDealerAssignment
             Get
-                Return DealerAssignments.OrderByDescending(Function(a) a.Split).ThenBy(Function(a) a.ID).FirstOrDefault()
+                Return DealerAssignments.OrderByDescending(Function(a) a.AssignmentPercent).ThenBy(Function(a) a.ID).FirstOrDefault()
             End Get
         End Property
 
@@ -525,7 +526,7 @@ Namespace Data.Objects
                 DealerAssignments.Add(a)
             End If
             a.SalePerson = salePerson
-            a.Split = split
+            a.AssignmentPercent = split
             If Me.Dealer Is Nothing Then Me.Dealer = dealer
             Return a
         End Function
@@ -548,7 +549,7 @@ Namespace Data.Objects
             If Client Is Nothing Then errors.Add("Client is required")
             If Dealer Is Nothing Then errors.Add("Dealer is required")
             If Category Is Nothing Then errors.Add("Category is required")
-            If DealerAssignments.Count > 0 AndAlso DealerAssignments.Sum(Function(a) a.Split) > 100D Then errors.Add("Dealer splits add up to more than 100%")
+            If DealerAssignments.Count > 0 AndAlso DealerAssignments.Sum(Function(a) a.AssignmentPercent) > 100D Then errors.Add("Dealer splits add up to more than 100%")
         End Sub
 
         Public Overrides ReadOnly Property ReadOnlyReason As List(Of String)
@@ -670,11 +671,7 @@ Namespace Data.Objects
                     Return New EntityTBSPTLink.FieldsClass(GetNestedName("TBSPTClientLink"))
                 End Get
             End Property
-            Public ReadOnly Property TBSPTSite As EntityTBSPTLink.FieldsClass
-                Get
-                    Return New EntityTBSPTLink.FieldsClass(GetNestedName("TBSPTSite"))
-                End Get
-            End Property
+            Public ReadOnly TBSPTSite As OperandProperty = P("TBSPTSite")
             Public ReadOnly DealerAssignments As OperandProperty = P("DealerAssignments")
             Public ReadOnly VendorServices As OperandProperty = P("VendorServices")
             Public ReadOnly Qualifications As OperandProperty = P("Qualifications")

@@ -45,12 +45,12 @@ Namespace Data.Objects
             End Set
         End Property
 
-        Private fCommissionType As SaleCommissionType
-        Public Property CommissionType As SaleCommissionType
+        Private fCommissionType As PaymentTypeEnum
+        Public Property CommissionType As PaymentTypeEnum
             Get
                 Return fCommissionType
             End Get
-            Set(value As SaleCommissionType)
+            Set(value As PaymentTypeEnum)
                 SetPropertyValue(NameOf(CommissionType), fCommissionType, value)
             End Set
         End Property

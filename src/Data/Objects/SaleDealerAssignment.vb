@@ -44,13 +44,13 @@ Namespace Data.Objects
             End Set
         End Property
 
-        Private fSplit As Decimal
-        Public Property Split As Decimal
+        Private fAssignmentPercent As Decimal
+        Public Property AssignmentPercent As Decimal
             Get
-                Return fSplit
+                Return fAssignmentPercent
             End Get
             Set(value As Decimal)
-                SetPropertyValue(NameOf(Split), fSplit, value)
+                SetPropertyValue(NameOf(AssignmentPercent), fAssignmentPercent, value)
             End Set
         End Property
 
@@ -84,7 +84,7 @@ Namespace Data.Objects
                     Return New User.FieldsClass(GetNestedName("SalePerson"))
                 End Get
             End Property
-            Public ReadOnly Split As OperandProperty = P("Split")
+            Public ReadOnly AssignmentPercent As OperandProperty = P("AssignmentPercent")
             Public ReadOnly Commissions As OperandProperty = P("Commissions")
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()

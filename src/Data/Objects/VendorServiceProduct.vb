@@ -36,6 +36,17 @@ Namespace Data.Objects
             End Set
         End Property
 
+        ''' <summary>A code the sale screens look products up by ("custom" marks a manually commissioned product).</summary>
+        Private fLookupCode As String
+        Public Property LookupCode As String
+            Get
+                Return fLookupCode
+            End Get
+            Set(value As String)
+                SetPropertyValue(NameOf(LookupCode), fLookupCode, value)
+            End Set
+        End Property
+
         Private fTitle As String
         Public Property Title As String
             Get

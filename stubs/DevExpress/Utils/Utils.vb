@@ -561,8 +561,14 @@ Namespace DevExpress.XtraEditors.ButtonsPanelControl
         End Sub
         Public Sub New(caption As String, useCaption As Boolean, imageOptions As ButtonImageOptions, style As Object, toolTip As String, width As Integer, enabled As Boolean, superTip As DevExpress.Utils.SuperToolTip, visible As Boolean, isChecked As Boolean, useImage As Boolean, tag As Object, groupIndex As Integer)
             Me.Caption = caption : Me.ImageOptions = imageOptions : Me.ToolTip = toolTip : Me.Enabled = enabled
-            Me.Visible = visible : Me.Tag = tag : Me.Checked = isChecked
+            Me.Visible = visible : Me.Tag = tag : Me.Checked = isChecked : Me.Style = style
         End Sub
+        Public Property Style As Object
+        Public ReadOnly Property Properties As GroupBoxButton
+            Get
+                Return Me
+            End Get
+        End Property
         Public Property Caption As String Implements DevExpress.XtraEditors.ButtonPanel.IBaseButton.Caption
         Public Property Image As Image
         Public Property ImageOptions As ButtonImageOptions

@@ -423,7 +423,7 @@ Namespace DevExpress.Xpo
             Next
         End Sub
 
-        Public Sub PreFetch(objects As IEnumerable, collection As XPMemberInfo, ParamArray propertyPaths As String())
+        Public Sub PreFetch(objects As IEnumerable, collection As XPMemberInfo, collectionObjects As IEnumerable)
             PreFetch(objects, {collection})
         End Sub
 #End Region
@@ -732,6 +732,11 @@ Namespace DevExpress.Xpo
                 Return True
             End Get
         End Property
+
+        ''' <summary>Discards every pending change.</summary>
+        Public Sub DropChanges()
+            RollbackTransaction()
+        End Sub
     End Class
 
     ''' <summary>A unit of work over a parent session: copies objects from it and merges its changes back on commit.</summary>
@@ -865,10 +870,6 @@ Namespace DevExpress.Xpo
                 If toParent.TryGetValue(n, p) Then Parent.Delete(p)
             Next
             FinishSave(saved)
-        End Sub
-
-        Public Sub DropChanges()
-            RollbackTransaction()
         End Sub
     End Class
 

@@ -547,7 +547,12 @@ Namespace DevExpress.Xpo
             End Try
         End Function
 
-        Public ReadOnly Property Count As Integer Implements ICollection.Count
+        ''' <summary>A function, so code can call it as a statement to load the rows.</summary>
+        Public Function Count() As Integer
+            Return Rows.Count
+        End Function
+
+        Private ReadOnly Property ICollectionCount As Integer Implements ICollection.Count
             Get
                 Return Rows.Count
             End Get

@@ -46,7 +46,7 @@ Namespace DevExpress.XtraGrid.Export
             End Using
         End Sub
 
-        Public Sub ExportHtml(view As GridView, path As String, options As ExportOptionsBase)
+        Public Sub ExportHtml(view As GridView, stream As Stream, options As ExportOptionsBase)
             Dim o = If(TryCast(options, HtmlExportOptions), New HtmlExportOptions)
             Dim cols = ExportColumns(view)
             Dim sb As New StringBuilder
@@ -58,7 +58,8 @@ Namespace DevExpress.XtraGrid.Export
                 sb.AppendLine("<tr>" & String.Concat(cols.Select(Function(c) "<td>" & WebUtility.HtmlEncode(view.GetRowCellDisplayText(h, c)) & "</td>")) & "</tr>")
             Next
             sb.AppendLine("</table></body></html>")
-            File.WriteAllText(path, sb.ToString(), Encoding.UTF8)
+            Dim bytes = Encoding.UTF8.GetBytes(sb.ToString())
+            stream.Write(bytes, 0, bytes.Length)
         End Sub
 
         Private Function CellValue(view As GridView, h As Integer, c As GridColumn, valueMode As Boolean) As Object

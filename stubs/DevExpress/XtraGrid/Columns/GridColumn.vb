@@ -446,6 +446,7 @@ Namespace DevExpress.XtraGrid.Columns
             If item.Column IsNot Nothing Then
                 item.Column.SortOrder = item.SortOrder
                 item.Column.SortIndex = index
+                If index < fView.fGroupCountToSet Then item.Column.GroupIndex = index
             End If
         End Sub
     End Class

@@ -549,10 +549,16 @@ Namespace DevExpress.XtraGrid.Views.Base
             SetRowExpanded(rowHandle, False, recursive)
         End Sub
 
-        Public ReadOnly Property GroupCount As Integer
+        Friend fGroupCountToSet As Integer
+        ''' <summary>Set (by designer code before SortInfo is filled): the first so many sorted columns are grouped.</summary>
+        Public Property GroupCount As Integer
             Get
                 Return Columns.Where(Function(c) c.GroupIndex >= 0).Count()
             End Get
+            Set(value As Integer)
+                fGroupCountToSet = value
+                For i = 0 To SortInfo.Count - 1 : SortInfo(i).Column.GroupIndex = If(i < value, i, -1) : Next
+            End Set
         End Property
 
         Public ReadOnly Property GroupedColumns As GridColumn()
@@ -1028,6 +1034,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
 
         Protected Overrides Sub OnEndInit()
+            fGroupCountToSet = 0
             Dim visible = Columns.Where(Function(c) c.Visible).OrderBy(Function(c) c.RawVisibleIndex).ToList()
             For i = 0 To visible.Count - 1
                 visible(i).SetVisibleIndexCore(i)

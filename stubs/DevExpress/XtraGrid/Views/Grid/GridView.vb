@@ -1799,7 +1799,13 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Sub
 
         Public Sub ExportToHtml(filePath As String, options As DevExpress.XtraPrinting.ExportOptionsBase)
-            DevExpress.XtraGrid.Export.GridExporter.ExportHtml(Me, filePath, options)
+            Using f = IO.File.Create(filePath)
+                ExportToHtml(f, options)
+            End Using
+        End Sub
+
+        Public Sub ExportToHtml(stream As IO.Stream, options As DevExpress.XtraPrinting.ExportOptionsBase)
+            DevExpress.XtraGrid.Export.GridExporter.ExportHtml(Me, stream, options)
         End Sub
 
         Public Sub ExportToHtml(filePath As String)
