@@ -71,7 +71,7 @@ Partial Public Class BelnorexGridNoteList
                 ' Focus is deferred until queued messages run so the text box gets the caret after
                 ' layout resumes. FindForm returns Nothing when the control is not on a form, and
                 ' the exception is swallowed so the note is still returned.
-                FindForm.BeginInvoke(New Action(
+                FindForm.BeginInvoke(New System.Action(
                                         Sub()
                                             FindForm.ActiveControl = txtNote.MaskBox
 

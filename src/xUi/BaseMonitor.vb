@@ -1102,7 +1102,7 @@ Public Class BaseMonitor
                                             criteria = criteria.AddWith(New BinaryOperator(ReportInfo.Fields.ShowInMonitor, New OperandValue(True), BinaryOperatorType.Equal).AddWith(New BinaryOperator(ReportInfo.Fields.ShowInDetail, New OperandValue(True), BinaryOperatorType.Equal), GroupOperatorType.Or), GroupOperatorType.And)
 
                                             If IsSuperUser(ReportSession.UserId) = False Then
-                                                criteria = criteria.AddWith(New ContainsOperator(ReportInfo.Fields.UserRoles, New InOperator(UserRole.Fields.ID, userrole.ConvertTo(Of OperandValue)(Function(i) New OperandValue(i)))), GroupOperatorType.And)
+                                                criteria = criteria.AddWith(New ContainsOperator(ReportInfo.Fields.UserRoles, New InOperator(Data.Objects.UserRole.Fields.ID, userrole.ConvertTo(Of OperandValue)(Function(i) New OperandValue(i)))), GroupOperatorType.And)
                                             End If
 
                                             ' Only reports for this monitor's type that show in
