@@ -1,13 +1,16 @@
 Imports Belnorex.Data.Objects
 
 Namespace Security
-    ''' <summary>The whole security structure: one group per kind of record, each with its permissions.</summary>
+    ''' <summary>
+    ''' The whole security structure: one group per kind of record, keyed by the record type's name
+    ''' ("Sale.Access.Modify", "Entity.Access.View"), each with its permissions.
+    ''' </summary>
     Public Class SecurityRootGroup
         Inherits SecurityGroup
 
         Public Sub New()
             MyBase.New("BMS", "Permissions")
-            Client = Record("Client", "Client", GetType(Entity))
+            Client = Record("Entity", "Client", GetType(Entity))
             Dealer = Record("Dealer", "Dealer", GetType(Data.Objects.Dealer))
             Sale = Record("Sale", "Sale", GetType(Data.Objects.Sale))
             VendorService = Record("VendorService", "Vendor Service", GetType(Data.Objects.VendorService))
@@ -15,7 +18,7 @@ Namespace Security
             VendorServiceQualification = Record("VendorServiceQualification", "Service Qualification", GetType(Data.Objects.VendorServiceQualification))
             Job = Record("Job", "Job", GetType(Data.Objects.Job))
             Project = Record("Project", "Project", GetType(Data.Objects.Project))
-            Material = Add(New MaterialSecurityGroup("BMS.Material"))
+            Material = Add(New MaterialSecurityGroup("Material"))
             Note = Record("Note", "Note", GetType(Data.Objects.Note))
             Attachment = Record("Attachment", "Attachment", GetType(Data.Objects.Attachment))
             Contact = Record("Contact", "Contact", GetType(Data.Objects.Contact))
@@ -32,7 +35,7 @@ Namespace Security
         End Sub
 
         Private Function Record(key As String, title As String, type As Type) As RecordSecurityGroup
-            Return Add(New RecordSecurityGroup($"BMS.{key}", title, type))
+            Return Add(New RecordSecurityGroup(key, title, type))
         End Function
 
         Public ReadOnly Property Client As RecordSecurityGroup
