@@ -68,7 +68,7 @@ Public Module EditorDatasourceCacheModule
     ''' <param name="criteria">criteria to filter data by</param>
     ''' <param name="showInactive">boolean to indicate whether or not data should be filtered by status</param>
     Private Async Function SetupListBoxBaseObjectAsync(listType As Type, ListBox As BaseListBoxControl, Criteria As DevExpress.Data.Filtering.CriteriaOperator, showInactive As Boolean) As Task
-        Dim dataInfo As belnoRex.Belnorex.Core.UI.BaseObjectBindingInfo = belnoRex.Belnorex.Core.UI.BaseObjectBindingInfo.Get(listType)
+        Dim dataInfo As BaseObjectBindingInfo = BaseObjectBindingInfo.Get(listType)
         Dim xpview As DevExpress.Xpo.XPView = Nothing
         ' Columns and sort order come from the type's binding info, so the view holds exactly the
         ' members the list box binds to.

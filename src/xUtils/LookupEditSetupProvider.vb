@@ -361,7 +361,7 @@ Namespace xUtils
                 ' Errors are only traced. Finally still runs, so the editor gets whatever columns
                 ' were gathered and a view that may be Nothing, and "loading..." is cleared either
                 ' way.
-                Trace.WriteLineIf(TraceSwitch.TraceError, $"Error Occurred in SetupLookup: {ex.ToFullMessage}")
+                Trace.WriteLineIf(Data.BelnorexModule.TraceSwitch.TraceError, $"Error Occurred in SetupLookup: {ex.ToFullMessage}")
             Finally
                 ' The editor can be disposed while the view loads, for example when its form
                 ' closes. It is then left untouched.
