@@ -45,6 +45,22 @@ Namespace Extensions
         End Function
 
         <Extension>
+        Public Function IsNull(operand As CriteriaOperator) As CriteriaOperator
+            Return New UnaryOperator(UnaryOperatorType.IsNull, operand)
+        End Function
+
+        <Extension>
+        Public Function IsNotNull(operand As CriteriaOperator) As CriteriaOperator
+            Return New UnaryOperator(UnaryOperatorType.Not, operand.IsNull())
+        End Function
+
+        ''' <summary>Loads the given members of every object of the collection in one go.</summary>
+        <Extension>
+        Public Sub PreFetch(collection As DevExpress.Xpo.XPBaseCollection, ParamArray propertyPaths As String())
+            collection.Session.PreFetch(collection.ObjectClassInfo, collection, propertyPaths)
+        End Sub
+
+        <Extension>
         Public Function ToOperandValue(Of T)(value As T) As OperandValue
             Return New OperandValue(value)
         End Function
