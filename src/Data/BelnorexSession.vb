@@ -59,6 +59,10 @@ Namespace Data
             Return GetObjectByKey(Of T)(key)
         End Function
 
+        Private Function IGetObjectByKeyOfType(type As Type, key As Object) As Object Implements IBelnorexSession.GetObjectByKey
+            Return GetObjectByKey(type, key)
+        End Function
+
         Private Function IFindObject(Of T)(criteria As CriteriaOperator) As T Implements IBelnorexSession.FindObject
             Return FindObject(Of T)(criteria)
         End Function
@@ -81,6 +85,11 @@ Namespace Data
 
         Public Overloads Function GetObjectCount(type As Type, criteria As CriteriaOperator, Optional includeInactive As Boolean = False, Optional inTransaction As Boolean = False) As Integer Implements IBelnorexSession.GetObjectCount
             Return SessionCore.Count(Me, type, criteria, includeInactive)
+        End Function
+
+        ''' <summary>The records matching the criteria, in one sort order.</summary>
+        Public Function GetCollection(Of T)(criteria As CriteriaOperator, includeInactive As Boolean, sorting As SortProperty) As XPCollection(Of T)
+            Return GetCollection(Of T)(criteria, includeInactive, {sorting})
         End Function
 
         Public Function GetCollection(Of T)(criteria As CriteriaOperator, Optional includeInactive As Boolean = False, Optional sorting As SortProperty() = Nothing, Optional inTransaction As Boolean = False, Optional loadNow As Boolean = False) As XPCollection(Of T) Implements IBelnorexSession.GetCollection

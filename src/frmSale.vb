@@ -1,0 +1,84 @@
+Imports DevExpress.XtraEditors
+Imports Belnorex.Actions
+Imports Belnorex.Data.Objects
+Imports Belnorex.xUi
+
+''' <summary>A sale: its client, vendor services and qualifications, call plans, mobile contracts, payments, fees, materials, item values, notes and attachments.</summary>
+Public Class frmSale
+    Inherits BaseDetailForm
+
+    Friend ClientView As Control
+    Friend WithEvents txtClientReference As TextEdit
+    Friend WithEvents dteSaleDate As DateEdit
+    Friend GridVendorService As Control
+    Friend GridQualification As Control
+    Friend GridCallPlan As Control
+    Friend GridMobileContract As Control
+    Friend GridPayment As Control
+    Friend GridFee As Control
+    Friend GridMaterial As Control
+    Friend GridItemValue As Control
+    Friend GridNoteList As Control
+    Friend GridAttachment As Control
+
+    Public Sub New(ID As Object, OpenActions As FormActionCollection)
+        MyBase.New(ID, OpenActions)
+        InitializeComponent()
+    End Sub
+
+    Private Sub InitializeComponent()
+        ClientView = NewControl("BelnorexClientView")
+        txtClientReference = New TextEdit With {.Name = "txtClientReference", .Tag = "Client Reference"}
+        dteSaleDate = New DateEdit With {.Name = "dteSaleDate", .Tag = "Sale Date"}
+        GridVendorService = NewControl("BelnorexGridVendorService")
+        GridQualification = NewControl("BelnorexGridVendorServiceQualification")
+        GridCallPlan = NewControl("BelnorexGridCallPlan")
+        GridMobileContract = NewControl("BelnorexGridSaleMobileContract")
+        GridPayment = NewControl("BelnorexGridSalePayment")
+        GridFee = NewControl("BelnorexGridSaleFee")
+        GridMaterial = NewControl("BelnorexGridMaterial")
+        GridItemValue = NewControl("xUi.BelnorexGridItemValue")
+        GridNoteList = NewControl("BelnorexGridNoteList")
+        GridAttachment = NewControl("BelnorexGridAttachment")
+        Name = "frmSale"
+        Size = New Size(1000, 700)
+        CommitChangesOnSave = True
+        Dim layout = CreateLayout(Me)
+        Dim tabs = layout.Root.AddTabbedGroup()
+        AddPage(tabs, "Sale", ClientView, txtClientReference, dteSaleDate)
+        AddPage(tabs, "Services", GridVendorService)
+        AddPage(tabs, "Qualifications", GridQualification)
+        AddPage(tabs, "Call Plans", GridCallPlan)
+        AddPage(tabs, "Mobiles", GridMobileContract)
+        AddPage(tabs, "Payments", GridPayment)
+        AddPage(tabs, "Fees", GridFee)
+        AddPage(tabs, "Materials", GridMaterial)
+        AddPage(tabs, "Item Values", GridItemValue)
+        AddPage(tabs, "Notes", GridNoteList)
+        AddPage(tabs, "Attachments", GridAttachment)
+        LayoutControl = layout
+        LayoutControlTabGroup = tabs
+    End Sub
+
+    Public Overrides Function DetailItemType() As Type
+        Return GetType(Sale)
+    End Function
+
+    Protected Overrides Sub BindControls()
+        Bind(txtClientReference, Sale.Fields.ClientReference)
+        Bind(dteSaleDate, Sale.Fields.SaleDate)
+        Dim rec = TryCast(DetailItem, Sale)
+        If rec Is Nothing Then Return
+        SetMember(ClientView, "Client", rec.Client)
+        SetMember(GridVendorService, "Collection", rec.VendorServices)
+        SetMember(GridQualification, "Collection", rec.Qualifications)
+        SetMember(GridCallPlan, "Collection", rec.CallPlans)
+        SetMember(GridMobileContract, "Collection", rec.MobileContracts)
+        SetMember(GridPayment, "Collection", rec.Payments)
+        SetMember(GridFee, "Collection", rec.Fees)
+        SetMember(GridMaterial, "Collection", rec.Materials)
+        SetMember(GridNoteList, "Collection", rec.Notes)
+        SetMember(GridAttachment, "DetailItem", rec)
+    End Sub
+
+End Class
