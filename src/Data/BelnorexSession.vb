@@ -59,10 +59,6 @@ Namespace Data
             Return GetObjectByKey(Of T)(key)
         End Function
 
-        Private Function IGetObjectByKeyOfType(type As Type, key As Object) As Object Implements IBelnorexSession.GetObjectByKey
-            Return GetObjectByKey(type, key)
-        End Function
-
         Private Function IFindObject(Of T)(criteria As CriteriaOperator) As T Implements IBelnorexSession.FindObject
             Return FindObject(Of T)(criteria)
         End Function

@@ -19,7 +19,6 @@ Namespace Data
 
         Sub CommitChanges()
         Function GetObjectByKey(Of T)(key As Object) As T
-        Function GetObjectByKey(type As Type, key As Object) As Object
         Function FindObject(Of T)(criteria As CriteriaOperator) As T
         Function GetObjectByKey(type As Type, key As Object) As Object
         Function FindObject(type As Type, criteria As CriteriaOperator) As Object
