@@ -1,4 +1,3 @@
-#If UI_FORMS Then
 Imports Belnorex.Actions
 Imports Belnorex.Data
 Imports Belnorex.Data.Objects
@@ -86,4 +85,3 @@ End Class
         Assert.True(allowed)
     End Sub
 End Class
-#End If
