@@ -56,12 +56,16 @@ Namespace Data
             Return GetObjectByKey(Of T)(key)
         End Function
 
-        Private Function IGetObjectByKeyOfType(type As Type, key As Object) As Object Implements IBelnorexSession.GetObjectByKey
+        Private Function IFindObject(Of T)(criteria As CriteriaOperator) As T Implements IBelnorexSession.FindObject
+            Return FindObject(Of T)(criteria)
+        End Function
+
+        Private Function IGetObjectByKey(type As Type, key As Object) As Object Implements IBelnorexSession.GetObjectByKey
             Return GetObjectByKey(type, key)
         End Function
 
-        Private Function IFindObject(Of T)(criteria As CriteriaOperator) As T Implements IBelnorexSession.FindObject
-            Return FindObject(Of T)(criteria)
+        Private Function IFindObject(type As Type, criteria As CriteriaOperator) As Object Implements IBelnorexSession.FindObject
+            Return FindObject(type, criteria)
         End Function
 
         Public Overloads Function Evaluate(Of T)(expression As CriteriaOperator, criteria As CriteriaOperator, Optional includeInactive As Boolean = True, Optional inTransaction As Boolean = False) As Object Implements IBelnorexSession.Evaluate

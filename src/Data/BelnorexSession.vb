@@ -59,12 +59,16 @@ Namespace Data
             Return GetObjectByKey(Of T)(key)
         End Function
 
-        Private Function IGetObjectByKeyOfType(type As Type, key As Object) As Object Implements IBelnorexSession.GetObjectByKey
+        Private Function IFindObject(Of T)(criteria As CriteriaOperator) As T Implements IBelnorexSession.FindObject
+            Return FindObject(Of T)(criteria)
+        End Function
+
+        Private Function IGetObjectByKey(type As Type, key As Object) As Object Implements IBelnorexSession.GetObjectByKey
             Return GetObjectByKey(type, key)
         End Function
 
-        Private Function IFindObject(Of T)(criteria As CriteriaOperator) As T Implements IBelnorexSession.FindObject
-            Return FindObject(Of T)(criteria)
+        Private Function IFindObject(type As Type, criteria As CriteriaOperator) As Object Implements IBelnorexSession.FindObject
+            Return FindObject(type, criteria)
         End Function
 
         Public Overloads Function Evaluate(Of T)(expression As CriteriaOperator, criteria As CriteriaOperator, Optional includeInactive As Boolean = True, Optional inTransaction As Boolean = False) As Object Implements IBelnorexSession.Evaluate
@@ -85,6 +89,10 @@ Namespace Data
         End Function
 
         Public Function GetCollection(Of T)(criteria As CriteriaOperator, Optional includeInactive As Boolean = False, Optional sorting As SortProperty() = Nothing, Optional inTransaction As Boolean = False, Optional loadNow As Boolean = False) As XPCollection(Of T) Implements IBelnorexSession.GetCollection
+            Return SessionCore.GetCollection(Of T)(Me, criteria, includeInactive, sorting)
+        End Function
+
+        Public Function GetCollection(Of T)(criteria As CriteriaOperator, includeInactive As Boolean, ParamArray sorting As SortProperty()) As XPCollection(Of T)
             Return SessionCore.GetCollection(Of T)(Me, criteria, includeInactive, sorting)
         End Function
 

@@ -25,6 +25,7 @@ Namespace Data.Objects
             End Set
         End Property
 
+        ''' <summary>Shown as the report's menu tooltip.</summary>
         Private fDescription As String
         Public Property Description As String
             Get

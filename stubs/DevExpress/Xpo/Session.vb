@@ -423,7 +423,7 @@ Namespace DevExpress.Xpo
             Next
         End Sub
 
-        Public Sub PreFetch(objects As IEnumerable, collection As XPMemberInfo, ParamArray propertyPaths As String())
+        Public Sub PreFetch(objects As IEnumerable, collection As XPMemberInfo, collectionObjects As IEnumerable)
             PreFetch(objects, {collection})
         End Sub
 #End Region
@@ -720,11 +720,6 @@ Namespace DevExpress.Xpo
     Public Class UnitOfWork
         Inherits Session
 
-        ''' <summary>Drops the changes not yet committed.</summary>
-        Public Sub DropChanges()
-            RollbackTransaction()
-        End Sub
-
         Public Sub New()
         End Sub
 
@@ -737,6 +732,11 @@ Namespace DevExpress.Xpo
                 Return True
             End Get
         End Property
+
+        ''' <summary>Discards every pending change.</summary>
+        Public Sub DropChanges()
+            RollbackTransaction()
+        End Sub
     End Class
 
     ''' <summary>A unit of work over a parent session: copies objects from it and merges its changes back on commit.</summary>
@@ -871,7 +871,6 @@ Namespace DevExpress.Xpo
             Next
             FinishSave(saved)
         End Sub
-
     End Class
 
 End Namespace

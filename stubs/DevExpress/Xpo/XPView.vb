@@ -547,12 +547,12 @@ Namespace DevExpress.Xpo
             End Try
         End Function
 
-        ''' <summary>A method, as the code calls it as a statement to load the view ("view.Count()").</summary>
+        ''' <summary>A function, so code can call it as a statement to load the rows.</summary>
         Public Function Count() As Integer
             Return Rows.Count
         End Function
 
-        Private ReadOnly Property ICollection_Count As Integer Implements ICollection.Count
+        Private ReadOnly Property ICollectionCount As Integer Implements ICollection.Count
             Get
                 Return Rows.Count
             End Get
