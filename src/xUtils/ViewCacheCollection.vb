@@ -122,7 +122,7 @@ Public Class ViewCacheCollection
                 ' columns too.
                 If SortProperties IsNot Nothing AndAlso SortProperties.Length > 0 Then
                     R.Sorting.AddRange(SortProperties)
-                    For Each Item In SortProperties
+                    For Each Item As SortProperty In SortProperties
                         If Properties.Contains(Item.PropertyName) = False Then
                             R.AddProperty(Item.PropertyName)
                         End If
