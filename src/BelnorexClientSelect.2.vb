@@ -3,7 +3,7 @@ Imports DevExpress.Xpo
 Imports Belnorex.Data.Objects
 Imports Belnorex.Extensions
 
-Partial Public Class BelnorexClientSelect
+Partial Class BelnorexClientSelect
 
     ''' <summary>
     ''' Lists the clients matching what is typed: part of the trading or legal name, a phone number

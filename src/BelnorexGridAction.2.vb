@@ -3,7 +3,7 @@ Imports DevExpress.Utils.Menu
 Imports DevExpress.XtraGrid.Views.Grid
 Imports Belnorex.Data.Objects
 
-Partial Public Class BelnorexGridAction
+Partial Class BelnorexGridAction
 
     ''' <summary>
     ''' The shaded cells cannot be edited: without a category only Action Type, and a timed

@@ -2,7 +2,7 @@ Imports DevExpress.Utils.Menu
 Imports DevExpress.XtraBars
 Imports DevExpress.XtraGrid.Views.Grid
 
-Partial Public Class BelnorexGridAttachment
+Partial Class BelnorexGridAttachment
 
     ''' <summary>A read-only list cannot be edited or added to.</summary>
     Private Sub ReadOnly_Changed()

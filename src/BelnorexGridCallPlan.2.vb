@@ -1,6 +1,6 @@
 Imports Belnorex.Data.Objects
 
-Partial Public Class BelnorexGridCallPlan
+Partial Class BelnorexGridCallPlan
 
     ''' <summary>Once loaded, the payments' category column lists the payment categories.</summary>
     Private Sub GridAgreement_Load(sender As Object, e As EventArgs)

@@ -3,7 +3,7 @@ Imports DevExpress.XtraEditors
 Imports Belnorex.Data.Objects
 Imports Belnorex.Security
 
-Partial Public Class BelnorexGridMaterial
+Partial Class BelnorexGridMaterial
 
     Private Sub DeleteMaterialRow_ItemClick(sender As Object, e As EventArgs)
         ' The menu item is offered on read-only grids too, so deletion is blocked here.

@@ -2,7 +2,7 @@ Imports DevExpress.XtraEditors
 Imports Belnorex.Data
 Imports Belnorex.Data.Objects
 
-Partial Public Class BelnorexGridNoteList
+Partial Class BelnorexGridNoteList
 
     ''' <summary>
     ''' Shows a note in the detail editors (text, reminder, done, internal flags, who and when) and

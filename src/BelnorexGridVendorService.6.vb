@@ -3,7 +3,7 @@ Imports DevExpress.XtraEditors
 Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
 
-Partial Public Class BelnorexGridVendorService
+Partial Class BelnorexGridVendorService
 
     ''' <summary>Adds columns for fields the user picks from the services' fields.</summary>
     Private Sub AddException(sender As Object, e As EventArgs)

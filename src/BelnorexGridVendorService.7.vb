@@ -2,7 +2,7 @@ Imports DevExpress.XtraEditors
 Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
 
-Partial Public Class BelnorexGridVendorService
+Partial Class BelnorexGridVendorService
 
     ''' <summary>Opens the service in its own form, in a nested unit of work of this one.</summary>
     Private Sub DisplayEditForm(vs As VendorService)

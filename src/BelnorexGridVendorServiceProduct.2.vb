@@ -2,7 +2,7 @@ Imports DevExpress.Data.Filtering
 Imports Belnorex.Data.Objects
 Imports Belnorex.Extensions
 
-Partial Public Class BelnorexGridVendorServiceProduct
+Partial Class BelnorexGridVendorServiceProduct
 
     ''' <summary>
     ''' Filters the product list by what is chosen: the text typed (in code, title, commission

@@ -2,7 +2,7 @@ Imports DevExpress.Data.Filtering
 Imports DevExpress.XtraEditors
 Imports Belnorex.Data.Objects
 
-Partial Public Class BelnorexGridVendorServiceQualification
+Partial Class BelnorexGridVendorServiceQualification
 
     ''' <summary>
     ''' Shows a qualification in the detail editors and makes it the one the panel acts on;

@@ -1,6 +1,6 @@
 Imports DevExpress.XtraBars
 
-Partial Public Class BelnorexPivotGrid
+Partial Class BelnorexPivotGrid
 
     ''' <summary>
     ''' Ties the pivot to the grid of its GridCustomisation: the grid's data and columns (again

@@ -2,7 +2,7 @@ Imports DevExpress.XtraGrid.Views.Base
 Imports Belnorex.Security
 
 Namespace xUi
-    Partial Public Class BaseDetailCollectionControl
+    Partial Class BaseDetailCollectionControl
 
         ''' <summary>The access permissions on the records the collection holds (Nothing when none guard them).</summary>
         Protected ReadOnly Property CollectionAccess As AccessSecurityGroup

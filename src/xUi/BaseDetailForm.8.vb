@@ -6,7 +6,7 @@ Imports Belnorex.Data.Objects
 Imports Belnorex.xUtils
 
 Namespace xUi
-    Partial Public Class BaseDetailForm
+    Partial Class BaseDetailForm
 
         Private Function IDetailForm_DetailItemType() As Type Implements IDetailForm.DetailItemType
             Return DetailItemType()

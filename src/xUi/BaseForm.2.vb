@@ -1,7 +1,7 @@
 Imports Belnorex.Security
 
 Namespace xUi
-    Partial Public Class BaseForm
+    Partial Class BaseForm
 
         Private fIsInitializing As Boolean = True
 

@@ -3,7 +3,7 @@ Imports DevExpress.XtraGrid.Views.Grid
 Imports Belnorex.Extensions
 
 Namespace xUi
-    Partial Public Class BaseMonitor
+    Partial Class BaseMonitor
 
         ''' <summary>A monitor also needs view access to its record type (super users pass).</summary>
         Protected Overrides Function IsAllowed() As Boolean

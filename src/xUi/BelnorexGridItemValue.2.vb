@@ -2,7 +2,7 @@ Imports DevExpress.Utils.Menu
 Imports DevExpress.XtraGrid.Views.Grid
 
 Namespace xUi
-    Partial Public Class BelnorexGridItemValue
+    Partial Class BelnorexGridItemValue
 
         ''' <summary>
         ''' While editable: Load Template anywhere, Delete on a value row, and Delete All when

@@ -7,7 +7,7 @@ Imports DevExpress.Xpo
 Imports Belnorex.Data.Objects
 
 Namespace xUi
-    Partial Public Class BelnorexGridNoteMonitor
+    Partial Class BelnorexGridNoteMonitor
 
         ''' <summary>The Transfer button moves the selected reminders (or the focused one) to the user chosen.</summary>
         Private Sub luUser_ButtonClick(sender As Object, e As ButtonPressedEventArgs)

@@ -5,7 +5,7 @@ Imports Belnorex.Data.Objects
 Imports Belnorex.xUtils
 
 Namespace xUi
-    Partial Public Class BelnorexGridVendorServiceAddGeneric
+    Partial Class BelnorexGridVendorServiceAddGeneric
 
         ''' <summary>Lists the product families of the service type in the family lookup.</summary>
         Private Async Function LoadFamiliesAsync() As Task

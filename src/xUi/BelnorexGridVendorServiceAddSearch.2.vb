@@ -2,7 +2,7 @@ Imports DevExpress.XtraGrid.Columns
 Imports Belnorex.xUtils
 
 Namespace xUi
-    Partial Public Class BelnorexGridVendorServiceAddSearch
+    Partial Class BelnorexGridVendorServiceAddSearch
 
         ''' <summary>Lists the products of the service type matching the search boxes (all of them when the boxes are empty).</summary>
         Private Async Function LoadProductsDataAsync() As Task

@@ -2,7 +2,7 @@ Imports Belnorex.Actions
 Imports Belnorex.Extensions
 
 Namespace xUi
-    Partial Public MustInherit Class FormHandlerBase
+    Partial Class FormHandlerBase
 
         ''' <summary>
         ''' Opens the detail form of a record type: the record with this id (or the id an

@@ -1,5 +1,5 @@
 Namespace xUi
-    Partial Public Class GridCustomisationHelper
+    Partial Class GridCustomisationHelper
 
         ''' <summary>
         ''' Applies a saved view (its XML) to the grid and tells the host (ViewChanged, with the

@@ -2,7 +2,7 @@ Imports DevExpress.Data.Filtering
 Imports Belnorex.Data.Objects
 
 Namespace xUi
-    Partial Public Class frmSelectCallplan
+    Partial Class frmSelectCallplan
 
         ''' <summary>
         ''' Readies the shared dialog for a search: the category asked for, the filters of the last
