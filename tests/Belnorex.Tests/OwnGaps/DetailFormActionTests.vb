@@ -49,39 +49,3 @@ Public Class DetailFormActionTests
         Assert.True(form.Allowed())
     End Sub
 End Class
-
-    <Fact>
-    Public Sub ANewRecordGetsTheClientOfActionNewWithClient()
-        Dim clientId As Integer
-        Using s = DataModule.CreateSession()
-            clientId = s.FindObject(Of Entity)(Nothing).ID
-        End Using
-        Dim sale As Sale = Nothing
-        RunSta(Sub()
-                   Using f As New SaleForm(Nothing, New FormActionCollection(New ActionNewWithClient(clientId)))
-                       sale = DirectCast(f.Load(), Sale)
-                   End Using
-               End Sub)
-        Assert.True(sale.IsNew)
-        Assert.Equal(clientId, sale.Client.ID)
-    End Sub
-
-    <Fact>
-    Public Sub AFormIsAllowedOnlyWithViewAccessToItsRecords()
-        Dim allowed As Boolean
-        DataModule.SignIn("tom")
-        RunSta(Sub()
-                   Using f As New SaleForm(Nothing, Nothing)
-                       allowed = f.Allowed()
-                   End Using
-               End Sub)
-        Assert.False(allowed)
-        DataModule.SignIn("sam")
-        RunSta(Sub()
-                   Using f As New SaleForm(Nothing, Nothing)
-                       allowed = f.Allowed()
-                   End Using
-               End Sub)
-        Assert.True(allowed)
-    End Sub
-End Class
