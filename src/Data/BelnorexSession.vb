@@ -128,6 +128,11 @@ Namespace Data
             Return New BelnorexNestedSession(Me, fUserId)
         End Function
 
+        ''' <summary>A nested unit of work begun on this session is one of the program's own, for the same user.</summary>
+        Public Overrides Function BeginNestedUnitOfWork() As NestedUnitOfWork
+            Return BeginNestedSession()
+        End Function
+
         Public Function CreateSession() As BelnorexSession Implements IBelnorexSession.CreateSession
             Return DataModule.CreateSession()
         End Function

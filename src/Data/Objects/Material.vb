@@ -317,7 +317,6 @@ Namespace Data.Objects
         Protected Overrides Sub Validate(errors As List(Of String))
             If Part Is Nothing AndAlso String.IsNullOrWhiteSpace(Description) Then errors.Add("Part or description is required")
             If Quantity <= 0 Then errors.Add("Quantity must be more than 0")
-            If Job Is Nothing AndAlso Sale Is Nothing Then errors.Add("Material must belong to a job or a sale")
         End Sub
 
         Public Overrides ReadOnly Property ReadOnlyReason As List(Of String)

@@ -709,7 +709,7 @@ Namespace DevExpress.Xpo
             Return identity.Values.SelectMany(Function(l) l).Where(Function(o) classInfo.ClassType.IsInstanceOfType(o)).ToList()
         End Function
 
-        Public Function BeginNestedUnitOfWork() As NestedUnitOfWork
+        Public Overridable Function BeginNestedUnitOfWork() As NestedUnitOfWork
             Return New NestedUnitOfWork(Me)
         End Function
 #End Region

@@ -12,7 +12,7 @@ Namespace DevExpress.XtraEditors
         Inherits BaseControl
 
         Private fErrorProvider As ErrorProvider
-        Private fEditValue As Object
+        Friend fEditValue As Object
         Private ReadOnly fProperties As RepositoryItem
         Private fErrorText As String = String.Empty
         Private fViewInfo As BaseEditViewInfo
@@ -138,6 +138,8 @@ Namespace DevExpress.XtraEditors
 
         ''' <summary>Sets the value; fromUser marks the editor modified.</summary>
         Protected Friend Function SetEditValue(value As Object, fromUser As Boolean) As Boolean
+            ' A data binding hands an empty value over as DBNull; the editor holds it as Nothing, so it never flows back into a typed property.
+            If TypeOf value Is DBNull Then value = Nothing
             If Object.Equals(fEditValue, value) Then Return True
             Dim e As New ChangingEventArgs(fEditValue, value)
             OnEditValueChanging(e)
@@ -432,6 +434,20 @@ Namespace DevExpress.XtraEditors
         End Sub
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+            If e.KeyCode = Keys.Enter AndAlso fPending AndAlso Not Properties.ValidateOnEnterKey AndAlso fBox IsNot Nothing Then
+                ' Enter does not validate: the key handlers read the typed text as the value; it is committed after them unless they set one.
+                fPendingTimer?.Stop()
+                fPending = False
+                Dim before = fEditValue, typed As Object = fBox.Text
+                fEditValue = typed
+                MyBase.OnKeyDown(e)
+                If fEditValue Is typed Then
+                    fEditValue = before
+                    fPending = True
+                    FlushPendingText()
+                End If
+                Return
+            End If
             If e.KeyCode = Keys.Enter Then FlushPendingText()
             MyBase.OnKeyDown(e)
         End Sub
