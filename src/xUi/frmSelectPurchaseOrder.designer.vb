@@ -140,12 +140,14 @@ Partial Class frmSelectPurchaseOrder
         'btnShowSent
         '
         Me.btnShowSent.Caption = "Show Sent Orders"
+        Me.btnShowSent.ButtonStyle = DevExpress.XtraBars.BarButtonStyle.Check
         Me.btnShowSent.Id = 0
         Me.btnShowSent.Name = "btnShowSent"
         '
         'btnShowClosed
         '
         Me.btnShowClosed.Caption = "Show Closed Orders"
+        Me.btnShowClosed.ButtonStyle = DevExpress.XtraBars.BarButtonStyle.Check
         Me.btnShowClosed.Id = 1
         Me.btnShowClosed.Name = "btnShowClosed"
         '

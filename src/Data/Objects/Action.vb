@@ -131,9 +131,19 @@ Namespace Data.Objects
             End Get
         End Property
 
+        ''' <summary>A timed action is entered as its start (the date and time of the action) and end; its quantity is the hours between them.</summary>
+        Protected Overrides Sub OnChanged(propertyName As String, oldValue As Object, newValue As Object)
+            MyBase.OnChanged(propertyName, oldValue, newValue)
+            If IsLoading OrElse Category Is Nothing OrElse Not Category.IsTimed OrElse Not EndTime.HasValue Then Return
+            Select Case propertyName
+                Case NameOf(Category), NameOf(DateOfAction), NameOf(EndTime)
+                    If EndTime.Value >= DateOfAction Then Quantity = Math.Round(CDec((EndTime.Value - DateOfAction).TotalHours), 2)
+            End Select
+        End Sub
+
         Protected Overrides Sub Validate(errors As List(Of String))
             If Category Is Nothing Then errors.Add("Category is required")
-            If Category IsNot Nothing AndAlso Category.IsTimed AndAlso EndTime.HasValue AndAlso StartTime.HasValue AndAlso EndTime < StartTime Then errors.Add("End time is before start time")
+            If Category IsNot Nothing AndAlso Category.IsTimed AndAlso EndTime.HasValue AndAlso EndTime < DateOfAction Then errors.Add("End time is before start time")
         End Sub
 
         Public Shadows Class FieldsClass

@@ -26,7 +26,7 @@ Public Class Issue13Tests
             Application.DoEvents()
             Thread.Sleep(20)
         Loop
-        Assert.True(condition(), "timed out")
+        Assert.True(condition(), "timed out; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(x) x.GetType.Name & " " & x.Text & " " & String.Join("|", x.Controls.Cast(Of Control).Select(Function(c) c.Text)))))
     End Sub
 
     Private Shared Function Member(o As Object, name As String) As Object
@@ -42,6 +42,25 @@ Public Class Issue13Tests
     End Function
 
     ''' <summary>Answers the next message box with the given button and returns its text.</summary>
+    ''' <summary>Answers each message box that shows, in turn, with the next of the given buttons, and keeps their texts.</summary>
+    Private Shared Function AnswerEach(ParamArray results As DialogResult()) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim timer As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of XtraMessageBoxForm)().FirstOrDefault(Function(x) x.Visible AndAlso x.DialogResult = DialogResult.None)
+                                   If f Is Nothing Then Return
+                                   seen.Add(String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                                   f.DialogResult = results(Math.Min(seen.Count, results.Length) - 1)
+                                   If seen.Count >= results.Length Then timer.Stop()
+                               End Sub
+        timer.Start()
+        Return seen
+    End Function
+
+    Private Shared Sub Raise(target As Control, method As String, e As EventArgs)
+        target.GetType.GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, {e.GetType}, Nothing).Invoke(target, {e})
+    End Sub
+
     Private Shared Sub Answer(result As DialogResult, Optional seen As List(Of String) = Nothing)
         WhenShown(Of XtraMessageBoxForm)(Sub(f)
                                              seen?.Add(f.Text & ": " & String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
@@ -55,7 +74,16 @@ Public Class Issue13Tests
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(edit, {New KeyEventArgs(Keys.Enter)})
     End Sub
 
+    ''' <summary>Mono posts every form's awaited continuations to one control made on the first UI thread of the process; each test runs on its own thread, so the control is remade on this one.</summary>
+    Private Shared Sub PostToThisThread()
+        Dim c As New Control
+        Dim h = c.Handle
+        GetType(WindowsFormsSynchronizationContext).GetField("invoke_control", BindingFlags.Static Or BindingFlags.NonPublic)?.SetValue(Nothing, c)
+        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext)
+    End Sub
+
     Private Function OpenJob() As BaseDetailForm
+        PostToThisThread()
         Dim f = DirectCast(Handler.OpenDetailForm(Of Job)(116), BaseDetailForm)
         WaitFor(Function() DirectCast(f, IDetailForm).DetailItem IsNot Nothing)
         Return f
@@ -95,6 +123,132 @@ Public Class Issue13Tests
                    Assert.Equal(2, view.DataRowCount)
                    Dim added = grid.MaterialCollection.Single(Function(m) m.Part IsNot Nothing AndAlso m.Part.Code = "CAB-CAT6")
                    Assert.Equal(36D, added.TotalSellPrice)
+                   CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J44_SearchFindsAnObsoletePartAndOffersTheOneThatSupersedesIt()
+        RunSta(Sub()
+                   Dim f = OpenJob()
+                   Dim grid = FindControl(Of BelnorexGridMaterial)(f, "BelnorexGridMaterial")
+                   DirectCast(Member(grid, "btnAdd"), DevExpress.XtraBars.BarButtonItem).Down = True
+                   Dim partEdit = FindControl(Of PartEdit)(grid, "btnePart")
+                   Dim listed As New List(Of Integer)
+                   WhenShown(Of frmSelectPart)(Sub(dlg)
+                                                   Dim view = DirectCast(Member(dlg, "grdvPart"), ColumnView)
+                                                   listed.Add(view.DataRowCount)
+                                                   DirectCast(Member(dlg, "chkObsolete"), CheckEdit).Checked = True
+                                                   listed.Add(view.DataRowCount)
+                                                   view.FocusedRowHandle = Enumerable.Range(0, view.DataRowCount).First(Function(i) CStr(view.GetRowCellValue(i, "Code")) = "PH-DESK-OLD")
+                                                   Raise(DirectCast(Member(dlg, "grdPart"), Control), "OnKeyUp", New KeyEventArgs(Keys.Enter))
+                                               End Sub)
+                   Dim seen = AnswerEach(DialogResult.Yes, DialogResult.OK)
+                   TypeAndEnter(partEdit, "PH")
+                   Assert.Equal({1, 2}, listed)
+                   Assert.Equal("PH-DESK", DirectCast(partEdit.EditValue, Part).Code)
+                   Assert.Contains("superceded by PH-DESK", seen(0))
+                   Assert.Contains("Needs PoE switch port", seen(1))
+                   Assert.Contains("Orders after 2pm", seen(1))
+                   CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J45_PurchaseOrderPickerListsOrderedOrdersOnlyWhenAsked()
+        RunSta(Sub()
+                   Dim counts As New List(Of Integer)
+                   WhenShown(Of frmSelectPurchaseOrder)(Sub(dlg)
+                                                            Dim view = DirectCast(Member(dlg, "grdvPO"), ColumnView)
+                                                            counts.Add(view.DataRowCount)
+                                                            DirectCast(Member(dlg, "btnShowSent"), DevExpress.XtraBars.BarButtonItem).PerformClick()
+                                                            counts.Add(view.DataRowCount)
+                                                            Dim dgv = DirectCast(Member(dlg, "grdPO"), Control).Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control).Concat({c})).OfType(Of DataGridView).First()
+                                                            Dim cell = dgv.GetCellDisplayRectangle(0, 0, False)
+                                                            Raise(dgv, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, cell.X + 3, cell.Y + 3, 0))
+                                                        End Sub)
+                   Dim po As PurchaseOrder = Nothing
+                   Using s = DataModule.CreateSession()
+                       Assert.True(frmSelectPurchaseOrder.SelectPurchaseOrder(s, po))
+                       Assert.Equal({0, 1}, counts)
+                       Assert.Equal("PO-5001", po.Reference)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J46_ATimedActionLoggedOnAJobTotalsItsHours()
+        RunSta(Sub()
+                   Dim f = OpenJob()
+                   f.LayoutControlTabGroup.SelectedTabPageIndex = 1
+                   Dim grid = FindControl(Of BelnorexGridAction)(f, "BelnorexGridAction")
+                   Dim view = DirectCast(Member(grid, "grdvAction"), ColumnView)
+                   Assert.Equal(1, view.DataRowCount)
+                   view.AddNewRow()
+                   Dim job = DirectCast(DirectCast(f, IDetailForm).DetailItem, Job)
+                   view.SetFocusedRowCellValue("Category!Key", 114)
+                   view.SetFocusedRowCellValue("DateOfAction", #2026-12-01 13:00#)
+                   view.SetFocusedRowCellValue("EndTime", #2026-12-01 14:30#)
+                   view.SetFocusedRowCellValue("UnitSellPrice", 90D)
+                   Assert.True(view.UpdateCurrentRow())
+                   Dim added = job.Actions.Single(Function(a) a.DateOfAction = #2026-12-01 13:00#)
+                   Assert.Equal(1.5D, added.Quantity)
+                   Assert.Equal(135D, added.TotalSellPrice)
+                   Assert.Equal("Tom Tech", added.Technician.Fullname)
+                   CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J47_AnExpenseRecordedOnAJobIsListed()
+        RunSta(Sub()
+                   Dim f = OpenJob()
+                   f.LayoutControlTabGroup.SelectedTabPageIndex = 2
+                   Dim grid = FindControl(Of BelnorexGridExpense)(f, "BelnorexGridExpense")
+                   Dim view = DirectCast(Member(grid, "grdvExpense"), ColumnView)
+                   Assert.Equal(1, view.DataRowCount)
+                   view.AddNewRow()
+                   view.SetFocusedRowCellValue("Description", "Tolls")
+                   view.SetFocusedRowCellValue("UnitCostPrice", 7.5D)
+                   Assert.True(view.UpdateCurrentRow())
+                   Assert.Equal(2, view.DataRowCount)
+                   Dim job = DirectCast(DirectCast(f, IDetailForm).DetailItem, Job)
+                   Assert.Contains(job.Expenses, Function(x) x.Description = "Tolls")
+                   CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MarkupAndSellPriceFollowEachOther()
+        Using s = DataModule.CreateSession()
+            Dim m As New Material(s) With {.UnitCostPrice = 8D, .Markup = 25D}
+            Assert.Equal(10D, m.UnitSellPrice)
+            m.UnitSellPrice = 12D
+            Assert.Equal(50D, m.Markup)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnObsoletePartIsKeptWhenItsReplacementIsDeclined()
+        RunSta(Sub()
+                   Using s = DataModule.CreateSession()
+                       Dim old = s.FindObject(Of Part)(Part.Fields.Code = "PH-DESK-OLD")
+                       AnswerEach(DialogResult.No)
+                       Assert.Same(old, frmSelectPart.ProcessSuperceded(old))
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AScannedBarcodeFindsItsPart()
+        RunSta(Sub()
+                   Dim f = OpenJob()
+                   Dim grid = FindControl(Of BelnorexGridMaterial)(f, "BelnorexGridMaterial")
+                   DirectCast(Member(grid, "btnAdd"), DevExpress.XtraBars.BarButtonItem).Down = True
+                   Dim partEdit = FindControl(Of PartEdit)(grid, "btnePart")
+                   AnswerEach(DialogResult.OK)
+                   TypeAndEnter(partEdit, "9300000000011")
+                   Assert.Equal("CAB-CAT6", DirectCast(partEdit.EditValue, Part).Code)
                    CloseAll()
                End Sub)
     End Sub
