@@ -77,6 +77,7 @@ Public Class frmSale
         SetMember(GridPayment, "Collection", rec.Payments)
         SetMember(GridFee, "Collection", rec.Fees)
         SetMember(GridMaterial, "Collection", rec.Materials)
+        SetMember(GridItemValue, "Collection", rec.ItemValues)
         SetMember(GridNoteList, "Collection", rec.Notes)
         SetMember(GridAttachment, "DetailItem", rec)
     End Sub

@@ -54,6 +54,25 @@ Namespace Data.Objects
             End Set
         End Property
 
+        Private fSale As Sale
+        <Association("Sale-ItemValues")>
+        Public Property Sale As Sale
+            Get
+                Return fSale
+            End Get
+            Set(value As Sale)
+                SetPropertyValue(NameOf(Sale), fSale, value)
+            End Set
+        End Property
+
+        ''' <summary>A value added to a sale's values is linked to that sale.</summary>
+        Protected Overrides Sub OnChanged(propertyName As String, oldValue As Object, newValue As Object)
+            MyBase.OnChanged(propertyName, oldValue, newValue)
+            If IsLoading OrElse propertyName <> NameOf(Sale) OrElse Sale Is Nothing Then Return
+            LinkType = ItemValueLinkTypeEnum.Sale
+            LinkID = Sale.ID
+        End Sub
+
         Private fOrder As Integer
         Public Property Order As Integer
             Get
@@ -167,6 +186,11 @@ Namespace Data.Objects
             Public ReadOnly Property Template As ItemValueTemplate.FieldsClass
                 Get
                     Return New ItemValueTemplate.FieldsClass(GetNestedName("Template"))
+                End Get
+            End Property
+            Public ReadOnly Property Sale As Sale.FieldsClass
+                Get
+                    Return New Sale.FieldsClass(GetNestedName("Sale"))
                 End Get
             End Property
             Public ReadOnly Order As OperandProperty = P("Order")

@@ -339,6 +339,13 @@ Namespace Data.Objects
             End Get
         End Property
 
+        <Association("Sale-ItemValues")>
+        Public ReadOnly Property ItemValues As BelnorexAssociationCollection(Of ItemValue)
+            Get
+                Return GetAssociation(Of ItemValue)(NameOf(ItemValues))
+            End Get
+        End Property
+
         <Association("Sale-Materials")>
         Public ReadOnly Property Materials As BelnorexAssociationCollection(Of Material)
             Get

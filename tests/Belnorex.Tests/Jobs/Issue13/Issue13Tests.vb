@@ -98,7 +98,6 @@ Public Class Issue13Tests
         For Each f In Handler.OpenForms.ToList
             If TypeOf f Is IDetailForm Then DirectCast(f, IDetailForm).IgnoreChangesOnClose = True
             f.Close()
-            f.Dispose()
         Next
         CommunicationModule.CurrentBmsClient.Disconnect()
     End Sub
@@ -214,6 +213,38 @@ Public Class Issue13Tests
                    Assert.Equal(2, view.DataRowCount)
                    Dim job = DirectCast(DirectCast(f, IDetailForm).DetailItem, Job)
                    Assert.Contains(job.Expenses, Function(x) x.Description = "Tolls")
+                   CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J48_ASalesCustomValuesLoadFromATemplateTakeTypedValuesAndAreDeleted()
+        RunSta(Sub()
+                   PostToThisThread()
+                   Dim f = DirectCast(Handler.OpenDetailForm(Of Sale)(73), BaseDetailForm)
+                   WaitFor(Function() DirectCast(f, IDetailForm).DetailItem IsNot Nothing)
+                   f.LayoutControlTabGroup.SelectedTabPageIndex = 8
+                   Dim grid = FindControl(Of BelnorexGridItemValue)(f, "xUi.BelnorexGridItemValue")
+                   Dim view = DirectCast(Member(grid, "gvTask"), DevExpress.XtraGrid.Views.Grid.GridView)
+                   Assert.Equal(1, view.DataRowCount)
+                   Dim template = DirectCast(Member(grid, "luTemplate"), LookUpEdit)
+                   WaitFor(Function() template.Properties.DataSource IsNot Nothing)
+                   template.EditValue = 162
+                   DirectCast(Member(grid, "btnLoadTemplate"), SimpleButton).PerformClick()
+                   Assert.Equal(3, view.DataRowCount)
+                   Dim sale = DirectCast(DirectCast(f, IDetailForm).DetailItem, Sale)
+                   Dim survey = sale.ItemValues.Single(Function(v) v.ItemField.ID = 160)
+                   view.SetRowCellValue(view.GetRowHandle(sale.ItemValues.IndexOf(survey)), "colValue", True)
+                   Assert.Equal(True, survey.ValueBoolean)
+                   Assert.Equal(73, survey.LinkID)
+                   Dim menu As DevExpress.Utils.Menu.DXPopupMenu = Nothing
+                   AddHandler view.PopupMenuShowing, Sub(s, e) menu = e.Menu
+                   Dim dgv = view.GridControl.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control).Concat({c})).OfType(Of DataGridView).First()
+                   Dim cell = dgv.GetCellDisplayRectangle(0, 0, False)
+                   Raise(dgv, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, cell.X + 3, cell.Y + 3, 0))
+                   AnswerEach(DialogResult.Yes)
+                   menu.Items.Cast(Of DevExpress.Utils.Menu.DXMenuItem).Single(Function(i) i.Caption = "Delete All").GenerateClickEvent()
+                   Assert.Equal(0, view.DataRowCount)
                    CloseAll()
                End Sub)
     End Sub

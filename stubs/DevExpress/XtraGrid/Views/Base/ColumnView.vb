@@ -1097,7 +1097,8 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Overrides Sub RefreshData()
             fDirty = False
             Dim focusedIndex = If(IsDataRow(fFocused), fRows(fFocused), -1)
-            Dim focusedRow = If(IsDataRow(fFocused), RowAt(fFocused), Nothing)
+            ' After a removal the focused row's list index may lie past the list's end.
+            Dim focusedRow = If(IsDataRow(fFocused) AndAlso fRows(fFocused) < fList.Count, RowAt(fFocused), Nothing)
             Dim focusedGroup = GroupOf(fFocused)?.Key
             Dim oldCount = fRows.Count
             fRows.Clear()
