@@ -51,9 +51,17 @@ Public Class RecordMonitor
 
     ''' <summary>The list's columns, by field path.</summary>
     Protected Sub AddColumns(ParamArray fields As String())
+        DefaultColumns = fields
         For Each f In fields
             grdvMain.Columns.Add(New GridColumn With {.FieldName = f, .Caption = f.Replace(".", " "), .Visible = True})
         Next
+    End Sub
+
+    Private DefaultColumns As String() = {}
+
+    ''' <summary>The built-in view clears the list's columns and asks for its default ones.</summary>
+    Protected Overrides Sub SetupDefaultView()
+        AddColumns(DefaultColumns)
     End Sub
 
     ''' <summary>The date field the date filter works on.</summary>
