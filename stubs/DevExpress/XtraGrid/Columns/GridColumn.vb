@@ -152,10 +152,17 @@ Namespace DevExpress.XtraGrid.Columns
                 Return fColumnEdit
             End Get
             Set(value As RepositoryItem)
+                If fColumnEdit IsNot Nothing Then RemoveHandler fColumnEdit.PropertiesChanged, AddressOf ColumnEdit_PropertiesChanged
                 fColumnEdit = value
+                ' Cells show the editor's text, so settings that arrive later (a lookup's data) repaint them.
+                If fColumnEdit IsNot Nothing Then AddHandler fColumnEdit.PropertiesChanged, AddressOf ColumnEdit_PropertiesChanged
                 View?.OnColumnChanged(Me, False)
             End Set
         End Property
+
+        Private Sub ColumnEdit_PropertiesChanged(sender As Object, e As EventArgs)
+            View?.Invalidate()
+        End Sub
 
         ''' <summary>The editor settings for the column: ColumnEdit, or a text editor.</summary>
         Public ReadOnly Property RealColumnEdit As RepositoryItem

@@ -183,6 +183,7 @@ Public Class Issue13Tests
                    Dim grid = FindControl(Of BelnorexGridAction)(f, "BelnorexGridAction")
                    Dim view = DirectCast(Member(grid, "grdvAction"), ColumnView)
                    Assert.Equal(1, view.DataRowCount)
+                   WaitFor(Function() view.GetRowCellDisplayText(0, "Category!Key") = "Labour" AndAlso view.GetRowCellDisplayText(0, "Technician!Key") = "Tom Tech")
                    view.AddNewRow()
                    Dim job = DirectCast(DirectCast(f, IDetailForm).DetailItem, Job)
                    view.SetFocusedRowCellValue("Category!Key", 114)

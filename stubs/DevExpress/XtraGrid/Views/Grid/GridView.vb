@@ -854,6 +854,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If Not Appearance.FocusedRow.BackColor.IsEmpty AndAlso h = fFocused Then e.CellStyle.SelectionBackColor = Appearance.FocusedRow.BackColor
             If Not Appearance.FocusedRow.ForeColor.IsEmpty AndAlso h = fFocused Then e.CellStyle.SelectionForeColor = Appearance.FocusedRow.ForeColor
             If Not Appearance.SelectedRow.BackColor.IsEmpty AndAlso h <> fFocused Then e.CellStyle.SelectionBackColor = Appearance.SelectedRow.BackColor
+            ' A transparent highlight shows the row as it is, text included.
+            If e.CellStyle.SelectionBackColor.A = 0 Then
+                e.CellStyle.SelectionBackColor = e.CellStyle.BackColor
+                If Appearance.FocusedRow.ForeColor.IsEmpty OrElse h <> fFocused Then e.CellStyle.SelectionForeColor = e.CellStyle.ForeColor
+            End If
             If CheckBoxSelect AndAlso h <> fFocused AndAlso IsRowSelected(h) Then e.CellStyle.BackColor = If(Appearance.SelectedRow.BackColor.IsEmpty, Color.FromArgb(214, 228, 248), Appearance.SelectedRow.BackColor)
         End Sub
 
