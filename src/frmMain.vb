@@ -42,7 +42,7 @@ Public Class frmMain
         AddButton(mnuFile, "New Client", Sub() OpenNamed("frmNewClient", FormHandlerBase.OpenFormType.Normal))
         AddButton(mnuTools, "Select Dealer", Sub() OpenNamed("frmSelectDealer", FormHandlerBase.OpenFormType.Modal))
         AddButton(mnuTools, "Part Search", Sub() OpenNamed("frmSelectPart", FormHandlerBase.OpenFormType.Modal))
-        AddButton(mnuTools, "Purchase Orders", Sub() OpenNamed("frmSelectPurchaseOrder", FormHandlerBase.OpenFormType.Modal))
+        AddButton(mnuTools, "Purchase Orders", Sub() OpenNamed("xUi.frmSelectPurchaseOrder", FormHandlerBase.OpenFormType.Modal))
         AddButton(mnuTools, "Product Catalogue", Sub() ShowControl("Product Catalogue", CreateNamed("BelnorexGridVendorServiceProduct")))
         AddButton(mnuTools, "ABR Lookup", AddressOf ShowAbrLookup)
         AddButton(mnuTools, "Saved Views", Sub() OpenNamed("frmUICustomisationManage", FormHandlerBase.OpenFormType.Modal, "frmSaleMonitorgrdvMain"))
