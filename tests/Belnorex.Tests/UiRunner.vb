@@ -5,40 +5,26 @@ Imports System.Threading
 ''' </summary>
 Public Module UiRunner
 
-    Private ReadOnly fUiThread As New Lazy(Of Control)(AddressOf StartUiThread)
-
     ''' <summary>
-    ''' One STA thread with a message loop runs every UI test, as one UI thread runs the program:
-    ''' under Mono, work posted back to a UI thread goes to the first one that made a window.
+    ''' Runs body on a new STA thread. Under Mono, work posted back to a UI thread goes to the control
+    ''' that the first WindowsFormsSynchronizationContext made, so each test's thread takes that role.
     ''' </summary>
-    Private Function StartUiThread() As Control
-        Dim host As Control = Nothing
-        Dim ready As New ManualResetEventSlim
-        Dim t As New Thread(Sub()
-                                host = New Control
-                                host.CreateControl()
-                                ready.Set()
-                                Application.Run()
-                            End Sub) With {.IsBackground = True}
-        t.SetApartmentState(ApartmentState.STA)
-        t.Start()
-        ready.Wait()
-        Return host
-    End Function
-
     Public Sub RunSta(body As Action)
         Dim failure As Exception = Nothing
-        Dim done As New ManualResetEventSlim
-        fUiThread.Value.BeginInvoke(New System.Action(Sub()
-                                                          Try
-                                                              body()
-                                                          Catch ex As Exception
-                                                              failure = ex
-                                                          Finally
-                                                              done.Set()
-                                                          End Try
-                                                      End Sub))
-        If Not done.Wait(TimeSpan.FromSeconds(60)) Then Throw New TimeoutException("UI test did not finish")
+        Dim t As New Thread(Sub()
+                                Try
+                                    Dim c As New Control
+                                    Dim h = c.Handle
+                                    GetType(WindowsFormsSynchronizationContext).GetField("invoke_control", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic)?.SetValue(Nothing, c)
+                                    SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext)
+                                    body()
+                                Catch ex As Exception
+                                    failure = ex
+                                End Try
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        If Not t.Join(TimeSpan.FromSeconds(60)) Then Throw New TimeoutException("UI test did not finish")
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 

@@ -73,17 +73,7 @@ Public Class Issue13Tests
         edit.Controls.OfType(Of TextBox).First().Text = text
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(edit, {New KeyEventArgs(Keys.Enter)})
     End Sub
-
-    ''' <summary>Mono posts every form's awaited continuations to one control made on the first UI thread of the process; each test runs on its own thread, so the control is remade on this one.</summary>
-    Private Shared Sub PostToThisThread()
-        Dim c As New Control
-        Dim h = c.Handle
-        GetType(WindowsFormsSynchronizationContext).GetField("invoke_control", BindingFlags.Static Or BindingFlags.NonPublic)?.SetValue(Nothing, c)
-        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext)
-    End Sub
-
     Private Function OpenJob() As BaseDetailForm
-        PostToThisThread()
         Dim f = DirectCast(Handler.OpenDetailForm(Of Job)(116), BaseDetailForm)
         WaitFor(Function() DirectCast(f, IDetailForm).DetailItem IsNot Nothing)
         Return f
@@ -221,8 +211,7 @@ Public Class Issue13Tests
     <Fact>
     Public Sub J48_ASalesCustomValuesLoadFromATemplateTakeTypedValuesAndAreDeleted()
         RunSta(Sub()
-                   PostToThisThread()
-                   Dim f = DirectCast(Handler.OpenDetailForm(Of Sale)(73), BaseDetailForm)
+                              Dim f = DirectCast(Handler.OpenDetailForm(Of Sale)(73), BaseDetailForm)
                    WaitFor(Function() DirectCast(f, IDetailForm).DetailItem IsNot Nothing)
                    f.LayoutControlTabGroup.SelectedTabPageIndex = 8
                    Dim grid = FindControl(Of BelnorexGridItemValue)(f, "xUi.BelnorexGridItemValue")
