@@ -51,7 +51,7 @@ Public Class frmMain
         AddButton(mnuTools, "Remote Site Test", AddressOf ShowRemoteSiteTest)
         AddButton(mnuTools, "Pricing Tool Remote Desktop", AddressOf ShowPricingToolDesktop)
         AddButton(mnuTools, "Download a File", AddressOf ShowDownload)
-        AddButton(mnuTools, "KIA Import", Sub() OpenNamed("frmKIAImport", FormHandlerBase.OpenFormType.Normal))
+        AddButton(mnuTools, "KIA Import", Sub() OpenNamed("Data.KiaImporter.frmKIAImport", FormHandlerBase.OpenFormType.Normal))
         AddButton(mnuTools, "Chat", AddressOf ShowChat)
         AddButton(mnuFile, "E&xit", Sub() Close())
         Text = "Belnorex"
