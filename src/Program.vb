@@ -12,15 +12,21 @@ Public Module Program
     Public Sub Main()
         Application.EnableVisualStyles()
         Application.SetCompatibleTextRenderingDefault(False)
+        Dim splash As New Splash.SplashManager(Of Splash.frmSplash)
+        splash.Start()
+        splash.UpdateLabel("Opening the data store")
         DataModule.Initialize()
         If Not DataModule.SignIn() Then
+            splash.Stop()
             MessageBox.Show("The user named in the settings cannot sign in.", "Belnorex")
             Return
         End If
+        splash.UpdateLabel("Connecting to the application server")
         Using s = DataModule.CreateSession("Start")
             Dim user = s.GetCurrentUser()
             CommunicationModule.Connect(user.ID, user.Username, user.Fullname)
         End Using
+        splash.UpdateLabel("Loading the program")
         Dim handler As New FormHandler
         DefaultFormHandler.RegisterHandler(handler)
         handler.SetChat(New xUi.Chat.ChatController(CommunicationModule.CurrentBmsClient))
@@ -29,6 +35,7 @@ Public Module Program
         handler.GetTBSPTServer()
         Dim main As New frmMain
         handler.MainWindow = main
+        splash.Stop()
         Application.Run(main)
     End Sub
 
