@@ -31,9 +31,9 @@ Public Class RecordMonitor
         grdvMain = New GridView(grdMain) With {.Name = "grdvMain"}
         grdMain.MainView = grdvMain
         grdMain.ViewCollection.AddRange({grdvMain})
-        FilterDate = New BelnorexFilterDate With {.Name = "FilterDate", .Dock = DockStyle.Top}
+        FilterDate = New BelnorexFilterDate With {.Name = "FilterDate", .Dock = DockStyle.Top, .Height = 110}
         FilterList = New BelnorexFilterList With {.Name = "FilterList", .Dock = DockStyle.Top, .Height = 160}
-        FilterDetail = New BelnorexFilterDetail With {.Name = "FilterDetail", .Dock = DockStyle.Top}
+        FilterDetail = New BelnorexFilterDetail With {.Name = "FilterDetail", .Dock = DockStyle.Top, .Height = 120}
         FilterControl = New BelnorexFilterControl With {.Name = "FilterControl", .Dock = DockStyle.Fill}
         PivotGrid = NewControl("BelnorexPivotGrid")
         PivotGrid.Height = 500
@@ -41,24 +41,36 @@ Public Class RecordMonitor
         filters.Controls.AddRange({FilterControl, FilterDetail, FilterList, FilterDate})
         Controls.Add(filters)
         filters.BringToFront()
-        Dim layout = CreateLayout(Me)
-        Dim tabs = layout.Root.AddTabbedGroup()
+        Dim layout = CreateLayout(Me, New Size(820, 580))
+        Dim tabs = AddTabs(layout)
         AddPage(tabs, "List", grdMain)
         AddPage(tabs, "Pivot", PivotGrid)
+        Size = New Size(1100, 700)
         GridControl = grdMain
+        ' Both filters count from the start, so the first load waits for the list filter's items.
+        RegisterFilterControl(FilterDate)
+        RegisterFilterControl(FilterList)
+        LoadDataOnOpen = True
     End Sub
 
-    ''' <summary>The list's columns, by field path.</summary>
+    Private ReadOnly DefaultColumns As New List(Of String)
+
+    ''' <summary>The list's columns in the default view, by field path.</summary>
     Protected Sub AddColumns(ParamArray fields As String())
-        For Each f In fields
-            grdvMain.Columns.Add(New GridColumn With {.FieldName = f, .Caption = f.Replace(".", " "), .Visible = True})
+        DefaultColumns.AddRange(fields)
+    End Sub
+
+    Protected Overrides Sub SetupDefaultView()
+        For Each f In DefaultColumns
+            GridCustomisation.AddColumn(New OperandProperty(f))
         Next
     End Sub
 
-    ''' <summary>The date field the date filter works on.</summary>
+    ''' <summary>The date field the date filter works on (all dates at first).</summary>
     Protected Sub SetDateField(field As OperandProperty)
         FilterDate.FilterBy.Add(field)
         FilterDate.SetFilterBy(field)
+        FilterDate.SetDateFilter(BelnorexFilterDate.FilterDateType.ShowAll)
     End Sub
 
     ''' <summary>The records the list filter offers, and the field (a key path) they filter.</summary>

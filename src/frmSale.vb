@@ -28,6 +28,7 @@ Public Class frmSale
 
     Private Sub InitializeComponent()
         ClientView = NewControl("BelnorexClientView")
+        ClientView.Height = 110
         txtClientReference = New TextEdit With {.Name = "txtClientReference", .Tag = "Client Reference"}
         dteSaleDate = New DateEdit With {.Name = "dteSaleDate", .Tag = "Sale Date"}
         GridVendorService = NewControl("BelnorexGridVendorService")
@@ -43,8 +44,8 @@ Public Class frmSale
         Name = "frmSale"
         Size = New Size(1000, 700)
         CommitChangesOnSave = True
-        Dim layout = CreateLayout(Me)
-        Dim tabs = layout.Root.AddTabbedGroup()
+        Dim layout = CreateLayout(Me, New Size(960, 520))
+        Dim tabs = AddTabs(layout)
         AddPage(tabs, "Sale", ClientView, txtClientReference, dteSaleDate)
         AddPage(tabs, "Services", GridVendorService)
         AddPage(tabs, "Qualifications", GridQualification)
