@@ -12,6 +12,8 @@ Public Module Program
     Public Sub Main()
         Application.EnableVisualStyles()
         Application.SetCompatibleTextRenderingDefault(False)
+        ' The UI thread's context first: under Mono the first WinForms context serves every later one.
+        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         Dim splash As New Splash.SplashManager(Of Splash.frmSplash)
         splash.Start()
         splash.UpdateLabel("Opening the data store")
