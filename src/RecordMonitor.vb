@@ -88,4 +88,10 @@ Public Class RecordMonitor
         SetMember(PivotGrid, "GridCustomisation", GridCustomisation)
     End Sub
 
+    ''' <summary>The header (and the export's file name and audit) carry the monitor's title.</summary>
+    Protected Overrides Sub OnTextChanged(e As EventArgs)
+        MyBase.OnTextChanged(e)
+        HeaderTitle = Text
+    End Sub
+
 End Class
