@@ -21,7 +21,7 @@ Public Class BaseFormTests
         Dim title As String = Nothing
         Dim shown As Boolean
         RunSta(Sub()
-                   WhenShown(Of Form)(Sub(f)
+                   WhenShown(Of DevExpress.XtraEditors.XtraMessageBoxForm)(Sub(f)
                                           title = f.Text
                                           f.Close()
                                       End Sub)

@@ -9,6 +9,25 @@ Imports Belnorex.Data.Objects
 Public Class KiaImportTests
     Inherits DataTestBase
 
+    ''' <summary>Posts to the test's UI thread through a control of it (Mono's own WinForms context posts to the thread
+    ''' that made the first one, which in a test run is an earlier test's ended thread).</summary>
+    Private Class ControlContext
+        Inherits Threading.SynchronizationContext
+        Private ReadOnly Anchor As Control
+        Public Sub New(anchor As Control)
+            Me.Anchor = anchor
+        End Sub
+        Public Overrides Sub Post(d As Threading.SendOrPostCallback, state As Object)
+            Anchor.BeginInvoke(d, state)
+        End Sub
+        Public Overrides Sub Send(d As Threading.SendOrPostCallback, state As Object)
+            Anchor.Invoke(d, state)
+        End Sub
+        Public Overrides Function CreateCopy() As Threading.SynchronizationContext
+            Return Me
+        End Function
+    End Class
+
     <Fact>
     Public Sub StartImportWritesSalesPaymentRunsAndLogs()
         Dim script = Path.Combine(Folder, "mdb-export")
@@ -22,6 +41,10 @@ Public Class KiaImportTests
         Dim logs As List(Of ImportLog) = Nothing
         Try
             RunSta(Sub()
+                       Dim anchor As New Control
+                       anchor.CreateControl()
+                       WindowsFormsSynchronizationContext.AutoInstall = False
+                       Threading.SynchronizationContext.SetSynchronizationContext(New ControlContext(anchor))
                        Using f As New frmKIAImport()
                            WhenShown(Of frmKIAImport)(Sub(form)
                                                           FindControl(Of DevExpress.XtraEditors.ButtonEdit)(form, "txtKIA").EditValue = accdb
@@ -41,6 +64,7 @@ Public Class KiaImportTests
                        End Using
                    End Sub)
         Finally
+            WindowsFormsSynchronizationContext.AutoInstall = True
             MdbTableAdapter.MdbExportPath = old
         End Try
         Assert.Equal(3, logs.Count)

@@ -5,7 +5,7 @@ Public Class PromptTests
     Public Sub CancellingTheIntegerPromptReturnsTheStartValue()
         Dim result As Integer?
         RunSta(Sub()
-                   WhenShown(Of Form)(Sub(f) f.CancelButton.PerformClick())
+                   WhenShown(Of DevExpress.XtraEditors.XtraInputBoxForm)(Sub(f) f.CancelButton.PerformClick())
                    result = XtraInputBoxHelper.ShowInteger("Quantity", "How many?", 7)
                End Sub)
         Assert.Equal(7, result)
@@ -16,7 +16,7 @@ Public Class PromptTests
         Dim result As DialogResult
         Dim caption As String = Nothing
         RunSta(Sub()
-                   WhenShown(Of Form)(Sub(f)
+                   WhenShown(Of DevExpress.XtraEditors.XtraMessageBoxForm)(Sub(f)
                                           Dim t As New Timer With {.Interval = 600}
                                           AddHandler t.Tick, Sub()
                                                                  t.Stop()
