@@ -9,24 +9,6 @@ Imports Belnorex.Data.Objects
 Public Class KiaImportTests
     Inherits DataTestBase
 
-    ''' <summary>Posts to the test's UI thread through a control of it (Mono's own WinForms context posts to the thread
-    ''' that made the first one, which in a test run is an earlier test's ended thread).</summary>
-    Private Class ControlContext
-        Inherits Threading.SynchronizationContext
-        Private ReadOnly Anchor As Control
-        Public Sub New(anchor As Control)
-            Me.Anchor = anchor
-        End Sub
-        Public Overrides Sub Post(d As Threading.SendOrPostCallback, state As Object)
-            Anchor.BeginInvoke(d, state)
-        End Sub
-        Public Overrides Sub Send(d As Threading.SendOrPostCallback, state As Object)
-            Anchor.Invoke(d, state)
-        End Sub
-        Public Overrides Function CreateCopy() As Threading.SynchronizationContext
-            Return Me
-        End Function
-    End Class
 
     <Fact>
     Public Sub StartImportWritesSalesPaymentRunsAndLogs()
@@ -41,30 +23,22 @@ Public Class KiaImportTests
         Dim logs As List(Of ImportLog) = Nothing
         Try
             RunSta(Sub()
-                       Dim anchor As New Control
-                       anchor.CreateControl()
-                       WindowsFormsSynchronizationContext.AutoInstall = False
-                       Threading.SynchronizationContext.SetSynchronizationContext(New ControlContext(anchor))
                        Using f As New frmKIAImport()
-                           WhenShown(Of frmKIAImport)(Sub(form)
-                                                          FindControl(Of DevExpress.XtraEditors.ButtonEdit)(form, "txtKIA").EditValue = accdb
-                                                          Dim start = FindControl(Of DevExpress.XtraEditors.SimpleButton)(form, "btnStart")
-                                                          start.PerformClick()
-                                                          Dim t As New Timer With {.Interval = 100}
-                                                          AddHandler t.Tick, Sub()
-                                                                                 If Not start.Enabled Then Return
-                                                                                 t.Stop()
-                                                                                 Application.DoEvents()
-                                                                                 logs = CType(FindControl(Of DevExpress.XtraGrid.GridControl)(form, "gcMain").DataSource, IEnumerable(Of ImportLog)).ToList()
-                                                                                 form.Close()
-                                                                             End Sub
-                                                          t.Start()
-                                                      End Sub)
-                           Application.Run(f)
+                           f.Show()
+                           FindControl(Of DevExpress.XtraEditors.ButtonEdit)(f, "txtKIA").EditValue = accdb
+                           Dim start = FindControl(Of DevExpress.XtraEditors.SimpleButton)(f, "btnStart")
+                           start.PerformClick()
+                           Dim until = Date.Now.AddSeconds(30)
+                           Do Until start.Enabled OrElse Date.Now > until
+                               Application.DoEvents()
+                               Threading.Thread.Sleep(20)
+                           Loop
+                           Application.DoEvents()
+                           logs = CType(FindControl(Of DevExpress.XtraGrid.GridControl)(f, "gcMain").DataSource, IEnumerable(Of ImportLog)).ToList()
+                           f.Close()
                        End Using
                    End Sub)
         Finally
-            WindowsFormsSynchronizationContext.AutoInstall = True
             MdbTableAdapter.MdbExportPath = old
         End Try
         Assert.Equal(3, logs.Count)
