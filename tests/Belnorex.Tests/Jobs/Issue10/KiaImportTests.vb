@@ -1,0 +1,54 @@
+Imports System.IO
+Imports DevExpress.Data.Filtering
+Imports Belnorex.Data
+Imports Belnorex.Data.KiaImporter
+Imports Belnorex.Data.KiaImporter.tbsdcoreDataSetTableAdapters
+Imports Belnorex.Data.Objects
+
+''' <summary>J73: the KIA import reads the Access file (mdb-export stood in by a script) into the store and its log grid.</summary>
+Public Class KiaImportTests
+    Inherits DataTestBase
+
+
+    <Fact>
+    Public Sub StartImportWritesSalesPaymentRunsAndLogs()
+        Dim script = Path.Combine(Folder, "mdb-export")
+        File.WriteAllText(script, "#!/bin/sh" & vbLf & "echo 'BMSSF,PostingDate,PaidDate'" & vbLf &
+                          "echo '73,2020-03-01 00:00:00,2020-03-20 00:00:00'" & vbLf & "echo 'K100,2020-02-01 00:00:00,2020-03-20 00:00:00'" & vbLf)
+        Process.Start("chmod", $"+x ""{script}""").WaitForExit()
+        Dim accdb = Path.Combine(Folder, "tbsd core.accdb")
+        File.WriteAllText(accdb, "")
+        Dim old = MdbTableAdapter.MdbExportPath
+        MdbTableAdapter.MdbExportPath = script
+        Dim logs As List(Of ImportLog) = Nothing
+        Try
+            RunSta(Sub()
+                       Using f As New frmKIAImport()
+                           f.Show()
+                           FindControl(Of DevExpress.XtraEditors.ButtonEdit)(f, "txtKIA").EditValue = accdb
+                           Dim start = FindControl(Of DevExpress.XtraEditors.SimpleButton)(f, "btnStart")
+                           start.PerformClick()
+                           Dim until = Date.Now.AddSeconds(30)
+                           Do Until start.Enabled OrElse Date.Now > until
+                               Application.DoEvents()
+                               Threading.Thread.Sleep(20)
+                           Loop
+                           Application.DoEvents()
+                           logs = CType(FindControl(Of DevExpress.XtraGrid.GridControl)(f, "gcMain").DataSource, IEnumerable(Of ImportLog)).ToList()
+                           f.Close()
+                       End Using
+                   End Sub)
+        Finally
+            MdbTableAdapter.MdbExportPath = old
+        End Try
+        Assert.Equal(3, logs.Count)
+        Assert.Contains("Finished", logs(0).Messages.Last())
+        Using s = DataModule.CreateSession()
+            Dim sale = s.FindObject(Of Sale)(CriteriaOperator.Parse("ClientReference = 'K100'"))
+            Assert.Equal(60, sale.Category.ID)
+            Assert.Equal("Unknown - Imported from KIA", sale.Client.TradingName)
+            Assert.Equal(1, s.GetObjectCount(Of DealerPaymentRun)(CriteriaOperator.Parse("RunDate = ?", New Date(2020, 3, 20))))
+            Assert.Equal(1, s.GetObjectCount(Of DealerRCTI)(Nothing))
+        End Using
+    End Sub
+End Class
