@@ -36,6 +36,7 @@ Public Class frmClient
         GridSiteNote = NewControl("BelnorexGridClientSiteNote")
         GridInterestLevels = NewControl("BelnorexGridInterestLevels")
         GridSaleMonitor = NewControl("BelnorexGridSaleMonitor")
+        AddHandler DirectCast(GridSaleMonitor, BelnorexGridSaleMonitor).NewSaleClick, Sub() DefaultFormHandler.Handler.OpenDetailForm(Of Sale)(New FormActionCollection(New ActionNewWithClient(CInt(DetailKey))))
         ClientPart = NewControl("BelnorexClientPart")
         GridNoteList = NewControl("BelnorexGridNoteList")
         GridAttachment = NewControl("BelnorexGridAttachment")

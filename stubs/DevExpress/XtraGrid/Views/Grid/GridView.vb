@@ -446,7 +446,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Function
 
         Private Sub SyncRowCount()
-            If fDgv Is Nothing Then Return
+            If fDgv Is Nothing OrElse fDgv.IsDisposed Then Return
             If fLayoutSignature <> LayoutSignature() Then RebuildColumns()
             fSyncing = True
             Try
@@ -1166,7 +1166,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Function
 
         Friend Function ToGridPoint(p As Point) As Point
-            If GridControl Is Nothing Then Return p
+            If GridControl Is Nothing OrElse fDgv.IsDisposed OrElse GridControl.IsDisposed Then Return p
             Return GridControl.PointToClient(fDgv.PointToScreen(p))
         End Function
 

@@ -1,0 +1,111 @@
+Imports System.Threading
+Imports System.Reflection
+Imports Belnorex.Communication
+Imports Belnorex.Data
+Imports Belnorex.Data.Objects
+Imports Belnorex.xUi
+Imports DevExpress.XtraEditors
+
+''' <summary>Issue 12: sales, vendor services, products, call plans and the pricing tool, opened through the program's form handler on the seed data.</summary>
+Public Class SaleJobsTests
+    Inherits DataTestBase
+
+    Private ReadOnly Handler As New FormHandler
+
+    Public Sub New()
+        DataModule.SignIn("admin")
+        CommunicationModule.Connect(DataModule.CurrentUserId, "admin", "Alex Admin")
+        DefaultFormHandler.RegisterHandler(Handler)
+    End Sub
+
+    Private Shared Sub WaitFor(condition As Func(Of Boolean))
+        Dim until = Date.Now.AddSeconds(10)
+        Do Until condition() OrElse Date.Now > until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        Assert.True(condition(), "timed out")
+    End Sub
+
+    Private Shared Function Member(Of T)(owner As Object, name As String) As T
+        Dim flags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+        Dim p = owner.GetType.GetProperty(name, flags)
+        Return DirectCast(If(p IsNot Nothing, p.GetValue(owner), owner.GetType.GetField(name, flags).GetValue(owner)), T)
+    End Function
+
+    ''' <summary>Opens the sale through the handler and returns its form once the record is loaded.</summary>
+    Private Function OpenSale(id As Integer) As BaseDetailForm
+        Dim f = DirectCast(Handler.OpenDetailForm(Of Sale)(id), BaseDetailForm)
+        WaitFor(Function() f.DetailItem IsNot Nothing)
+        Return f
+    End Function
+
+    ''' <summary>Clicks the tab page with this caption, as a user does to see its grid.</summary>
+    Private Shared Sub ShowPage(f As BaseDetailForm, caption As String)
+        Dim tabs = f.LayoutControlTabGroup
+        tabs.SelectedTabPage = tabs.TabPages.Cast(Of DevExpress.XtraLayout.LayoutGroup).First(Function(p) p.Text = caption)
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Answers the next message box with the given button.</summary>
+    Private Shared Sub Answer(result As DialogResult)
+        WhenShown(Of XtraMessageBoxForm)(Sub(m) m.DialogResult = result)
+    End Sub
+
+    Private Sub CloseAll()
+        Dim until = Date.Now.AddSeconds(1)
+        Do While Date.Now < until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        For Each f In Handler.OpenForms.ToList
+            If TypeOf f Is IDetailForm Then DirectCast(f, IDetailForm).IgnoreChangesOnClose = True
+            f.Close()
+            f.Dispose()
+        Next
+        CommunicationModule.CurrentBmsClient.Disconnect()
+    End Sub
+
+    <Fact>
+    Public Sub J24_AClientsSalesAreListedAndOpen()
+        RunSta(Sub()
+                   Dim f = DirectCast(Handler.OpenDetailForm(Of Entity)(42), BaseDetailForm)
+                   WaitFor(Function() f.DetailItem IsNot Nothing)
+                   ShowPage(f, "Sales")
+                   Dim grid = FindControl(Of BelnorexGridSaleMonitor)(f, "BelnorexGridSaleMonitor")
+                   Console.WriteLine("DIAG client=" & grid.ClientID & " " & DirectCast(f, BaseDetailForm).DetailItem?.ToString)
+                   WaitFor(Function() grid.ClientID = 42)
+                   Member(Of DevExpress.XtraBars.BarItem)(grid, "btnLoad").PerformClick()
+                   WaitFor(Function() grid.RowCount > 0)
+                   Assert.Equal(1, grid.RowCount)
+                   Assert.Equal(73, CInt(DirectCast(grid.GridView.GetRow(0), DevExpress.Xpo.ViewRecord).Item("ID")))
+                   Member(Of DevExpress.XtraBars.BarItem)(grid, "BarButtonItem1").PerformClick()
+                   Dim sale = DirectCast(Handler.OpenForms.OfType(Of IDetailForm).First(Function(d) d.DetailItemType Is GetType(Sale)), BaseDetailForm)
+                   WaitFor(Function() sale.DetailItem IsNot Nothing)
+                   Assert.Equal(42, DirectCast(sale.DetailItem, Sale).Client.ID)
+                   CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J25_SupersedeSkipsSubmittedServices()
+        RunSta(Sub()
+                   Dim f = OpenSale(73)
+                   Dim grid = FindControl(Of BelnorexGridVendorService)(f, "BelnorexGridVendorService")
+                   ShowPage(f, "Services")
+                   grid.gridProduct_AddProduct(grid, New AddProductEventArgs(79, 1))
+                   Assert.Equal(2, grid.VendorServiceCollection.Count)
+                   Dim sel = Member(Of GridCheckSelectionBase)(grid, "selectionHelper")
+                   sel.SelectAll()
+                   Console.WriteLine("DIAG sel=" & sel.SelectedCount & " rows=" & grid.VendorServiceCollection.Count & " ds=" & (Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(grid, "gvServiceBand").DataRowCount))
+                   Answer(DialogResult.Yes)
+                   Member(Of DevExpress.XtraBars.BarItem)(grid, "mnubSetSuperceded").PerformClick()
+                   Dim submitted = grid.VendorServiceCollection.Single(Function(v) v.IsSubmitted)
+                   Dim added = grid.VendorServiceCollection.Single(Function(v) Not v.IsSubmitted)
+                   Assert.False(submitted.IsSuperceded)
+                   Assert.True(added.IsSuperceded)
+                   CloseAll()
+               End Sub)
+    End Sub
+
+End Class
