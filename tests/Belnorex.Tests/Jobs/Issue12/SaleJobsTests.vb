@@ -18,6 +18,42 @@ Public Class SaleJobsTests
         DefaultFormHandler.RegisterHandler(Handler)
     End Sub
 
+    ''' <summary>
+    ''' Runs the body on its own STA thread whose awaits come back to that thread (Mono's forms context
+    ''' posts to the first UI thread of the process, which an earlier test has ended).
+    ''' </summary>
+    Private Shared Sub RunUi(body As System.Action)
+        RunSta(Sub()
+                   WindowsFormsSynchronizationContext.AutoInstall = False
+                   Using c As New ThreadContext
+                       SynchronizationContext.SetSynchronizationContext(c)
+                       body()
+                   End Using
+               End Sub)
+    End Sub
+
+    Private Class ThreadContext
+        Inherits SynchronizationContext
+        Implements IDisposable
+        Private ReadOnly fControl As New Control
+
+        Public Sub New()
+            fControl.CreateControl()
+        End Sub
+        Public Overrides Sub Post(d As SendOrPostCallback, state As Object)
+            If Not fControl.IsDisposed Then fControl.BeginInvoke(d, state)
+        End Sub
+        Public Overrides Sub Send(d As SendOrPostCallback, state As Object)
+            fControl.Invoke(d, state)
+        End Sub
+        Public Overrides Function CreateCopy() As SynchronizationContext
+            Return Me
+        End Function
+        Public Sub Dispose() Implements IDisposable.Dispose
+            fControl.Dispose()
+        End Sub
+    End Class
+
     Private Shared Sub WaitFor(condition As Func(Of Boolean))
         Dim until = Date.Now.AddSeconds(10)
         Do Until condition() OrElse Date.Now > until
@@ -68,28 +104,27 @@ Public Class SaleJobsTests
 
     <Fact>
     Public Sub J24_AClientsSalesAreListedAndOpen()
-        RunSta(Sub()
-                   Dim f = DirectCast(Handler.OpenDetailForm(Of Entity)(42), BaseDetailForm)
+        RunUi(Sub()
+                   Dim f = DirectCast(Handler.OpenDetailForm(Of Entity)(43), BaseDetailForm)
                    WaitFor(Function() f.DetailItem IsNot Nothing)
                    ShowPage(f, "Sales")
                    Dim grid = FindControl(Of BelnorexGridSaleMonitor)(f, "BelnorexGridSaleMonitor")
-                   Console.WriteLine("DIAG client=" & grid.ClientID & " " & DirectCast(f, BaseDetailForm).DetailItem?.ToString)
-                   WaitFor(Function() grid.ClientID = 42)
+                   WaitFor(Function() grid.ClientID = 43)
                    Member(Of DevExpress.XtraBars.BarItem)(grid, "btnLoad").PerformClick()
                    WaitFor(Function() grid.RowCount > 0)
                    Assert.Equal(1, grid.RowCount)
-                   Assert.Equal(73, CInt(DirectCast(grid.GridView.GetRow(0), DevExpress.Xpo.ViewRecord).Item("ID")))
+                   Assert.Equal(74, CInt(DirectCast(grid.GridView.GetRow(0), DevExpress.Xpo.ViewRecord).Item("ID")))
                    Member(Of DevExpress.XtraBars.BarItem)(grid, "BarButtonItem1").PerformClick()
                    Dim sale = DirectCast(Handler.OpenForms.OfType(Of IDetailForm).First(Function(d) d.DetailItemType Is GetType(Sale)), BaseDetailForm)
                    WaitFor(Function() sale.DetailItem IsNot Nothing)
-                   Assert.Equal(42, DirectCast(sale.DetailItem, Sale).Client.ID)
+                   Assert.Equal(43, DirectCast(sale.DetailItem, Sale).Client.ID)
                    CloseAll()
                End Sub)
     End Sub
 
     <Fact>
     Public Sub J25_SupersedeSkipsSubmittedServices()
-        RunSta(Sub()
+        RunUi(Sub()
                    Dim f = OpenSale(73)
                    Dim grid = FindControl(Of BelnorexGridVendorService)(f, "BelnorexGridVendorService")
                    ShowPage(f, "Services")
@@ -97,7 +132,6 @@ Public Class SaleJobsTests
                    Assert.Equal(2, grid.VendorServiceCollection.Count)
                    Dim sel = Member(Of GridCheckSelectionBase)(grid, "selectionHelper")
                    sel.SelectAll()
-                   Console.WriteLine("DIAG sel=" & sel.SelectedCount & " rows=" & grid.VendorServiceCollection.Count & " ds=" & (Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(grid, "gvServiceBand").DataRowCount))
                    Answer(DialogResult.Yes)
                    Member(Of DevExpress.XtraBars.BarItem)(grid, "mnubSetSuperceded").PerformClick()
                    Dim submitted = grid.VendorServiceCollection.Single(Function(v) v.IsSubmitted)
