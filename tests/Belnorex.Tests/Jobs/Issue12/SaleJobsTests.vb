@@ -142,4 +142,54 @@ Public Class SaleJobsTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub J34_AddedCallPlansTakeTheMultiplierOfTheFocusedPlanForAll()
+        RunUi(Sub()
+                  Dim f = OpenSale(73)
+                  ShowPage(f, "Call Plans")
+                  Dim grid = FindControl(Of BelnorexGridCallPlan)(f, "BelnorexGridCallPlan")
+                  Dim plans = DirectCast(grid.Collection, DevExpress.Xpo.XPCollection(Of CallPlan))
+                  Dim qty = Member(Of TextEdit)(grid, "txtQty")
+                  qty.Tag = plans.Session.GetObjectByKey(Of CallPlanProduct)(95)
+                  qty.EditValue = 2
+                  Member(Of SimpleButton)(grid, "btnAdd").PerformClick()
+                  Assert.Equal(3, plans.Count)
+                  Dim view = Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(grid, "grdvCallplan")
+                  view.FocusedRowHandle = view.GetRowHandle(plans.IndexOf(plans.First(Function(p) p.ID = 96)))
+                  Answer(DialogResult.Yes)
+                  grid.GetType.GetMethod("btnMultiplier_ButtonClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {Nothing, Nothing})
+                  Assert.All(plans, Sub(p) Assert.Equal(0.1D, CDec(p.RepGrossProfitMultiplier)))
+                  CloseAll()
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J35_OneMatchingCallPlanProductSkipsTheDialog()
+        RunUi(Sub()
+                  Using s = DataModule.CreateSession()
+                      Dim found = xUi.RepositoryItemCallplanProductEdit.PerformFindCallplanProduct(s, Nothing, "Business 3")
+                      Assert.Equal(95, found.ID)
+                  End Using
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J32_ANewMobileContractIsRefusedOnAReadOnlyRecord()
+        RunUi(Sub()
+                  Dim f = OpenSale(73)
+                  ShowPage(f, "Mobiles")
+                  Dim grid = FindControl(Of BelnorexGridSaleMobileContract)(f, "BelnorexGridSaleMobileContract")
+                  grid.IsReadOnly = True
+                  Dim text As String = Nothing
+                  WhenShown(Of XtraMessageBoxForm)(Sub(m)
+                                                       text = String.Join(" ", m.Controls.Cast(Of Control).Select(Function(c) c.Text))
+                                                       m.DialogResult = DialogResult.OK
+                                                   End Sub)
+                  Member(Of DevExpress.XtraBars.BarItem)(grid, "btnNew").PerformClick()
+                  Assert.Contains("read only", text)
+                  Assert.DoesNotContain(Handler.OpenForms, Function(x) TypeOf x Is IDetailForm AndAlso DirectCast(x, IDetailForm).DetailItemType Is GetType(MobileContract))
+                  CloseAll()
+              End Sub)
+    End Sub
+
 End Class
