@@ -1364,6 +1364,7 @@ Namespace DevExpress.XtraEditors.Repository
             End Get
             Set(value As DevExpress.XtraGrid.Views.Grid.GridView)
                 fView = value
+                HostView()
             End Set
         End Property
         Public Property PopupView As DevExpress.XtraGrid.Views.Grid.GridView
@@ -1372,8 +1373,16 @@ Namespace DevExpress.XtraEditors.Repository
             End Get
             Set(value As DevExpress.XtraGrid.Views.Grid.GridView)
                 fView = value
+                HostView()
             End Set
         End Property
+        ''' <summary>The drop-down's view sits in a grid control of its own, as the popup grid holds it.</summary>
+        Private Sub HostView()
+            If fView IsNot Nothing AndAlso fView.GridControl Is Nothing Then
+                Dim g As New DevExpress.XtraGrid.GridControl
+                g.MainView = fView
+            End If
+        End Sub
         Public Overrides Sub Assign(item As RepositoryItem)
             MyBase.Assign(item)
             Dim src = TryCast(item, RepositoryItemGridLookUpEdit)

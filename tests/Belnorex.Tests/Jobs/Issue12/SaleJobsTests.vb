@@ -85,7 +85,9 @@ Public Class SaleJobsTests
 
     ''' <summary>Answers the next message box with the given button.</summary>
     Private Shared Sub Answer(result As DialogResult)
-        WhenShown(Of XtraMessageBoxForm)(Sub(m) m.DialogResult = result)
+        WhenShown(Of XtraMessageBoxForm)(Sub(m)
+                                             m.DialogResult = result
+                                         End Sub)
     End Sub
 
     Private Sub CloseAll()
@@ -188,6 +190,28 @@ Public Class SaleJobsTests
                   Member(Of DevExpress.XtraBars.BarItem)(grid, "btnNew").PerformClick()
                   Assert.Contains("read only", text)
                   Assert.DoesNotContain(Handler.OpenForms, Function(x) TypeOf x Is IDetailForm AndAlso DirectCast(x, IDetailForm).DetailItemType Is GetType(MobileContract))
+                  CloseAll()
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J26_AFixedServiceIsSavedIntoTheSaleAfterTheUserIsAskedToCorrectIt()
+        RunUi(Sub()
+                  Dim f = OpenSale(74)
+                  ShowPage(f, "Services")
+                  Dim grid = FindControl(Of BelnorexGridVendorService)(f, "BelnorexGridVendorService")
+                  Member(Of DevExpress.XtraBars.BarItem)(grid, "BarButtonItem6").PerformClick()
+                  Dim panel = Application.OpenForms.OfType(Of BaseForm).SelectMany(Function(x) x.Controls.OfType(Of xUi.BelnorexGridVendorServiceAddGeneric)).Single()
+                  Dim save = Member(Of SimpleButton)(panel, "basebtnSaveAndClose")
+                  Answer(DialogResult.Yes)
+                  save.PerformClick()
+                  Assert.Single(grid.VendorServiceCollection)
+                  Member(Of BaseEdit)(panel, "sluProduct").EditValue = 79
+                  Member(Of BaseEdit)(panel, "optOrderType").EditValue = "New"
+                  Answer(DialogResult.No)
+                  save.PerformClick()
+                  Assert.Equal(2, grid.VendorServiceCollection.Count)
+                  Assert.Equal(79, grid.VendorServiceCollection.Last.Product.ID)
                   CloseAll()
               End Sub)
     End Sub
