@@ -216,4 +216,31 @@ Public Class SaleJobsTests
               End Sub)
     End Sub
 
+    ''' <summary>The DPT workbook shipped for these tests, found from the build folder up to the source tree.</summary>
+    Private Shared Function DptFile() As String
+        Dim d = New IO.DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until IO.File.Exists(IO.Path.Combine(d.FullName, "tests", "Belnorex.Tests", "Jobs", "Issue12", "DPT.xlsx"))
+            d = d.Parent
+        Loop
+        Return IO.Path.Combine(d.FullName, "tests", "Belnorex.Tests", "Jobs", "Issue12", "DPT.xlsx")
+    End Function
+
+    <Fact>
+    Public Sub J28_DptLinesMatchByCommissionCodeEffectiveDatesAndAlias()
+        RunUi(Sub()
+                  Dim f = OpenSale(73)
+                  Using dpt As New frmBelnorexGridVendorServiceDPTResult(f, DirectCast(f.DetailItem, Sale), IO.File.OpenRead(DptFile()), "DPT.xlsx", True)
+                      dpt.Show(f)
+                      WaitFor(Function() Not Member(Of Control)(dpt, "prgUnknown").Visible AndAlso dpt.DPTLines.Count = 4)
+                      Dim lines = dpt.DPTLines.ToDictionary(Function(l) l.Row)
+                      Assert.Equal(79, lines(9).AnnualProduct.ID)
+                      Assert.Equal(2D, lines(9).Quantity)
+                      Assert.Null(lines(10).AnnualProduct)
+                      Assert.Equal(79, lines(11).AnnualProduct.ID)
+                      Assert.Equal(81, lines(12).OnceOffProduct.ID)
+                  End Using
+                  CloseAll()
+              End Sub)
+    End Sub
+
 End Class
