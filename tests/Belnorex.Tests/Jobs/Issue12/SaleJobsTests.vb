@@ -243,4 +243,23 @@ Public Class SaleJobsTests
               End Sub)
     End Sub
 
+    <Fact>
+    Public Sub J39_TbsptFieldsThatDifferAreListedAndTheKeptSideIsCopied()
+        Using s = DataModule.CreateSession()
+            Dim client = s.GetObjectByKey(Of Entity)(42)
+            Dim tool As New Tbspt.Client With {.TradingName = client.TradingName, .LegalName = client.LegalName, .ABN = client.ABN, .ACN = client.ACN,
+                .BusinessAddress = client.Street, .Suburb = client.Suburb, .State = client.State, .PostCode = client.PostCode, .Phone = client.MainPhone,
+                .Email = client.MainEmail, .ContactName = client.Contact1DisplayName}
+            Assert.False(New Tbspt.ClientFieldCollection(client, tool).HasDifference)
+            tool.TradingName = "Harbour Cafe & Bar"
+            tool.State = "VIC"
+            Dim fields = New Tbspt.ClientFieldCollection(client, tool)
+            Assert.Equal({"Trading Name", "State"}, fields.Select(Function(x) x.FieldTitle))
+            fields.Single(Function(x) x.FieldTitle = "State").FieldSelectionRaw = 1
+            fields.UpdateValuesUsingFieldSelection()
+            Assert.Equal("Harbour Cafe", tool.TradingName)
+            Assert.Equal("VIC", client.State)
+        End Using
+    End Sub
+
 End Class
