@@ -262,4 +262,19 @@ Public Class SaleJobsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub J29_ExportGridPutsTheSaleSummaryAndQualificationsOnTheClipboardAsHtml()
+        RunUi(Sub()
+                  Dim f = OpenSale(73)
+                  ShowPage(f, "Qualifications")
+                  Dim grid = FindControl(Of BelnorexGridVendorServiceQualification)(f, "BelnorexGridVendorServiceQualification")
+                  Clipboard.Clear()
+                  Member(Of Object)(grid, "btnExportGrid").Item.PerformClick()
+                  Dim html = CStr(Clipboard.GetDataObject().GetData(DataFormats.Html))
+                  Assert.Contains("Sale: 73 Harbour Cafe", html)
+                  Assert.Contains("<table", html)
+                  CloseAll()
+              End Sub)
+    End Sub
+
 End Class
