@@ -265,14 +265,33 @@ Public Class SaleJobsTests
     <Fact>
     Public Sub J29_ExportGridPutsTheSaleSummaryAndQualificationsOnTheClipboardAsHtml()
         RunUi(Sub()
-                  Dim f = OpenSale(73)
+                  Dim f = OpenSale(74)
                   ShowPage(f, "Qualifications")
                   Dim grid = FindControl(Of BelnorexGridVendorServiceQualification)(f, "BelnorexGridVendorServiceQualification")
                   Clipboard.Clear()
                   Member(Of Object)(grid, "btnExportGrid").Item.PerformClick()
                   Dim html = CStr(Clipboard.GetDataObject().GetData(DataFormats.Html))
-                  Assert.Contains("Sale: 73 Harbour Cafe", html)
-                  Assert.Contains("<table", html)
+                  Assert.Contains("Sale: 74 Summit Builders", html)
+                  Assert.Contains("SQ-7", html)
+                  CloseAll()
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J30_AQualificationIsEmailedToAUserAndTheNotificationKept()
+        RunUi(Sub()
+                  Dim f = OpenSale(74)
+                  ShowPage(f, "Qualifications")
+                  Dim grid = FindControl(Of BelnorexGridVendorServiceQualification)(f, "BelnorexGridVendorServiceQualification")
+                  WhenShown(Of frmSQNotifyUser)(Sub(d)
+                                                    Member(Of BaseEdit)(d, "luAddUser").EditValue = 24
+                                                    Member(Of BaseEdit)(d, "txtNote").EditValue = "Please check the NBN result"
+                                                    Answer(DialogResult.Yes)
+                                                    Member(Of SimpleButton)(d, "btnSend").PerformClick()
+                                                End Sub)
+                  Member(Of SimpleButton)(grid, "SimpleButton1").PerformClick()
+                  Dim vsc = DirectCast(f.DetailItem, Sale).Qualifications.Single()
+                  Assert.Contains(vsc.Notifications, Function(n) n.EmailAddress = "mary.ens@northside.example" AndAlso n.Comment = "Please check the NBN result")
                   CloseAll()
               End Sub)
     End Sub
