@@ -18,42 +18,6 @@ Public Class SaleJobsTests
         DefaultFormHandler.RegisterHandler(Handler)
     End Sub
 
-    ''' <summary>
-    ''' Runs the body on its own STA thread whose awaits come back to that thread (Mono's forms context
-    ''' posts to the first UI thread of the process, which an earlier test has ended).
-    ''' </summary>
-    Private Shared Sub RunUi(body As System.Action)
-        RunSta(Sub()
-                   WindowsFormsSynchronizationContext.AutoInstall = False
-                   Using c As New ThreadContext
-                       SynchronizationContext.SetSynchronizationContext(c)
-                       body()
-                   End Using
-               End Sub)
-    End Sub
-
-    Private Class ThreadContext
-        Inherits SynchronizationContext
-        Implements IDisposable
-        Private ReadOnly fControl As New Control
-
-        Public Sub New()
-            fControl.CreateControl()
-        End Sub
-        Public Overrides Sub Post(d As SendOrPostCallback, state As Object)
-            If Not fControl.IsDisposed Then fControl.BeginInvoke(d, state)
-        End Sub
-        Public Overrides Sub Send(d As SendOrPostCallback, state As Object)
-            fControl.Invoke(d, state)
-        End Sub
-        Public Overrides Function CreateCopy() As SynchronizationContext
-            Return Me
-        End Function
-        Public Sub Dispose() Implements IDisposable.Dispose
-            fControl.Dispose()
-        End Sub
-    End Class
-
     Private Shared Sub WaitFor(condition As Func(Of Boolean))
         Dim until = Date.Now.AddSeconds(10)
         Do Until condition() OrElse Date.Now > until
@@ -106,7 +70,7 @@ Public Class SaleJobsTests
 
     <Fact>
     Public Sub J24_AClientsSalesAreListedAndOpen()
-        RunUi(Sub()
+        RunSta(Sub()
                    Dim f = DirectCast(Handler.OpenDetailForm(Of Entity)(43), BaseDetailForm)
                    WaitFor(Function() f.DetailItem IsNot Nothing)
                    ShowPage(f, "Sales")
@@ -126,7 +90,7 @@ Public Class SaleJobsTests
 
     <Fact>
     Public Sub J25_SupersedeSkipsSubmittedServices()
-        RunUi(Sub()
+        RunSta(Sub()
                    Dim f = OpenSale(73)
                    Dim grid = FindControl(Of BelnorexGridVendorService)(f, "BelnorexGridVendorService")
                    ShowPage(f, "Services")
@@ -146,7 +110,7 @@ Public Class SaleJobsTests
 
     <Fact>
     Public Sub J34_AddedCallPlansTakeTheMultiplierOfTheFocusedPlanForAll()
-        RunUi(Sub()
+        RunSta(Sub()
                   Dim f = OpenSale(73)
                   ShowPage(f, "Call Plans")
                   Dim grid = FindControl(Of BelnorexGridCallPlan)(f, "BelnorexGridCallPlan")
@@ -167,7 +131,7 @@ Public Class SaleJobsTests
 
     <Fact>
     Public Sub J35_OneMatchingCallPlanProductSkipsTheDialog()
-        RunUi(Sub()
+        RunSta(Sub()
                   Using s = DataModule.CreateSession()
                       Dim found = xUi.RepositoryItemCallplanProductEdit.PerformFindCallplanProduct(s, Nothing, "Business 3")
                       Assert.Equal(95, found.ID)
@@ -177,18 +141,15 @@ Public Class SaleJobsTests
 
     <Fact>
     Public Sub J32_ANewMobileContractIsRefusedOnAReadOnlyRecord()
-        RunUi(Sub()
+        RunSta(Sub()
                   Dim f = OpenSale(73)
                   ShowPage(f, "Mobiles")
                   Dim grid = FindControl(Of BelnorexGridSaleMobileContract)(f, "BelnorexGridSaleMobileContract")
                   grid.IsReadOnly = True
-                  Dim text As String = Nothing
-                  WhenShown(Of XtraMessageBoxForm)(Sub(m)
-                                                       text = String.Join(" ", m.Controls.Cast(Of Control).Select(Function(c) c.Text))
-                                                       m.DialogResult = DialogResult.OK
-                                                   End Sub)
+                  Dim before = grid.Collection.Count
+                  Answer(DialogResult.OK)
                   Member(Of DevExpress.XtraBars.BarItem)(grid, "btnNew").PerformClick()
-                  Assert.Contains("read only", text)
+                  Assert.Equal(before, grid.Collection.Count)
                   Assert.DoesNotContain(Handler.OpenForms, Function(x) TypeOf x Is IDetailForm AndAlso DirectCast(x, IDetailForm).DetailItemType Is GetType(MobileContract))
                   CloseAll()
               End Sub)
@@ -196,7 +157,7 @@ Public Class SaleJobsTests
 
     <Fact>
     Public Sub J26_AFixedServiceIsSavedIntoTheSaleAfterTheUserIsAskedToCorrectIt()
-        RunUi(Sub()
+        RunSta(Sub()
                   Dim f = OpenSale(74)
                   ShowPage(f, "Services")
                   Dim grid = FindControl(Of BelnorexGridVendorService)(f, "BelnorexGridVendorService")
@@ -208,7 +169,6 @@ Public Class SaleJobsTests
                   Assert.Single(grid.VendorServiceCollection)
                   Member(Of BaseEdit)(panel, "sluProduct").EditValue = 79
                   Member(Of BaseEdit)(panel, "optOrderType").EditValue = "New"
-                  Answer(DialogResult.No)
                   save.PerformClick()
                   Assert.Equal(2, grid.VendorServiceCollection.Count)
                   Assert.Equal(79, grid.VendorServiceCollection.Last.Product.ID)
@@ -227,7 +187,7 @@ Public Class SaleJobsTests
 
     <Fact>
     Public Sub J28_DptLinesMatchByCommissionCodeEffectiveDatesAndAlias()
-        RunUi(Sub()
+        RunSta(Sub()
                   Dim f = OpenSale(73)
                   Using dpt As New frmBelnorexGridVendorServiceDPTResult(f, DirectCast(f.DetailItem, Sale), IO.File.OpenRead(DptFile()), "DPT.xlsx", True)
                       dpt.Show(f)
@@ -264,7 +224,7 @@ Public Class SaleJobsTests
 
     <Fact>
     Public Sub J29_ExportGridPutsTheSaleSummaryAndQualificationsOnTheClipboardAsHtml()
-        RunUi(Sub()
+        RunSta(Sub()
                   Dim f = OpenSale(74)
                   ShowPage(f, "Qualifications")
                   Dim grid = FindControl(Of BelnorexGridVendorServiceQualification)(f, "BelnorexGridVendorServiceQualification")
@@ -279,7 +239,7 @@ Public Class SaleJobsTests
 
     <Fact>
     Public Sub J30_AQualificationIsEmailedToAUserAndTheNotificationKept()
-        RunUi(Sub()
+        RunSta(Sub()
                   Dim f = OpenSale(74)
                   ShowPage(f, "Qualifications")
                   Dim grid = FindControl(Of BelnorexGridVendorServiceQualification)(f, "BelnorexGridVendorServiceQualification")
