@@ -256,4 +256,18 @@ Public Class SaleJobsTests
               End Sub)
     End Sub
 
+    <Fact>
+    Public Sub J38_AClientsTbsptLinksOfferTheDealersPricingTools()
+        RunSta(Sub()
+                   Using s = DataModule.CreateSession()
+                       Using f As New frmTBSPTLinks(s.GetObjectByKey(Of Entity)(43))
+                           f.Show()
+                           Application.DoEvents()
+                           Dim tools = Member(Of DevExpress.Xpo.XPCollection(Of QuoteTool))(f, "ToolsAvailableToUser")
+                           Assert.Equal({15}, tools.Cast(Of QuoteTool).Select(Function(t) t.ID))
+                       End Using
+                   End Using
+               End Sub)
+    End Sub
+
 End Class
