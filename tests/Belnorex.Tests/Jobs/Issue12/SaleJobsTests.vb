@@ -270,4 +270,25 @@ Public Class SaleJobsTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub J41_ConnectivityTestsAreListedByResult()
+        Dim listener As New System.Net.Sockets.TcpListener(System.Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Try
+            RunSta(Sub()
+                       Using diag As New RemoteServerDiagControl
+                           diag.Settings = New Global.Belnorex.Core.Setting.MemoryRemoteSiteSetting With {.ServerAddress = "127.0.0.1", .ServerPort = DirectCast(listener.LocalEndpoint, System.Net.IPEndPoint).Port}
+                           diag.StartTest()
+                           Dim btnCopy = Member(Of DevExpress.XtraBars.BarItem)(diag, "btnCopy")
+                           WaitFor(Function() btnCopy.Enabled)
+                           Dim view = Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(diag, "grdvDiag")
+                           Dim statuses = Enumerable.Range(0, view.DataRowCount).Select(Function(i) DirectCast(view.GetRow(i), Global.Belnorex.Diag.TestBase).Status).ToArray
+                           Assert.Equal({Global.Belnorex.Diag.TestBase.eStatus.Success, Global.Belnorex.Diag.TestBase.eStatus.Success, Global.Belnorex.Diag.TestBase.eStatus.Skipped}, statuses)
+                       End Using
+                   End Sub)
+        Finally
+            listener.Stop()
+        End Try
+    End Sub
+
 End Class
