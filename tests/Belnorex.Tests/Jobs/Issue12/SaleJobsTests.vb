@@ -1,0 +1,294 @@
+Imports System.Threading
+Imports System.Reflection
+Imports Belnorex.Communication
+Imports Belnorex.Data
+Imports Belnorex.Data.Objects
+Imports Belnorex.xUi
+Imports DevExpress.XtraEditors
+
+''' <summary>Issue 12: sales, vendor services, products, call plans and the pricing tool, opened through the program's form handler on the seed data.</summary>
+Public Class SaleJobsTests
+    Inherits DataTestBase
+
+    Private ReadOnly Handler As New FormHandler
+
+    Public Sub New()
+        DataModule.SignIn("admin")
+        CommunicationModule.Connect(DataModule.CurrentUserId, "admin", "Alex Admin")
+        DefaultFormHandler.RegisterHandler(Handler)
+    End Sub
+
+    Private Shared Sub WaitFor(condition As Func(Of Boolean))
+        Dim until = Date.Now.AddSeconds(10)
+        Do Until condition() OrElse Date.Now > until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        Assert.True(condition(), "timed out")
+    End Sub
+
+    Private Shared Function Member(Of T)(owner As Object, name As String) As T
+        Dim flags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+        Dim p = owner.GetType.GetProperty(name, flags)
+        Return DirectCast(If(p IsNot Nothing, p.GetValue(owner), owner.GetType.GetField(name, flags).GetValue(owner)), T)
+    End Function
+
+    ''' <summary>Opens the sale through the handler and returns its form once the record is loaded.</summary>
+    Private Function OpenSale(id As Integer) As BaseDetailForm
+        Dim f = DirectCast(Handler.OpenDetailForm(Of Sale)(id), BaseDetailForm)
+        WaitFor(Function() f.DetailItem IsNot Nothing)
+        Return f
+    End Function
+
+    ''' <summary>Clicks the tab page with this caption, as a user does to see its grid.</summary>
+    Private Shared Sub ShowPage(f As BaseDetailForm, caption As String)
+        Dim tabs = f.LayoutControlTabGroup
+        tabs.SelectedTabPage = tabs.TabPages.Cast(Of DevExpress.XtraLayout.LayoutGroup).First(Function(p) p.Text = caption)
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Answers the next message box with the given button.</summary>
+    Private Shared Sub Answer(result As DialogResult)
+        WhenShown(Of XtraMessageBoxForm)(Sub(m)
+                                             m.DialogResult = result
+                                         End Sub)
+    End Sub
+
+    Private Sub CloseAll()
+        Dim until = Date.Now.AddSeconds(1)
+        Do While Date.Now < until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        For Each f In Handler.OpenForms.ToList
+            If TypeOf f Is IDetailForm Then DirectCast(f, IDetailForm).IgnoreChangesOnClose = True
+            f.Close()
+            f.Dispose()
+        Next
+        CommunicationModule.CurrentBmsClient.Disconnect()
+    End Sub
+
+    <Fact>
+    Public Sub J24_AClientsSalesAreListedAndOpen()
+        RunSta(Sub()
+                   Dim f = DirectCast(Handler.OpenDetailForm(Of Entity)(43), BaseDetailForm)
+                   WaitFor(Function() f.DetailItem IsNot Nothing)
+                   ShowPage(f, "Sales")
+                   Dim grid = FindControl(Of BelnorexGridSaleMonitor)(f, "BelnorexGridSaleMonitor")
+                   WaitFor(Function() grid.ClientID = 43)
+                   Member(Of DevExpress.XtraBars.BarItem)(grid, "btnLoad").PerformClick()
+                   WaitFor(Function() grid.RowCount > 0)
+                   Assert.Equal(1, grid.RowCount)
+                   Assert.Equal(74, CInt(DirectCast(grid.GridView.GetRow(0), DevExpress.Xpo.ViewRecord).Item("ID")))
+                   Member(Of DevExpress.XtraBars.BarItem)(grid, "BarButtonItem1").PerformClick()
+                   Dim sale = DirectCast(Handler.OpenForms.OfType(Of IDetailForm).First(Function(d) d.DetailItemType Is GetType(Sale)), BaseDetailForm)
+                   WaitFor(Function() sale.DetailItem IsNot Nothing)
+                   Assert.Equal(43, DirectCast(sale.DetailItem, Sale).Client.ID)
+                   CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J25_SupersedeSkipsSubmittedServices()
+        RunSta(Sub()
+                   Dim f = OpenSale(73)
+                   Dim grid = FindControl(Of BelnorexGridVendorService)(f, "BelnorexGridVendorService")
+                   ShowPage(f, "Services")
+                   grid.gridProduct_AddProduct(grid, New AddProductEventArgs(79, 1))
+                   Assert.Equal(2, grid.VendorServiceCollection.Count)
+                   Dim sel = Member(Of GridCheckSelectionBase)(grid, "selectionHelper")
+                   sel.SelectAll()
+                   Answer(DialogResult.Yes)
+                   Member(Of DevExpress.XtraBars.BarItem)(grid, "mnubSetSuperceded").PerformClick()
+                   Dim submitted = grid.VendorServiceCollection.Single(Function(v) v.IsSubmitted)
+                   Dim added = grid.VendorServiceCollection.Single(Function(v) Not v.IsSubmitted)
+                   Assert.False(submitted.IsSuperceded)
+                   Assert.True(added.IsSuperceded)
+                   CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J34_AddedCallPlansTakeTheMultiplierOfTheFocusedPlanForAll()
+        RunSta(Sub()
+                  Dim f = OpenSale(73)
+                  ShowPage(f, "Call Plans")
+                  Dim grid = FindControl(Of BelnorexGridCallPlan)(f, "BelnorexGridCallPlan")
+                  Dim plans = DirectCast(grid.Collection, DevExpress.Xpo.XPCollection(Of CallPlan))
+                  Dim qty = Member(Of TextEdit)(grid, "txtQty")
+                  qty.Tag = plans.Session.GetObjectByKey(Of CallPlanProduct)(95)
+                  qty.EditValue = 2
+                  Member(Of SimpleButton)(grid, "btnAdd").PerformClick()
+                  Assert.Equal(3, plans.Count)
+                  Dim view = Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(grid, "grdvCallplan")
+                  view.FocusedRowHandle = view.GetRowHandle(plans.IndexOf(plans.First(Function(p) p.ID = 96)))
+                  Answer(DialogResult.Yes)
+                  grid.GetType.GetMethod("btnMultiplier_ButtonClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {Nothing, Nothing})
+                  Assert.All(plans, Sub(p) Assert.Equal(0.1D, CDec(p.RepGrossProfitMultiplier)))
+                  CloseAll()
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J35_OneMatchingCallPlanProductSkipsTheDialog()
+        RunSta(Sub()
+                  Using s = DataModule.CreateSession()
+                      Dim found = xUi.RepositoryItemCallplanProductEdit.PerformFindCallplanProduct(s, Nothing, "Business 3")
+                      Assert.Equal(95, found.ID)
+                  End Using
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J32_ANewMobileContractIsRefusedOnAReadOnlyRecord()
+        RunSta(Sub()
+                  Dim f = OpenSale(73)
+                  ShowPage(f, "Mobiles")
+                  Dim grid = FindControl(Of BelnorexGridSaleMobileContract)(f, "BelnorexGridSaleMobileContract")
+                  grid.IsReadOnly = True
+                  Dim before = grid.Collection.Count
+                  Answer(DialogResult.OK)
+                  Member(Of DevExpress.XtraBars.BarItem)(grid, "btnNew").PerformClick()
+                  Assert.Equal(before, grid.Collection.Count)
+                  Assert.DoesNotContain(Handler.OpenForms, Function(x) TypeOf x Is IDetailForm AndAlso DirectCast(x, IDetailForm).DetailItemType Is GetType(MobileContract))
+                  CloseAll()
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J26_AFixedServiceIsSavedIntoTheSaleAfterTheUserIsAskedToCorrectIt()
+        RunSta(Sub()
+                  Dim f = OpenSale(74)
+                  ShowPage(f, "Services")
+                  Dim grid = FindControl(Of BelnorexGridVendorService)(f, "BelnorexGridVendorService")
+                  Member(Of DevExpress.XtraBars.BarItem)(grid, "BarButtonItem6").PerformClick()
+                  Dim panel = Application.OpenForms.OfType(Of BaseForm).SelectMany(Function(x) x.Controls.OfType(Of xUi.BelnorexGridVendorServiceAddGeneric)).Single()
+                  Dim save = Member(Of SimpleButton)(panel, "basebtnSaveAndClose")
+                  Answer(DialogResult.Yes)
+                  save.PerformClick()
+                  Assert.Single(grid.VendorServiceCollection)
+                  Member(Of BaseEdit)(panel, "sluProduct").EditValue = 79
+                  Member(Of BaseEdit)(panel, "optOrderType").EditValue = "New"
+                  save.PerformClick()
+                  Assert.Equal(2, grid.VendorServiceCollection.Count)
+                  Assert.Equal(79, grid.VendorServiceCollection.Last.Product.ID)
+                  CloseAll()
+              End Sub)
+    End Sub
+
+    ''' <summary>The DPT workbook shipped for these tests, found from the build folder up to the source tree.</summary>
+    Private Shared Function DptFile() As String
+        Dim d = New IO.DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until IO.File.Exists(IO.Path.Combine(d.FullName, "tests", "Belnorex.Tests", "Jobs", "Issue12", "DPT.xlsx"))
+            d = d.Parent
+        Loop
+        Return IO.Path.Combine(d.FullName, "tests", "Belnorex.Tests", "Jobs", "Issue12", "DPT.xlsx")
+    End Function
+
+    <Fact>
+    Public Sub J28_DptLinesMatchByCommissionCodeEffectiveDatesAndAlias()
+        RunSta(Sub()
+                  Dim f = OpenSale(73)
+                  Using dpt As New frmBelnorexGridVendorServiceDPTResult(f, DirectCast(f.DetailItem, Sale), IO.File.OpenRead(DptFile()), "DPT.xlsx", True)
+                      dpt.Show(f)
+                      WaitFor(Function() Not Member(Of Control)(dpt, "prgUnknown").Visible AndAlso dpt.DPTLines.Count = 4)
+                      Dim lines = dpt.DPTLines.ToDictionary(Function(l) l.Row)
+                      Assert.Equal(79, lines(9).AnnualProduct.ID)
+                      Assert.Equal(2D, lines(9).Quantity)
+                      Assert.Null(lines(10).AnnualProduct)
+                      Assert.Equal(79, lines(11).AnnualProduct.ID)
+                      Assert.Equal(81, lines(12).OnceOffProduct.ID)
+                  End Using
+                  CloseAll()
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J39_TbsptFieldsThatDifferAreListedAndTheKeptSideIsCopied()
+        Using s = DataModule.CreateSession()
+            Dim client = s.GetObjectByKey(Of Entity)(42)
+            Dim tool As New Tbspt.Client With {.TradingName = client.TradingName, .LegalName = client.LegalName, .ABN = client.ABN, .ACN = client.ACN,
+                .BusinessAddress = client.Street, .Suburb = client.Suburb, .State = client.State, .PostCode = client.PostCode, .Phone = client.MainPhone,
+                .Email = client.MainEmail, .ContactName = client.Contact1DisplayName}
+            Assert.False(New Tbspt.ClientFieldCollection(client, tool).HasDifference)
+            tool.TradingName = "Harbour Cafe & Bar"
+            tool.State = "VIC"
+            Dim fields = New Tbspt.ClientFieldCollection(client, tool)
+            Assert.Equal({"Trading Name", "State"}, fields.Select(Function(x) x.FieldTitle))
+            fields.Single(Function(x) x.FieldTitle = "State").FieldSelectionRaw = 1
+            fields.UpdateValuesUsingFieldSelection()
+            Assert.Equal("Harbour Cafe", tool.TradingName)
+            Assert.Equal("VIC", client.State)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J29_ExportGridPutsTheSaleSummaryAndQualificationsOnTheClipboardAsHtml()
+        RunSta(Sub()
+                  Dim f = OpenSale(74)
+                  ShowPage(f, "Qualifications")
+                  Dim grid = FindControl(Of BelnorexGridVendorServiceQualification)(f, "BelnorexGridVendorServiceQualification")
+                  Clipboard.Clear()
+                  Member(Of Object)(grid, "btnExportGrid").Item.PerformClick()
+                  Dim html = CStr(Clipboard.GetDataObject().GetData(DataFormats.Html))
+                  Assert.Contains("Sale: 74 Summit Builders", html)
+                  Assert.Contains("SQ-7", html)
+                  CloseAll()
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J30_AQualificationIsEmailedToAUserAndTheNotificationKept()
+        RunSta(Sub()
+                  Dim f = OpenSale(74)
+                  ShowPage(f, "Qualifications")
+                  Dim grid = FindControl(Of BelnorexGridVendorServiceQualification)(f, "BelnorexGridVendorServiceQualification")
+                  WhenShown(Of frmSQNotifyUser)(Sub(d)
+                                                    Member(Of BaseEdit)(d, "luAddUser").EditValue = 24
+                                                    Member(Of BaseEdit)(d, "txtNote").EditValue = "Please check the NBN result"
+                                                    Answer(DialogResult.Yes)
+                                                    Member(Of SimpleButton)(d, "btnSend").PerformClick()
+                                                End Sub)
+                  Member(Of SimpleButton)(grid, "SimpleButton1").PerformClick()
+                  Dim vsc = DirectCast(f.DetailItem, Sale).Qualifications.Single()
+                  Assert.Contains(vsc.Notifications, Function(n) n.EmailAddress = "mary.ens@northside.example" AndAlso n.Comment = "Please check the NBN result")
+                  CloseAll()
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J38_AClientsTbsptLinksOfferTheDealersPricingTools()
+        RunSta(Sub()
+                   Using s = DataModule.CreateSession()
+                       Using f As New frmTBSPTLinks(s.GetObjectByKey(Of Entity)(43))
+                           f.Show()
+                           Application.DoEvents()
+                           Dim tools = Member(Of DevExpress.Xpo.XPCollection(Of QuoteTool))(f, "ToolsAvailableToUser")
+                           Assert.Equal({15}, tools.Cast(Of QuoteTool).Select(Function(t) t.ID))
+                       End Using
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J41_ConnectivityTestsAreListedByResult()
+        Dim listener As New System.Net.Sockets.TcpListener(System.Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Try
+            RunSta(Sub()
+                       Using diag As New RemoteServerDiagControl
+                           diag.Settings = New Global.Belnorex.Core.Setting.MemoryRemoteSiteSetting With {.ServerAddress = "127.0.0.1", .ServerPort = DirectCast(listener.LocalEndpoint, System.Net.IPEndPoint).Port}
+                           diag.StartTest()
+                           Dim btnCopy = Member(Of DevExpress.XtraBars.BarItem)(diag, "btnCopy")
+                           WaitFor(Function() btnCopy.Enabled)
+                           Dim view = Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(diag, "grdvDiag")
+                           Dim statuses = Enumerable.Range(0, view.DataRowCount).Select(Function(i) DirectCast(view.GetRow(i), Global.Belnorex.Diag.TestBase).Status).ToArray
+                           Assert.Equal({Global.Belnorex.Diag.TestBase.eStatus.Success, Global.Belnorex.Diag.TestBase.eStatus.Success, Global.Belnorex.Diag.TestBase.eStatus.Skipped}, statuses)
+                       End Using
+                   End Sub)
+        Finally
+            listener.Stop()
+        End Try
+    End Sub
+
+End Class
