@@ -446,7 +446,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Function
 
         Private Sub SyncRowCount()
-            If fDgv Is Nothing Then Return
+            If fDgv Is Nothing OrElse fDgv.IsDisposed Then Return
             If fLayoutSignature <> LayoutSignature() Then RebuildColumns()
             fSyncing = True
             Try
