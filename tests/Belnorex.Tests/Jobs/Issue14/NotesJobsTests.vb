@@ -14,6 +14,29 @@ Public Class NotesJobsTests
         DataModule.SignIn("sam")
         CommunicationModule.Connect(DataModule.CurrentUserId, "sam", "Sam Sales")
         DefaultFormHandler.RegisterHandler(Handler)
+        DataModule.StorageFolder = Folder
+    End Sub
+
+    Private ReadOnly Property MailFolder As String
+        Get
+            Return IO.Path.Combine(Folder, "Mail")
+        End Get
+    End Property
+
+    ''' <summary>Sends note 124 from its e-mail dialog to a typed address and a distribution group.</summary>
+    Private Sub SendNote124(urgent As Boolean)
+        Using s = DataModule.CreateSession()
+            Dim n = s.GetObjectByKey(Of Note)(124)
+            Using f As New frmNoteNotifyUser(n, Nothing, "Please call", urgent)
+                f.Show()
+                Dim typed = FindControl(Of DevExpress.XtraEditors.ButtonEdit)(f, "ButtonEdit1")
+                typed.EditValue = "site@client.example"
+                typed.PerformClick(typed.Properties.Buttons(0))
+                FindControl(Of DevExpress.XtraEditors.LookUpEdit)(f, "luAddGroup").EditValue = 28
+                FindControl(Of DevExpress.XtraEditors.SimpleButton)(f, "btnSend").PerformClick()
+                Assert.Equal(DialogResult.OK, f.DialogResult)
+            End Using
+        End Using
     End Sub
 
     Private Shared Sub WaitFor(condition As Func(Of Boolean))
@@ -64,6 +87,35 @@ Public Class NotesJobsTests
                    End Using
                    CloseAll()
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J50_ANoteIsMailedToATypedAddressAndAGroupAndRecorded()
+        RunSta(Sub() SendNote124(False))
+        Dim mail = IO.File.ReadAllText(IO.Directory.GetFiles(MailFolder, "*.eml").Single())
+        Assert.Contains("site@client.example", mail)
+        Assert.Contains("sam@northside.example", mail)
+        Assert.Contains("accounts@northside.example", mail)
+        Using s = DataModule.CreateSession()
+            Assert.Equal(3, s.GetObjectByKey(Of Note)(124).Notifications.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UrgentNotesPastTheDailyLimitGoWithNormalPriority()
+        Dim warned = False
+        RunSta(Sub()
+                   SendNote124(True)
+                   SendNote124(True)
+                   WhenShown(Of DevExpress.XtraEditors.XtraMessageBoxForm)(Sub(m)
+                                                                              warned = m.Message.Text.Contains("limited to 3 a day")
+                                                                              m.Close()
+                                                                          End Sub)
+                   SendNote124(True)
+               End Sub)
+        Dim urgent = IO.Directory.GetFiles(MailFolder, "*.eml").Count(Function(f) IO.File.ReadAllText(f).Contains("X-Priority: 1"))
+        Assert.True(warned)
+        Assert.Equal(2, urgent)
     End Sub
 
 End Class
