@@ -118,4 +118,34 @@ Public Class NotesJobsTests
         Assert.Equal(2, urgent)
     End Sub
 
+    <Fact>
+    Public Sub J51_ANewDistributionGroupIsOwnedByMeAndGetsAUser()
+        DataModule.SignIn("mary")
+        RunSta(Sub()
+                   Using s = DataModule.CreateSession(), f As New frmNoteNotifyUserGroupAdmin(s)
+                       f.Show()
+                       Dim view = DirectCast(FindControl(Of DevExpress.XtraGrid.GridControl)(f, "GroupGrid").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+                       Assert.Equal(1, view.DataRowCount)
+                       view.AddNewRow()
+                       view.SetFocusedRowCellValue("Title", "Technicians")
+                       view.UpdateCurrentRow()
+                       view.FocusedRowHandle = view.LocateByValue("Title", "Technicians")
+                       view.FocusedColumn = view.Columns.Single(Function(c) c.Name = "GridColumn3")
+                       view.ShowEditor()
+                       WhenShown(Of frmNoteNotifyUserGroupAdminAddUser)(Sub(a)
+                                                                           FindControl(Of DevExpress.XtraEditors.LookUpEdit)(a, "UserEdit").EditValue = 26
+                                                                           FindControl(Of DevExpress.XtraEditors.SimpleButton)(a, "SaveButton").PerformClick()
+                                                                       End Sub)
+                       Dim editor = DirectCast(view.ActiveEditor, DevExpress.XtraEditors.ButtonEdit)
+                       editor.PerformClick(editor.Properties.Buttons(0))
+                       f.Close()
+                   End Using
+               End Sub)
+        Using s = DataModule.CreateSession()
+            Dim g = s.FindObject(Of UserNotificationGroup)(UserNotificationGroup.Fields.Title = "Technicians")
+            Assert.Equal("mary", g.Owner.Username)
+            Assert.Equal("tom", g.Users.Single().Username)
+        End Using
+    End Sub
+
 End Class
