@@ -148,4 +148,36 @@ Public Class NotesJobsTests
         End Using
     End Sub
 
+    Private Shared Function AllNodes(nodes As DevExpress.XtraTreeList.Nodes.TreeListNodes) As IEnumerable(Of DevExpress.XtraTreeList.Nodes.TreeListNode)
+        Return nodes.Cast(Of DevExpress.XtraTreeList.Nodes.TreeListNode).SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
+    End Function
+
+    <Fact>
+    Public Sub J52_ADueReminderOfAUserTickedInTheTreeIsListedAndOpensItsSale()
+        ' The administrator (the start's default user) works the reminders; the Sales role has no access to the monitor.
+        CommunicationModule.CurrentBmsClient.Disconnect()
+        DataModule.SignIn("admin")
+        CommunicationModule.Connect(DataModule.CurrentUserId, "admin", "Alex Admin")
+        RunSta(Sub()
+                   Handler.OpenMonitor(Of Note)()
+                   Dim form = Handler.OpenForms.OfType(Of BaseMonitor).Single()
+                   Dim monitor = Find(Of BelnorexGridNoteMonitor)(form)
+                   Dim count = -1
+                   AddHandler monitor.ReminderCountChanged, Sub(n) count = n
+                   Dim tree = Find(Of DevExpress.XtraTreeList.TreeList)(Find(Of BelnorexEntityTreeList)(monitor))
+                   Dim mine As DevExpress.XtraTreeList.Nodes.TreeListNode = Nothing
+                   WaitFor(Function()
+                               mine = AllNodes(tree.Nodes).FirstOrDefault(Function(n) TypeOf tree.GetDataRecordByNode(n) Is EntityFilterItemUser AndAlso DirectCast(tree.GetDataRecordByNode(n), EntityFilterItem).ID = 25)
+                               Return mine IsNot Nothing
+                           End Function)
+                   tree.FocusedNode = mine
+                   WaitFor(Function() monitor.ReminderDataView IsNot Nothing AndAlso monitor.ReminderDataView.Count = 1 AndAlso count = 0)
+                   ReminderUiHelper.OpenReminder(Handler, monitor.ReminderDataView(0), monitor)
+                   Dim sale = Handler.OpenForms.OfType(Of frmSale).Single()
+                   WaitFor(Function() DirectCast(sale, IDetailForm).DetailItem IsNot Nothing)
+                   Assert.Equal(73, DirectCast(sale, BaseDetailForm).DetailKey)
+                   CloseAll()
+               End Sub)
+    End Sub
+
 End Class
