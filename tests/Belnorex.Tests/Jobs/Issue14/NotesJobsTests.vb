@@ -180,4 +180,46 @@ Public Class NotesJobsTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub J53_TheNewNoteDialogOffersUsersForTheReminderAndClosesWithSave()
+        RunSta(Sub()
+                   Using f As New xUi.frmNewNote("Call back")
+                       WhenShown(Of xUi.frmNewNote)(Sub(d)
+                                                        Dim who = FindControl(Of DevExpress.XtraEditors.LookUpEdit)(d, "luReminderFor")
+                                                        WaitFor(Function() who.Properties.NullText <> "loading...")
+                                                        who.EditValue = 26
+                                                        FindControl(Of DevExpress.XtraEditors.SimpleButton)(d, "SimpleButton1").PerformClick()
+                                                    End Sub)
+                       Assert.Equal(DialogResult.OK, f.ShowDialog())
+                       Assert.Equal(26, FindControl(Of DevExpress.XtraEditors.LookUpEdit)(f, "luReminderFor").EditValue)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J54_AChatMessageGoesToTheUserAndTheirReplyArrivesInTheSamePanel()
+        RunSta(Sub()
+                   Using main As New Form
+                       Dim dock As New DevExpress.XtraBars.Docking.DockManager() With {.Form = main}
+                       main.Show()
+                       Dim controller As New xUi.Chat.ChatController(CommunicationModule.CurrentBmsClient) With {.ChatContainer = New xUi.Chat.ChatContainerDock(dock)}
+                       Dim mary As New Services.BmsClient("local", 24, "mary", "Mary Manager")
+                       Dim got As New List(Of SignalR.ChatMessageModel)
+                       AddHandler mary.ChatMessageReceived, Sub(o, m) got.Add(m)
+                       controller.StartChat("mary")
+                       Dim chat = Find(Of xUi.Chat.BelnorexChat)(main)
+                       Dim box = FindControl(Of DevExpress.XtraRichEdit.RichEditControl)(chat, "txtSend")
+                       box.Text = "Install is booked"
+                       chat.SendMessage()
+                       WaitFor(Function() got.Count = 1 AndAlso chat.ChatMessages.Count = 1)
+                       Assert.Equal("sam", got(0).From)
+                       mary.SendMessage(New SignalR.ChatMessageModel With {.From = "mary", .ToUser = "sam", .Message = "Thanks", .Sent = Date.Now})
+                       WaitFor(Function() chat.ChatMessages.Count = 2)
+                       Assert.Same(chat, Find(Of xUi.Chat.BelnorexChat)(main))
+                       Assert.Equal("Thanks", chat.ChatMessages(1).Message)
+                       mary.Disconnect()
+                   End Using
+               End Sub)
+    End Sub
+
 End Class
