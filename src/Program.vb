@@ -23,6 +23,7 @@ Public Module Program
         End Using
         Dim handler As New FormHandler
         DefaultFormHandler.RegisterHandler(handler)
+        BelnorexDragDropLinkActionVendorCommissionInvoiceItem.Register()
         handler.SetChat(New xUi.Chat.ChatController(CommunicationModule.CurrentBmsClient))
         handler.SetMap(New MapController)
         handler.GetFileServer()

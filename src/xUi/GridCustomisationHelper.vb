@@ -1,4 +1,4 @@
-Imports DevExpress.Data
+﻿Imports DevExpress.Data
 Imports DevExpress.Data.Filtering
 Imports DevExpress.Utils
 Imports DevExpress.Utils.Menu
@@ -756,9 +756,7 @@ Public Class GridCustomisationHelper
                 If mi.IsPublic And (mi.IsPersistent Or mi.IsAliased) Then
                     Dim bAtt As System.ComponentModel.BrowsableAttribute = TryCast(mi.FindAttributeInfo(GetType(System.ComponentModel.BrowsableAttribute)), System.ComponentModel.BrowsableAttribute)
                     If bAtt Is Nothing OrElse bAtt.Browsable Then
-                        For Each admin As Attributes.Data.SecureFieldAttribute In mi.Attributes.OfType(Of Attributes.Data.SecureFieldAttribute)()
-                            admin.IsAllowed(fSession.UserId)
-                        Next
+                        If mi.Attributes.OfType(Of Attributes.Data.SecureFieldAttribute)().Any(Function(admin) Not admin.IsAllowed(fSession.UserId)) Then Continue For
 
                         Dim item As IColumnInfo
                         If mi.ReferenceType Is Nothing Then
