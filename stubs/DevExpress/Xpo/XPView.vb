@@ -532,6 +532,8 @@ Namespace DevExpress.Xpo
             For i = 0 To props.Count - 1
                 evs(i).TopLevelObjects = group
                 values(i) = SafeEvaluate(evs(i), first)
+                ' A grouped reference gives its key, as a GROUP BY over the reference's column does.
+                If props(i).Group AndAlso TypeOf values(i) Is PersistentBase Then values(i) = Session.GetClassInfo(values(i)).GetId(values(i))
                 evs(i).TopLevelObjects = Nothing
             Next
             Return New ViewRecord(Me, values, first)

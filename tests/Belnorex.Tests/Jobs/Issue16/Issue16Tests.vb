@@ -1,0 +1,46 @@
+Imports Belnorex.Data
+Imports Belnorex.Data.Objects
+Imports Belnorex.xUi
+
+''' <summary>Issue 16: views, filters, drag-drop links on the seed data.</summary>
+Public Class Issue16Tests
+    Inherits DataTestBase
+
+    <Fact>
+    Public Sub J62_TheDatePresetGivesTheMonitorItsFinancialYear()
+        ' The monitor as the handler builds it, not shown, so no list loads in the background.
+        RunSta(Sub()
+                   Using monitor As New frmSaleMonitor
+                       FindControl(Of BelnorexFilterDate)(monitor, "FilterDate").SetDateFilter(BelnorexFilterDate.FilterDateType.FinancialYear)
+                       Dim y = If(Date.Now.Month <= 6, Date.Now.Year - 1, Date.Now.Year)
+                       Dim text = monitor.GetCriteria().Value.ToString()
+                       Assert.Contains("[SaleDate] Between(", text)
+                       Assert.Contains(New Date(y, 7, 1).ToString("yyyy-MM-dd"), text)
+                       Assert.Contains(New Date(y + 1, 6, 30).ToString("yyyy-MM-dd"), text)
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J60_ASharedViewIsWrittenByItsOwnerSuperUsersAndWriteSharesOnly()
+        Using s = DataModule.CreateSession()
+            Dim view = s.GetObjectByKey(Of UICustomisation)(129)
+            Assert.True(view.CanWrite(24))
+            Assert.True(view.CanWrite(23))
+            Assert.False(view.CanWrite(25))
+            view.SharedWith.Single().CanWrite = True
+            Assert.True(view.CanWrite(25))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J67_TheRegisteredLinkActionAllowsAndRefusesDropsByType()
+        BelnorexDragDropLinkActionVendorCommissionInvoiceItem.Register()
+        Dim info = Function(t As Type, id As Integer) New BelnorexDragDropLinkInfo With {.DataType = t, .ID = id}
+        Assert.True(BelnorexDragDropLinkController.IsDropAllowed(New BelnorexDragDropLinkEventArgs(info(GetType(VendorService), 1), info(GetType(Sale), 2))))
+        Assert.False(BelnorexDragDropLinkController.IsDropAllowed(New BelnorexDragDropLinkEventArgs(info(GetType(VendorService), 1), info(GetType(Entity), 2))))
+        Assert.False(BelnorexDragDropLinkController.IsDragAllowed(New BelnorexDragDropLinkEventArgs(info(GetType(Sale), 0), Nothing)))
+        BelnorexDragDropLinkController.Actions.Remove(BelnorexDragDropLinkActionVendorCommissionInvoiceItem.Instance)
+    End Sub
+
+End Class
