@@ -34,6 +34,31 @@ Public Class Issue16Tests
     End Sub
 
     <Fact>
+    Public Sub J60_TheUsersOwnDefaultComesBeforeTheStartupDefaultAndTheGlobalDefaultIsItsOwn()
+        ' The manager is one for the program; this test gives it the test's data file.
+        Dim current = GetType(UICustomisationManager).GetField("fCurrent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+        current.SetValue(Nothing, Nothing)
+        Try
+            Task.Run(Async Function()
+                         Dim m = UICustomisationManager.Current
+                         Const key = "BelnorexGridSaleMonitor"
+                         Assert.Equal(129, (Await m.GetDefaultAnyAsync(key)).ID)
+                         Assert.Null(Await m.GetDefaultGlobalAsync(key))
+                         Dim mine = Await m.CreateAsync(key, "")
+                         mine.Title = "Mine"
+                         Dim d As New UICustomisationDefault(m.Session) With {.User = m.Session.GetCurrentUser(), .UICustomisation = mine}
+                         m.Session.GetObjectByKey(Of UICustomisation)(129).GlobalDefault = True
+                         Await m.CommitChangesAsync()
+                         Assert.Same(mine, Await m.GetDefaultAnyAsync(key))
+                         Assert.Same(mine, Await m.GetDefaultUserAsync(key))
+                         Assert.Equal(129, (Await m.GetDefaultGlobalAsync(key)).ID)
+                     End Function).GetAwaiter().GetResult()
+        Finally
+            current.SetValue(Nothing, Nothing)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J66_TheRecentItemsMenuListsTheUsersViewedRecords()
         RunSta(Sub()
                    ' Mono posts WinForms continuations to the process's first UI thread only; this test's
