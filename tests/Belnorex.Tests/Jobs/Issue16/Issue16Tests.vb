@@ -59,6 +59,20 @@ Public Class Issue16Tests
     End Sub
 
     <Fact>
+    Public Sub J65_TheFieldTreeHidesAFieldItsPermissionDeniesTheUser()
+        Dim fields = Function(user As String)
+                         DataModule.SignIn(user)
+                         Using s = DataModule.CreateSession()
+                             Return BelnorexFieldItem.GetFields(s, s.GetClassInfo(GetType(SecuredRecord)), Nothing).Select(Function(f) f.Caption).ToList()
+                         End Using
+                     End Function
+        Dim sam = fields("sam")
+        Assert.Contains("Note", sam)
+        Assert.DoesNotContain("Commission", sam)
+        Assert.Contains("Commission", fields("mary"))
+    End Sub
+
+    <Fact>
     Public Sub J66_TheRecentItemsMenuListsTheUsersViewedRecords()
         RunSta(Sub()
                    ' Mono posts WinForms continuations to the process's first UI thread only; this test's
