@@ -59,6 +59,21 @@ Public Class Issue16Tests
     End Sub
 
     <Fact>
+    Public Sub J64_AnAllowSetInTheRoleEditorIsSavedToTheRole()
+        Assert.False(DataModule.CreateSession().GetCurrentUser().HasPermission("Sale.Access.Modify"))
+        RunSta(Sub()
+                   Using s = DataModule.CreateSession(), editor As New BelnorexRoleEditor
+                       editor.CurrentRole = s.GetObjectByKey(Of UserRole)(3)
+                       Dim tree = FindControl(Of DevExpress.XtraTreeList.TreeList)(editor, "tlList")
+                       Dim find As Func(Of DevExpress.XtraTreeList.Nodes.TreeListNodes, DevExpress.XtraTreeList.Nodes.TreeListNode) =
+                           Function(nodes) nodes.Cast(Of DevExpress.XtraTreeList.Nodes.TreeListNode)().Select(Function(n) If(DirectCast(tree.GetDataRecordByNode(n), SecurityUi).Item.CodeKey = "Sale.Access.Modify", n, find(n.Nodes))).FirstOrDefault(Function(n) n IsNot Nothing)
+                       find(tree.Nodes).SetValue(tree.Columns.ColumnByName("colValue"), 1)
+                   End Using
+               End Sub)
+        Assert.True(DataModule.CreateSession().GetCurrentUser().HasPermission("Sale.Access.Modify"))
+    End Sub
+
+    <Fact>
     Public Sub J65_TheFieldTreeHidesAFieldItsPermissionDeniesTheUser()
         Dim fields = Function(user As String)
                          DataModule.SignIn(user)
