@@ -82,6 +82,7 @@ Public Class RecordMonitor
     End Function
 
     Public Overrides Sub FormLoaded()
+        HeaderTitle = Text
         SetMember(PivotGrid, "GridCustomisation", GridCustomisation)
     End Sub
 
