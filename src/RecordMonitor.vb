@@ -82,7 +82,6 @@ Public Class RecordMonitor
     End Function
 
     Public Overrides Sub FormLoaded()
-        HeaderTitle = Text
         SetMember(PivotGrid, "GridCustomisation", GridCustomisation)
     End Sub
 
