@@ -49,17 +49,9 @@ Public Class RecordMonitor
         GridControl = grdMain
     End Sub
 
-    Private ReadOnly ColumnFields As New List(Of String)
-
     ''' <summary>The list's columns, by field path.</summary>
     Protected Sub AddColumns(ParamArray fields As String())
-        ColumnFields.AddRange(fields)
-        SetupDefaultView()
-    End Sub
-
-    ''' <summary>The built-in view (the grid customisation clears the columns before it asks for it).</summary>
-    Protected Overrides Sub SetupDefaultView()
-        For Each f In ColumnFields.Where(Function(x) grdvMain.Columns.ColumnByFieldName(x) Is Nothing)
+        For Each f In fields
             grdvMain.Columns.Add(New GridColumn With {.FieldName = f, .Caption = f.Replace(".", " "), .Visible = True})
         Next
     End Sub
