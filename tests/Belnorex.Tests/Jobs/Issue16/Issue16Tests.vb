@@ -90,26 +90,19 @@ Public Class Issue16Tests
     <Fact>
     Public Sub J66_TheRecentItemsMenuListsTheUsersViewedRecords()
         RunSta(Sub()
-                   ' Mono posts WinForms continuations to the process's first UI thread only; this test's
-                   ' thread may not be it, so the menu's reload resumes on the thread pool here.
-                   WindowsFormsSynchronizationContext.AutoInstall = False
-                   Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
-                   Try
-                       Using frm As New Form
-                           Dim manager As New DevExpress.XtraBars.BarManager With {.Form = frm}
-                           Dim bar As New DevExpress.XtraBars.Bar(manager, "Menu")
-                           Dim recent As New DevExpress.XtraBars.BarSubItem(manager, "Recent Sales")
-                           bar.AddItem(recent)
-                           Dim h As New RecentItemHandler(GetType(Sale), recent)
-                           Dim until = Date.Now.AddSeconds(10)
-                           Do Until recent.ItemLinks.Count > 0 OrElse Date.Now > until
-                               Threading.Thread.Sleep(20)
-                           Loop
-                           Assert.Equal("Sale 1", recent.ItemLinks.Single().Item.Caption)
-                       End Using
-                   Finally
-                       WindowsFormsSynchronizationContext.AutoInstall = True
-                   End Try
+                   Using frm As New Form
+                       Dim manager As New DevExpress.XtraBars.BarManager With {.Form = frm}
+                       Dim bar As New DevExpress.XtraBars.Bar(manager, "Menu")
+                       Dim recent As New DevExpress.XtraBars.BarSubItem(manager, "Recent Sales")
+                       bar.AddItem(recent)
+                       Dim h As New RecentItemHandler(GetType(Sale), recent)
+                       Dim until = Date.Now.AddSeconds(10)
+                       Do Until recent.ItemLinks.Count > 0 OrElse Date.Now > until
+                           Application.DoEvents()
+                           Threading.Thread.Sleep(20)
+                       Loop
+                       Assert.Equal("Sale 1", recent.ItemLinks.Single().Item.Caption)
+                   End Using
                End Sub)
     End Sub
 
