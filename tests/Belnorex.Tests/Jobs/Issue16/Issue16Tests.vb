@@ -1,3 +1,5 @@
+Imports Belnorex.Communication
+Imports Belnorex.Extensions
 Imports Belnorex.Data
 Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
@@ -5,6 +7,39 @@ Imports Belnorex.xUi
 ''' <summary>Issue 16: views, filters, recent items and drag-drop links on the seed data.</summary>
 Public Class Issue16Tests
     Inherits DataTestBase
+
+    <Fact>
+    Public Sub J59_AFieldAddedAsAColumnToTheMonitorLoadsItsValueBesideTheBuiltInView()
+        DataModule.SignIn("admin")
+        CommunicationModule.Connect(DataModule.CurrentUserId, "admin", "Alex Admin")
+        Dim handler As New FormHandler
+        DefaultFormHandler.RegisterHandler(handler)
+        Dim pump = Sub()
+                       Dim until = Date.Now.AddSeconds(1.5)
+                       Do While Date.Now < until
+                           Application.DoEvents()
+                           Threading.Thread.Sleep(20)
+                       Loop
+                   End Sub
+        RunSta(Sub()
+                   handler.OpenMonitor(Of Sale)()
+                   Dim monitor = handler.OpenForms.OfType(Of BaseMonitor).Single()
+                   Dim view = DirectCast(FindControl(Of DevExpress.XtraGrid.GridControl)(monitor, "grdMain").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+                   pump()
+                   Dim age As BelnorexFieldItem
+                   Using s = DataModule.CreateSession()
+                       age = BelnorexFieldItem.GetFields(s, s.GetClassInfo(GetType(Sale)), Nothing).Single(Function(f) f.Caption = "Age")
+                   End Using
+                   view.AddColumn(GetType(Sale), age, False, Nothing)
+                   monitor.LoadData()
+                   pump()
+                   Assert.True(view.Columns.ColumnByFieldName("SaleDate").Visible)
+                   Assert.True(view.RowCount > 0)
+                   Assert.NotNull(view.GetRowCellValue(0, view.Columns.ColumnByFieldName(age.Field)))
+                   monitor.Close()
+               End Sub)
+        CommunicationModule.CurrentBmsClient.Disconnect()
+    End Sub
 
     <Fact>
     Public Sub J62_TheDatePresetGivesTheMonitorItsFinancialYear()
