@@ -31,6 +31,7 @@ Public Module Program
         splash.UpdateLabel("Loading the program")
         Dim handler As New FormHandler
         DefaultFormHandler.RegisterHandler(handler)
+        BelnorexDragDropLinkActionVendorCommissionInvoiceItem.Register()
         handler.SetChat(New xUi.Chat.ChatController(CommunicationModule.CurrentBmsClient))
         handler.SetMap(New MapController)
         handler.GetFileServer()
