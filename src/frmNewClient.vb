@@ -45,6 +45,9 @@ Public Class frmNewClient
                                          Return xpView
                                      End Function)
         pageDealer.HideBusyOverlay
+        lstDealer.DisplayMember = Dealer.Fields.TradingName.PropertyName
+        lstDealer.DataSource = options
+        If options.Count = 1 Then lstDealer.SetItemChecked(0, True)
         ' Exactly one dealer means nothing to choose, so the wizard skips to the search page, but
         ' only if the user is still on the dealer page. With zero or several dealers the page
         ' stays and just gets its prompt back.
@@ -57,5 +60,44 @@ Public Class frmNewClient
         End If
     End Function
 
+    Private Sub lstDealer_ItemCheck(sender As Object, e As DevExpress.XtraEditors.Controls.ItemCheckEventArgs) Handles lstDealer.ItemCheck
+        pageDealer.AllowNext = lstDealer.CheckedItemsCount > 0
+    End Sub
+
+    Private Sub txtSearchDealer_EditValueChanged(sender As Object, e As EventArgs) Handles txtSearchDealer.EditValueChanged
+        lstDealer.ApplySearchFilter(txtSearchDealer.Text)
+    End Sub
+
+    Private Sub btnNewClient_Click(sender As Object, e As EventArgs) Handles btnNewClient.Click
+        BelnorexWizardControl1.SelectedPage = WizardPage1
+    End Sub
+
+    ''' <summary>An existing client found on the search page is opened instead of a new one.</summary>
+    Private Sub BelnorexClientSelect1_ClientSelected(sender As Object, clientId As Integer) Handles BelnorexClientSelect1.ClientSelected
+        xUi.DefaultFormHandler.Handler.OpenDetailForm(Of Entity)(clientId)
+        Close()
+    End Sub
+
+    ''' <summary>The details page edits a new client of the chosen dealer, named as searched.</summary>
+    Private Sub BelnorexWizardControl1_SelectedPageChanged(sender As Object, e As WizardPageChangedEventArgs) Handles BelnorexWizardControl1.SelectedPageChanged
+        If e.Page Is WizardPage1 AndAlso BelnorexClientSimpleEdit1.Client Is Nothing Then
+            Dim client As New Entity(Session) With {.TradingName = BelnorexClientSelect1.txtTradingNameToSearch.Text}
+            If lstDealer.CheckedItemsCount > 0 Then client.Dealer = CType(CType(lstDealer.CheckedItems(0), ViewRecord).GetObject(), Dealer)
+            BelnorexClientSimpleEdit1.Client = client
+            WizardPage1.AllowFinish = BelnorexClientSimpleEdit1.IsValidated
+        End If
+    End Sub
+
+    Private Sub BelnorexClientSimpleEdit1_ValidatedStateChanged(sender As Object, e As EventArgs) Handles BelnorexClientSimpleEdit1.ValidatedStateChanged
+        WizardPage1.AllowFinish = BelnorexClientSimpleEdit1.IsValidated
+    End Sub
+
+    ''' <summary>Finish saves the new client and opens it.</summary>
+    Private Sub BelnorexWizardControl1_FinishClick(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles BelnorexWizardControl1.FinishClick
+        Dim client = BelnorexClientSimpleEdit1.Client
+        If client Is Nothing OrElse client.HasErrors Then e.Cancel = True : Return
+        Session.CommitChanges()
+        xUi.DefaultFormHandler.Handler.OpenDetailForm(Of Entity)(client.ID)
+    End Sub
 
 End Class
