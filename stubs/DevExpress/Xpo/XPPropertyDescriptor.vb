@@ -217,7 +217,7 @@ Namespace DevExpress.Xpo.Helpers
             End Function
 
             Public Overrides Sub SetValue(component As Object, value As Object)
-                fInner.SetValue(component, value)
+                fInner.SetValue(component, If(TypeOf value Is DBNull, Nothing, value))
             End Sub
 
             Public Overrides Function CanResetValue(component As Object) As Boolean
