@@ -111,7 +111,7 @@ Partial Public Class BelnorexGridInterestLevels
             popupMenu.Menu.Items.Add(New DXMenuItem("Update interest level", Sub(o, a)
                                                                              End Sub, Images.InterestLevelSvg))
             popupMenu.Menu.Items.Add(New DXMenuItem("Create Sale Lead", Sub(o, a)
-
+                                                                            btnCreateNewLead_ButtonClick(o, Nothing)
                                                                         End Sub, Images.SaleSvg) With {.BeginGroup = True})
             ' Only a valid focused row is deleted, and only after a Yes answer.
             If grdvInterest.IsValidRowHandle(grdvInterest.FocusedRowHandle) AndAlso grdvInterest.GetFocusedRow() IsNot Nothing Then
