@@ -18,7 +18,6 @@ Namespace Jobs.Issue11
             control.Dock = DockStyle.Fill
             f.Controls.Add(control)
             f.Show()
-            KeepAwaitsHere()
             CallByName(control, member, CallType.Let, value)
             For i = 1 To 10
                 Application.DoEvents()
@@ -29,7 +28,7 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub TheClientsContactsAssetsRemoteAccessAndInterestLevelsAreListed()
-            RunSta(Sub()
+            RunUi(Sub()
                        Using s = DataModule.CreateSession()
                            Dim client = s.GetObjectByKey(Of Entity)(HarbourCafe)
                            Assert.Equal("Chris Cook", Show(New BelnorexGridContact, "Collection", client.Contacts, "gcContact").GetRowCellDisplayText(0, "FullName"))
@@ -43,7 +42,7 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub LoadListsThePartsOfTheClientsSoldSalesAndJobs()
-            RunSta(Sub()
+            RunUi(Sub()
                        Using s = DataModule.CreateSession()
                            Dim parts As New BelnorexClientPart
                            Dim view = Show(parts, "Client", s.GetObjectByKey(Of Entity)(HarbourCafe), "grdPart")
@@ -58,7 +57,7 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub ThePrimaryAssetIsNotDeletedWhileTheClientHasOthers()
-            RunSta(Sub()
+            RunUi(Sub()
                        Using s = DataModule.CreateSession()
                            Dim client = s.GetObjectByKey(Of Entity)(HarbourCafe)
                            client.Assets.Add(New EntityAsset(s) With {.SerialNumber = "SECOND"})

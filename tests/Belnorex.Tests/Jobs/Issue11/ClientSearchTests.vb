@@ -14,7 +14,6 @@ Namespace Jobs.Issue11
             For Each name In {"txtTradingNameToSearch", "txtphoneToSearch", "txtRef", "txtContact", "txtABNToSearch", "txtSuburbToSearch"}
                 FindControl(Of TextEdit)(f, name).EditValue = If(name = box, text, Nothing)
             Next
-            KeepAwaitsHere()
             FindControl(Of SimpleButton)(f, "btnSearch").PerformClick()
             Dim view = DirectCast(FindControl(Of GridControl)(f, "grdClient").MainView, GridView)
             WaitFor(Function() FindControl(Of SimpleButton)(f, "btnSearch").Enabled)
@@ -23,7 +22,7 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub EachSearchBoxFindsTheClientAndEnterPicksIt()
-            RunSta(Sub()
+            RunUi(Sub()
                        Dim client As Entity = Nothing
                        WhenShown(Of frmSelectClient)(Sub(f)
                                                          Assert.Equal(2, SearchAndCount(f, "txtTradingNameToSearch", "summit"))

@@ -18,14 +18,23 @@ Namespace Jobs.Issue11
         End Sub
 
         ''' <summary>
-        ''' Awaits started from here on come back to this test's UI thread (Mono's WinForms context
-        ''' posts to the first UI thread of the process, which an earlier test has ended).
-        ''' Called after the form is built, as building a control installs that context again.
+        ''' Runs the body on a new UI thread whose awaits and posted callbacks come back to it: Mono's
+        ''' WinForms context, which controls install as they are built, posts to the first UI thread
+        ''' of the process, which an earlier test has ended.
         ''' </summary>
-        Protected Shared Sub KeepAwaitsHere()
-            Dim host As New Control
-            host.CreateControl()
-            SynchronizationContext.SetSynchronizationContext(New ThreadContext(host))
+        Protected Shared Sub RunUi(body As Action)
+            RunSta(Sub()
+                       WindowsFormsSynchronizationContext.AutoInstall = False
+                       Dim host As New Control
+                       host.CreateControl()
+                       SynchronizationContext.SetSynchronizationContext(New ThreadContext(host))
+                       Try
+                           body()
+                       Finally
+                           WindowsFormsSynchronizationContext.AutoInstall = True
+                           host.Dispose()
+                       End Try
+                   End Sub)
         End Sub
 
         Private Class ThreadContext

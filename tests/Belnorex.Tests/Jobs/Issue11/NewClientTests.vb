@@ -13,9 +13,6 @@ Namespace Jobs.Issue11
         Private Function OpenWizard() As frmNewClient
             Dim f As New frmNewClient
             Handler.OpenForm(f, FormHandlerBase.OpenFormType.Normal)
-            ' The load's own query comes back to the first UI thread of the process; this one to the test's.
-            KeepAwaitsHere()
-            f.UpdateDealers()
             Return f
         End Function
 
@@ -25,7 +22,7 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub TheWizardSavesANewClientOfTheChosenDealerAndOpensIt()
-            RunSta(Sub()
+            RunUi(Sub()
                        Dim f = OpenWizard()
                        Dim dealers = FindControl(Of CheckedListBoxControl)(f, "lstDealer")
                        WaitFor(Function() dealers.ItemCount = 2)
@@ -53,7 +50,7 @@ Namespace Jobs.Issue11
                 s.GetObjectByKey(Of Dealer)(19).Delete()
                 s.CommitChanges()
             End Using
-            RunSta(Sub()
+            RunUi(Sub()
                        Dim f = OpenWizard()
                        WaitFor(Function() Wizard(f).SelectedPage.Name = "pageSearch")
                        Assert.Equal(1, FindControl(Of CheckedListBoxControl)(f, "lstDealer").CheckedItemsCount)
@@ -65,12 +62,11 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub TheSearchPageFindsAnExistingClientAndOpensItInsteadOfANewOne()
-            RunSta(Sub()
+            RunUi(Sub()
                        Dim f = OpenWizard()
                        WaitFor(Function() FindControl(Of CheckedListBoxControl)(f, "lstDealer").ItemCount = 2)
                        FindButton(f, "Next >").PerformClick()
                        FindControl(Of TextEdit)(f, "txtTradingNameToSearch").EditValue = "harbour"
-                       KeepAwaitsHere()
                        FindControl(Of SimpleButton)(f, "btnSearch").PerformClick()
                        Dim grid = FindControl(Of DevExpress.XtraGrid.GridControl)(f, "grdClient")
                        WaitFor(Function() DirectCast(grid.MainView, DevExpress.XtraGrid.Views.Grid.GridView).RowCount = 1)

@@ -11,7 +11,7 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub SearchIdReturnsTheOnlyMatchingDealerWithoutAsking()
-            RunSta(Sub()
+            RunUi(Sub()
                        Dim id As Integer
                        Using s = DataModule.CreateSession()
                            Assert.True(frmSelectDealer.SearchId(s, id, "north comm"))
@@ -23,10 +23,9 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub TheDialogSearchesAndEnterPicksTheFocusedDealer()
-            RunSta(Sub()
+            RunUi(Sub()
                        Dim id As Integer
                        WhenShown(Of frmSelectDealer)(Sub(f)
-                                                         KeepAwaitsHere()
                                                          FindControl(Of TextEdit)(f, "txtTradingNameToSearch").EditValue = "head office"
                                                          FindControl(Of SimpleButton)(f, "btnSearch").PerformClick()
                                                          Dim grid = FindControl(Of GridControl)(f, "grdDealer")
