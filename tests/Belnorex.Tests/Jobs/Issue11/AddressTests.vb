@@ -1,0 +1,44 @@
+Imports Belnorex.Data
+Imports Belnorex.Data.Objects
+Imports DevExpress.XtraEditors
+Imports DevExpress.XtraGrid
+
+Namespace Jobs.Issue11
+
+    ''' <summary>J13/J14: a client's street address, bound as the client form binds it, with the suburb picker.</summary>
+    Public Class AddressTests
+        Inherits JobTestBase
+
+        <Fact>
+        Public Sub TheSuburbPickerFillsSuburbStateAndPostcodeOfTheBoundClient()
+            RunUi(Sub()
+                      Using s = DataModule.CreateSession()
+                          Dim client As New Entity(s) With {.TradingName = "Test Client", .Street = "5 Peat St"}
+                          Dim address As New BelnorexAddress With {.Dock = DockStyle.Top}
+                          Dim f As New Form With {.Size = New Size(600, 300)}
+                          f.Controls.Add(address)
+                          f.Show()
+                          address.BindObject(client, Entity.Fields.Street, Entity.Fields.Street2, Entity.Fields.Suburb, Entity.Fields.State, Entity.Fields.PostCode, Entity.Fields.Country)
+                          WaitFor(Function() FindControl(Of TextEdit)(address, "txtAddress1").Text = "5 Peat St")
+                          WhenShown(Of frmSuburbSelector)(Sub(dlg)
+                                                              FindControl(Of TextEdit)(dlg, "SuburbEdit").EditValue = "horns"
+                                                              FindControl(Of SimpleButton)(dlg, "SimpleButton1").PerformClick()
+                                                              Dim view = DirectCast(FindControl(Of GridControl)(dlg, "SuburbGrid").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+                                                              Assert.Equal(1, view.RowCount)
+                                                              view.FocusedRowHandle = 0
+                                                              PressEnter(FindControl(Of GridControl)(dlg, "SuburbGrid"))
+                                                              If dlg.Visible Then dlg.GetType.GetMethod("SelectCurrentSuburb", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dlg, Nothing)
+                                                          End Sub)
+                          Dim buttons = FindControl(Of ButtonEdit)(address, "btnAction")
+                          buttons.PerformClick(buttons.Properties.Buttons(1))
+                          Assert.Equal("Hornsby", client.Suburb)
+                          Assert.Equal("2077", client.PostCode)
+                          Assert.Equal("5 Peat St, Hornsby NSW 2077", address.ToAddress)
+                          f.Dispose()
+                      End Using
+                  End Sub)
+        End Sub
+
+    End Class
+
+End Namespace
