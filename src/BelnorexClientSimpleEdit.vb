@@ -62,7 +62,7 @@ Public Class BelnorexClientSimpleEdit
                     txtDisplayName.Bind(Client, .DisplayName, BindType.Normal, Nothing)
                     txtACN.Bind(Client, .ACN, BindType.Normal, Nothing)
                     txtABN.Bind(Client, .ABN, BindType.Normal, Nothing)
-                    luCompanyType.Bind(Client, .CompanyType, BindType.Normal, Nothing)
+                    luCompanyType.Bind(Client, .CompanyType, BindType.Key, Nothing)
                     txtCIDN.Bind(Client, .CIDN, BindType.Normal, Nothing)
                     luBusinessUnit.Bind(Client, .ElteraBusinessUnit, BindType.Key, Nothing)
                     luIndustry.Bind(Client, .Industry, BindType.Key, Nothing)

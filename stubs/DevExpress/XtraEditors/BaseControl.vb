@@ -616,6 +616,15 @@ Namespace DevExpress.XtraEditors
 
         Public Overridable Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
+
+        ''' <summary>An auto-sized panel fits its visible children, wherever they are anchored.</summary>
+        Public Overrides Function GetPreferredSize(proposedSize As Size) As Size
+            Dim r = Rectangle.Empty
+            For Each c As Control In Controls
+                If c.Visible Then r = Rectangle.Union(r, c.Bounds)
+            Next
+            Return New Size(Math.Max(r.Right + Padding.Right, MinimumSize.Width), Math.Max(r.Bottom + Padding.Bottom, MinimumSize.Height))
+        End Function
     End Class
 
     ''' <summary>A panel with a caption bar.</summary>

@@ -48,6 +48,30 @@ Namespace Jobs.Issue11
             RunUi(Sub() Assert.Equal("Summit Builders - Hornsby site", EditInFlyout("Cancel")))
         End Sub
 
+        <Fact>
+        Public Sub TheEditorShowsItsLookupsAndIsValidOnlyWithANameAndADealer()
+            RunUi(Sub()
+                      Using s = DataModule.CreateSession()
+                          Dim editor As New BelnorexClientSimpleEdit With {.Dock = DockStyle.Fill}
+                          Dim host As New Form With {.Size = New Size(800, 600)}
+                          host.Controls.Add(editor)
+                          host.Show()
+                          editor.Client = s.GetObjectByKey(Of Entity)(42)
+                          WaitFor(Function() FindControl(Of LookUpEdit)(editor, "luDealer").Text = "Northside Communications")
+                          WaitFor(Function() FindControl(Of LookUpEdit)(editor, "luCompanyType").Text = "Pty Ltd")
+                          Dim client As New Entity(s)
+                          editor.Client = client
+                          Assert.False(editor.IsValidated)
+                          FindControl(Of TextEdit)(editor, "txtTradingName").EditValue = "New Client"
+                          Assert.False(editor.IsValidated)
+                          FindControl(Of LookUpEdit)(editor, "luDealer").EditValue = 18
+                          Assert.True(editor.IsValidated)
+                          Assert.Equal("Belnorex Head Office", client.Dealer.TradingName)
+                          host.Dispose()
+                      End Using
+                  End Sub)
+        End Sub
+
     End Class
 
 End Namespace
