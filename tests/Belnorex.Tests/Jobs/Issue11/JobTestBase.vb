@@ -87,7 +87,7 @@ Namespace Jobs.Issue11
             For Each f In Application.OpenForms.Cast(Of Form).ToList
                 If TypeOf f Is IDetailForm Then DirectCast(f, IDetailForm).IgnoreChangesOnClose = True
                 f.Close()
-                f.Dispose()
+                If Not f.IsDisposed Then f.Dispose()
             Next
             CommunicationModule.CurrentBmsClient.Disconnect()
         End Sub
