@@ -82,7 +82,8 @@ Public Class frmNewClient
     Private Sub BelnorexWizardControl1_SelectedPageChanged(sender As Object, e As WizardPageChangedEventArgs) Handles BelnorexWizardControl1.SelectedPageChanged
         If e.Page Is WizardPage1 AndAlso BelnorexClientSimpleEdit1.Client Is Nothing Then
             Dim client As New Entity(Session) With {.TradingName = BelnorexClientSelect1.txtTradingNameToSearch.Text}
-            If lstDealer.CheckedItemsCount > 0 Then client.Dealer = CType(CType(lstDealer.CheckedItems(0), ViewRecord).GetObject(), Dealer)
+            Dim chosen = If(lstDealer.CheckedItemsCount > 0, lstDealer.CheckedItems(0), lstDealer.SelectedItem)
+            If chosen IsNot Nothing Then client.Dealer = CType(CType(chosen, ViewRecord).GetObject(), Dealer)
             BelnorexClientSimpleEdit1.Client = client
             WizardPage1.AllowFinish = BelnorexClientSimpleEdit1.IsValidated
         End If
