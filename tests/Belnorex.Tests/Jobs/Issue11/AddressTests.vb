@@ -39,6 +39,29 @@ Namespace Jobs.Issue11
                   End Sub)
         End Sub
 
+        <Fact>
+        Public Sub TheMapButtonsHandTheClientAndARouteFromTheUsersDealerToTheMap()
+            RunUi(Sub()
+                      Dim map As New MapController
+                      Handler.SetMap(map)
+                      Using s = DataModule.CreateSession()
+                          Dim client = s.GetObjectByKey(Of Entity)(42)
+                          Dim address As New BelnorexAddress With {.Dock = DockStyle.Top}
+                          Dim f As New Form With {.Size = New Size(600, 300)}
+                          f.Controls.Add(address)
+                          f.Show()
+                          address.BindObject(client, Entity.Fields.Street, Entity.Fields.Street2, Entity.Fields.Suburb, Entity.Fields.State, Entity.Fields.PostCode, Entity.Fields.Country)
+                          Dim buttons = FindControl(Of ButtonEdit)(address, "btnMap")
+                          WaitFor(Function() buttons.Visible AndAlso buttons.Enabled)
+                          buttons.PerformClick(buttons.Properties.Buttons(0))
+                          buttons.PerformClick(buttons.Properties.Buttons(1))
+                          Assert.Equal({"Show Entity 42: Harbour Cafe", "Route from Dealer 18: Belnorex Head Office to Entity 42: Harbour Cafe"}, map.Shown.ToArray)
+                          f.Dispose()
+                      End Using
+                      CloseAll()
+                  End Sub)
+        End Sub
+
     End Class
 
 End Namespace
