@@ -80,6 +80,22 @@ Namespace Jobs.Issue11
                    End Sub)
         End Sub
 
+        <Fact>
+        Public Sub ASiteNoteIsAddedInTheGridsNewRow()
+            RunUi(Sub()
+                      Using s = DataModule.CreateSession()
+                          Dim client = s.GetObjectByKey(Of Entity)(HarbourCafe)
+                          Dim view = DirectCast(Show(New BelnorexGridClientSiteNote, "Collection", client.SiteNotes, "grdSiteSpecific"), DevExpress.XtraGrid.Views.Grid.GridView)
+                          view.AddNewRow()
+                          view.SetRowCellValue(view.FocusedRowHandle, view.Columns("colNote"), "Gate code 1234")
+                          view.UpdateCurrentRow()
+                          Assert.Equal("Gate code 1234", client.SiteNotes.Cast(Of EntitySiteNote).Single.Comment)
+                          Assert.Equal(1, view.RowCount)
+                      End Using
+                      CloseAll()
+                  End Sub)
+        End Sub
+
         Private Shared Function FindBarItem(control As Control, name As String) As DevExpress.XtraBars.BarItem
             Return DirectCast(control.GetType.GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public).GetValue(control), DevExpress.XtraBars.BarItem)
         End Function
