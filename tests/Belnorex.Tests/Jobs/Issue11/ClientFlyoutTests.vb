@@ -40,17 +40,17 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub SaveCommitsTheEditIntoTheCallersSession()
-            RunUi(Sub() Assert.Equal("Summit Builders - Hornsby depot", EditInFlyout("Save")))
+            RunSta(Sub() Assert.Equal("Summit Builders - Hornsby depot", EditInFlyout("Save")))
         End Sub
 
         <Fact>
         Public Sub CancelDropsTheEdit()
-            RunUi(Sub() Assert.Equal("Summit Builders - Hornsby site", EditInFlyout("Cancel")))
+            RunSta(Sub() Assert.Equal("Summit Builders - Hornsby site", EditInFlyout("Cancel")))
         End Sub
 
         <Fact>
         Public Sub TheEditorShowsItsLookupsAndIsValidOnlyWithANameAndADealer()
-            RunUi(Sub()
+            RunSta(Sub()
                       Using s = DataModule.CreateSession()
                           Dim editor As New BelnorexClientSimpleEdit With {.Dock = DockStyle.Fill}
                           Dim host As New Form With {.Size = New Size(800, 600)}
