@@ -22,7 +22,7 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub ANameSearchListsTheBusinessAndSelectFillsTheFourFields()
-            RunSta(Sub()
+            RunUi(Sub()
                        Dim f = OpenSearch("harbour")
                        Dim grid = FindControl(Of GridControl)(f, "grdABR")
                        Dim view = DirectCast(grid.MainView, GridView)
@@ -45,7 +45,7 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub ANameTheRegisterDoesNotHoldListsNothingAndLeavesTheFields()
-            RunSta(Sub()
+            RunUi(Sub()
                        Dim f = OpenSearch("No Such Business")
                        Assert.Equal(0, DirectCast(FindControl(Of GridControl)(f, "grdABR").MainView, GridView).RowCount)
                        Assert.Null(Edits(0).EditValue)

@@ -11,7 +11,7 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub TheSuburbPickerFillsSuburbStateAndPostcodeOfTheBoundClient()
-            RunSta(Sub()
+            RunUi(Sub()
                       Using s = DataModule.CreateSession()
                           Dim client As New Entity(s) With {.TradingName = "Test Client", .Street = "5 Peat St"}
                           Dim address As New BelnorexAddress With {.Dock = DockStyle.Top}
@@ -41,7 +41,7 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub TheMapButtonsHandTheClientAndARouteFromTheUsersDealerToTheMap()
-            RunSta(Sub()
+            RunUi(Sub()
                       Dim map As New MapController
                       Handler.SetMap(map)
                       Using s = DataModule.CreateSession()

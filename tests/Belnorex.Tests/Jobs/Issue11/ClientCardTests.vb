@@ -12,7 +12,7 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub TheCardShowsTheClientChangesItOpensItAndCollapses()
-            RunSta(Sub()
+            RunUi(Sub()
                        Using s = DataModule.CreateSession()
                            Dim card As New BelnorexClientView With {.Dock = DockStyle.Fill}
                            Dim f As New Form With {.Size = New Size(600, 400)}

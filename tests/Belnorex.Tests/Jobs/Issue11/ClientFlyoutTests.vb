@@ -40,17 +40,17 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub SaveCommitsTheEditIntoTheCallersSession()
-            RunSta(Sub() Assert.Equal("Summit Builders - Hornsby depot", EditInFlyout("Save")))
+            RunUi(Sub() Assert.Equal("Summit Builders - Hornsby depot", EditInFlyout("Save")))
         End Sub
 
         <Fact>
         Public Sub CancelDropsTheEdit()
-            RunSta(Sub() Assert.Equal("Summit Builders - Hornsby site", EditInFlyout("Cancel")))
+            RunUi(Sub() Assert.Equal("Summit Builders - Hornsby site", EditInFlyout("Cancel")))
         End Sub
 
         <Fact>
         Public Sub TheEditorShowsItsLookupsAndIsValidOnlyWithANameAndADealer()
-            RunSta(Sub()
+            RunUi(Sub()
                       Using s = DataModule.CreateSession()
                           Dim editor As New BelnorexClientSimpleEdit With {.Dock = DockStyle.Fill}
                           Dim host As New Form With {.Size = New Size(800, 600)}

@@ -28,7 +28,7 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub TheClientsContactsAssetsRemoteAccessAndInterestLevelsAreListed()
-            RunSta(Sub()
+            RunUi(Sub()
                        Using s = DataModule.CreateSession()
                            Dim client = s.GetObjectByKey(Of Entity)(HarbourCafe)
                            Assert.Equal("Chris Cook", Show(New BelnorexGridContact, "Collection", client.Contacts, "gcContact").GetRowCellDisplayText(0, "FullName"))
@@ -42,7 +42,7 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub LoadListsThePartsOfTheClientsSoldSalesAndJobs()
-            RunSta(Sub()
+            RunUi(Sub()
                        Using s = DataModule.CreateSession()
                            Dim parts As New BelnorexClientPart
                            Dim view = Show(parts, "Client", s.GetObjectByKey(Of Entity)(HarbourCafe), "grdPart")
@@ -57,7 +57,7 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub ThePrimaryAssetIsNotDeletedWhileTheClientHasOthers()
-            RunSta(Sub()
+            RunUi(Sub()
                        Using s = DataModule.CreateSession()
                            Dim client = s.GetObjectByKey(Of Entity)(HarbourCafe)
                            client.Assets.Add(New EntityAsset(s) With {.SerialNumber = "SECOND"})
@@ -82,7 +82,7 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub ASiteNoteIsAddedInTheGridsNewRow()
-            RunSta(Sub()
+            RunUi(Sub()
                       Using s = DataModule.CreateSession()
                           Dim client = s.GetObjectByKey(Of Entity)(HarbourCafe)
                           Dim view = DirectCast(Show(New BelnorexGridClientSiteNote, "Collection", client.SiteNotes, "grdSiteSpecific"), DevExpress.XtraGrid.Views.Grid.GridView)

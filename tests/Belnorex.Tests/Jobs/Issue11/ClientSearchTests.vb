@@ -22,7 +22,7 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub EachSearchBoxFindsTheClientAndEnterPicksIt()
-            RunSta(Sub()
+            RunUi(Sub()
                        Dim client As Entity = Nothing
                        WhenShown(Of frmSelectClient)(Sub(f)
                                                          Assert.Equal(2, SearchAndCount(f, "txtTradingNameToSearch", "summit"))

@@ -19,7 +19,7 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub ALeadSaleIsCreatedAndSavedForTheClient()
-            RunSta(Sub()
+            RunUi(Sub()
                       Using s = DataModule.CreateSession()
                           Dim client = s.GetObjectByKey(Of Entity)(42)
                           Dim grid As New BelnorexGridInterestLevels With {.Dock = DockStyle.Fill}

@@ -17,6 +17,43 @@ Namespace Jobs.Issue11
             DefaultFormHandler.RegisterHandler(Handler)
         End Sub
 
+        ''' <summary>
+        ''' Runs the body on a new UI thread whose awaits and posted callbacks come back to it: Mono's
+        ''' WinForms context, which controls install as they are built, posts to the first UI thread
+        ''' of the process, which an earlier test has ended.
+        ''' </summary>
+        Protected Shared Sub RunUi(body As Action)
+            RunSta(Sub()
+                       WindowsFormsSynchronizationContext.AutoInstall = False
+                       Dim host As New Control
+                       host.CreateControl()
+                       SynchronizationContext.SetSynchronizationContext(New ThreadContext(host))
+                       Try
+                           body()
+                       Finally
+                           WindowsFormsSynchronizationContext.AutoInstall = True
+                           host.Dispose()
+                       End Try
+                   End Sub)
+        End Sub
+
+        Private Class ThreadContext
+            Inherits SynchronizationContext
+            Private ReadOnly fHost As Control
+            Public Sub New(host As Control)
+                fHost = host
+            End Sub
+            Public Overrides Sub Post(d As SendOrPostCallback, state As Object)
+                fHost.BeginInvoke(d, state)
+            End Sub
+            Public Overrides Sub Send(d As SendOrPostCallback, state As Object)
+                fHost.Invoke(d, state)
+            End Sub
+            Public Overrides Function CreateCopy() As SynchronizationContext
+                Return Me
+            End Function
+        End Class
+
         ''' <summary>Lets the message loop run until the condition holds (10 s at most).</summary>
         Protected Shared Sub WaitFor(condition As Func(Of Boolean))
             Dim until = Date.Now.AddSeconds(10)

@@ -22,7 +22,7 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub TheWizardSavesANewClientOfTheChosenDealerAndOpensIt()
-            RunSta(Sub()
+            RunUi(Sub()
                        Dim f = OpenWizard()
                        Dim dealers = FindControl(Of CheckedListBoxControl)(f, "lstDealer")
                        WaitFor(Function() dealers.ItemCount = 2)
@@ -50,7 +50,7 @@ Namespace Jobs.Issue11
                 s.GetObjectByKey(Of Dealer)(19).Delete()
                 s.CommitChanges()
             End Using
-            RunSta(Sub()
+            RunUi(Sub()
                        Dim f = OpenWizard()
                        WaitFor(Function() Wizard(f).SelectedPage.Name = "pageSearch")
                        Assert.Equal(1, FindControl(Of CheckedListBoxControl)(f, "lstDealer").CheckedItemsCount)
@@ -62,7 +62,7 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub TheSearchPageFindsAnExistingClientAndOpensItInsteadOfANewOne()
-            RunSta(Sub()
+            RunUi(Sub()
                        Dim f = OpenWizard()
                        WaitFor(Function() FindControl(Of CheckedListBoxControl)(f, "lstDealer").ItemCount = 2)
                        FindButton(f, "Next >").PerformClick()

@@ -11,7 +11,7 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub SearchIdReturnsTheOnlyMatchingDealerWithoutAsking()
-            RunSta(Sub()
+            RunUi(Sub()
                        Dim id As Integer
                        Using s = DataModule.CreateSession()
                            Assert.True(frmSelectDealer.SearchId(s, id, "north comm"))
@@ -23,7 +23,7 @@ Namespace Jobs.Issue11
 
         <Fact>
         Public Sub TheDialogSearchesAndEnterPicksTheFocusedDealer()
-            RunSta(Sub()
+            RunUi(Sub()
                        Dim id As Integer
                        WhenShown(Of frmSelectDealer)(Sub(f)
                                                          FindControl(Of TextEdit)(f, "txtTradingNameToSearch").EditValue = "head office"
