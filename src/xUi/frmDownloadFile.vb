@@ -102,6 +102,8 @@ Public Class frmDownloadFile
                                   ' Passing AddressOf selects the delegate overload of CopyFileEx.
                                   ' The copy runs on its own thread so the form keeps responding.
                                   frmDownloadFile.CopyFileEx(oldFile, newFile, AddressOf CopyProgress, 0, Me.pbCancel, 0)
+                                  ' A finished copy closes the window, as CopyProgressHandler does.
+                                  If pbCancel = 0 Then Me.Invoke(Sub() Finish(DialogResult.OK))
                               End Sub, TaskCreationOptions.LongRunning)
     End Sub
 
