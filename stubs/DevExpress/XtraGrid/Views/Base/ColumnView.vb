@@ -1097,7 +1097,8 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Overrides Sub RefreshData()
             fDirty = False
             Dim focusedIndex = If(IsDataRow(fFocused), fRows(fFocused), -1)
-            Dim focusedRow = If(IsDataRow(fFocused), RowAt(fFocused), Nothing)
+            ' The list may have lost rows since (a removed row), so the old index can be past its end.
+            Dim focusedRow = If(IsDataRow(fFocused) AndAlso focusedIndex < fList.Count, RowAt(fFocused), Nothing)
             Dim focusedGroup = GroupOf(fFocused)?.Key
             Dim oldCount = fRows.Count
             fRows.Clear()
