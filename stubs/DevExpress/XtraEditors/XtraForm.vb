@@ -31,6 +31,20 @@ Namespace DevExpress.XtraEditors
             AddHandler LookAndFeel.StyleChanged, Sub() OnLookAndFeelChanged()
         End Sub
 
+        ' Mono's Form measures docked children poorly: the size the docked edges and placed controls need, fill aside.
+        Public Overrides Function GetPreferredSize(proposedSize As Size) As Size
+            Dim w = 0, h = 0
+            For Each c As Control In Controls
+                If Not c.Visible Then Continue For
+                Select Case c.Dock
+                    Case DockStyle.Top, DockStyle.Bottom : h += c.Height : w = Math.Max(w, c.Width)
+                    Case DockStyle.Left, DockStyle.Right : w += c.Width : h = Math.Max(h, c.Height)
+                    Case DockStyle.None : w = Math.Max(w, c.Right) : h = Math.Max(h, c.Bottom)
+                End Select
+            Next
+            Return SizeFromClientSize(New Size(w, h))
+        End Function
+
         Public ReadOnly Property LookAndFeel As UserLookAndFeel
         Public ReadOnly Property IconOptions As FormIconOptions
         Public ReadOnly Property Appearance As New AppearanceObject
