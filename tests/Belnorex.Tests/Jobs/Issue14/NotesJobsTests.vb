@@ -78,7 +78,7 @@ Public Class NotesJobsTests
         Return Nothing
     End Function
 
-    <Fact(Skip:="Passes alone; run after other UI tests the sale's load can wait on shared state an earlier test's UI thread left behind")>
+    <Fact>
     Public Sub J49_ANoteAndAReplyAreAddedToASaleAndSaved()
         RunSta(Sub()
                    Dim f = DirectCast(Handler.OpenDetailForm(Of Sale)(73), frmSale)
@@ -164,7 +164,7 @@ Public Class NotesJobsTests
         Return nodes.Cast(Of DevExpress.XtraTreeList.Nodes.TreeListNode).SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
     End Function
 
-    <Fact(Skip:="Passes alone; after other UI tests the shared user and dealer cache (EntityDataInfo) is bound to an earlier test's UI thread and the tree stays empty")>
+    <Fact>
     Public Sub J52_ADueReminderOfAUserTickedInTheTreeIsListedAndOpensItsSale()
         ' The administrator (the start's default user) works the reminders; the Sales role has no access to the monitor.
         CommunicationModule.CurrentBmsClient.Disconnect()
@@ -194,7 +194,7 @@ Public Class NotesJobsTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="Passes alone; run after the other UI tests of this class it waits on shared state an earlier test's UI thread left behind")>
+    <Fact>
     Public Sub J53_TheNewNoteDialogOffersUsersForTheReminderAndClosesWithSave()
         RunSta(Sub()
                    Using f As New xUi.frmNewNote("Call back")
@@ -210,7 +210,7 @@ Public Class NotesJobsTests
                End Sub)
     End Sub
 
-    <Fact(Skip:="Passes alone; run after the other UI tests of this class it waits on shared state an earlier test's UI thread left behind")>
+    <Fact>
     Public Sub J54_AChatMessageGoesToTheUserAndTheirReplyArrivesInTheSamePanel()
         RunSta(Sub()
                    Using main As New Form
