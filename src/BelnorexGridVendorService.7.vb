@@ -36,7 +36,8 @@ Partial Class BelnorexGridVendorService
         Dim productType = If(type = SaleCommissionType.Bonus, VendorServiceCommission.ProductTypeEnum.Bonus,
                              If(type = SaleCommissionType.Installation, VendorServiceCommission.ProductTypeEnum.Installation, VendorServiceCommission.ProductTypeEnum.Service))
         Dim commission = ServiceCommission(vs, product, productType)
-        Dim share As New SaleCommission(vs.Session) With {.CommissionType = type, .Multiplier = 1, .Quantity = vs.Quantity}
+        Dim assignment = vs.Sale?.PrimaryDealerAssignment
+        Dim share As New SaleCommission(vs.Session) With {.CommissionType = type, .Multiplier = 1, .Quantity = vs.Quantity, .SaleDealerAssignment = assignment, .Dealer = assignment?.Dealer}
         Dim editor As New BelnorexSaleCommissionSimpleEdit With {.Dock = DockStyle.Fill, .SaleCommission = share}
         Using f As New XtraForm With {.Text = $"Split Commission - {product?.Title}", .Size = New Size(520, 360), .StartPosition = FormStartPosition.CenterParent}
             Dim ok As New SimpleButton With {.Text = "OK", .Dock = DockStyle.Bottom, .DialogResult = DialogResult.OK}

@@ -75,6 +75,7 @@ Public Class frmSale
         SetMember(GridQualification, "Collection", rec.Qualifications)
         SetMember(GridCallPlan, "Collection", rec.CallPlans)
         SetMember(GridMobileContract, "Collection", rec.MobileContracts)
+        SetMember(GridMobileContract, "IsReadOnly", rec.IsReadOnly)
         SetMember(GridPayment, "Collection", rec.Payments)
         SetMember(GridFee, "Collection", rec.Fees)
         SetMember(GridMaterial, "Collection", rec.Materials)

@@ -87,7 +87,12 @@ Namespace Extensions
                 Dim db = New Binding(ControlProperty, DataSource, DataMember) With {.DataSourceUpdateMode = DataSourceUpdateMode.OnPropertyChanged}
 
 
-                Control.DataBindings.Add(db)
+                Try
+                    Control.DataBindings.Add(db)
+                Catch ex As ArgumentException When DataMember.Contains(".")
+                    ' Mono cannot bind through a related object that is not set yet: the control stays empty.
+                    Return
+                End Try
                 ' This pushes the current source value into the control now, instead of waiting
                 ' for the next change notification.
                 db.ReadValue()

@@ -164,6 +164,14 @@ Namespace Data.Objects
             End Set
         End Property
 
+        ''' <summary>Whether the contract has been migrated (the grid's "Migrated?" column).</summary>
+        <PersistentAlias("[IsMigrated]")>
+        Public ReadOnly Property IsUpgraded As Boolean
+            Get
+                Return CBool(EvaluateAlias(NameOf(IsUpgraded)))
+            End Get
+        End Property
+
         <PersistentAlias("[PlanGrossProfit] + [PhoneGrossProfit]")>
         Public ReadOnly Property TotalGrossProfit As Decimal
             Get

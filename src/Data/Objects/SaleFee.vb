@@ -105,7 +105,7 @@ Namespace Data.Objects
             End Get
         End Property
 
-        <PersistentAlias("[AppliedAmount] + ([ContractAmount] + [EquipmentAmount] + [InstallAmount]) * [AppliedPercent] / 100")>
+        <PersistentAlias("[AppliedAmount] + ([ContractAmount] + [EquipmentAmount] + [InstallAmount]) * [AppliedPercent]")>
         Public ReadOnly Property TotalAmount As Decimal
             Get
                 Return If(EvaluateAlias(NameOf(TotalAmount)), 0)

@@ -54,6 +54,14 @@ Namespace Data.Objects
             End Set
         End Property
 
+        ''' <summary>The amount with 10% GST added.</summary>
+        <PersistentAlias("[Amount] * 1.1")>
+        Public ReadOnly Property AmountIncGST As Decimal
+            Get
+                Return If(EvaluateAlias(NameOf(AmountIncGST)), 0)
+            End Get
+        End Property
+
         Public Shadows Class FieldsClass
             Inherits BaseObjectWithID.FieldsClass
             Public Sub New()

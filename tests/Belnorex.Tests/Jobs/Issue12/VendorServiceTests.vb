@@ -1,0 +1,229 @@
+Imports System.Threading
+Imports System.Reflection
+Imports Belnorex.Communication
+Imports Belnorex.Data
+Imports Belnorex.Data.Objects
+Imports Belnorex.xUi
+Imports DevExpress.XtraEditors
+
+''' <summary>Issue 12: a sale's vendor services, product picker, DPT import, commissions, mobile contracts, payments and fees, opened through the program's form handler.</summary>
+Public Class VendorServiceTests
+    Inherits DataTestBase
+
+    Private ReadOnly Handler As New FormHandler
+
+    Public Sub New()
+        DataModule.SignIn("admin")
+        CommunicationModule.Connect(DataModule.CurrentUserId, "admin", "Alex Admin")
+        DefaultFormHandler.RegisterHandler(Handler)
+    End Sub
+
+    Private Shared Sub WaitFor(condition As Func(Of Boolean))
+        Dim until = Date.Now.AddSeconds(10)
+        Do Until condition() OrElse Date.Now > until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        Assert.True(condition(), "timed out")
+    End Sub
+
+    Private Shared Function Member(Of T)(owner As Object, name As String) As T
+        Dim flags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+        Dim p = owner.GetType.GetProperty(name, flags)
+        Return DirectCast(If(p IsNot Nothing, p.GetValue(owner), owner.GetType.GetField(name, flags).GetValue(owner)), T)
+    End Function
+
+    Private Shared Function Invoke(owner As Object, name As String, ParamArray args As Object()) As Object
+        Return owner.GetType.GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(owner, args)
+    End Function
+
+    ''' <summary>Opens the sale through the handler, shows the tab page with this caption and returns the named control on it.</summary>
+    Private Function OpenSalePage(Of T As Control)(id As Integer, page As String, name As String, ByRef form As BaseDetailForm) As T
+        form = DirectCast(Handler.OpenDetailForm(Of Sale)(id), BaseDetailForm)
+        Dim f = form
+        WaitFor(Function() f.DetailItem IsNot Nothing)
+        Dim tabs = f.LayoutControlTabGroup
+        tabs.SelectedTabPage = tabs.TabPages.Cast(Of DevExpress.XtraLayout.LayoutGroup).First(Function(p) p.Text = page)
+        Application.DoEvents()
+        Return FindControl(Of T)(f, name)
+    End Function
+
+    ''' <summary>Every control of type T under the open forms.</summary>
+    Private Shared Function Descendants(Of T As Control)() As IEnumerable(Of T)
+        Dim all As New List(Of Control)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             all.Add(c)
+                                             For Each x As Control In c.Controls
+                                                 walk(x)
+                                             Next
+                                         End Sub
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            walk(f)
+        Next
+        Return all.OfType(Of T)()
+    End Function
+
+    Private Shared Sub Answer(result As DialogResult)
+        WhenShown(Of XtraMessageBoxForm)(Sub(m) m.DialogResult = result)
+    End Sub
+
+    Private Sub CloseAll()
+        Dim until = Date.Now.AddSeconds(1)
+        Do While Date.Now < until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        For Each f In Handler.OpenForms.ToList
+            If TypeOf f Is IDetailForm Then DirectCast(f, IDetailForm).IgnoreChangesOnClose = True
+            f.Close()
+            f.Dispose()
+        Next
+        CommunicationModule.CurrentBmsClient.Disconnect()
+    End Sub
+
+    <Fact>
+    Public Sub J25_TheMultiplierIsSetForAllSelectedServices()
+        RunSta(Sub()
+                   Dim f As BaseDetailForm = Nothing
+                   Dim grid = OpenSalePage(Of BelnorexGridVendorService)(73, "Services", "BelnorexGridVendorService", f)
+                   grid.gridProduct_AddProduct(grid, New AddProductEventArgs(79, 1))
+                   Member(Of GridCheckSelectionBase)(grid, "selectionHelper").SelectAll()
+                   WhenShown(Of XtraInputBoxForm)(Sub(b)
+                                                      b.Editor.EditValue = 1.5D
+                                                      b.DialogResult = DialogResult.OK
+                                                  End Sub)
+                   Member(Of DevExpress.XtraBars.BarItem)(grid, "mnuUpdateMultiplier").PerformClick()
+                   Assert.Equal(2, grid.VendorServiceCollection.Count)
+                   Assert.All(grid.VendorServiceCollection, Sub(v) Assert.Equal(1.5D, v.SaleCommissionMultiplier))
+                   CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J27_ChangeProductPicksFromTheCatalogueFilteredByText()
+        RunSta(Sub()
+                   Dim f As BaseDetailForm = Nothing
+                   Dim grid = OpenSalePage(Of BelnorexGridVendorService)(73, "Services", "BelnorexGridVendorService", f)
+                   Dim vs = grid.VendorServiceCollection.Single
+                   Invoke(grid, "ChangeProduct", vs)
+                   Dim picker As BelnorexGridVendorServiceProduct = Nothing
+                   WaitFor(Function()
+                               picker = Descendants(Of BelnorexGridVendorServiceProduct).FirstOrDefault
+                               Return picker IsNot Nothing
+                           End Function)
+                   Dim view = Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(picker, "gvProduct")
+                   WaitFor(Function() view.DataRowCount > 0)
+                   picker.SetFilter("handset")
+                   WaitFor(Function() view.DataRowCount = 1)
+                   view.FocusedRowHandle = 0
+                   view.FocusedColumn = Member(Of DevExpress.XtraGrid.Columns.GridColumn)(picker, "colProductAdd")
+                   view.ShowEditor()
+                   Dim add = DirectCast(view.ActiveEditor, ButtonEdit)
+                   add.PerformClick(add.Properties.Buttons(0))
+                   WaitFor(Function() vs.Product.ID = 81)
+                   CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J28_ImportSupersedesUnsubmittedServicesCreatesTheLinesAndKeepsTheDpt()
+        RunSta(Sub()
+                   Dim f As BaseDetailForm = Nothing
+                   Dim grid = OpenSalePage(Of BelnorexGridVendorService)(73, "Services", "BelnorexGridVendorService", f)
+                   grid.gridProduct_AddProduct(grid, New AddProductEventArgs(80, 1))
+                   Dim sale = DirectCast(f.DetailItem, Sale)
+                   Dim earlier = grid.VendorServiceCollection.ToList
+                   Using dpt As New frmBelnorexGridVendorServiceDPTResult(f, sale, IO.File.OpenRead(DptWorkbook()), "DPT.xlsx", True)
+                       dpt.Show(f)
+                       WaitFor(Function() Not Member(Of Control)(dpt, "prgUnknown").Visible AndAlso dpt.DPTLines.Count = 4)
+                       Answer(DialogResult.Yes)
+                       Dim import = Member(Of ButtonEdit)(dpt, "ButtonEdit1")
+                       import.PerformClick(import.Properties.Buttons(0))
+                       WaitFor(Function() dpt.DialogResult = DialogResult.OK)
+                   End Using
+                   Assert.True(earlier.Single(Function(v) Not v.IsSubmitted).IsSuperceded)
+                   Assert.False(earlier.Single(Function(v) v.IsSubmitted).IsSuperceded)
+                   Dim imported = sale.VendorServices.Where(Function(v) v.QuoteToolAttachment IsNot Nothing).ToList
+                   Assert.Equal({79, 79, 81}, imported.Select(Function(v) v.Product.ID).OrderBy(Function(i) i))
+                   Assert.Equal("DPT", imported.First.QuoteToolAttachment.Category.Title)
+                   CloseAll()
+               End Sub)
+    End Sub
+
+    Private Shared Function DptWorkbook() As String
+        Dim d = New IO.DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until IO.File.Exists(IO.Path.Combine(d.FullName, "tests", "Belnorex.Tests", "Jobs", "Issue12", "DPT.xlsx"))
+            d = d.Parent
+        Loop
+        Return IO.Path.Combine(d.FullName, "tests", "Belnorex.Tests", "Jobs", "Issue12", "DPT.xlsx")
+    End Function
+
+    <Fact>
+    Public Sub J31_ASplitOfTheServiceCommissionIsKeptAsADealerShare()
+        RunSta(Sub()
+                   Dim f As BaseDetailForm = Nothing
+                   Dim grid = OpenSalePage(Of BelnorexGridVendorService)(73, "Services", "BelnorexGridVendorService", f)
+                   Dim vs = grid.VendorServiceCollection.Single
+                   Dim timer As New Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
+                   AddHandler timer.Tick, Sub()
+                                              Dim edit = Descendants(Of BelnorexSaleCommissionSimpleEdit).FirstOrDefault(Function(x) x.Visible)
+                                              If edit Is Nothing Then Return
+                                              timer.Dispose()
+                                              Member(Of BaseEdit)(edit, "txtMultiplier").EditValue = 0.5D
+                                              edit.FindForm.DialogResult = DialogResult.OK
+                                          End Sub
+                   Invoke(grid, "ShowSaleCommissionForm", vs, vs.Product, SaleCommissionType.Standard)
+                   Dim shares = vs.Commissions.Single.SaleCommissions
+                   Assert.Equal(2, shares.Count)
+                   Assert.Contains(shares, Function(s) s.Multiplier = 0.5D)
+                   CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J32_ANewMobileContractJoinsTheSaleAndAnOldOneIsMigrated()
+        RunSta(Sub()
+                   Dim f As BaseDetailForm = Nothing
+                   Dim grid = OpenSalePage(Of BelnorexGridSaleMobileContract)(73, "Mobiles", "BelnorexGridSaleMobileContract", f)
+                   Member(Of DevExpress.XtraBars.BarItem)(grid, "btnNew").PerformClick()
+                   Dim nested = DirectCast(Handler.OpenForms.OfType(Of IDetailForm).Single(Function(x) x.DetailItemType Is GetType(MobileContract)), BaseDetailForm)
+                   DirectCast(nested.DetailItem, MobileContract).MobileNumber = "0400999888"
+                   Answer(DialogResult.OK)
+                   Assert.True(nested.Save())
+                   nested.Close()
+                   Assert.Contains(grid.Collection.Cast(Of MobileContract), Function(c) c.MobileNumber = "0400999888")
+                   Dim view = Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(grid, "grdvMobileContract")
+                   view.FocusedRowHandle = view.GetRowHandle(grid.Collection.Cast(Of MobileContract).ToList.FindIndex(Function(c) c.ID = 104))
+                   Dim old = DirectCast(view.GetFocusedRow, MobileContract)
+                   Invoke(grid, "btneMigrate_ButtonClick", Nothing, Nothing)
+                   Assert.True(old.IsMigrated)
+                   CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J33_APaymentAndAFeeAreAddedThroughTheNewRows()
+        RunSta(Sub()
+                   Dim f As BaseDetailForm = Nothing
+                   Dim payments = OpenSalePage(Of BelnorexGridSalePayment)(73, "Payments", "BelnorexGridSalePayment", f)
+                   Dim pv = Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(payments, "gvPayment")
+                   pv.AddNewRow()
+                   pv.SetFocusedRowCellValue(Member(Of DevExpress.XtraGrid.Columns.GridColumn)(payments, "colAmount"), 200D)
+                   pv.UpdateCurrentRow()
+                   Dim paid = payments.PaymentCollection.Single(Function(p) p.Amount = 200D)
+                   Assert.Equal(220D, paid.AmountIncGST)
+                   Dim tabs = f.LayoutControlTabGroup
+                   tabs.SelectedTabPage = tabs.TabPages.Cast(Of DevExpress.XtraLayout.LayoutGroup).First(Function(p) p.Text = "Fees")
+                   Application.DoEvents()
+                   Dim fees = FindControl(Of BelnorexGridSaleFee)(f, "BelnorexGridSaleFee")
+                   Dim fv = Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(fees, "grdvFee")
+                   fv.AddNewRow()
+                   fv.SetFocusedRowCellValue(Member(Of DevExpress.XtraGrid.Columns.GridColumn)(fees, "colFeeCategory"), 100)
+                   fv.UpdateCurrentRow()
+                   Assert.Equal(2, fees.FeeCollection.Count)
+                   Assert.All(fees.FeeCollection, Sub(x) Assert.Equal(11D, x.TotalAmount))
+                   CloseAll()
+               End Sub)
+    End Sub
+
+End Class
