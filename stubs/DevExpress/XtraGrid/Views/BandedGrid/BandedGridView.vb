@@ -56,6 +56,17 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
         Public Shadows Function AddVisible(fieldName As String, Optional caption As String = Nothing) As BandedGridColumn
             Return CType(MyBase.AddVisible(fieldName, caption), BandedGridColumn)
         End Function
+        ' A column taken out of the view leaves its band too.
+        Protected Overrides Sub RemoveItem(index As Integer)
+            Dim c = TryCast(Items(index), BandedGridColumn)
+            MyBase.RemoveItem(index)
+            c?.OwnerBand?.Columns.Remove(c)
+        End Sub
+        Protected Overrides Sub ClearItems()
+            Dim cols = Items.OfType(Of BandedGridColumn).ToList()
+            MyBase.ClearItems()
+            For Each c In cols : c.OwnerBand?.Columns.Remove(c) : Next
+        End Sub
     End Class
 
     ''' <summary>The columns of one band (kept in order of position).</summary>
@@ -306,6 +317,11 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
             End If
         End Sub
 
+        ' Columns of a band's lower rows are shown in one row here, so they keep their widths and scroll.
+        Protected Friend Overrides Function AutoWidthApplies() As Boolean
+            Return MyBase.AutoWidthApplies() AndAlso Not Columns.OfType(Of BandedGridColumn).Any(Function(c) c.Visible AndAlso c.RowIndex > 0)
+        End Function
+
         Protected Friend Overrides Function GetDisplayColumns() As GridColumn()
             Dim leaves = LeafBands()
             If leaves.Count = 0 Then Return MyBase.GetDisplayColumns()
@@ -373,7 +389,8 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
             MyBase.SaveLayoutCore(root)
             For Each b In AllBands(Bands)
                 root.Add(New XElement("Band", New XAttribute("Name", b.Name), New XAttribute("Caption", b.Caption), New XAttribute("Visible", b.Visible), New XAttribute("Width", b.Width),
-                                      New XAttribute("Columns", String.Join(";", b.Columns.Select(Function(c) If(c.Name <> "", c.Name, c.FieldName))))))
+                                      New XAttribute("Columns", String.Join(";", b.Columns.Select(Function(c) If(c.Name <> "", c.Name, c.FieldName)))),
+                                      New XAttribute("Rows", String.Join(";", b.Columns.Select(Function(c) c.RowIndex)))))
             Next
         End Sub
 
@@ -387,9 +404,11 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
                 b.Visible = CBool(x.Attribute("Visible"))
                 b.Width = CInt(x.Attribute("Width"))
                 Dim i = 0
+                Dim rows = If(CStr(x.Attribute("Rows")), "").Split(";"c)
                 For Each key In CStr(x.Attribute("Columns")).Split({";"c}, StringSplitOptions.RemoveEmptyEntries)
                     Dim c = Columns.FirstOrDefault(Function(k) k.Name = key OrElse (k.Name = "" AndAlso k.FieldName = key))
                     If c Is Nothing Then Continue For
+                    If i < rows.Length AndAlso IsNumeric(rows(i)) Then CType(c, BandedGridColumn).RowIndex = CInt(rows(i))
                     If CType(c, BandedGridColumn).OwnerBand IsNot b Then b.Columns.Add(CType(c, BandedGridColumn))
                     b.Columns.MoveTo(i, CType(c, BandedGridColumn))
                     i += 1

@@ -1587,6 +1587,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                     New XAttribute("SortIndex", c.SortIndex), New XAttribute("GroupIndex", c.GroupIndex),
                     New XAttribute("Caption", c.Caption), New XAttribute("Fixed", CInt(c.Fixed)),
                     New XAttribute("UnboundType", CInt(c.UnboundType)), New XAttribute("UnboundExpression", c.UnboundExpression),
+                    New XAttribute("ColumnEdit", If(c.ColumnEdit?.Name, "")), New XAttribute("FormatType", CInt(c.DisplayFormat.FormatType)), New XAttribute("FormatString", If(c.DisplayFormat.FormatString, "")),
                     If(fAutoFilter.ContainsKey(c), New XAttribute("AutoFilter", fAutoFilter(c)), Nothing)))
             Next
             root.Add(New XElement("Filter", New XAttribute("Enabled", fFilterEnabled), ActiveFilterString))
@@ -1615,6 +1616,9 @@ Namespace DevExpress.XtraGrid.Views.Base
                 If x.Attribute("UnboundType") IsNot Nothing Then c.UnboundType = CType(CInt(x.Attribute("UnboundType")), UnboundColumnType)
                 If x.Attribute("UnboundExpression") IsNot Nothing Then c.UnboundExpression = CStr(x.Attribute("UnboundExpression"))
                 c.Width = CInt(x.Attribute("Width"))
+                Dim editName = CStr(x.Attribute("ColumnEdit"))
+                If c.ColumnEdit Is Nothing AndAlso Not String.IsNullOrEmpty(editName) Then c.ColumnEdit = GridControl?.RepositoryItems.Cast(Of DevExpress.XtraEditors.Repository.RepositoryItem).FirstOrDefault(Function(r) r.Name = editName)
+                If x.Attribute("FormatType") IsNot Nothing AndAlso c.DisplayFormat.FormatType = FormatType.None Then c.DisplayFormat.FormatType = CType(CInt(x.Attribute("FormatType")), FormatType) : c.DisplayFormat.FormatString = CStr(x.Attribute("FormatString"))
                 c.Fixed = CType(CInt(If(x.Attribute("Fixed"), New XAttribute("Fixed", 0))), FixedStyle)
                 c.SortOrder = CType(CInt(x.Attribute("SortOrder")), ColumnSortOrder)
                 c.SortIndex = CInt(x.Attribute("SortIndex"))

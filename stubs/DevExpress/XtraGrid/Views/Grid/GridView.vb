@@ -299,13 +299,17 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Sub
 
         ''' <summary>ColumnAutoWidth: the columns share the width in proportion to their widths; AutoFillColumn takes what is left.</summary>
+        Protected Friend Overridable Function AutoWidthApplies() As Boolean
+            Return OptionsView.ColumnAutoWidth
+        End Function
+
         Private Sub ApplyAutoWidth()
             If fDgv Is Nothing OrElse fDgv.Columns.Count = 0 Then Return
-            If Not OptionsView.ColumnAutoWidth AndAlso fAutoFillColumn Is Nothing Then Return
+            If Not AutoWidthApplies() AndAlso fAutoFillColumn Is Nothing Then Return
             Dim avail = fDgv.ClientSize.Width - If(fDgv.RowHeadersVisible, fDgv.RowHeadersWidth, 0) - SystemInformation.VerticalScrollBarWidth - 2
             If fCheckColumn IsNot Nothing Then avail -= fCheckColumn.Width
             Dim cols = fDgv.Columns.Cast(Of DataGridViewColumn)().Where(Function(d) d IsNot fCheckColumn AndAlso TypeOf d.Tag Is GridColumn).ToList()
-            If avail <= cols.Count * 10 OrElse cols.Count = 0 Then Return
+            If cols.Count = 0 OrElse avail < cols.Sum(Function(d) CType(d.Tag, GridColumn).MinWidth) Then Return
             Dim was = fSyncing
             fSyncing = True
             Try
@@ -1287,6 +1291,14 @@ Namespace DevExpress.XtraGrid.Views.Grid
             EndUpdate()
         End Sub
 
+        ''' <summary>The expand button in a master row's indicator opens or closes its detail.</summary>
+        Friend Sub OnDgvRowHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
+            Dim h = HandleAt(e.RowIndex)
+            If IsDataRow(h) AndAlso e.Button = MouseButtons.Left AndAlso IsMasterRow(h) AndAlso e.X < 16 Then
+                If GetMasterRowExpanded(h) Then CollapseMasterRow(h) Else BelnorexMasterRow(h)
+            End If
+        End Sub
+
         Friend Sub OnDgvCellMouseClick(e As DataGridViewCellMouseEventArgs)
             Dim gp = ToGridPoint(fDgv.PointToClient(Control.MousePosition))
             Dim margs As New MouseEventArgs(e.Button, e.Clicks, gp.X, gp.Y, 0)
@@ -1323,9 +1335,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If IsGroupRow(h) AndAlso e.Button = MouseButtons.Left Then
                 Dim hi = CalcHitInfoDgv(fDgv.PointToClient(Control.MousePosition))
                 If hi.HitTest = GridHitTest.RowGroupButton Then SetRowExpanded(h, Not GetRowExpanded(h))
-            End If
-            If e.ColumnIndex < 0 AndAlso IsDataRow(h) AndAlso e.Button = MouseButtons.Left AndAlso IsMasterRow(h) AndAlso e.X < 16 Then
-                If GetMasterRowExpanded(h) Then CollapseMasterRow(h) Else BelnorexMasterRow(h)
             End If
             If fCheckColumn IsNot Nothing AndAlso e.ColumnIndex = fCheckColumn.Index AndAlso e.Button = MouseButtons.Left Then
                 If IsGroupRow(h) Then
@@ -2035,6 +2044,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
             MyBase.OnMouseUp(e)
+            Dim ht = HitTest(e.X, e.Y)
+            If ht.Type = DataGridViewHitTestType.RowHeader Then fView.OnDgvRowHeaderMouseClick(New DataGridViewCellMouseEventArgs(-1, ht.RowIndex, e.X, e.Y - ht.RowY, e))
             fView.OnDgvMouseUp(e)
         End Sub
 
