@@ -446,7 +446,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private fLayoutSignature As String
 
         Private Function LayoutSignature() As String
-            Return String.Join("|", OptionsView.ShowPreview, PreviewFieldName, PreviewLineCount, OptionsView.ShowAutoFilterRow, CheckBoxSelect, OptionsSelection.MultiSelect, OptionsView.ShowColumnHeaders, OptionsView.ShowIndicator, OptionsView.ColumnAutoWidth, OptionsView.ShowGroupedColumns, OptionsView.NewItemRowPosition, OptionsDetail.EnableMasterViewMode)
+            Return String.Join("|", OptionsView.ShowPreview, PreviewFieldName, PreviewLineCount, OptionsView.ShowAutoFilterRow, CheckBoxSelect, OptionsSelection.MultiSelect, OptionsView.ShowColumnHeaders, OptionsView.ShowIndicator, OptionsView.ColumnAutoWidth, OptionsView.ShowGroupedColumns, OptionsView.NewItemRowPosition, OptionsDetail.EnableMasterViewMode,
+                               String.Concat(GetDisplayColumns().Select(Function(c) If(IsCheckColumn(c), "c", "t"))))
         End Function
 
         Private Sub SyncRowCount()
@@ -1348,6 +1349,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     InvertRowSelection(h)
                 End If
             End If
+            ' The grid's first current cell raises no change when clicked, so the clicked column is focused here.
+            If IsDataRow(h) AndAlso col IsNot Nothing AndAlso e.Button = MouseButtons.Left AndAlso FocusedColumn IsNot col Then FocusedColumn = col
             Dim rowArgs As New RowClickEventArgs(margs, h)
             RaiseEvent RowClick(Me, rowArgs)
             If IsDataRow(h) AndAlso col IsNot Nothing Then
@@ -1434,7 +1437,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If fDgv Is Nothing OrElse ActiveEditor IsNot Nothing Then Return
             Dim h = fFocused
             Dim c = FocusedColumn
-            If Not CanEditCell(h, c) Then Return
+            ' A read-only view or column still opens its editor (its buttons work), read-only.
+            Dim readOnlyCell = c IsNot Nothing AndAlso (OptionsBehavior.ReadOnly OrElse c.OptionsColumn.ReadOnly)
+            If Not CanEditCell(h, c) AndAlso Not (readOnlyCell AndAlso OptionsBehavior.Editable AndAlso c.OptionsColumn.AllowEdit AndAlso IsDataRow(h)) Then Return
             Dim di = DisplayIndexOf(h)
             Dim ci = DgvIndexOf(c)
             If di < 0 OrElse ci < 0 Then Return
@@ -1460,6 +1465,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 editor = Nothing
             End Try
             If editor Is Nothing Then editor = New TextEdit
+            If readOnlyCell Then editor.Properties.ReadOnly = True
             MakeRowVisible(h)
             Dim r = fDgv.GetCellDisplayRectangle(ci, di, False)
             If r.Width <= 0 OrElse r.Height <= 0 Then Return
