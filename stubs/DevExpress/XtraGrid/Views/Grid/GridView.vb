@@ -1437,9 +1437,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If fDgv Is Nothing OrElse ActiveEditor IsNot Nothing Then Return
             Dim h = fFocused
             Dim c = FocusedColumn
-            ' A read-only view or column still opens its editor (its buttons work), read-only.
-            Dim readOnlyCell = c IsNot Nothing AndAlso (OptionsBehavior.ReadOnly OrElse c.OptionsColumn.ReadOnly)
-            If Not CanEditCell(h, c) AndAlso Not (readOnlyCell AndAlso OptionsBehavior.Editable AndAlso c.OptionsColumn.AllowEdit AndAlso IsDataRow(h)) Then Return
+            ' A read-only view still opens its editors (their buttons work), read-only.
+            Dim readOnlyCell = c IsNot Nothing AndAlso OptionsBehavior.ReadOnly
+            If Not CanEditCell(h, c) AndAlso Not (readOnlyCell AndAlso OptionsBehavior.Editable AndAlso c.OptionsColumn.AllowEdit AndAlso Not c.OptionsColumn.ReadOnly AndAlso IsDataRow(h)) Then Return
             Dim di = DisplayIndexOf(h)
             Dim ci = DgvIndexOf(c)
             If di < 0 OrElse ci < 0 Then Return
