@@ -142,6 +142,8 @@ Partial Public Class BelnorexGridVendorService
         MyBase.OnDatasourceChanged()
         ' The view is refreshed after the base class has taken the new data source.
         UpdateServiceFilter()
+        rluSites.DataSource = SitesCollection
+        UpdateSitesCollection()
     End Sub
 
     Protected Overrides ReadOnly Property DatasourceControl As GridControl

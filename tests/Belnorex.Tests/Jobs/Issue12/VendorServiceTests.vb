@@ -100,6 +100,30 @@ Public Class VendorServiceTests
     End Sub
 
     <Fact>
+    Public Sub J25_ANewSiteIsMadeForTheClientAndOfferedForTheServices()
+        RunSta(Sub()
+                   Dim f As BaseDetailForm = Nothing
+                   Dim grid = OpenSalePage(Of BelnorexGridVendorService)(73, "Services", "BelnorexGridVendorService", f)
+                   Dim view = Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(grid, "gvServiceBand")
+                   view.FocusedRowHandle = 0
+                   view.FocusedColumn = view.Columns.ColumnByName("colBandSite")
+                   view.ShowEditor()
+                   Dim site = DirectCast(view.ActiveEditor, ButtonEdit)
+                   site.PerformClick(site.Properties.Buttons(2))
+                   Dim flyout As DevExpress.Utils.FlyoutPanel = Nothing
+                   WaitFor(Function()
+                               flyout = Descendants(Of DevExpress.Utils.FlyoutPanel).FirstOrDefault(Function(p) p.Visible AndAlso p.Name = "pnlClient")
+                               Return flyout IsNot Nothing
+                           End Function)
+                   flyout.PerformButtonClick(flyout.OptionsButtonPanel.Buttons.Cast(Of DevExpress.XtraEditors.ButtonPanel.IBaseButton).First(Function(b) CStr(b.Tag) = "save"))
+                   Dim sites = Member(Of System.ComponentModel.BindingList(Of Entity))(grid, "SitesCollection")
+                   WaitFor(Function() sites.Count = 2)
+                   Assert.Equal("Harbour Cafe - New Site", sites.Single(Function(x) x.ID <> 42).TradingName)
+                   CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub J27_ChangeProductPicksFromTheCatalogueFilteredByText()
         RunSta(Sub()
                    Dim f As BaseDetailForm = Nothing
