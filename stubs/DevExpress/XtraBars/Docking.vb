@@ -146,7 +146,12 @@ Namespace DevExpress.XtraBars.Docking
                 Return
             End If
             Dim host = fManager?.Form
-            If host IsNot Nothing AndAlso Parent IsNot host Then host.Controls.Add(Me)
+            If host IsNot Nothing AndAlso Parent IsNot host Then
+                host.Controls.Add(Me)
+                ' Docked after the bars (a later child docks first), so a bar keeps the form's full width.
+                Dim bars = host.Controls.OfType(Of BarDockControl)().Select(Function(b) host.Controls.GetChildIndex(b)).ToList()
+                If bars.Count > 0 Then host.Controls.SetChildIndex(Me, bars.Min())
+            End If
             If fFloat IsNot Nothing Then fFloat.Hide()
             Select Case fDock
                 Case DockingStyle.Top : MyBase.Dock = DockStyle.Top
@@ -185,6 +190,7 @@ Namespace DevExpress.XtraBars.Docking
             If fVisibility = DockVisibility.AutoHide Then ShowSliding()
             fFloat?.Show()
             MyBase.Show()
+            PerformLayout()
         End Sub
 
         Public Shadows Sub Hide()
@@ -227,6 +233,13 @@ Namespace DevExpress.XtraBars.Docking
             e.Graphics.FillRectangle(SystemBrushes.ControlLight, r)
             TextRenderer.DrawText(e.Graphics, Text, Font, New Rectangle(4, 0, Width - 28, CaptionHeight), ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
             TextRenderer.DrawText(e.Graphics, "×", Font, New Rectangle(Width - 20, 0, 16, CaptionHeight), ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.HorizontalCenter)
+        End Sub
+
+        ''' <summary>The content goes below the caption bar (Mono's docking leaves Padding out).</summary>
+        Protected Overrides Sub OnLayout(e As LayoutEventArgs)
+            MyBase.OnLayout(e)
+            Dim c = Controls.OfType(Of ControlContainer)().FirstOrDefault()
+            If c IsNot Nothing Then c.Bounds = New Rectangle(0, CaptionHeight, Width, Math.Max(0, Height - CaptionHeight))
         End Sub
 
         Protected Overrides Sub OnMouseClick(e As MouseEventArgs)

@@ -163,7 +163,7 @@ Namespace DevExpress.XtraLayout
         ''' <summary>The root's designer size less the height that hidden items and collapsed groups free.</summary>
         Public Overrides Function GetPreferredSize(proposedSize As Size) As Size
             If fRoot Is Nothing OrElse fRoot.Size.IsEmpty Then Return MyBase.GetPreferredSize(proposedSize)
-            Return New Size(fRoot.Size.Width, fRoot.Size.Height - Shrink(fRoot))
+            Return New Size(fRoot.Size.Width, Desired(fRoot))
         End Function
 
         Protected Overrides Sub OnResize(e As EventArgs)
@@ -211,7 +211,7 @@ Namespace DevExpress.XtraLayout
             Next
             Dim sz = fRoot.Size
             If sz.IsEmpty Then sz = ClientSize
-            Arrange(fRoot, New Rectangle(0, 0, Math.Max(sz.Width, ClientSize.Width), sz.Height), True)
+            Arrange(fRoot, New Rectangle(0, 0, Math.Max(sz.Width, ClientSize.Width), If(fRoot.Size.IsEmpty, sz.Height, Math.Max(Desired(fRoot), ClientSize.Height))), True)
             Invalidate()
         End Sub
 
@@ -242,11 +242,14 @@ Namespace DevExpress.XtraLayout
                     Next
                 End If
                 Dim client = GroupClient(g, r)
-                Dim free = FreeBands(g.Items)
+                Dim free = FreeBands(g.Items), grown = Insertions(g.Items), bands = StretchBands(g.Items)
+                Dim extra = If(g.Expanded, Math.Max(0, r.Height - Desired(g)), 0), total = Measure(bands, Integer.MinValue, Integer.MaxValue)
+                Dim map = Function(y As Integer) y - Measure(free, 0, y) + grown.Where(Function(b) b.X <= y).Sum(Function(b) b.Y) + If(total > 0, CInt(CLng(extra) * Measure(bands, Integer.MinValue, y) \ total), 0)
                 For Each c In g.Items
-                    Dim up = Measure(free, 0, c.Location.Y)
                     Dim cr = Stretch(c, client.X + c.Location.X, client.Width - (r.Width - item.Size.Width), client.Width)
-                    Arrange(c, New Rectangle(cr.X, client.Y + c.Location.Y - up, cr.Y, c.Size.Height - Shrink(c)), item.Shown AndAlso g.Expanded)
+                    Dim top = map(c.Location.Y)
+                    Dim h = If(FixedHeight(c) OrElse IsHiddenVisibility(c), Desired(c), map(c.Location.Y + c.Size.Height) - top)
+                    Arrange(c, New Rectangle(cr.X, client.Y + top, cr.Y, h), item.Shown AndAlso g.Expanded)
                 Next
                 Return
             End If
@@ -270,8 +273,9 @@ Namespace DevExpress.XtraLayout
                         fButtonRects.Add(Tuple.Create(New Rectangle(bx, box.Y + 1, bw, TabHeader - 2), item, CObj(b)))
                     Next
                 End If
+                Dim extra = Math.Max(0, r.Height - Desired(t))
                 For Each p In t.TabPages
-                    Arrange(p, New Rectangle(box.X + 3 + p.Location.X, box.Y + top + p.Location.Y, p.Size.Width + (r.Width - item.Size.Width), p.Size.Height), item.Shown AndAlso p Is sel)
+                    Arrange(p, New Rectangle(box.X + 3 + p.Location.X, box.Y + top + p.Location.Y, p.Size.Width + (r.Width - item.Size.Width), Desired(p) + extra), item.Shown AndAlso p Is sel)
                 Next
             End If
         End Sub
@@ -286,17 +290,75 @@ Namespace DevExpress.XtraLayout
 
         ''' <summary>How much of the item's height hidden content frees (a hidden item frees all of it).</summary>
         Friend Function ShrinkOf(item As BaseLayoutItem) As Integer
-            Return Shrink(item)
+            Return Shrink(item) - Grow(item)
+        End Function
+
+        ''' <summary>The height an item takes: its designer height less what hidden content frees, plus what content taller than designed adds.</summary>
+        Private Function Desired(item As BaseLayoutItem) As Integer
+            Return item.Size.Height - Shrink(item) + Grow(item)
+        End Function
+
+        ''' <summary>The height a control held to a size (IXtraResizableControl.MaxSize) wants for its item, or -1.</summary>
+        Private Function WantedHeight(item As BaseLayoutItem) As Integer
+            Dim rc = TryCast(TryCast(item, LayoutControlItem)?.Control, DevExpress.Utils.Controls.IXtraResizableControl)
+            If rc Is Nothing OrElse rc.MaxSize.Height <= 0 Then Return -1
+            Dim want = rc.MaxSize.Height + item.Padding.Top + item.Padding.Bottom
+            If TextShown(item) AndAlso (item.TextLocation = Locations.Top OrElse item.TextLocation = Locations.Bottom) Then want += TextExtent(item).Height + item.TextToControlDistance
+            Return want
+        End Function
+
+        ''' <summary>How much taller than designed the item's content needs it (a control held to a taller size, grown content of a group).</summary>
+        Private Function Grow(item As BaseLayoutItem) As Integer
+            If IsHiddenVisibility(item) Then Return 0
+            Dim want = WantedHeight(item)
+            If want >= 0 Then Return Math.Max(0, want - item.Size.Height)
+            Dim g = TryCast(item, LayoutGroup)
+            If g IsNot Nothing Then Return If(Not g.Expanded AndAlso HasBorder(g), 0, Insertions(g.Items).Sum(Function(b) b.Y))
+            Dim t = TryCast(item, TabbedGroup)
+            If t IsNot Nothing AndAlso t.SelectedTabPage IsNot Nothing Then Return Grow(t.SelectedTabPage)
+            Return 0
+        End Function
+
+        ''' <summary>Where items grown past their designer height push the items below down: (designer y of their bottom, height added).</summary>
+        Private Function Insertions(items As IEnumerable(Of BaseLayoutItem)) As List(Of Point)
+            Return items.Select(Function(c) New Point(c.Location.Y + c.Size.Height, Grow(c))).Where(Function(b) b.Y > 0).GroupBy(Function(b) b.X).Select(Function(gr) New Point(gr.Key, gr.Max(Function(b) b.Y))).ToList()
+        End Function
+
+        ''' <summary>An item whose height its content fixes: single-line editors, check boxes, labels, separators and controls held to a size.</summary>
+        Private Function FixedHeight(item As BaseLayoutItem) As Boolean
+            If TypeOf item Is SimpleLabelItem OrElse TypeOf item Is SimpleSeparator OrElse TypeOf item Is SplitterItem OrElse WantedHeight(item) >= 0 Then Return True
+            If item.SizeConstraintsType = SizeConstraintsType.Custom AndAlso item.MaxSize.Height > 0 Then Return True
+            Dim c = TryCast(item, LayoutControlItem)?.Control
+            Return (TypeOf c Is DevExpress.XtraEditors.TextEdit AndAlso Not TypeOf c Is DevExpress.XtraEditors.MemoEdit) OrElse TypeOf c Is DevExpress.XtraEditors.BaseCheckEdit OrElse TypeOf c Is DevExpress.XtraEditors.LabelControl
+        End Function
+
+        ''' <summary>An item that takes extra height: not fixed, and for a group with content that takes it, for tabs with any page that does.</summary>
+        Private Function CanStretch(item As BaseLayoutItem) As Boolean
+            If IsHiddenVisibility(item) OrElse FixedHeight(item) Then Return False
+            Dim g = TryCast(item, LayoutGroup)
+            If g IsNot Nothing Then Return (g.Expanded OrElse Not HasBorder(g)) AndAlso StretchBands(g.Items).Count > 0
+            Dim t = TryCast(item, TabbedGroup)
+            If t IsNot Nothing Then Return t.TabPages.Any(Function(p) CanStretch(p))
+            Return True
+        End Function
+
+        ''' <summary>Vertical bands (designer y) where every shown item takes extra height; a window taller than designed shares it out over them.</summary>
+        Private Function StretchBands(items As IEnumerable(Of BaseLayoutItem)) As List(Of Point)
+            Dim spans = items.Select(Function(c) New With {.Item = c, .Top = c.Location.Y, .Bottom = c.Location.Y + c.Size.Height - Shrink(c)}).Where(Function(x) x.Bottom > x.Top).ToList()
+            Dim ys = spans.SelectMany(Function(x) {x.Top, x.Bottom}).Distinct().OrderBy(Function(y) y).ToList()
+            Dim bands As New List(Of Point)
+            For i = 0 To ys.Count - 2
+                Dim a = ys(i), b = ys(i + 1)
+                Dim over = spans.Where(Function(x) x.Top <= a AndAlso x.Bottom >= b).ToList()
+                If over.Count > 0 AndAlso over.All(Function(x) CanStretch(x.Item)) Then bands.Add(New Point(a, b))
+            Next
+            Return bands
         End Function
 
         Private Function Shrink(item As BaseLayoutItem) As Integer
             If IsHiddenVisibility(item) Then Return item.Size.Height
-            Dim rc = TryCast(TryCast(item, LayoutControlItem)?.Control, DevExpress.Utils.Controls.IXtraResizableControl)
-            If rc IsNot Nothing AndAlso rc.MaxSize.Height > 0 Then
-                Dim want = rc.MaxSize.Height + item.Padding.Top + item.Padding.Bottom
-                If TextShown(item) AndAlso (item.TextLocation = Locations.Top OrElse item.TextLocation = Locations.Bottom) Then want += TextExtent(item).Height + item.TextToControlDistance
-                Return Math.Max(0, item.Size.Height - want)
-            End If
+            Dim want = WantedHeight(item)
+            If want >= 0 Then Return Math.Max(0, item.Size.Height - want)
             Dim g = TryCast(item, LayoutGroup)
             If g IsNot Nothing Then
                 If Not g.Expanded AndAlso HasBorder(g) Then Return Math.Max(0, item.Size.Height - GroupHeader + 4)
