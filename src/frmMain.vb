@@ -45,7 +45,7 @@ Public Class frmMain
         AddButton(mnuTools, "ABR Lookup", AddressOf ShowAbrLookup)
         AddButton(mnuTools, "Saved Views", Sub() OpenNamed("frmUICustomisationManage", FormHandlerBase.OpenFormType.Modal, "frmSaleMonitorgrdvMain"))
         AddButton(mnuTools, "User Roles", AddressOf ShowRoles)
-        AddButton(mnuTools, "User Quote Tools", Sub() ShowControl("User Quote Tools", CreateNamed("SecurityUserQuoteTool")))
+        AddButton(mnuTools, "User Quote Tools", AddressOf ShowQuoteTools)
         AddButton(mnuTools, "Remote Site Test", AddressOf ShowRemoteSiteTest)
         AddButton(mnuTools, "Pricing Tool Remote Desktop", AddressOf ShowPricingToolDesktop)
         AddButton(mnuTools, "Download a File", AddressOf ShowDownload)
@@ -127,24 +127,51 @@ Public Class frmMain
         roles.DataSource = session.GetCollection(Of UserRole)(Nothing).ToList
     End Sub
 
+    ''' <summary>The quote tools of the type picked in the control's "Quote Tool Type" lookup, listed from its QuoteTool collection.</summary>
+    Private Sub ShowQuoteTools()
+        Dim tools As New SecurityUserQuoteTool
+        Dim session = Data.DataModule.CreateSession("Quote Tools")
+        tools.QuoteToolBS.Session = session
+        tools.LookUpEdit1.Properties.DataSource = [Enum].GetValues(GetType(QuoteTool.ToolTypeEnum))
+        AddHandler tools.LookUpEdit1.EditValueChanged, Sub() tools.QuoteToolBS.Filter = If(tools.LookUpEdit1.EditValue Is Nothing, Nothing, QuoteTool.Fields.ToolType = tools.LookUpEdit1.EditValue)
+        tools.CheckedListBoxControl1.DisplayMember = NameOf(QuoteTool.Title)
+        tools.CheckedListBoxControl1.DataSource = tools.QuoteToolBS
+        AddHandler ShowControl("User Quote Tools", tools).FormClosed, Sub() session.Dispose()
+    End Sub
+
+    ''' <summary>Tests the site the RemoteSiteAddress and RemoteSitePort settings name (by default this machine).</summary>
     Private Sub ShowRemoteSiteTest()
-        Dim diag = CreateNamed("RemoteServerDiagControl")
-        If diag Is Nothing Then Return
-        diag.Settings = New Core.Setting.MemoryRemoteSiteSetting With {.ServerAddress = "localhost", .ServerPort = 80}
+        Dim diag As New RemoteServerDiagControl With {
+            .Settings = New Core.Setting.MemoryRemoteSiteSetting With {.ServerAddress = CommunicationModule.Setting("RemoteSiteAddress", "localhost"), .ServerPort = CInt(CommunicationModule.Setting("RemoteSitePort", "80"))}}
         ShowControl("Remote Site Test", diag)
         diag.StartTest()
     End Sub
 
+    ''' <summary>The pricing-tool server's desktop (the PricingToolServer setting, "host[:port]", by default this machine), in a resolution picked above it.</summary>
     Private Sub ShowPricingToolDesktop()
-        Dim rdp = CreateNamed("RDPClient8")
-        If rdp Is Nothing Then Return
-        ShowControl("Pricing Tool Remote Desktop", rdp)
-        rdp.Server = "localhost"
+        Dim rdp As New RDPClient8 With {.Server = CommunicationModule.Setting("PricingToolServer", "localhost")}
+        Using s = Data.DataModule.CreateSession("Desktop")
+            rdp.Username = s.GetCurrentUser().Username
+        End Using
+        Dim sizes As New ComboBox With {.Name = "Resolution", .DropDownStyle = ComboBoxStyle.DropDownList}
+        sizes.Items.AddRange(rdp.ResolutionsAvailable.ToArray)
+        sizes.SelectedItem = rdp.Resolution
+        AddHandler sizes.SelectedIndexChanged, Sub() rdp.Resolution = DirectCast(sizes.SelectedItem, RDPResolutionInfo)
+        Dim bar As New FlowLayoutPanel With {.Dock = DockStyle.Top, .AutoSize = True}
+        bar.Controls.Add(sizes)
+        For Each b In {("Connect", New System.Action(AddressOf rdp.Connect)), ("Disconnect", New System.Action(AddressOf rdp.Disconnect))}
+            Dim button As New Button With {.Name = b.Item1, .Text = b.Item1, .AutoSize = True}
+            AddHandler button.Click, Sub() b.Item2()
+            bar.Controls.Add(button)
+        Next
+        Dim frm = ShowControl("Pricing Tool Remote Desktop", rdp)
+        frm.Controls.Add(bar)
+        AddHandler frm.FormClosing, Sub() rdp.Disconnect()
         rdp.Connect()
     End Sub
 
     Private Sub ShowDownload()
-        Dim remote = DevExpress.XtraEditors.XtraInputBox.Show("File on the file server:", "Download a File", String.Empty)
+        Dim remote = DevExpress.XtraEditors.XtraInputBox.Show("Address of the file (an http address or a path):", "Download a File", String.Empty)
         If String.IsNullOrEmpty(remote) Then Return
         Using dlg As New SaveFileDialog With {.FileName = IO.Path.GetFileName(remote)}
             If dlg.ShowDialog(Me) = DialogResult.OK Then OpenNamed("xUi.frmDownloadFile", FormHandlerBase.OpenFormType.Modal, remote, dlg.FileName)

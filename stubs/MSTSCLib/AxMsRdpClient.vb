@@ -1,4 +1,4 @@
-' Stands in for the Remote Desktop ActiveX control (AxMSTSCLib): a plain control that holds its settings and reports that no remote desktop can be reached here.
+' Stands in for the Remote Desktop ActiveX control (AxMSTSCLib): a plain control that holds its settings, reaches the server's port and shows the session's state as text (no remote desktop is drawn).
 Imports System.ComponentModel
 Imports System.Drawing
 Imports System.Windows.Forms
@@ -10,7 +10,7 @@ Namespace AxMSTSCLib
         Implements ISupportInitialize
 
         Private ReadOnly fOcx As MsRdpClient7NotSafeForScripting
-        Private fConnected As Boolean
+        Private fSocket As Net.Sockets.TcpClient
 
         Public Event OnDisconnected As IMsTscAxEvents_OnDisconnectedEventHandler
         Public Event OnFatalError As IMsTscAxEvents_OnFatalErrorEventHandler
@@ -48,21 +48,56 @@ Namespace AxMSTSCLib
             Return fOcx
         End Function
 
-        ''' <summary>No remote desktop can be reached here: the connection ends at once, as a failed one does.</summary>
+        ''' <summary>0 disconnected, 1 connected, 2 connecting.</summary>
+        Public ReadOnly Property Connected As Short
+
+        ''' <summary>Shows the connecting text and reaches Server on the RDP port in the background; an unreachable server ends as a failed connection does.</summary>
         Public Sub Connect()
-            fConnected = False
-            Text = ConnectingText
-            Refresh()
-            Text = DisconnectedText
-            Invalidate()
-            ' 516 is the control's reason for "the remote computer could not be reached".
-            RaiseEvent OnDisconnected(Me, New IMsTscAxEvents_OnDisconnectedEvent(516))
+            Disconnect(False)
+            Dim socket As New Net.Sockets.TcpClient
+            fSocket = socket
+            _Connected = 2
+            Show(ConnectingText)
+            socket.ConnectAsync(Server, AdvancedSettings2.RDPPort).ContinueWith(Sub(t) BeginInvoke(New Action(Sub() Reached(socket, t.Exception Is Nothing))))
+        End Sub
+
+        Private Sub Reached(socket As Net.Sockets.TcpClient, ok As Boolean)
+            If socket IsNot fSocket Then Return
+            If Not ok Then
+                ' 516: the remote computer could not be reached.
+                Ended(516)
+                Return
+            End If
+            _Connected = 1
+            Show($"{Server}:{AdvancedSettings2.RDPPort} {UserName} {DesktopWidth} x {DesktopHeight}")
         End Sub
 
         Public Sub Disconnect()
-            If fConnected Then fConnected = False
-            Text = DisconnectedText
+            Disconnect(True)
+        End Sub
+
+        Private Sub Disconnect(raise As Boolean)
+            If _Connected = 0 Then Return
+            ' 1: disconnected by the user.
+            If raise Then Ended(1) Else Ended(0)
+        End Sub
+
+        Private Sub Ended(reason As Integer)
+            fSocket?.Close()
+            fSocket = Nothing
+            _Connected = 0
+            Show(DisconnectedText)
+            If reason <> 0 Then RaiseEvent OnDisconnected(Me, New IMsTscAxEvents_OnDisconnectedEvent(reason))
+        End Sub
+
+        Private Overloads Sub Show(state As String)
+            Text = state
             Invalidate()
+        End Sub
+
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then fSocket?.Close()
+            MyBase.Dispose(disposing)
         End Sub
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
