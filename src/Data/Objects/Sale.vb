@@ -548,6 +548,11 @@ Namespace Data.Objects
             End Get
         End Property
 
+        ''' <summary>As the notes and qualifications name a sale (the recent sales menu shows it).</summary>
+        Public Overrides Function ToString() As String
+            Return $"Sale {ID} - {Client?.DisplayName}"
+        End Function
+
         Public Sub CreateUserViewActivity(user As User, commit As Boolean) Implements IActivitiesObject.CreateUserViewActivity
             UserActivity.Record(Me, user, commit)
         End Sub
