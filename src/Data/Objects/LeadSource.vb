@@ -11,13 +11,14 @@ Namespace Data.Objects
     <ActiveFlagField("Inactive")>
     Public Class LeadSource
         Inherits BaseObjectWithID
+        Implements xUi.ITreeListItem
 
         Public Sub New(session As Session)
             MyBase.New(session)
         End Sub
 
         Private fTitle As String
-        Public Property Title As String
+        Public Property Title As String Implements xUi.ITreeListItem.Title
             Get
                 Return fTitle
             End Get
@@ -33,6 +34,44 @@ Namespace Data.Objects
             End Get
             Set(value As Boolean)
                 SetPropertyValue(NameOf(Inactive), fInactive, value)
+            End Set
+        End Property
+
+        Private fParent As LeadSource
+        <Association("LeadSource-Details")>
+        Public Property Parent As LeadSource
+            Get
+                Return fParent
+            End Get
+            Set(value As LeadSource)
+                SetPropertyValue(NameOf(Parent), fParent, value)
+            End Set
+        End Property
+
+        <Association("LeadSource-Details")>
+        Public ReadOnly Property Details As XPCollection(Of LeadSource)
+            Get
+                Return GetCollection(Of LeadSource)(NameOf(Details))
+            End Get
+        End Property
+
+        ''' <summary>The tree pickers place each record under its parent (0: at the top).</summary>
+        <NonPersistent>
+        Public Property ParentID As Integer Implements xUi.ITreeListItem.ParentID
+            Get
+                Return If(Parent?.ID, 0)
+            End Get
+            Set(value As Integer)
+                Parent = If(value = 0, Nothing, Session.GetObjectByKey(Of LeadSource)(value))
+            End Set
+        End Property
+
+        Private Property TreeID As Integer Implements xUi.ITreeListItem.ID
+            Get
+                Return ID
+            End Get
+            Set(value As Integer)
+                ID = value
             End Set
         End Property
 
