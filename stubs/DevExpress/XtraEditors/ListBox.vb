@@ -140,6 +140,9 @@ Namespace DevExpress.XtraEditors
             Set(value As Object)
                 If DataSource Is value Then Return
                 fFullSource = Nothing
+                ' Empty entries show blank (the framework's list box refuses Nothing items).
+                Dim rows = TryCast(value, IList)
+                If rows IsNot Nothing AndAlso rows.Contains(Nothing) Then value = rows.Cast(Of Object).Select(Function(x) If(x, String.Empty)).ToList()
                 fList.DataSource = value
                 If value Is Nothing Then
                     fList.Items.Clear()
