@@ -77,7 +77,7 @@ Public Class BelnorexListEdit
     Private Sub btnRemoveOne_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemoveOne.Click
         RemoveSelectedItems()
     End Sub
-    Private Sub lstBase_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstBase.SelectedIndexChanged
+    Private Sub lstBase_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstBase.SelectedIndexChanged, lstSelected.SelectedIndexChanged
         UpdateButtons()
     End Sub
 

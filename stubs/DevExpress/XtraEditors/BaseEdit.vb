@@ -714,6 +714,13 @@ Namespace DevExpress.XtraEditors
         End Sub
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)
+            ' Mono's button draws no caption in an editor's short height; it is drawn here then.
+            If Text <> String.Empty AndAlso Height < Font.Height + 10 Then
+                Dim r = ClientRectangle
+                If Image IsNot Nothing Then r = New Rectangle(Image.Width + 4, 0, Width - Image.Width - 4, Height)
+                e.Graphics.FillRectangle(SystemBrushes.Control, Rectangle.Inflate(r, -2, -2))
+                TextRenderer.DrawText(e.Graphics, Text, Font, r, If(Enabled, ForeColor, SystemColors.GrayText), TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter Or TextFormatFlags.SingleLine Or TextFormatFlags.EndEllipsis)
+            End If
             If Not ShowsGlyph Then Return
             Dim g = e.Graphics
             g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
