@@ -17,6 +17,8 @@ Partial Class BelnorexGridNoteList
             editor.EditValue = Nothing
         Next
         If note Is Nothing Then Return
+        ' The reminder's user is picked from the users, as on a new note.
+        If luReminderFor.Properties.DataSource Is Nothing Then SetupLookupEdit(Of User)(luReminderFor, Nothing, False, True)
         BindDetail(txtNote, NameOf(note.Notes))
         BindDetail(txtReminderNote, NameOf(note.ReminderAction))
         BindDetail(dteReminderDue, NameOf(note.ReminderDue))
