@@ -23,7 +23,7 @@ Namespace Splash
         End Property
 
         Public Sub UpdateLabel(Message As String) Implements ISplashStatusDisplay.UpdateLabel
-            If InvokeRequired Then
+            If IsHandleCreated Then ' Mono can answer InvokeRequired False while the splash thread still builds its label
                 BeginInvoke(Sub() lblStatus.Text = Message)
             Else
                 lblStatus.Text = Message
