@@ -37,18 +37,14 @@ Partial Class BelnorexGridVendorService
                              If(type = SaleCommissionType.Installation, VendorServiceCommission.ProductTypeEnum.Installation, VendorServiceCommission.ProductTypeEnum.Service))
         Dim commission = ServiceCommission(vs, product, productType)
         Dim assignment = vs.Sale?.PrimaryDealerAssignment
-        Dim share As New SaleCommission(vs.Session) With {.CommissionType = type, .Multiplier = 1, .Quantity = vs.Quantity, .SaleDealerAssignment = assignment, .Dealer = assignment?.Dealer}
+        Dim share As New SaleCommission(vs.Session) With {.CommissionType = type, .Multiplier = 1, .Quantity = vs.Quantity, .SaleDealerAssignment = assignment, .Dealer = assignment?.Dealer, .VendorServiceCommission = commission}
         Dim editor As New BelnorexSaleCommissionSimpleEdit With {.Dock = DockStyle.Fill, .SaleCommission = share}
         Using f As New XtraForm With {.Text = $"Split Commission - {product?.Title}", .Size = New Size(520, 360), .StartPosition = FormStartPosition.CenterParent}
             Dim ok As New SimpleButton With {.Text = "OK", .Dock = DockStyle.Bottom, .DialogResult = DialogResult.OK}
             f.Controls.Add(editor)
             f.Controls.Add(ok)
             f.AcceptButton = ok
-            If f.ShowDialog(FindForm) = DialogResult.OK AndAlso editor.IsValidated Then
-                share.VendorServiceCommission = commission
-            Else
-                share.Delete()
-            End If
+            If f.ShowDialog(FindForm) <> DialogResult.OK OrElse Not editor.IsValidated Then share.Delete()
         End Using
     End Sub
 

@@ -336,6 +336,7 @@ Public Class BelnorexGridVendorServiceProduct2
             'Visible for meta filtering
             groupMetaFilters.Visibility = LayoutVisibility.Always
             lciSpace.Visibility = LayoutVisibility.Never
+            listGroup.DataSource = fProductDescriptorView.ToList
             listGroup.SelectedIndex = -1
         Else
             groupMetaFilters.Visibility = LayoutVisibility.Never
