@@ -155,7 +155,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                 fProps = If(TypeOf fList Is ITypedList, CType(fList, ITypedList).GetItemProperties(Nothing), ListBindingHelper.GetListItemProperties(fList))
                 fPathCache.Clear()
             End If
-            If e.ListChangedType = ListChangedType.ItemChanged AndAlso fUpdating = 0 AndAlso e.NewIndex >= 0 AndAlso fHandleOf.ContainsKey(e.NewIndex) AndAlso Columns.All(Function(c) c.SortOrder = ColumnSortOrder.None) AndAlso fFilter Is Nothing Then
+            If e.ListChangedType = ListChangedType.ItemChanged AndAlso fUpdating = 0 AndAlso e.NewIndex >= 0 AndAlso fHandleOf.ContainsKey(e.NewIndex) AndAlso Columns.All(Function(c) c.SortOrder = ColumnSortOrder.None) AndAlso fFilter Is Nothing AndAlso CustomRowFilterEvent Is Nothing Then
                 RecalcSummaries()
                 OnRowRefresh(fHandleOf(e.NewIndex))
                 Return
