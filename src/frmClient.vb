@@ -38,7 +38,10 @@ Public Class frmClient
         GridSiteNote = NewControl("BelnorexGridClientSiteNote")
         GridInterestLevels = NewControl("BelnorexGridInterestLevels")
         GridSaleMonitor = NewControl("BelnorexGridSaleMonitor")
-        AddHandler DirectCast(GridSaleMonitor, BelnorexGridSaleMonitor).NewSaleClick, Sub() DefaultFormHandler.Handler.OpenDetailForm(Of Sale)(New FormActionCollection(New ActionNewWithClient(CInt(DetailKey))))
+        Dim sales = DirectCast(GridSaleMonitor, BelnorexGridSaleMonitor)
+        AddHandler sales.NewSaleClick, Sub() DefaultFormHandler.Handler.OpenDetailForm(Of Sale)(New FormActionCollection(New ActionNewWithClient(CInt(DetailKey))))
+        ' The client's sales load when the Sales page is first shown, as its Load button does.
+        AddHandler sales.Load, Sub() If sales.ClientID > 0 Then sales.btnLoad.PerformClick()
         ClientPart = NewControl("BelnorexClientPart")
         GridNoteList = NewControl("BelnorexGridNoteList")
         GridAttachment = NewControl("BelnorexGridAttachment")
