@@ -95,7 +95,7 @@ Partial Public Class BelnorexFilterDetail
 
         Public Sub New(Title As String, Filterfield As OperandProperty, ValueType As ValueTypeEnum, CriteriaOperatorType As CriteriaOperatorTypeEnum, Optional LookupDataType As Type = Nothing, Optional ContainsField As OperandProperty = Nothing)
             Me.Title = Title
-            FilterField = Filterfield
+            Me.FilterField = Filterfield
             Me.ValueType = ValueType
             Me.CriteriaOperatorType = CriteriaOperatorType
             Me.ContainsField = ContainsField

@@ -31,7 +31,7 @@ Public Class RecordMonitor
         grdvMain = New GridView(grdMain) With {.Name = "grdvMain"}
         grdMain.MainView = grdvMain
         grdMain.ViewCollection.AddRange({grdvMain})
-        FilterDate = New BelnorexFilterDate With {.Name = "FilterDate", .Dock = DockStyle.Top, .Height = 110}
+        FilterDate = New BelnorexFilterDate With {.Name = "FilterDate", .Dock = DockStyle.Top, .Height = 130}
         FilterList = New BelnorexFilterList With {.Name = "FilterList", .Dock = DockStyle.Top, .Height = 160}
         FilterDetail = New BelnorexFilterDetail With {.Name = "FilterDetail", .Dock = DockStyle.Top, .Height = 120}
         FilterControl = New BelnorexFilterControl With {.Name = "FilterControl", .Dock = DockStyle.Fill}

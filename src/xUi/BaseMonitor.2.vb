@@ -40,8 +40,8 @@ Namespace xUi
         End Sub
 
         ''' <summary>
-        ''' The row menu: Open (when records may be opened) and, for users who may modify the
-        ''' records, Edit of the clicked column's value.
+        ''' The row menu: Open (when records may be opened), for users who may modify the
+        ''' records, Edit of the clicked column's value, and the row's reports.
         ''' </summary>
         Protected Overridable Sub OnPopupMenuShowing(sender As Object, e As PopupMenuShowingEventArgs)
             If e.MenuType <> GridMenuType.Row OrElse Not GridView.IsDataRow(e.HitInfo.RowHandle) Then Return
@@ -50,6 +50,8 @@ Namespace xUi
             If e.HitInfo.Column IsNot Nothing AndAlso (access Is Nothing OrElse access.Modify.Allowed) Then
                 e.Menu.Items.Add(New DXMenuItem($"Edit {e.HitInfo.Column.Caption}", AddressOf GridView_Row_Edit) With {.Tag = $"{e.HitInfo.RowHandle}|{e.HitInfo.Column.FieldName}"})
             End If
+            ' The reports of one record, run on the clicked row (SetupReports fills them).
+            If RowReportMenu IsNot Nothing AndAlso RowReportMenu.Items.Count > 0 Then e.Menu.Items.Add(RowReportMenu)
         End Sub
 
     End Class

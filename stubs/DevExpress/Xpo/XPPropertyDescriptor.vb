@@ -43,6 +43,8 @@ Namespace DevExpress.Xpo
 
         Public Overrides ReadOnly Property IsBrowsable As Boolean
             Get
+                ' This is the object itself (PersistentBase.This, not browsable).
+                If Name = "This" Then Return False
                 Dim b = If(MemberInfo Is Nothing, Nothing, TryCast(MemberInfo.FindAttributeInfo(GetType(BrowsableAttribute)), BrowsableAttribute))
                 Return b Is Nothing OrElse b.Browsable
             End Get

@@ -331,6 +331,8 @@ Namespace DevExpress.XtraEditors
         End Sub
 
         Public Overrides Sub Refresh()
+            ' A list without change notifications shows items added to it since it was bound.
+            If fList.DataSource IsNot Nothing AndAlso Not TypeOf fList.DataSource Is ComponentModel.IBindingList AndAlso fList.BindingContext IsNot Nothing Then TryCast(fList.BindingContext(fList.DataSource), CurrencyManager)?.Refresh()
             fList.Refresh()
             MyBase.Refresh()
         End Sub
