@@ -5,7 +5,7 @@ Partial Class BelnorexPivotGrid
     ''' <summary>
     ''' Ties the pivot to the grid of its GridCustomisation: the grid's data and columns (again
     ''' whenever its view, columns or data change) and the pivot's toolbar in the grid's bar
-    ''' manager: reload columns, chart and its options, export and the chart designer.
+    ''' manager: reload columns, chart and its options, export and the chart designer; the chart types.
     ''' </summary>
     Private Sub Init()
         If fGridCustomisation Is Nothing OrElse fGridCustomisation.GridView Is Nothing Then Return
@@ -38,6 +38,8 @@ Partial Class BelnorexPivotGrid
             AddHandler btnPivotShowChartDesigner.ItemClick, AddressOf btnPivotShowChartDesigner_ItemClick
         End If
 
+        ' The chart type list holds the chart's view types (its SelectedIndexChanged reads one back).
+        If comboChartType.Properties.Items.Count = 0 Then comboChartType.Properties.Items.AddRange([Enum].GetValues(GetType(DevExpress.XtraCharts.ViewType)))
         If fGridCustomisation.GridControl IsNot Nothing Then GridCustomisation_GridControl_DataSouceChanged(Me, EventArgs.Empty)
         SyncPivotFields()
     End Sub

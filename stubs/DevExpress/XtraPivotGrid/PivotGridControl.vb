@@ -499,7 +499,7 @@ Namespace DevExpress.XtraPivotGrid
                 fHeaders.Controls.Add(New Label With {.Text = area.ToString().Replace("Area", "") & ":", .AutoSize = True, .ForeColor = SystemColors.GrayText, .Margin = New Padding(6, 6, 0, 0)})
                 For Each f In AreaFields(area)
                     Dim field = f
-                    Dim l As New Label With {.Text = f.Caption, .AutoSize = True, .BorderStyle = BorderStyle.FixedSingle, .Padding = New Padding(3), .BackColor = SystemColors.Control}
+                    Dim l As New Label With {.Text = f.Caption, .AutoSize = True, .BorderStyle = BorderStyle.FixedSingle, .Padding = New Padding(3), .BackColor = SystemColors.Control, .ForeColor = SystemColors.ControlText}
                     AddHandler l.MouseUp, Sub(s, e) ShowFieldMenu(field, l, e.Location)
                     fHeaders.Controls.Add(l)
                 Next
