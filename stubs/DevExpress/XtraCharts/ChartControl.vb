@@ -177,19 +177,32 @@ Namespace DevExpress.XtraCharts
         Public Sub ExportToImage(stream As Stream, format As ImageFormat)
             Using bmp = Render()
                 If format.Equals(ImageFormat.Emf) Then
-                    Using g = Graphics.FromImage(bmp)
-                        Dim hdc = g.GetHdc()
-                        Using mf As New Metafile(stream, hdc)
-                            g.ReleaseHdc(hdc)
-                            Using mg = Graphics.FromImage(mf)
-                                mg.DrawImage(bmp, 0, 0)
-                            End Using
-                        End Using
-                    End Using
+                    WriteEmf(stream, bmp)
                 Else
                     bmp.Save(stream, format)
                 End If
             End Using
+        End Sub
+
+        ''' <summary>An enhanced metafile holding the picture as one bitmap record (GDI+ here cannot record one).</summary>
+        Private Shared Sub WriteEmf(stream As Stream, bmp As Bitmap)
+            Dim w = bmp.Width, h = bmp.Height, nb = w * h * 4, rec = 120 + nb
+            Dim o As New BinaryWriter(stream)
+            For Each v In {1, 88, 0, 0, w - 1, h - 1, 0, 0, w * 2645 \ 100, h * 2645 \ 100, &H464D4520, &H10000, 88 + rec + 20, 3, 1, 0, 0, 0, 1024, 768, 320, 240,
+                           81, rec, 0, 0, w - 1, h - 1, 0, 0, 0, 0, w, h, 80, 40, 120, nb, 0, &HCC0020, w, h, 40, w, h, &H200001, 0, nb, 0, 0, 0, 0}
+                o.Write(CInt(v))
+            Next
+            Dim data = bmp.LockBits(New Rectangle(0, 0, w, h), ImageLockMode.ReadOnly, PixelFormat.Format32bppArgb)
+            Dim row(w * 4 - 1) As Byte
+            For y = h - 1 To 0 Step -1
+                Runtime.InteropServices.Marshal.Copy(data.Scan0 + y * data.Stride, row, 0, row.Length)
+                o.Write(row)
+            Next
+            bmp.UnlockBits(data)
+            For Each v In {14, 20, 0, 16, 20}
+                o.Write(v)
+            Next
+            o.Flush()
         End Sub
 
         Private Function Render() As Bitmap
