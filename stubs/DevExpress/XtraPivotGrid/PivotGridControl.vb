@@ -499,7 +499,9 @@ Namespace DevExpress.XtraPivotGrid
                 fHeaders.Controls.Add(New Label With {.Text = area.ToString().Replace("Area", "") & ":", .AutoSize = True, .ForeColor = SystemColors.GrayText, .Margin = New Padding(6, 6, 0, 0)})
                 For Each f In AreaFields(area)
                     Dim field = f
-                    Dim l As New Label With {.Text = f.Caption, .AutoSize = True, .BorderStyle = BorderStyle.FixedSingle, .Padding = New Padding(3), .BackColor = SystemColors.Control, .ForeColor = SystemColors.ControlText}
+                    ' The frame is drawn here: Mono leaves a bordered label's text unpainted.
+                    Dim l As New Label With {.Text = f.Caption, .AutoSize = True, .Padding = New Padding(3), .BackColor = SystemColors.Control}
+                    AddHandler l.Paint, Sub(s, e) e.Graphics.DrawRectangle(SystemPens.ControlDark, 0, 0, l.Width - 1, l.Height - 1)
                     AddHandler l.MouseUp, Sub(s, e) ShowFieldMenu(field, l, e.Location)
                     fHeaders.Controls.Add(l)
                 Next
