@@ -276,11 +276,11 @@ Namespace DevExpress.XtraLayout
             End If
         End Sub
 
-        ''' <summary>Extra width (the control wider than the designer's layout) goes to items that reach the group's right edge; one held by MaxSize moves right instead; a narrower control shrinks them all.</summary>
+        ''' <summary>Extra width (the control wider than the designer's layout) goes to items that reach the group's right edge; one held by MaxSize moves right instead; a narrower control shrinks them.</summary>
         Private Shared Function Stretch(c As BaseLayoutItem, x As Integer, designClientWidth As Integer, clientWidth As Integer) As Point
             Dim dx = clientWidth - designClientWidth
-            ' A control narrower than the designer's layout shrinks its items in proportion.
-            If dx < 0 AndAlso designClientWidth > 0 Then Return New Point(x + CInt(c.Location.X * (clientWidth / designClientWidth - 1)), Math.Max(1, CInt(c.Size.Width * clientWidth / designClientWidth)))
+            ' A control narrower than the designer's layout takes the width from items reaching the right edge.
+            If dx < 0 AndAlso c.Location.X + c.Size.Width >= designClientWidth - 1 Then Return New Point(x, Math.Max(20, c.Size.Width + dx))
             If dx <= 0 OrElse c.Location.X + c.Size.Width < designClientWidth - 1 Then Return New Point(x, c.Size.Width)
             If c.SizeConstraintsType = SizeConstraintsType.Custom AndAlso c.MaxSize.Width > 0 AndAlso c.MaxSize.Width <= c.Size.Width Then Return New Point(x + dx, c.Size.Width)
             Return New Point(x, c.Size.Width + dx)
