@@ -420,7 +420,17 @@ Namespace DevExpress.XtraEditors
         Public Sub New()
             AddHandler Clb.ItemCheck, AddressOf List_ItemCheck
             AddHandler CheckItems.CollectionChanged, Sub() SyncItems()
+            ' A click on an item's check box ticks it at once (the list box alone first selects it).
+            AddHandler Clb.MouseDown, Sub(s, e)
+                                          Dim i = Clb.IndexFromPoint(e.Location)
+                                          If Not CheckOnClick AndAlso e.Button = MouseButtons.Left AndAlso e.X < 16 AndAlso i >= 0 AndAlso i <> fLastSelected Then Clb.SetItemChecked(i, Not Clb.GetItemChecked(i))
+                                      End Sub
+            AddHandler Clb.MouseUp, Sub() fLastSelected = Clb.SelectedIndex
+            AddHandler Clb.KeyUp, Sub() fLastSelected = Clb.SelectedIndex
+            AddHandler Clb.SelectedIndexChanged, Sub() If Clb.SelectedIndex < 0 Then fLastSelected = -1
         End Sub
+
+        Private fLastSelected As Integer = -1
 
         Protected Overrides Function CreateList() As ListBox
             Return New CheckedListBox
