@@ -1,5 +1,6 @@
 Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
+Imports DevExpress.XtraGrid.Views.Base
 
 ''' <summary>The reminders monitor: the notes with reminders, by client and user (the note monitor's own tree).</summary>
 Public Class frmReminderMonitor
@@ -16,7 +17,17 @@ Public Class frmReminderMonitor
         Text = "Reminders"
         Controls.Add(GridNoteMonitor)
         GridNoteMonitor.BringToFront()
+        ' The status bar counts the notes grid's rows (the base monitor has no grid of its own here).
+        Dim notes = TryCast(GridNoteMonitor, BelnorexGridNoteMonitor)
+        If notes Is Nothing Then Return
+        For Each v As ColumnView In notes.gcReminder.ViewCollection
+            AddHandler v.RowCountChanged, Sub() UpdateRowCount()
+        Next
     End Sub
+
+    Protected Overrides Function GetRowCount() As Integer
+        Return DirectCast(DirectCast(GridNoteMonitor, BelnorexGridNoteMonitor).gcReminder.MainView, ColumnView).DataRowCount
+    End Function
 
     Public Overrides Function MonitorType() As Type
         Return GetType(Note)
