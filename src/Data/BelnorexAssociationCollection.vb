@@ -1,3 +1,4 @@
+Imports DevExpress.Data.Filtering
 Imports DevExpress.Xpo
 Imports Belnorex.Data.Objects
 
@@ -9,6 +10,12 @@ Namespace Data
 
         Public Sub New(session As Session, owner As BaseObject, propertyName As String)
             MyBase.New(session, owner, owner.ClassInfo.GetMember(propertyName))
+            RelatedObject = owner
+        End Sub
+
+        ''' <summary>The records that name the owner by a link (an attachment's type and id), this session's changes included.</summary>
+        Public Sub New(session As Session, owner As BaseObject, link As CriteriaOperator)
+            MyBase.New(PersistentCriteriaEvaluationBehavior.InTransaction, session, link)
             RelatedObject = owner
         End Sub
 

@@ -332,6 +332,16 @@ Namespace Data.Objects
             End Get
         End Property
 
+        ''' <summary>The sale's attachments: the attachments tab reuses them, and the upload dialog finds the sale through them (its DPT import).</summary>
+        <NonPersistent>
+        Public ReadOnly Property Attachments As BelnorexAssociationCollection(Of Attachment)
+            Get
+                If fAttachments Is Nothing Then fAttachments = New BelnorexAssociationCollection(Of Attachment)(Session, Me, Attachment.Fields.LinkType = GetAttachmentType() And Attachment.Fields.LinkID = GetID())
+                Return fAttachments
+            End Get
+        End Property
+        Private fAttachments As BelnorexAssociationCollection(Of Attachment)
+
         <Association("Sale-CallPlans")>
         Public ReadOnly Property CallPlans As XPCollection(Of CallPlan)
             Get

@@ -174,6 +174,20 @@ Public Class VendorServiceTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub J28_AWorkbookDroppedOnASalesAttachmentsOffersTheDptImport()
+        RunSta(Sub()
+                   Dim f As BaseDetailForm = Nothing
+                   Dim grid = OpenSalePage(Of BelnorexGridAttachment)(73, "Attachments", "BelnorexGridAttachment", f)
+                   Using dlg As New frmUploadAttachment(grid.FileServer, Member(Of DevExpress.Xpo.XPCollection(Of Attachment))(grid, "fAttachmentCollection"), AttachmentType.Sale, 73, IO.File.OpenRead(DptWorkbook()), "DPT.xlsx", f)
+                       dlg.Show(f)
+                       Application.DoEvents()
+                       Assert.True(Member(Of DevExpress.XtraLayout.LayoutControlItem)(dlg, "lciImportDpt").Visible)
+                   End Using
+                   CloseAll()
+               End Sub)
+    End Sub
+
     Private Shared Function DptWorkbook() As String
         Dim d = New IO.DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
         Do Until IO.File.Exists(IO.Path.Combine(d.FullName, "tests", "Belnorex.Tests", "Jobs", "Issue12", "DPT.xlsx"))
