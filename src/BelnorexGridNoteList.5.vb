@@ -11,6 +11,10 @@ Partial Class BelnorexGridNoteList
     ''' </summary>
     Private Sub BindNoteDetails(note As Note)
         CurrentBoundNote = note
+        ' The reminder-for list is the users, loaded once (as the quick new-note dialog loads it).
+        If Not DesignMode AndAlso luReminderFor.Properties.DataSource Is Nothing AndAlso luReminderFor.Properties.NullText <> "loading..." Then
+            xUtils.LookupEditSetupProvider.SetupLookupEditAsync(Of User)(luReminderFor, Nothing, False, True)
+        End If
         Dim editors As BaseEdit() = {txtNote, txtReminderNote, dteReminderDue, chkDone, luReminderFor, chkInternal, chkInternalManagement, txtNoteDate, txtNoteBy}
         For Each editor In editors
             editor.DataBindings.Clear()

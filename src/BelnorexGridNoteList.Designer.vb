@@ -953,6 +953,7 @@ Partial Class BelnorexGridNoteList
         Me.colNoteDate.DisplayFormat.FormatString = "dd-MMM-yy HH:mm"
         Me.colNoteDate.DisplayFormat.FormatType = DevExpress.Utils.FormatType.Custom
         Me.colNoteDate.Name = "colNoteDate"
+        Me.colNoteDate.FieldName = "CreatedOn"
         Me.colNoteDate.OptionsColumn.AllowMerge = DevExpress.Utils.DefaultBoolean.[True]
         Me.colNoteDate.OptionsColumn.AllowMove = False
         Me.colNoteDate.OptionsColumn.AllowSort = DevExpress.Utils.DefaultBoolean.[False]
@@ -996,6 +997,7 @@ Partial Class BelnorexGridNoteList
         Me.colReminderDue.Caption = "Reminder due on"
         Me.colReminderDue.ColumnEdit = Me.colResponseDateDateEdit
         Me.colReminderDue.Name = "colReminderDue"
+        Me.colReminderDue.FieldName = "ReminderDue"
         Me.colReminderDue.OptionsColumn.AllowSort = DevExpress.Utils.DefaultBoolean.[False]
         Me.colReminderDue.OptionsColumn.FixedWidth = True
         Me.colReminderDue.OptionsColumn.ReadOnly = True
@@ -1011,6 +1013,7 @@ Partial Class BelnorexGridNoteList
         Me.colReminderNote.AppearanceCell.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Top
         Me.colReminderNote.Caption = "Reminder Note"
         Me.colReminderNote.Name = "colReminderNote"
+        Me.colReminderNote.FieldName = "ReminderAction"
         Me.colReminderNote.OptionsColumn.AllowSort = DevExpress.Utils.DefaultBoolean.[False]
         Me.colReminderNote.OptionsColumn.ReadOnly = True
         Me.colReminderNote.Visible = True
@@ -1039,6 +1042,7 @@ Partial Class BelnorexGridNoteList
         Me.colReminderFor.AppearanceCell.Options.UseForeColor = True
         Me.colReminderFor.Caption = "Reminder Assigned to"
         Me.colReminderFor.Name = "colReminderFor"
+        Me.colReminderFor.FieldName = "ReminderFor!"
         Me.colReminderFor.OptionsColumn.AllowSort = DevExpress.Utils.DefaultBoolean.[False]
         Me.colReminderFor.OptionsColumn.ReadOnly = True
         Me.colReminderFor.Visible = True

@@ -285,7 +285,12 @@ Namespace DevExpress.Xpo.Helpers
             Public Overrides Sub AddEventHandler(component As Object, value As [Delegate])
                 Dim npc = TryCast(component, INotifyPropertyChanged)
                 If npc Is Nothing OrElse value Is Nothing Then Return
-                Dim h As PropertyChangedEventHandler = Sub(sender, e) If String.IsNullOrEmpty(e.PropertyName) OrElse e.PropertyName = fMember Then value.DynamicInvoke(sender, EventArgs.Empty)
+                ' Mono's Binding keeps listening after it is removed from its control's DataBindings: a removed binding is told nothing.
+                Dim b = TryCast(value.Target, System.Windows.Forms.Binding)
+                Dim h As PropertyChangedEventHandler = Sub(sender, e)
+                                                           If b?.BindableComponent IsNot Nothing AndAlso Not b.BindableComponent.DataBindings.Cast(Of Object).Contains(b) Then Return
+                                                           If String.IsNullOrEmpty(e.PropertyName) OrElse e.PropertyName = fMember Then value.DynamicInvoke(sender, EventArgs.Empty)
+                                                       End Sub
                 SyncLock fHandlers
                     fHandlers(Tuple.Create(component, value)) = h
                 End SyncLock

@@ -57,7 +57,10 @@ Namespace DevExpress.XtraEditors
 
         Public Custom Event EditValueChanged As EventHandler
             AddHandler(value As EventHandler)
-                AddHandler Properties.EditValueChanged, value
+                ' Mono's Binding keeps this handler after it is removed from DataBindings: a removed binding writes back no more.
+                Dim b = TryCast(value.Target, System.Windows.Forms.Binding), h = value
+                If b IsNot Nothing Then h = Sub(s, e) If DataBindings.Cast(Of Object).Contains(b) Then value(s, e)
+                AddHandler Properties.EditValueChanged, h
             End AddHandler
             RemoveHandler(value As EventHandler)
                 RemoveHandler Properties.EditValueChanged, value
@@ -312,7 +315,7 @@ Namespace DevExpress.XtraEditors
 
         ''' <summary>Hooks a child control's input events to this editor's.</summary>
         Protected Sub ForwardEvents(c As Control)
-            AddHandler c.KeyDown, Sub(s, e) OnKeyDown(e)
+            If Not TypeOf c Is TextBoxMaskBox Then AddHandler c.KeyDown, Sub(s, e) OnKeyDown(e)
             AddHandler c.KeyUp, Sub(s, e) OnKeyUp(e)
             AddHandler c.KeyPress, Sub(s, e) OnKeyPress(e)
             AddHandler c.Click, Sub(s, e) OnClick(e)
@@ -351,6 +354,11 @@ Namespace DevExpress.XtraEditors
             If (keyData = Keys.Down OrElse keyData = (Keys.Alt Or Keys.Down)) AndAlso TypeOf OwnerEdit Is PopupBaseEdit Then Return True
             Return MyBase.IsInputKey(keyData)
         End Function
+        ''' <summary>The editor's key handlers come first; the box's own KeyDown subscribers see only a key they left unhandled.</summary>
+        Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+            OwnerEdit.SendKey(e)
+            If Not e.Handled Then MyBase.OnKeyDown(e)
+        End Sub
     End Class
 
     ''' <summary>A text editor hosting a TextBox; typed text becomes EditValue (parsed to the value's type).</summary>
@@ -434,7 +442,7 @@ Namespace DevExpress.XtraEditors
         End Sub
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
-            If e.KeyCode = Keys.Enter AndAlso fPending AndAlso Not Properties.ValidateOnEnterKey AndAlso fBox IsNot Nothing Then
+            If e.KeyCode = Keys.Enter AndAlso fPending AndAlso Not Properties.ValidateOnEnterKey AndAlso fBox IsNot Nothing AndAlso Not fBox.Multiline Then
                 ' Enter does not validate: the key handlers read the typed text as the value; it is committed after them unless they set one.
                 fPendingTimer?.Stop()
                 fPending = False

@@ -1043,6 +1043,11 @@ Namespace DevExpress.XtraGrid.Views.Base
             If fList IsNot Nothing OrElse fDirty Then RefreshData()
         End Sub
 
+        ''' <summary>The row's preview text when the find panel also searches it (a grid view's PreviewFieldName).</summary>
+        Protected Overridable Function FindPreviewText(row As Object) As String
+            Return ""
+        End Function
+
         Private Function RowFits(i As Integer, ev As ExpressionEvaluator, words As String(), searchCols As GridColumn()) As Boolean
             Dim row = fList(i)
             If fNewRow IsNot Nothing AndAlso row Is fNewRow Then Return False
@@ -1061,7 +1066,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                 Next
             End If
             If visible AndAlso words.Length > 0 Then
-                Dim texts = searchCols.Select(Function(c) FormatCellText(c, GetRowValue(row, i, c), i, GridControl.InvalidRowHandle)).ToArray()
+                Dim texts = searchCols.Select(Function(c) FormatCellText(c, GetRowValue(row, i, c), i, GridControl.InvalidRowHandle)).Concat({FindPreviewText(row)}).ToArray()
                 visible = words.All(Function(w) texts.Any(Function(t) t.IndexOf(w, StringComparison.CurrentCultureIgnoreCase) >= 0))
             End If
             Dim e As New RowFilterEventArgs(i, visible)

@@ -469,7 +469,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     fFooter.Height = If(bvi IsNot Nothing, bvi.FooterPanelHeight, If(FooterPanelHeight > 0, FooterPanelHeight, 22))
                 End If
                 fFooter.Invalidate()
-                fFindPanel.Visible = fFindPanelVisible OrElse OptionsFind.AlwaysVisible
+                fFindPanel.Visible = Not IsDetailView AndAlso (fFindPanelVisible OrElse OptionsFind.AlwaysVisible)
                 UpdatePanels()
             Finally
                 fSyncing = False
@@ -1578,6 +1578,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Return e.RelationName
         End Function
 
+        Protected Overrides Function FindPreviewText(row As Object) As String
+            If Not OptionsFind.SearchInPreview OrElse Not OptionsView.ShowPreview OrElse PreviewFieldName = "" Then Return ""
+            Return If(GetFieldValue(row, PreviewFieldName)?.ToString(), "")
+        End Function
+
         Public Function IsMasterRow(rowHandle As Integer) As Boolean
             If Not IsDataRow(rowHandle) OrElse Not OptionsDetail.EnableMasterViewMode Then Return False
             Dim n = GetRelationCount(rowHandle)
@@ -1699,6 +1704,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 OnRowRefresh(rowHandle)
                 Return
             End If
+            If Not IsMasterRow(rowHandle) Then Return
             Dim ex As New MasterRowCanBelnorexEventArgs(rowHandle, relationIndex)
             RaiseEvent MasterRowExpanding(Me, ex)
             If Not ex.Allow Then Return
