@@ -45,6 +45,24 @@ Friend Module DetailLayout
         CallByName(control, member, CallType.Let, value)
     End Sub
 
+    ''' <summary>
+    ''' Brings the notes page forward and the note into view in it (a reminder opened from the
+    ''' reminders monitor), once the record has loaded and the form has turned to its first page.
+    ''' </summary>
+    Sub ShowNote(form As xUi.BaseDetailForm, tabs As TabbedControlGroup, notes As Control, note As Data.Objects.Note)
+        If note Is Nothing OrElse tabs Is Nothing OrElse TypeOf notes Is Label Then Return
+        Dim wait As New Timer With {.Interval = 100, .Enabled = True}
+        AddHandler wait.Tick, Sub()
+                                  If Not form.IsDisposed AndAlso form.DetailItem Is Nothing Then Return
+                                  wait.Dispose()
+                                  If form.IsDisposed Then Return
+                                  For Each page As LayoutGroup In tabs.TabPages
+                                      If page.Items.OfType(Of LayoutControlItem).Any(Function(i) i.Control Is notes) Then tabs.SelectedTabPage = page
+                                  Next
+                                  DirectCast(notes, Object).MakeNoteVisible(note)
+                              End Sub
+    End Sub
+
     Function AddPage(tabs As TabbedControlGroup, caption As String, ParamArray items As Control()) As LayoutControlGroup
         Dim page = tabs.AddTabPage(caption)
         ' An editor's caption is its Tag; grids and views go in without one.

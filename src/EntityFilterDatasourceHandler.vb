@@ -56,7 +56,7 @@ Public Class EntityFilterDatasourceHandler
 																											 If Not ReminderCount = UserItem.Reminders Then
 																												 Dim difference = (ReminderCount - UserItem.Reminders)
 																												 If TreeList IsNot Nothing Then
-																													 TreeList.Invoke(Sub() UserItem.AddReminders(difference))
+																													 TreeList.Invoke(Sub() UserItem.AddReminders(ReminderCount - UserItem.Reminders))
 																												 End If
 																											 End If
 																										 End Sub
@@ -310,6 +310,7 @@ Public Class EntityFilterDatasourceHandler
 	Private Sub UserListChanged(sender As Object, e As ListChangedEventArgs)
 		If e.ListChangedType = ListChangedType.ItemAdded Then
 			AddUser(DirectCast(sender, BindingList(Of UserInfo))(e.NewIndex))
+			RefreshReminders({DirectCast(sender, BindingList(Of UserInfo))(e.NewIndex).ID})
 		End If
 	End Sub
 	Private ReadOnly Property Items As EntityFilterItems

@@ -14,8 +14,10 @@ Public Class EntityFilterItems
     Public ReadOnly Property Owner As EntityFilterItem
     Public Property Reminders As Integer
 
+    ''' <summary>Takes a count an entry reported; the owning entry shows the sum of its entries (and passes it up in turn).</summary>
     Public Sub AddReminders(count As Integer)
         Reminders += count
+        If Owner IsNot Nothing Then Owner.Reminders = Me.Sum(Function(i) i.Reminders)
     End Sub
 
     Protected Overrides Sub InsertItem(index As Integer, item As EntityFilterItem)

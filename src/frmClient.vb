@@ -82,4 +82,8 @@ Public Class frmClient
         SetMember(GridAttachment, "DetailItem", client)
     End Sub
 
+    Public Overrides Sub MakeNoteVisible(Note As Data.Objects.Note)
+        ShowNote(Me, LayoutControlTabGroup, GridNoteList, Note)
+    End Sub
+
 End Class

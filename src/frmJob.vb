@@ -59,4 +59,8 @@ Public Class frmJob
         SetMember(GridAttachment, "DetailItem", rec)
     End Sub
 
+    Public Overrides Sub MakeNoteVisible(Note As Data.Objects.Note)
+        ShowNote(Me, LayoutControlTabGroup, GridNoteList, Note)
+    End Sub
+
 End Class

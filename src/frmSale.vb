@@ -83,4 +83,8 @@ Public Class frmSale
         SetMember(GridAttachment, "DetailItem", rec)
     End Sub
 
+    Public Overrides Sub MakeNoteVisible(Note As Data.Objects.Note)
+        ShowNote(Me, LayoutControlTabGroup, GridNoteList, Note)
+    End Sub
+
 End Class
