@@ -185,6 +185,8 @@ Namespace DevExpress.XtraBars.Docking
             If fVisibility = DockVisibility.AutoHide Then ShowSliding()
             fFloat?.Show()
             MyBase.Show()
+            ' A panel sized while its layout was suspended lays its content out to the size it shows at.
+            PerformLayout()
         End Sub
 
         Public Shadows Sub Hide()
