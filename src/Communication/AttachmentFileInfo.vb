@@ -31,6 +31,8 @@ Namespace Communication
                                                           successAction?.Invoke()
                                                       Case FileTransferBase.FileTransferState.Failed, FileTransferBase.FileTransferState.Aborted
                                                           transfer.LocalStream.Close()
+                                                          ' No part-file stays in the cache to pass for the attachment.
+                                                          IO.File.Delete(Paths.DataPathsModule.GetLocalFilePath(Me))
                                                           failureAction?.Invoke()
                                                   End Select
                                               End Sub

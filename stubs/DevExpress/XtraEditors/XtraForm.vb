@@ -54,6 +54,17 @@ Namespace DevExpress.XtraEditors
 
         Protected Overridable Sub OnLookAndFeelChanged()
         End Sub
+
+        ' Hiding a modal dialog ends it; Mono then leaves the forms it disabled disabled (Windows enables them again).
+        Protected Overrides Sub OnVisibleChanged(e As EventArgs)
+            MyBase.OnVisibleChanged(e)
+            If Visible OrElse Not Modal Then Return
+            Dim forms = Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot Me).ToList()
+            If forms.Any(Function(f) f.Modal AndAlso f.Visible) Then Return
+            For Each f In forms
+                f.Enabled = True
+            Next
+        End Sub
     End Class
 
     Public Class XtraUserControl
