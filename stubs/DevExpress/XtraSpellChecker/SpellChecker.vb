@@ -81,6 +81,15 @@ Namespace DevExpress.XtraSpellChecker
         End Sub
 
         Public Property GrammarPath As String
+
+        ''' <summary>A list named without a folder and not in the working folder is read from the system's Hunspell lists (Debian's hunspell-en-au).</summary>
+        Public Overrides Sub Load()
+            If Not String.IsNullOrEmpty(DictionaryPath) AndAlso Not File.Exists(DictionaryPath) AndAlso Not Path.IsPathRooted(DictionaryPath) Then
+                Dim system = Path.Combine("/usr/share/hunspell", DictionaryPath)
+                If File.Exists(system) Then DictionaryPath = system
+            End If
+            MyBase.Load()
+        End Sub
     End Class
 
     Public Class SpellCheckerDictionaryCollection
