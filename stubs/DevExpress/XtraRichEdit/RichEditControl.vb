@@ -144,13 +144,45 @@ Namespace DevExpress.XtraRichEdit.API.Native
 
         Public Property RtfText As String
             Get
-                Return fBox.Rtf
+                Dim a = Alignments()
+                If a.All(Function(x) x = HorizontalAlignment.Left) Then Return fBox.Rtf
+                Dim rtf = fBox.Rtf
+                Return rtf.Substring(0, rtf.LastIndexOf("}"c)) & "{\*\bnxalign " & String.Concat(a.Select(Function(x) "lrc"(x))) & "}}"
             End Get
             Set(value As String)
                 fBox.Rtf = value
+                ApplyAlignments(0, ReadAlignments(value))
                 Reset()
             End Set
         End Property
+
+        ' Mono's RichTextBox writes no paragraph alignment into its RTF and keeps none of pasted RTF: the stand-in carries it in a group readers skip.
+        Private Function Alignments() As List(Of HorizontalAlignment)
+            Dim result As New List(Of HorizontalAlignment), pos = 0, caret = fBox.SelectionStart, sel = fBox.SelectionLength
+            For Each line In fBox.Text.Split(ChrW(10))
+                fBox.Select(pos, 0)
+                result.Add(fBox.SelectionAlignment)
+                pos += line.Length + 1
+            Next
+            fBox.Select(caret, sel)
+            Return result
+        End Function
+
+        Private Shared Function ReadAlignments(rtf As String) As List(Of HorizontalAlignment)
+            Dim m = System.Text.RegularExpressions.Regex.Match(If(rtf, ""), "\{\\\*\\bnxalign ([lrc]*)\}")
+            Return m.Groups(1).Value.Select(Function(c) CType("lrc".IndexOf(c), HorizontalAlignment)).ToList()
+        End Function
+
+        Private Sub ApplyAlignments(firstParagraph As Integer, aligns As IList(Of HorizontalAlignment))
+            Dim lines = fBox.Text.Split(ChrW(10)), pos = 0
+            For i = 0 To lines.Length - 1
+                If i >= firstParagraph AndAlso i - firstParagraph < aligns.Count Then
+                    fBox.Select(pos, lines(i).Length)
+                    fBox.SelectionAlignment = aligns(i - firstParagraph)
+                End If
+                pos += lines(i).Length + 1
+            Next
+        End Sub
 
         Public ReadOnly Property Length As Integer
             Get
@@ -208,16 +240,19 @@ Namespace DevExpress.XtraRichEdit.API.Native
         Public Function AppendRtfText(rtf As String) As DocumentRange
             If Length > 0 AndAlso Not fBox.Text.EndsWith(vbLf) Then AppendText(vbLf)
             Dim start = Length
+            Dim first = fBox.Text.Count(Function(c) c = ChrW(10))
             fBox.Select(start, 0)
             fBox.SelectedRtf = rtf
             Relayout()
+            ApplyAlignments(first, ReadAlignments(rtf))
             Return New DocumentRange(start, Length - start)
         End Function
 
         ''' <summary>Reloads the text so every line is laid out again after formatted text was inserted.</summary>
         Private Sub Relayout()
-            Dim caret = fBox.SelectionStart, len = fBox.TextLength
+            Dim caret = fBox.SelectionStart, len = fBox.TextLength, a = Alignments()
             fBox.Rtf = fBox.Rtf
+            ApplyAlignments(0, a)
             If fBox.TextLength > len Then
                 fBox.Select(len, fBox.TextLength - len)
                 fBox.SelectedText = String.Empty
