@@ -354,10 +354,9 @@ Namespace DevExpress.XtraEditors
             If (keyData = Keys.Down OrElse keyData = (Keys.Alt Or Keys.Down)) AndAlso TypeOf OwnerEdit Is PopupBaseEdit Then Return True
             Return MyBase.IsInputKey(keyData)
         End Function
-        ''' <summary>The editor's key handlers come first; the box's own KeyDown subscribers see only a key they left unhandled.</summary>
+        ''' <summary>A key pressed in the box is the editor's KeyDown (raised once, not again as the box's own).</summary>
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
             OwnerEdit.SendKey(e)
-            If Not e.Handled Then MyBase.OnKeyDown(e)
         End Sub
     End Class
 

@@ -1739,7 +1739,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim cv = TryCast(v, ColumnView)
             If cv Is Nothing Then Return 150
             Dim gv = TryCast(v, GridView)
-            Dim h = If(gv Is Nothing OrElse gv.OptionsView.ShowColumnHeaders, 26, 2) + Math.Max(cv.RowCount, 1) * 22 + If(gv IsNot Nothing AndAlso gv.OptionsView.ShowFooter, 24, 0) + 4
+            Dim h = If(gv Is Nothing OrElse gv.OptionsView.ShowColumnHeaders, 26, 2) + Math.Max(cv.RowCount, 1) * If(gv Is Nothing, 22, gv.BaseRowHeight() + gv.PreviewHeight()) + If(gv IsNot Nothing AndAlso gv.OptionsView.ShowFooter, 24, 0) + 4
             If gv IsNot Nothing Then h += gv.fExpandedMasters.Values.Sum(Function(d) DetailHeight(d))
             Return Math.Max(40, Math.Min(h, 400))
         End Function
