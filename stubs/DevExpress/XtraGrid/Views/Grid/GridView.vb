@@ -474,7 +474,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     fFooter.Height = If(bvi IsNot Nothing, bvi.FooterPanelHeight, If(FooterPanelHeight > 0, FooterPanelHeight, 22))
                 End If
                 fFooter.Invalidate()
-                fFindPanel.Visible = fFindPanelVisible OrElse OptionsFind.AlwaysVisible
+                fFindPanel.Visible = Not IsDetailView AndAlso (fFindPanelVisible OrElse OptionsFind.AlwaysVisible)
                 UpdatePanels()
             Finally
                 fSyncing = False
@@ -1593,6 +1593,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Return e.RelationName
         End Function
 
+        Protected Overrides Function FindPreviewText(row As Object) As String
+            If Not OptionsFind.SearchInPreview OrElse Not OptionsView.ShowPreview OrElse PreviewFieldName = "" Then Return ""
+            Return If(GetFieldValue(row, PreviewFieldName)?.ToString(), "")
+        End Function
+
         Public Function IsMasterRow(rowHandle As Integer) As Boolean
             If Not IsDataRow(rowHandle) OrElse Not OptionsDetail.EnableMasterViewMode Then Return False
             Dim n = GetRelationCount(rowHandle)
@@ -1714,6 +1719,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 OnRowRefresh(rowHandle)
                 Return
             End If
+            If Not IsMasterRow(rowHandle) Then Return
             Dim ex As New MasterRowCanBelnorexEventArgs(rowHandle, relationIndex)
             RaiseEvent MasterRowExpanding(Me, ex)
             If Not ex.Allow Then Return
@@ -1748,7 +1754,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim cv = TryCast(v, ColumnView)
             If cv Is Nothing Then Return 150
             Dim gv = TryCast(v, GridView)
-            Dim h = If(gv Is Nothing OrElse gv.OptionsView.ShowColumnHeaders, 26, 2) + Math.Max(cv.RowCount, 1) * 22 + If(gv IsNot Nothing AndAlso gv.OptionsView.ShowFooter, 24, 0) + 4
+            Dim h = If(gv Is Nothing OrElse gv.OptionsView.ShowColumnHeaders, 26, 2) + Math.Max(cv.RowCount, 1) * If(gv Is Nothing, 22, gv.BaseRowHeight() + gv.PreviewHeight()) + If(gv IsNot Nothing AndAlso gv.OptionsView.ShowFooter, 24, 0) + 4
             If gv IsNot Nothing Then h += gv.fExpandedMasters.Values.Sum(Function(d) DetailHeight(d))
             Return Math.Max(40, Math.Min(h, 400))
         End Function
