@@ -24,6 +24,7 @@ Public Class frmTBSPTLinks
         InitializeComponent()
 
         Me._client = Client
+        headEntity = Client.ParentEntity
 
     End Sub
 

@@ -68,6 +68,10 @@ Namespace Data.Objects
             End Get
         End Property
 
+        Public Overrides Function ToString() As String
+            Return ToolName
+        End Function
+
         Public Shadows Class FieldsClass
             Inherits BaseObjectWithID.FieldsClass
             Public Sub New()

@@ -61,6 +61,10 @@ Namespace Data.Objects
             BMSTBSPT = 1
         End Enum
 
+        Public Overrides Function ToString() As String
+            Return Title
+        End Function
+
         Public Shadows Class FieldsClass
             Inherits BaseObjectWithID.FieldsClass
             Public Sub New()

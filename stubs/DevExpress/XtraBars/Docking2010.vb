@@ -39,7 +39,17 @@ Namespace DevExpress.XtraBars.Docking2010
         Public Property Caption As String
         Public Property Checked As Boolean
         Public Property Visible As Boolean = True
-        Public Property Enabled As Boolean = True
+        Friend View As Control
+        Private fEnabled As Boolean = True
+        Public Property Enabled As Boolean
+            Get
+                Return fEnabled
+            End Get
+            Set(value As Boolean)
+                fEnabled = value
+                If View IsNot Nothing Then View.Enabled = value
+            End Set
+        End Property
         Public Property Style As ButtonStyle
         Public Property ToolTip As String
         Public Property Tag As Object
@@ -112,10 +122,13 @@ Namespace DevExpress.XtraBars.Docking2010
     Public Class ButtonCollection
         Inherits List(Of Object)
         Friend Owner As WindowsUIButtonPanel
-        Public Overloads Sub AddRange(buttons As IEnumerable)
-            For Each b In buttons
-                Add(b)
-            Next
+        Default Public Overloads ReadOnly Property Item(caption As String) As WindowsUIButton
+            Get
+                Return OfType(Of WindowsUIButton)().FirstOrDefault(Function(b) b.Caption = caption)
+            End Get
+        End Property
+        Public Shadows Sub AddRange(buttons As IEnumerable(Of Object))
+            MyBase.AddRange(buttons)
             Owner?.RebuildButtons()
         End Sub
     End Class
@@ -165,6 +178,7 @@ Namespace DevExpress.XtraBars.Docking2010
                 c.Image = img
                 c.TextImageRelation = TextImageRelation.ImageAboveText
                 c.Enabled = p.Enabled
+                p.View = c
                 c.AutoSize = True
                 Dim btn = b
                 AddHandler c.Click, Sub()

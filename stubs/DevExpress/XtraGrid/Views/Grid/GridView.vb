@@ -431,6 +431,19 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Return t Is GetType(Boolean) OrElse t Is GetType(Boolean?)
         End Function
 
+        ''' <summary>A check cell's state: its check editor's ValueChecked/ValueUnchecked, else a Boolean.</summary>
+        Private Function IsChecked(c As GridColumn, v As Object) As Boolean
+            Dim ri = TryCast(c.ColumnEdit, DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit)
+            If ri IsNot Nothing Then Return ri.GetCheckState(v) = CheckState.Checked
+            Return TypeOf v Is Boolean AndAlso CBool(v)
+        End Function
+
+        Private Function ToggledValue(c As GridColumn, v As Object) As Object
+            Dim ri = TryCast(c.ColumnEdit, DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit)
+            If ri IsNot Nothing Then Return ri.GetValue(If(IsChecked(c, v), CheckState.Unchecked, CheckState.Checked))
+            Return Not IsChecked(c, v)
+        End Function
+
         Private Function IsMasterView() As Boolean
             Return OptionsDetail.EnableMasterViewMode AndAlso (HasMasterRowHandlers() OrElse (GridControl IsNot Nothing AndAlso GridControl.LevelTree.Nodes.Count > 0 AndAlso ParentView Is Nothing))
         End Function
@@ -821,10 +834,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 Return If(TypeOf dc Is DataGridViewCheckBoxColumn, CObj(False), "")
             End If
             If IsGroupRow(h) Then Return If(TypeOf dc Is DataGridViewCheckBoxColumn, CObj(False), "")
-            If TypeOf dc Is DataGridViewCheckBoxColumn Then
-                Dim v = GetRowCellValue(h, c)
-                Return If(TypeOf v Is Boolean, v, False)
-            End If
+            If TypeOf dc Is DataGridViewCheckBoxColumn Then Return IsChecked(c, GetRowCellValue(h, c))
             Return GetRowCellDisplayText(h, c)
         End Function
 
@@ -1311,8 +1321,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 If col IsNot Nothing AndAlso IsCheckColumn(col) AndAlso CanEditCell(h, col) Then
                     If RaiseShowingEditor() Then
                         If Not NewRowPending Then AddNewRow()
-                        Dim v = GetRowCellValue(h, col)
-                        SetRowCellValue(h, col, Not (TypeOf v Is Boolean AndAlso CBool(v)))
+                        SetRowCellValue(h, col, ToggledValue(col, GetRowCellValue(h, col)))
                     End If
                 Else
                     ShowEditor()
@@ -1347,8 +1356,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 If e.Button = MouseButtons.Left AndAlso Not cellArgs.Handled AndAlso Not rowArgs.Handled Then
                     If IsCheckColumn(col) AndAlso CanEditCell(h, col) Then
                         If RaiseShowingEditor() Then
-                            Dim v = GetRowCellValue(h, col)
-                            SetRowCellValue(h, col, Not (TypeOf v Is Boolean AndAlso CBool(v)))
+                            SetRowCellValue(h, col, ToggledValue(col, GetRowCellValue(h, col)))
                         End If
                     ElseIf Not (OptionsSelection.MultiSelect AndAlso (Control.ModifierKeys And (Keys.Control Or Keys.Shift)) <> 0) Then
                         ShowEditor()
