@@ -10,6 +10,7 @@ Public Class frmSale
     Friend ClientView As Control
     Friend WithEvents txtClientReference As TextEdit
     Friend WithEvents dteSaleDate As DateEdit
+    Friend WithEvents btnTBSPTOrder As ButtonEdit
     Friend GridVendorService As Control
     Friend GridQualification As Control
     Friend GridCallPlan As Control
@@ -31,6 +32,8 @@ Public Class frmSale
         ClientView.Height = 110
         txtClientReference = New TextEdit With {.Name = "txtClientReference", .Tag = "Client Reference"}
         dteSaleDate = New DateEdit With {.Name = "dteSaleDate", .Tag = "Sale Date"}
+        btnTBSPTOrder = New ButtonEdit With {.Name = "btnTBSPTOrder", .Tag = "TBSPT Site"}
+        btnTBSPTOrder.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.DisableTextEditor
         GridVendorService = NewControl("BelnorexGridVendorService")
         GridQualification = NewControl("BelnorexGridVendorServiceQualification")
         GridCallPlan = NewControl("BelnorexGridCallPlan")
@@ -46,7 +49,7 @@ Public Class frmSale
         CommitChangesOnSave = True
         Dim layout = CreateLayout(Me, New Size(960, 520))
         Dim tabs = AddTabs(layout)
-        AddPage(tabs, "Sale", ClientView, txtClientReference, dteSaleDate)
+        AddPage(tabs, "Sale", ClientView, txtClientReference, dteSaleDate, btnTBSPTOrder)
         AddPage(tabs, "Services", GridVendorService)
         AddPage(tabs, "Qualifications", GridQualification)
         AddPage(tabs, "Call Plans", GridCallPlan)
@@ -68,6 +71,7 @@ Public Class frmSale
     Protected Overrides Sub BindControls()
         Bind(txtClientReference, Sale.Fields.ClientReference)
         Bind(dteSaleDate, Sale.Fields.SaleDate)
+        Bind(btnTBSPTOrder, Sale.Fields.TBSPTSite)
         Dim rec = TryCast(DetailItem, Sale)
         If rec Is Nothing Then Return
         SetMember(ClientView, "Client", rec.Client)
@@ -81,6 +85,13 @@ Public Class frmSale
         SetMember(GridItemValue, "Collection", rec.ItemValues)
         SetMember(GridNoteList, "Collection", rec.Notes)
         SetMember(GridAttachment, "DetailItem", rec)
+    End Sub
+
+    ''' <summary>Links the sale to a site of a pricing-tool order (frmTBSPTFind).</summary>
+    Private Sub btnTBSPTOrder_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles btnTBSPTOrder.ButtonClick
+        Using f As New frmTBSPTFind(DefaultFormHandler.Handler.GetTBSPTServer(), DirectCast(DetailItem, Sale))
+            f.ShowDialog(Me)
+        End Using
     End Sub
 
 End Class

@@ -16,7 +16,7 @@ Public Class frmTBSPTFind
     Sub New(tbsptserver As IBmsClientTbspt, ByRef Sale As Sale)
         InitializeComponent()
         Me.Sale = Sale
-        TBSPTServer = tbsptserver
+        Me.TBSPTServer = tbsptserver
         ' No ValueMember is set, so EditValue holds the link object itself. LoadOrders and the
         ' site handlers TryCast it back to EntityTBSPTLink.
         luTBSPT.Properties.DataSource = Sale.Client.TBSPTLinks

@@ -1196,6 +1196,14 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Friend Sub OnDgvMouseUp(e As MouseEventArgs)
             Dim gp = ToGridPoint(e.Location)
             RaiseMouse(1, New MouseEventArgs(e.Button, e.Clicks, gp.X, gp.Y, e.Delta))
+            ' The expand button sits in the row header, whose clicks Mono's DataGridView reports as no cell click.
+            Dim ht = fDgv.HitTest(e.X, e.Y)
+            If e.Button = MouseButtons.Left AndAlso e.X < 16 AndAlso ht.Type = DataGridViewHitTestType.RowHeader Then
+                Dim h = HandleAt(ht.RowIndex)
+                If IsDataRow(h) AndAlso IsMasterRow(h) Then
+                    If GetMasterRowExpanded(h) Then CollapseMasterRow(h) Else BelnorexMasterRow(h)
+                End If
+            End If
             If e.Button <> MouseButtons.Right Then Return
             Dim hi = CalcHitInfoDgv(e.Location)
             hi.HitPoint = gp
@@ -1332,9 +1340,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If IsGroupRow(h) AndAlso e.Button = MouseButtons.Left Then
                 Dim hi = CalcHitInfoDgv(fDgv.PointToClient(Control.MousePosition))
                 If hi.HitTest = GridHitTest.RowGroupButton Then SetRowExpanded(h, Not GetRowExpanded(h))
-            End If
-            If e.ColumnIndex < 0 AndAlso IsDataRow(h) AndAlso e.Button = MouseButtons.Left AndAlso IsMasterRow(h) AndAlso e.X < 16 Then
-                If GetMasterRowExpanded(h) Then CollapseMasterRow(h) Else BelnorexMasterRow(h)
             End If
             If fCheckColumn IsNot Nothing AndAlso e.ColumnIndex = fCheckColumn.Index AndAlso e.Button = MouseButtons.Left Then
                 If IsGroupRow(h) Then
