@@ -248,6 +248,14 @@ Public Class frmTBSPTLinks
 
 
     Private Sub WizardControl1_SelectedPageChanging(sender As Object, e As DevExpress.XtraWizard.WizardPageChangingEventArgs) Handles WizardControl1.SelectedPageChanging
-
+        If e.Page IsNot pageComplete Then Exit Sub
+        ' The confirmation names the client, the tool and the customer chosen on the earlier pages.
+        lblBMSTradingName.Text = _client.TradingName
+        lblToolName.Text = TryCast(lstAvailable.SelectedItem, QuoteTool)?.Title
+        lblExistingCustomerTradingName.Text = TryCast(gvView.GetFocusedRow, Tbspt.Client)?.TradingName
+        lblSiteTradingName.Text = headEntity?.TradingName
+        lblNewCustomer.Visible = optNew.Checked
+        lblExistingCustomer.Visible = optSelect.Checked : lblExistingCustomerTradingName.Visible = optSelect.Checked
+        lblSite.Visible = chkIsSite.Checked : lblSiteTradingName.Visible = chkIsSite.Checked
     End Sub
 End Class

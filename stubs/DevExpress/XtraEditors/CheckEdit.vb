@@ -87,22 +87,23 @@ Namespace DevExpress.XtraEditors
             Dim st = CheckState
             If st <> fLastState Then
                 fLastState = st
+                ' Checking one editor of a radio group, by a click or in code, clears the others.
+                If Properties.RadioGroupIndex >= 0 AndAlso st = CheckState.Checked AndAlso Parent IsNot Nothing Then
+                    For Each c In Parent.Controls.OfType(Of BaseCheckEdit)()
+                        If c IsNot Me AndAlso c.Properties.RadioGroupIndex = Properties.RadioGroupIndex Then c.Checked = False
+                    Next
+                End If
                 Properties.RaiseCheckedChanged(EventArgs.Empty)
                 Properties.RaiseCheckStateChanged(EventArgs.Empty)
             End If
         End Sub
 
-        ''' <summary>Toggles the check (unless read-only); in a radio group the others are cleared.</summary>
+        ''' <summary>Toggles the check (unless read-only); a checked radio-group editor stays checked.</summary>
         Public Sub Toggle()
             If Properties.ReadOnly OrElse Not Enabled Then Return
             Dim nextState = If(CheckState = CheckState.Checked, If(Properties.AllowGrayed, CheckState.Indeterminate, CheckState.Unchecked), CheckState.Checked)
             If Properties.RadioGroupIndex >= 0 AndAlso CheckState = CheckState.Checked Then Return
             SetEditValue(Properties.GetValue(nextState), True)
-            If Properties.RadioGroupIndex >= 0 AndAlso Checked AndAlso Parent IsNot Nothing Then
-                For Each c In Parent.Controls.OfType(Of BaseCheckEdit)()
-                    If c IsNot Me AndAlso c.Properties.RadioGroupIndex = Properties.RadioGroupIndex Then c.Checked = False
-                Next
-            End If
         End Sub
 
         Protected Overrides Sub OnMouseClick(e As MouseEventArgs)

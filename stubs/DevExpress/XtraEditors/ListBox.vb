@@ -139,6 +139,9 @@ Namespace DevExpress.XtraEditors
             End Get
             Set(value As Object)
                 If DataSource Is value Then Return
+                If fBound IsNot Nothing Then RemoveHandler fBound.ListChanged, AddressOf BoundListChanged
+                fBound = TryCast(value, System.ComponentModel.IBindingList)
+                If fBound IsNot Nothing Then AddHandler fBound.ListChanged, AddressOf BoundListChanged
                 fFullSource = Nothing
                 fList.DataSource = value
                 If value Is Nothing Then
@@ -148,6 +151,19 @@ Namespace DevExpress.XtraEditors
                 OnDataSourceChanged(EventArgs.Empty)
             End Set
         End Property
+
+        Private fBound As System.ComponentModel.IBindingList
+        Private fDrawLater As Boolean
+
+        ''' <summary>Mono's list box repaints at once when its bound list changes; a DevExpress list repaints later, after the caller has finished the new item, so DrawItem waits until then.</summary>
+        Private Sub BoundListChanged(sender As Object, e As System.ComponentModel.ListChangedEventArgs)
+            If fDrawLater OrElse Not IsHandleCreated Then Return
+            fDrawLater = True
+            BeginInvoke(Sub()
+                            fDrawLater = False
+                            fList.Invalidate()
+                        End Sub)
+        End Sub
 
         Protected Overridable Sub OnDataSourceChanged(e As EventArgs)
             RaiseEvent DataSourceChanged(Me, e)
@@ -348,7 +364,7 @@ Namespace DevExpress.XtraEditors
             Dim item = fList.Items(e.Index)
             Using cache As New DevExpress.Utils.Drawing.GraphicsCache(e.Graphics)
                 Dim de As New ListBoxDrawItemEventArgs(cache, a, e.Bounds, item, e.Index, e.State)
-                RaiseEvent DrawItem(Me, de)
+                If Not fDrawLater Then RaiseEvent DrawItem(Me, de)
                 If de.Handled Then Return
                 Dim back = If(selected, SystemColors.Highlight, If(a.GetBackColor().IsEmpty, fList.BackColor, a.GetBackColor()))
                 Dim fore = If(selected, SystemColors.HighlightText, If(a.ForeColor.IsEmpty, fList.ForeColor, a.ForeColor))

@@ -1,0 +1,142 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports Belnorex.Communication
+Imports Belnorex.Communication.Services
+Imports Belnorex.Data
+Imports Belnorex.Data.Objects
+Imports Belnorex.xUi
+Imports DevExpress.XtraEditors
+
+''' <summary>Issue 12: the pricing tool (TBSPT) reached from the client and sale forms, against a copy of the pricing-tool server's data file.</summary>
+Public Class PricingToolTests
+    Inherits DataTestBase
+
+    ''' <summary>The program's handler with the pricing-tool server over this test's copy of its data file.</summary>
+    Private Class TestHandler
+        Inherits FormHandler
+        Public Server As IBmsClientTbspt
+        Public Overrides Function GetTBSPTServer() As IBmsClientTbspt
+            Return Server
+        End Function
+    End Class
+
+    Private ReadOnly Handler As New TestHandler
+
+    Public Sub New()
+        DataModule.SignIn("admin")
+        CommunicationModule.Connect(DataModule.CurrentUserId, "admin", "Alex Admin")
+        Dim file = Path.Combine(Folder, "tbspt.xml")
+        IO.File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "tbspt.xml"), file)
+        Handler.Server = New BmsClientTbspt(file)
+        DefaultFormHandler.RegisterHandler(Handler)
+    End Sub
+
+    Private Shared Sub WaitFor(condition As Func(Of Boolean))
+        Dim until = Date.Now.AddSeconds(10)
+        Do Until condition() OrElse Date.Now > until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        Assert.True(condition(), "timed out")
+    End Sub
+
+    Private Shared Function Member(Of T)(owner As Object, name As String) As T
+        Return DirectCast(owner.GetType.GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(owner), T)
+    End Function
+
+    ''' <summary>Clicks the visible button with this text, as a user does.</summary>
+    Private Shared Sub Click(parent As Control, text As String)
+        DirectCast(AllControls(parent).First(Function(b) TypeOf b Is IButtonControl AndAlso b.Text = text AndAlso b.Visible), IButtonControl).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function AllControls(parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
+
+    Private Function OpenDetail(Of T As BaseObject)(id As Integer) As BaseDetailForm
+        Dim f = DirectCast(Handler.OpenDetailForm(Of T)(id), BaseDetailForm)
+        WaitFor(Function() f.DetailItem IsNot Nothing)
+        Return f
+    End Function
+
+    Private Sub CloseAll()
+        For Each f In Handler.OpenForms.ToList
+            If TypeOf f Is IDetailForm Then DirectCast(f, IDetailForm).IgnoreChangesOnClose = True
+            f.Close()
+            f.Dispose()
+        Next
+        CommunicationModule.CurrentBmsClient.Disconnect()
+    End Sub
+
+    Private Shared Sub LinkSummitBuilders()
+        Using s = DataModule.CreateSession()
+            Dim link As New EntityTBSPTLink(s) With {.Entity = s.GetObjectByKey(Of Entity)(43), .Tool = s.GetObjectByKey(Of QuoteTool)(15), .CustomerId = 5002}
+            s.CommitChanges()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J37_ASaleIsLinkedToTheSiteOfAPricingToolOrder()
+        RunSta(Sub()
+                   Dim f = OpenDetail(Of Sale)(73)
+                   WhenShown(Of frmTBSPTFind)(Sub(d)
+                                                  Dim orders = Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(d, "rgrdvOrder")
+                                                  Assert.Equal({"Cafe phone system", "Two business lines"}, Enumerable.Range(0, orders.DataRowCount).Select(Function(i) DirectCast(orders.GetRow(i), Tbspt.Order).OrderTitle))
+                                                  orders.BelnorexMasterRow(0)
+                                                  Dim sites = DirectCast(orders.GetDetailView(0, 0), DevExpress.XtraGrid.Views.Grid.GridView)
+                                                  sites.GridControl.FocusedView = sites
+                                                  sites.FocusedRowHandle = 1
+                                                  sites.FocusedColumn = sites.Columns(0)
+                                                  sites.ShowEditor()
+                                                  Dim btn = DirectCast(sites.ActiveEditor, ButtonEdit)
+                                                  btn.PerformClick(btn.Properties.Buttons(0))
+                                              End Sub)
+                   Dim edit = FindControl(Of ButtonEdit)(f, "btnTBSPTOrder")
+                   edit.PerformClick(edit.Properties.Buttons(0))
+                   Dim sale = DirectCast(f.DetailItem, Sale)
+                   Assert.Equal(2002, sale.TBSPTSite)
+                   Assert.Equal(52, sale.TBSPTClientLink.ID)
+                   CloseAll()
+               End Sub)
+    End Sub
+
+    ''' <summary>Runs the link wizard of the client form's TBSPT editor: Add, the first offered tool, the option, Finish and OK.</summary>
+    Private Sub LinkThroughTheWizard(client As Integer, chooseOption As Action(Of frmTBSPTLinks))
+        Dim f = OpenDetail(Of Entity)(client)
+        Dim failure As Exception = Nothing
+        WhenShown(Of frmTBSPTLinks)(Sub(d)
+                                        Try
+                                            Click(d, "Add")
+                                            Click(d, "Next >")
+                                            Click(d, "Next >")
+                                            chooseOption(d)
+                                            Click(d, "Next >")
+                                            Click(d, "Finish")
+                                            Click(d, "OK")
+                                        Catch ex As Exception
+                                            failure = ex
+                                            d.Close()
+                                        End Try
+                                    End Sub)
+        Dim edit = FindControl(Of TBSPTLinkEdit)(f, "xUi.TBSPTLinkEdit")
+        edit.PerformClick(edit.Properties.Buttons.Cast(Of Controls.EditorButton).Single(Function(b) b.Caption = "View TBSPT Links"))
+        If failure IsNot Nothing Then Throw New Exception("link wizard", failure)
+    End Sub
+
+    <Fact>
+    Public Sub J38_ASiteIsLinkedToItsHeadClientsPricingToolCustomer()
+        LinkSummitBuilders()
+        RunSta(Sub()
+                   LinkThroughTheWizard(44, Sub(d) Member(Of CheckEdit)(d, "chkIsSite").Checked = True)
+                   CloseAll()
+               End Sub)
+        Using s = DataModule.CreateSession()
+            Dim link = s.GetObjectByKey(Of Entity)(44).TBSPTLinks.Cast(Of EntityTBSPTLink).Single()
+            Assert.Equal(15, link.Tool.ID)
+            Assert.Equal(5002, link.CustomerId)
+            Assert.True(link.IsSite)
+        End Using
+    End Sub
+End Class
