@@ -143,6 +143,9 @@ Namespace DevExpress.XtraEditors
                 fBound = TryCast(value, System.ComponentModel.IBindingList)
                 If fBound IsNot Nothing Then AddHandler fBound.ListChanged, AddressOf BoundListChanged
                 fFullSource = Nothing
+                ' Empty entries show blank (the framework's list box refuses Nothing items).
+                Dim rows = TryCast(value, IList)
+                If rows IsNot Nothing AndAlso rows.Contains(Nothing) Then value = rows.Cast(Of Object).Select(Function(x) If(x, String.Empty)).ToList()
                 fList.DataSource = value
                 If value Is Nothing Then
                     fList.Items.Clear()
@@ -347,6 +350,8 @@ Namespace DevExpress.XtraEditors
         End Sub
 
         Public Overrides Sub Refresh()
+            ' A list without change notifications shows items added to it since it was bound.
+            If fList.DataSource IsNot Nothing AndAlso Not TypeOf fList.DataSource Is ComponentModel.IBindingList AndAlso fList.BindingContext IsNot Nothing Then TryCast(fList.BindingContext(fList.DataSource), CurrencyManager)?.Refresh()
             fList.Refresh()
             MyBase.Refresh()
         End Sub
@@ -431,7 +436,17 @@ Namespace DevExpress.XtraEditors
         Public Sub New()
             AddHandler Clb.ItemCheck, AddressOf List_ItemCheck
             AddHandler CheckItems.CollectionChanged, Sub() SyncItems()
+            ' A click on an item's check box ticks it at once (the list box alone first selects it).
+            AddHandler Clb.MouseDown, Sub(s, e)
+                                          Dim i = Clb.IndexFromPoint(e.Location)
+                                          If Not CheckOnClick AndAlso e.Button = MouseButtons.Left AndAlso e.X < 16 AndAlso i >= 0 AndAlso i <> fLastSelected Then Clb.SetItemChecked(i, Not Clb.GetItemChecked(i))
+                                      End Sub
+            AddHandler Clb.MouseUp, Sub() fLastSelected = Clb.SelectedIndex
+            AddHandler Clb.KeyUp, Sub() fLastSelected = Clb.SelectedIndex
+            AddHandler Clb.SelectedIndexChanged, Sub() If Clb.SelectedIndex < 0 Then fLastSelected = -1
         End Sub
+
+        Private fLastSelected As Integer = -1
 
         Protected Overrides Function CreateList() As ListBox
             Return New CheckedListBox
