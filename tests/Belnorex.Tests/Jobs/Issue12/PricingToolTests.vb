@@ -139,4 +139,42 @@ Public Class PricingToolTests
             Assert.True(link.IsSite)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub J39_TheToolsValueKeptInTheSyncIsSavedToTheClient()
+        RunSta(Sub()
+                   Dim f = OpenDetail(Of Entity)(42)
+                   WhenShown(Of frmTBSPTSync)(Sub(d)
+                                                  Dim view = Member(Of DevExpress.XtraGrid.Views.BandedGrid.BandedGridView)(d, "gvData")
+                                                  Assert.Equal("Address", DirectCast(view.GetRow(0), Tbspt.ClientField).FieldTitle)
+                                                  view.SetRowCellValue(0, Member(Of DevExpress.XtraGrid.Columns.GridColumn)(d, "colTBSPTSelect"), 1)
+                                                  WhenShown(Of XtraMessageBoxForm)(Sub(m) m.DialogResult = DialogResult.OK)
+                                                  Click(d, "OK")
+                                              End Sub)
+                   Dim edit = FindControl(Of TBSPTLinkEdit)(f, "xUi.TBSPTLinkEdit")
+                   edit.PerformClick(edit.Properties.Buttons.Cast(Of Controls.EditorButton).Single(Function(b) b.Caption = "Update TBSPT Tools"))
+                   CloseAll()
+               End Sub)
+        Using s = DataModule.CreateSession()
+            Assert.Equal("5 Spring Street", s.GetObjectByKey(Of Entity)(42).Street)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TbsptFieldsOfASiteLinkAreComparedWithItsHeadClient()
+        LinkSummitBuilders()
+        RunSta(Sub()
+                   Using s = DataModule.CreateSession()
+                       Dim link As New EntityTBSPTLink(s) With {.Entity = s.GetObjectByKey(Of Entity)(44), .Tool = s.GetObjectByKey(Of QuoteTool)(15), .CustomerId = 5002, .IsSite = True}
+                       Dim asked = False
+                       WhenShown(Of frmTBSPTSync)(Sub(d)
+                                                      asked = True
+                                                      d.DialogResult = DialogResult.Cancel
+                                                  End Sub)
+                       Assert.False(frmTBSPTSync.PerformSync(Nothing, link))
+                       Application.DoEvents()
+                       Assert.False(asked)
+                   End Using
+               End Sub)
+    End Sub
 End Class
