@@ -177,4 +177,25 @@ Public Class PricingToolTests
                    End Using
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub J36_AServiceContractProductColumnEditsWithItsSearchButton()
+        RunSta(Sub()
+                   Using f As New Form, grid As New DevExpress.XtraGrid.GridControl With {.Dock = DockStyle.Fill}
+                       Dim view As New DevExpress.XtraGrid.Views.Grid.GridView(grid)
+                       grid.MainView = view
+                       Dim col = view.Columns.AddVisible("SiteName")
+                       col.ColumnEdit = New RepositoryItemServiceContractProductEdit
+                       f.Controls.Add(grid)
+                       grid.DataSource = New List(Of Tbspt.Site) From {New Tbspt.Site With {.SiteName = "Support 36"}}
+                       f.Show()
+                       view.FocusedRowHandle = 0
+                       view.FocusedColumn = col
+                       view.ShowEditor()
+                       Dim edit = Assert.IsType(Of ServiceContractProductEdit)(view.ActiveEditor)
+                       Assert.Equal("Support 36", edit.EditValue)
+                       Assert.Equal({"Search"}, edit.Properties.Buttons.Cast(Of Controls.EditorButton).Select(Function(b) b.Caption))
+                   End Using
+               End Sub)
+    End Sub
 End Class
