@@ -27,6 +27,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private fEditorRow As Integer
         Private fEditorOldValue As Object
         Private fExpandedMasters As New Dictionary(Of Object, BaseView)(RowComparer.Instance)
+        ' The relation tabs over an expanded row's detail (Tag: the relation shown), when it has more than one relation.
+        Private fDetailTabs As New Dictionary(Of Object, TabControl)(RowComparer.Instance)
         Private fFindPanelVisible As Boolean
         Private fAutoFillColumn As GridColumn
         Private fRowHeight As Integer = -1
@@ -1311,13 +1313,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Sub
 
         ''' <summary>The expand button in a master row's indicator opens or closes its detail.</summary>
-        Friend Sub OnDgvRowHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
-            Dim h = HandleAt(e.RowIndex)
-            If IsDataRow(h) AndAlso e.Button = MouseButtons.Left AndAlso IsMasterRow(h) AndAlso e.X < 16 Then
-                If GetMasterRowExpanded(h) Then CollapseMasterRow(h) Else BelnorexMasterRow(h)
-            End If
-        End Sub
-
         Friend Sub OnDgvCellMouseClick(e As DataGridViewCellMouseEventArgs)
             Dim gp = ToGridPoint(fDgv.PointToClient(Control.MousePosition))
             Dim margs As New MouseEventArgs(e.Button, e.Clicks, gp.X, gp.Y, 0)
@@ -1694,11 +1689,14 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim v As BaseView = Nothing
             If Not fExpandedMasters.TryGetValue(row, v) Then Return
             fExpandedMasters.Remove(row)
+            Dim tabs As TabControl = Nothing
+            If fDetailTabs.TryGetValue(row, tabs) Then fDetailTabs.Remove(row)
             If v IsNot Nothing Then
                 v.DetachFromGrid()
                 v.ParentView = Nothing
                 If fClones.Remove(v) Then v.Dispose()
             End If
+            If tabs IsNot Nothing Then tabs.Parent.Parent?.Controls.Remove(tabs.Parent) : tabs.Parent.Dispose()
         End Sub
 
         ''' <summary>A detail view made from the pattern view (its settings, columns and handlers), or a plain grid view.</summary>
@@ -1723,8 +1721,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Public Sub SetMasterRowExpandedEx(rowHandle As Integer, relationIndex As Integer, expand As Boolean)
             If Not IsDataRow(rowHandle) Then Return
-            If expand = GetMasterRowExpanded(rowHandle) Then Return
             Dim row = GetRow(rowHandle)
+            Dim shown As TabControl = Nothing
+            If expand AndAlso fDetailTabs.TryGetValue(row, shown) AndAlso CInt(shown.Tag) <> relationIndex Then DropDetail(row)
+            If expand = GetMasterRowExpanded(rowHandle) Then Return
             If Not expand Then
                 Dim c As New MasterRowCanBelnorexEventArgs(rowHandle, relationIndex)
                 RaiseEvent MasterRowCollapsing(Me, c)
@@ -1754,6 +1754,20 @@ Namespace DevExpress.XtraGrid.Views.Grid
             fExpandedMasters(row) = dv
             If fDgv IsNot Nothing Then
                 Dim host = dv.HostControl
+                Dim n = GetRelationCount(rowHandle)
+                If n > 1 AndAlso OptionsDetail.ShowDetailTabs Then
+                    Dim tabs As New TabControl With {.Dock = DockStyle.Top, .Height = 24, .Tag = relationIndex}
+                    For i = 0 To n - 1
+                        tabs.TabPages.Add(GetRelationDisplayName(rowHandle, i))
+                    Next
+                    tabs.SelectedIndex = relationIndex
+                    AddHandler tabs.Selected, Sub(s, e) fDgv.BeginInvoke(New Action(Sub() SetMasterRowExpandedEx(FindRow(row), e.TabPageIndex, True)))
+                    host.Dock = DockStyle.Fill
+                    host = New Panel
+                    host.Controls.Add(dv.HostControl)
+                    host.Controls.Add(tabs)
+                    fDetailTabs(row) = tabs
+                End If
                 host.Dock = DockStyle.None
                 host.Visible = False
                 fDgv.Controls.Add(host)
@@ -1771,8 +1785,13 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If cv Is Nothing Then Return 150
             Dim gv = TryCast(v, GridView)
             Dim h = If(gv Is Nothing OrElse gv.OptionsView.ShowColumnHeaders, 26, 2) + Math.Max(cv.RowCount, 1) * If(gv Is Nothing, 22, gv.BaseRowHeight() + gv.PreviewHeight()) + If(gv IsNot Nothing AndAlso gv.OptionsView.ShowFooter, 24, 0) + 4
-            If gv IsNot Nothing Then h += gv.fExpandedMasters.Values.Sum(Function(d) DetailHeight(d))
+            If gv IsNot Nothing Then h += gv.fExpandedMasters.Keys.Sum(Function(k) gv.DetailHostHeight(k))
+            If gv IsNot Nothing AndAlso Not gv.OptionsView.ColumnAutoWidth Then h += SystemInformation.HorizontalScrollBarHeight
             Return Math.Max(40, Math.Min(h, 400))
+        End Function
+
+        Private Function DetailHostHeight(row As Object) As Integer
+            Return DetailHeight(fExpandedMasters(row)) + If(fDetailTabs.ContainsKey(row), 24, 0)
         End Function
 
         ''' <summary>Puts each expanded detail view under its master row (the row is made taller for it).</summary>
@@ -1789,13 +1808,14 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 Next
                 fDividerRows.Clear()
                 For Each kv In fExpandedMasters
-                    Dim host = kv.Value.HostControl
+                    Dim tabs As TabControl = Nothing
+                    Dim host = If(fDetailTabs.TryGetValue(kv.Key, tabs), tabs.Parent, kv.Value.HostControl)
                     Dim di = DisplayIndexOf(FindRow(kv.Key))
                     If di < 0 OrElse di >= fDgv.RowCount Then
                         host.Visible = False
                         Continue For
                     End If
-                    Dim height = DetailHeight(kv.Value)
+                    Dim height = DetailHostHeight(kv.Key)
                     fDgv.Rows(di).Height = fDgv.RowTemplate.Height + height
                     fDgv.Rows(di).DefaultCellStyle.Padding = New Padding(0, 0, 0, height + PreviewHeight())
                     fDividerRows.Add(di)
@@ -2024,6 +2044,23 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Protected Overrides Sub OnCellPainting(e As DataGridViewCellPaintingEventArgs)
             MyBase.OnCellPainting(e)
             fView.OnDgvCellPainting(e)
+            If e.Handled OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
+            ' Mono centres a check box over the row's preview too and draws a strikeout font without its line: both are drawn here.
+            Dim r As New Rectangle(e.CellBounds.X, e.CellBounds.Y, e.CellBounds.Width, Math.Min(fView.BaseRowHeight(), e.CellBounds.Height))
+            Dim selected = (e.State And DataGridViewElementStates.Selected) <> 0
+            If TypeOf Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn Then
+                e.PaintBackground(e.ClipBounds, selected)
+                ControlPaint.DrawCheckBox(e.Graphics, New Rectangle(r.X + (r.Width - 13) \ 2, r.Y + (r.Height - 13) \ 2, 13, 13), If(TypeOf e.Value Is Boolean AndAlso CBool(e.Value), ButtonState.Checked, ButtonState.Normal) Or ButtonState.Flat)
+                e.Handled = True
+            ElseIf e.CellStyle.Font IsNot Nothing AndAlso e.CellStyle.Font.Strikeout AndAlso TypeOf e.FormattedValue Is String AndAlso CStr(e.FormattedValue) <> "" Then
+                e.Paint(e.ClipBounds, DataGridViewPaintParts.All)
+                Dim w = Math.Min(TextRenderer.MeasureText(CStr(e.FormattedValue), e.CellStyle.Font, Size.Empty, TextFormatFlags.NoPadding).Width, r.Width - 4)
+                Dim x = If(e.CellStyle.Alignment = DataGridViewContentAlignment.MiddleRight, r.Right - w - 2, If(e.CellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter, r.X + (r.Width - w) \ 2, r.X + 2))
+                Using p As New Pen(If(selected, e.CellStyle.SelectionForeColor, e.CellStyle.ForeColor))
+                    e.Graphics.DrawLine(p, x, r.Y + r.Height \ 2, x + w, r.Y + r.Height \ 2)
+                End Using
+                e.Handled = True
+            End If
         End Sub
 
         Protected Overrides Sub OnRowPrePaint(e As DataGridViewRowPrePaintEventArgs)
@@ -2072,8 +2109,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
             MyBase.OnMouseUp(e)
-            Dim ht = HitTest(e.X, e.Y)
-            If ht.Type = DataGridViewHitTestType.RowHeader Then fView.OnDgvRowHeaderMouseClick(New DataGridViewCellMouseEventArgs(-1, ht.RowIndex, e.X, e.Y - ht.RowY, e))
             fView.OnDgvMouseUp(e)
         End Sub
 
