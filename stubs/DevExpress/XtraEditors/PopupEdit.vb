@@ -350,7 +350,8 @@ Namespace DevExpress.XtraEditors
         End Function
 
         Protected Overrides Function CreatePopupForm() As PopupBaseForm
-            Dim cal As New MonthCalendar With {.MaxSelectionCount = 1}
+            ' Mono's calendar draws no day names or days at its default 8.25pt (the cells come out shorter than the text); at 8pt it draws them.
+            Dim cal As New MonthCalendar With {.MaxSelectionCount = 1, .Font = New Font(FontFamily.GenericSansSerif, 8.0F)}
             If TypeOf EditValue Is Date Then cal.SetDate(CDate(EditValue))
             If Properties.MinValue > Date.MinValue Then cal.MinDate = Properties.MinValue
             If Properties.MaxValue > Date.MinValue Then cal.MaxDate = Properties.MaxValue

@@ -2049,7 +2049,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim r As New Rectangle(e.CellBounds.X, e.CellBounds.Y, e.CellBounds.Width, Math.Min(fView.BaseRowHeight(), e.CellBounds.Height))
             Dim selected = (e.State And DataGridViewElementStates.Selected) <> 0
             If TypeOf Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn Then
-                e.PaintBackground(e.ClipBounds, selected)
+                e.Paint(e.ClipBounds, DataGridViewPaintParts.All And Not (DataGridViewPaintParts.ContentForeground Or DataGridViewPaintParts.ContentBackground))
                 ControlPaint.DrawCheckBox(e.Graphics, New Rectangle(r.X + (r.Width - 13) \ 2, r.Y + (r.Height - 13) \ 2, 13, 13), If(TypeOf e.Value Is Boolean AndAlso CBool(e.Value), ButtonState.Checked, ButtonState.Normal) Or ButtonState.Flat)
                 e.Handled = True
             ElseIf e.CellStyle.Font IsNot Nothing AndAlso e.CellStyle.Font.Strikeout AndAlso TypeOf e.FormattedValue Is String AndAlso CStr(e.FormattedValue) <> "" Then
