@@ -1784,7 +1784,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim cv = TryCast(v, ColumnView)
             If cv Is Nothing Then Return 150
             Dim gv = TryCast(v, GridView)
-            Dim h = If(gv Is Nothing OrElse gv.OptionsView.ShowColumnHeaders, 26, 2) + Math.Max(cv.RowCount, 1) * If(gv Is Nothing, 22, gv.BaseRowHeight() + gv.PreviewHeight()) + If(gv IsNot Nothing AndAlso gv.OptionsView.ShowFooter, 24, 0) + 4
+            Dim h = If(gv Is Nothing OrElse gv.OptionsView.ShowColumnHeaders, 26, 2) + Math.Max(cv.RowCount + If(gv IsNot Nothing AndAlso gv.HasNewItemRow(), 1, 0), 1) * If(gv Is Nothing, 22, gv.BaseRowHeight() + gv.PreviewHeight()) + If(gv IsNot Nothing AndAlso gv.OptionsView.ShowFooter, 24, 0) + 4
             If gv IsNot Nothing Then h += gv.fExpandedMasters.Keys.Sum(Function(k) gv.DetailHostHeight(k))
             If gv IsNot Nothing AndAlso Not gv.OptionsView.ColumnAutoWidth Then h += SystemInformation.HorizontalScrollBarHeight
             Return Math.Max(40, Math.Min(h, 400))
