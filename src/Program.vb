@@ -27,6 +27,7 @@ Public Module Program
         Using s = DataModule.CreateSession("Start")
             Dim user = s.GetCurrentUser()
             CommunicationModule.Connect(user.ID, user.Username, user.Fullname)
+            BaseForm.ShowHeader = user.Settings.ShowHeader
         End Using
         splash.UpdateLabel("Loading the program")
         Dim handler As New FormHandler

@@ -368,13 +368,10 @@ Namespace xUi
                 Return fShowHeader
             End Get
             Set(ByVal value As Boolean)
-                ' Nothing happens when the value is unchanged. Setting False first therefore
-                ' leaves HeaderSet unset.
+                ' The first assignment (the saved setting at start) is only recorded, even when unchanged.
                 If value <> fShowHeader Then
                     fShowHeader = value
-                    ' The first change only records the value, so loading the saved setting does
-                    ' not write it back. Later changes are saved to the current user's settings in
-                    ' a short-lived session.
+                    ' Later changes are saved to the current user's settings in a short-lived session.
                     If HeaderSet Then
                         Dim ses As IBelnorexSession = DataModule.CreateSession()
                         If ses IsNot Nothing Then
@@ -384,7 +381,6 @@ Namespace xUi
                         End If
                     End If
 
-                    HeaderSet = True
                     If DefaultFormHandler.Handler IsNot Nothing Then
                         ' Every open BaseForm refreshes its header to match the new shared value.
                         For Each frm In DefaultFormHandler.Handler.OpenForms
@@ -393,6 +389,7 @@ Namespace xUi
                         Next
                     End If
                 End If
+                HeaderSet = True
             End Set
         End Property
 

@@ -45,6 +45,32 @@ Namespace DevExpress.XtraEditors
             Return SizeFromClientSize(New Size(w, h))
         End Function
 
+        ' Mono leaves its MDI window manager's handlers on a form taken out of its MDI parent, where they throw: unhooked first.
+        Public Shadows Property MdiParent As Form
+            Get
+                Return MyBase.MdiParent
+            End Get
+            Set(value As Form)
+                If value Is Nothing AndAlso MyBase.MdiParent IsNot Nothing Then UnhookMdiWindowManager()
+                MyBase.MdiParent = value
+            End Set
+        End Property
+
+        Private Sub UnhookMdiWindowManager()
+            Const flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+            Dim entry = GetType(ComponentModel.EventHandlerList).GetField("_head", flags)?.GetValue(Events)
+            While entry IsNot Nothing
+                Dim t = entry.GetType()
+                Dim handler = TryCast(t.GetField("_handler", flags).GetValue(entry), [Delegate])
+                If handler IsNot Nothing Then
+                    For Each d In handler.GetInvocationList()
+                        If d.Target?.GetType().Name = "MdiWindowManager" Then Events.RemoveHandler(t.GetField("_key", flags).GetValue(entry), d)
+                    Next
+                End If
+                entry = t.GetField("_next", flags).GetValue(entry)
+            End While
+        End Sub
+
         Public ReadOnly Property LookAndFeel As UserLookAndFeel
         Public ReadOnly Property IconOptions As FormIconOptions
         Public ReadOnly Property Appearance As New AppearanceObject
