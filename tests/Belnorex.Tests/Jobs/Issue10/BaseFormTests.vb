@@ -31,7 +31,7 @@ Public Class BaseFormTests
     End Sub
 
     Private Sub CloseAll()
-        For Each f In Handler.OpenForms.ToList
+        For Each f In Handler.OpenForms.AsEnumerable.Reverse.ToList
             If TypeOf f Is IDetailForm Then DirectCast(f, IDetailForm).IgnoreChangesOnClose = True
             f.Close()
             f.Dispose()
@@ -101,5 +101,80 @@ Public Class BaseFormTests
                    CloseAll()
                    main.Close()
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ASaleWithAnEditedMobileContractOpenRefusesToCloseAndNamesIt()
+        SignIn("admin")
+        Dim message As String = Nothing
+        Dim stillOpen As Boolean
+        RunSta(Sub()
+                   Dim sale = DirectCast(Handler.OpenDetailForm(Of Sale)(73), BaseDetailForm)
+                   Pump(10, Function() sale.DetailItem IsNot Nothing)
+                   Dim tabs = sale.LayoutControlTabGroup
+                   tabs.SelectedTabPage = tabs.TabPages.Cast(Of DevExpress.XtraLayout.LayoutGroup).First(Function(p) p.Text = "Mobiles")
+                   Dim grid = FindControl(Of BelnorexGridSaleMobileContract)(sale, "BelnorexGridSaleMobileContract")
+                   Pump(10, Function() grid.Collection IsNot Nothing AndAlso grid.Collection.Count > 0)
+                   grid.OpenFocusedRow()
+                   Dim child = DirectCast(sale.ChildForms.Single, BaseDetailForm)
+                   Pump(10, Function() child.DetailItem IsNot Nothing)
+                   DirectCast(child.DetailItem, MobileContract).MobileNumber = "0400999999"
+                   WhenShown(Of XtraMessageBoxForm)(Sub(m)
+                                                        message = m.Message.Text
+                                                        m.Close()
+                                                    End Sub)
+                   sale.Close()
+                   Pump(0.5)
+                   stillOpen = Not sale.IsDisposed AndAlso sale.Visible
+                   CloseAll()
+               End Sub)
+        Assert.True(stillOpen)
+        Assert.StartsWith("There are still items open", message)
+        Assert.Contains("* 104", message)
+    End Sub
+
+    <Fact>
+    Public Sub AMonitorWithARunningTaskRefusesToCloseUntilItEnds()
+        SignIn("admin")
+        Dim message As String = Nothing
+        Dim refused, closedAfter As Boolean
+        RunSta(Sub()
+                   Handler.OpenMonitor(Of Sale)()
+                   Dim monitor = Handler.OpenForms.OfType(Of BaseMonitor).Single
+                   Dim work As New Threading.Tasks.TaskCompletionSource(Of Boolean)
+                   monitor.ChildTasks.Add(work.Task)
+                   WhenShown(Of XtraMessageBoxForm)(Sub(m)
+                                                        message = m.Message.Text
+                                                        m.Close()
+                                                    End Sub)
+                   monitor.Close()
+                   refused = Not monitor.IsDisposed AndAlso monitor.Visible
+                   work.SetResult(True)
+                   monitor.Close()
+                   closedAfter = Not Handler.OpenForms.Contains(monitor)
+                   CloseAll()
+               End Sub)
+        Assert.True(refused)
+        Assert.Contains("There are still tasks being processed", message)
+        Assert.True(closedAfter)
+    End Sub
+
+    <Fact>
+    Public Sub J72_TheSplashShowsTheStartsStatusOnItsOwnThreadAndStops()
+        Dim ownThread, stopped As Boolean
+        Dim status As String = Nothing
+        RunSta(Sub()
+                   Dim splash As New Splash.SplashManager(Of Splash.frmSplash)
+                   splash.Start()
+                   Dim onSplash = Function(f As Func(Of Object)) splash.Form.EndInvoke(splash.Form.BeginInvoke(f))
+                   ownThread = CInt(onSplash(Function() Threading.Thread.CurrentThread.ManagedThreadId)) <> Threading.Thread.CurrentThread.ManagedThreadId
+                   splash.UpdateLabel("Opening the data store")
+                   status = CStr(onSplash(Function() splash.Form.Status))
+                   splash.Stop()
+                   stopped = splash.Form Is Nothing
+               End Sub)
+        Assert.True(ownThread)
+        Assert.Equal("Opening the data store", status)
+        Assert.True(stopped)
     End Sub
 End Class
