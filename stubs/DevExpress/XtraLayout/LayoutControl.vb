@@ -211,7 +211,7 @@ Namespace DevExpress.XtraLayout
             Next
             Dim sz = fRoot.Size
             If sz.IsEmpty Then sz = ClientSize
-            Arrange(fRoot, New Rectangle(0, 0, Math.Max(sz.Width, ClientSize.Width), If(fRoot.Size.IsEmpty, sz.Height, Math.Max(Desired(fRoot), ClientSize.Height))), True)
+            Arrange(fRoot, New Rectangle(0, 0, If(ClientSize.Width > 0, ClientSize.Width, sz.Width), If(fRoot.Size.IsEmpty, sz.Height, Math.Max(Desired(fRoot), ClientSize.Height))), True)
             Invalidate()
         End Sub
 
@@ -280,9 +280,11 @@ Namespace DevExpress.XtraLayout
             End If
         End Sub
 
-        ''' <summary>Extra width (the control wider than the designer's layout) goes to items that reach the group's right edge; one held by MaxSize moves right instead.</summary>
+        ''' <summary>Extra width (the control wider than the designer's layout) goes to items that reach the group's right edge; one held by MaxSize moves right instead; a narrower control shrinks them.</summary>
         Private Shared Function Stretch(c As BaseLayoutItem, x As Integer, designClientWidth As Integer, clientWidth As Integer) As Point
             Dim dx = clientWidth - designClientWidth
+            ' A control narrower than the designer's layout takes the width from items reaching the right edge.
+            If dx < 0 AndAlso c.Location.X + c.Size.Width >= designClientWidth - 1 Then Return New Point(x, Math.Max(20, c.Size.Width + dx))
             If dx <= 0 OrElse c.Location.X + c.Size.Width < designClientWidth - 1 Then Return New Point(x, c.Size.Width)
             If c.SizeConstraintsType = SizeConstraintsType.Custom AndAlso c.MaxSize.Width > 0 AndAlso c.MaxSize.Width <= c.Size.Width Then Return New Point(x + dx, c.Size.Width)
             Return New Point(x, c.Size.Width + dx)
