@@ -500,6 +500,8 @@ Namespace DevExpress.XtraBars
             Else
                 Height = If(strips.Count = 0, 0, strips.Sum(Function(s) s.PreferredSize.Height))
             End If
+            ' Mono cannot size a window to 0 and later reads its old size back: an empty edge dock is hidden instead.
+            If TypeOf Parent Is Form AndAlso Not TypeOf Me Is StandaloneBarDockControl Then Visible = strips.Count > 0
         End Sub
     End Class
 
