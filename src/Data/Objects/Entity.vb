@@ -12,6 +12,7 @@ Namespace Data.Objects
     Public Class Entity
         Inherits BaseObjectWithID
         Implements IDealerObject
+        Implements IActivitiesObject
 
         Public Sub New(session As Session)
             MyBase.New(session)
@@ -530,6 +531,10 @@ Namespace Data.Objects
                 Return GetCollection(Of EntityTBSPTLink)(NameOf(TBSPTLinks))
             End Get
         End Property
+
+        Public Sub CreateUserViewActivity(user As User, commit As Boolean) Implements IActivitiesObject.CreateUserViewActivity
+            UserActivity.Record(Me, user, commit)
+        End Sub
 
         <PersistentAlias("Iif(IsNullOrEmpty([TradingName]), [LegalName], [TradingName])")>
         Public ReadOnly Property DisplayName As String

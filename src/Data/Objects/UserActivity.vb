@@ -100,8 +100,8 @@ Namespace Data.Objects
                 Dim a As New UserActivity(s) With {.ActivityType = "View", .CreatedOn = Date.UtcNow}
                 a.User = s.GetObjectByKey(Of User)(user.ID)
                 a.CreatedBy = a.User
-                ' The recent items menu shows the note: the record's own text, else its type and id.
-                a.ActivityNote = If(item.ToString() = item.GetType().ToString(), $"{item.GetType().Name} {item.ID}", item.ToString())
+                ' The recent items menu shows the note: a client's name, the record's own text, else its type and id.
+                a.ActivityNote = If(TypeOf item Is Entity, DirectCast(item, Entity).DisplayName, If(item.ToString() = item.GetType().ToString(), $"{item.GetType().Name} {item.ID}", item.ToString()))
                 Select Case True
                     Case TypeOf item Is Sale : a.Sale = s.GetObjectByKey(Of Sale)(item.ID)
                     Case TypeOf item Is Entity : a.Entity = s.GetObjectByKey(Of Entity)(item.ID)

@@ -77,6 +77,7 @@ Public Class SaleJobsTests
                    Dim grid = FindControl(Of BelnorexGridSaleMonitor)(f, "BelnorexGridSaleMonitor")
                    WaitFor(Function() grid.RowCount > 0)
                    Assert.Equal(1, grid.RowCount)
+                   Assert.Equal("1", Member(Of DevExpress.XtraBars.BarItem)(grid, "lblCount").Caption)
                    Assert.Equal(73, CInt(DirectCast(grid.GridView.GetRow(0), DevExpress.Xpo.ViewRecord).Item("ID")))
                    Member(Of DevExpress.XtraBars.BarItem)(grid, "BarButtonItem1").PerformClick()
                    Dim sale = DirectCast(Handler.OpenForms.OfType(Of IDetailForm).First(Function(d) d.DetailItemType Is GetType(Sale)), BaseDetailForm)

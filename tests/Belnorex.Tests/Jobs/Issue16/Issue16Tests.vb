@@ -123,21 +123,33 @@ Public Class Issue16Tests
     End Sub
 
     <Fact>
-    Public Sub J66_TheRecentItemsMenuListsTheUsersViewedRecords()
+    Public Sub J66_TheRecentItemsMenuListsTheClientTheUserOpened()
+        DataModule.SignIn("admin")
+        CommunicationModule.Connect(DataModule.CurrentUserId, "admin", "Alex Admin")
+        Dim handler As New FormHandler
+        DefaultFormHandler.RegisterHandler(handler)
         RunSta(Sub()
+                   Dim client = DirectCast(handler.OpenDetailForm(Of Entity)(42), BaseDetailForm)
                    Using frm As New Form
                        Dim manager As New DevExpress.XtraBars.BarManager With {.Form = frm}
                        Dim bar As New DevExpress.XtraBars.Bar(manager, "Menu")
-                       Dim recent As New DevExpress.XtraBars.BarSubItem(manager, "Recent Sales")
+                       Dim recent As New DevExpress.XtraBars.BarSubItem(manager, "Recent Clients")
                        bar.AddItem(recent)
-                       Dim h As New RecentItemHandler(GetType(Sale), recent)
                        Dim until = Date.Now.AddSeconds(10)
+                       Do Until client.DetailItem IsNot Nothing OrElse Date.Now > until
+                           Application.DoEvents()
+                           Threading.Thread.Sleep(20)
+                       Loop
+                       Dim h As New RecentItemHandler(GetType(Entity), recent)
                        Do Until recent.ItemLinks.Count > 0 OrElse Date.Now > until
                            Application.DoEvents()
                            Threading.Thread.Sleep(20)
                        Loop
-                       Assert.Equal("Sale 1", recent.ItemLinks.Single().Item.Caption)
+                       Assert.Equal("Harbour Cafe", recent.ItemLinks.Single().Item.Caption)
                    End Using
+                   client.IgnoreChangesOnClose = True
+                   client.Close()
+                   CommunicationModule.CurrentBmsClient.Disconnect()
                End Sub)
     End Sub
 

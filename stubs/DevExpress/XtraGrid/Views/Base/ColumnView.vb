@@ -1303,6 +1303,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                         total += Convert.ToDecimal(v)
                     Next
                     If item.SummaryType = SummaryItemType.Average Then Return If(values.Count = 0, CObj(Nothing), total / values.Count)
+                    If values.Count > 0 AndAlso values.All(Function(v) TypeOf v Is Integer OrElse TypeOf v Is Long OrElse TypeOf v Is Short OrElse TypeOf v Is Byte) Then Return CLng(total)
                     Return total
                 Case SummaryItemType.Min
                     Return values.OrderBy(Function(v) v, Comparer(Of Object).Create(AddressOf CompareValues)).FirstOrDefault()
