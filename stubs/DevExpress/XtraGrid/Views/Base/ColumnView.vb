@@ -155,7 +155,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                 fProps = If(TypeOf fList Is ITypedList, CType(fList, ITypedList).GetItemProperties(Nothing), ListBindingHelper.GetListItemProperties(fList))
                 fPathCache.Clear()
             End If
-            If e.ListChangedType = ListChangedType.ItemChanged AndAlso fUpdating = 0 AndAlso e.NewIndex >= 0 AndAlso fHandleOf.ContainsKey(e.NewIndex) AndAlso Columns.All(Function(c) c.SortOrder = ColumnSortOrder.None) AndAlso fFilter Is Nothing Then
+            If e.ListChangedType = ListChangedType.ItemChanged AndAlso fUpdating = 0 AndAlso e.NewIndex >= 0 AndAlso fHandleOf.ContainsKey(e.NewIndex) AndAlso Columns.All(Function(c) c.SortOrder = ColumnSortOrder.None) AndAlso fFilter Is Nothing AndAlso CustomRowFilterEvent Is Nothing Then
                 RecalcSummaries()
                 OnRowRefresh(fHandleOf(e.NewIndex))
                 Return
@@ -1043,6 +1043,11 @@ Namespace DevExpress.XtraGrid.Views.Base
             If fList IsNot Nothing OrElse fDirty Then RefreshData()
         End Sub
 
+        ''' <summary>The row's preview text when the find panel also searches it (a grid view's PreviewFieldName).</summary>
+        Protected Overridable Function FindPreviewText(row As Object) As String
+            Return ""
+        End Function
+
         Private Function RowFits(i As Integer, ev As ExpressionEvaluator, words As String(), searchCols As GridColumn()) As Boolean
             Dim row = fList(i)
             If fNewRow IsNot Nothing AndAlso row Is fNewRow Then Return False
@@ -1061,7 +1066,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                 Next
             End If
             If visible AndAlso words.Length > 0 Then
-                Dim texts = searchCols.Select(Function(c) FormatCellText(c, GetRowValue(row, i, c), i, GridControl.InvalidRowHandle)).ToArray()
+                Dim texts = searchCols.Select(Function(c) FormatCellText(c, GetRowValue(row, i, c), i, GridControl.InvalidRowHandle)).Concat({FindPreviewText(row)}).ToArray()
                 visible = words.All(Function(w) texts.Any(Function(t) t.IndexOf(w, StringComparison.CurrentCultureIgnoreCase) >= 0))
             End If
             Dim e As New RowFilterEventArgs(i, visible)
@@ -1588,6 +1593,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                     New XAttribute("SortIndex", c.SortIndex), New XAttribute("GroupIndex", c.GroupIndex),
                     New XAttribute("Caption", c.Caption), New XAttribute("Fixed", CInt(c.Fixed)),
                     New XAttribute("UnboundType", CInt(c.UnboundType)), New XAttribute("UnboundExpression", c.UnboundExpression),
+                    New XAttribute("ColumnEdit", If(c.ColumnEdit?.Name, "")), New XAttribute("FormatType", CInt(c.DisplayFormat.FormatType)), New XAttribute("FormatString", If(c.DisplayFormat.FormatString, "")),
                     If(fAutoFilter.ContainsKey(c), New XAttribute("AutoFilter", fAutoFilter(c)), Nothing)))
             Next
             root.Add(New XElement("Filter", New XAttribute("Enabled", fFilterEnabled), ActiveFilterString))
@@ -1616,6 +1622,9 @@ Namespace DevExpress.XtraGrid.Views.Base
                 If x.Attribute("UnboundType") IsNot Nothing Then c.UnboundType = CType(CInt(x.Attribute("UnboundType")), UnboundColumnType)
                 If x.Attribute("UnboundExpression") IsNot Nothing Then c.UnboundExpression = CStr(x.Attribute("UnboundExpression"))
                 c.Width = CInt(x.Attribute("Width"))
+                Dim editName = CStr(x.Attribute("ColumnEdit"))
+                If c.ColumnEdit Is Nothing AndAlso Not String.IsNullOrEmpty(editName) Then c.ColumnEdit = GridControl?.RepositoryItems.Cast(Of DevExpress.XtraEditors.Repository.RepositoryItem).FirstOrDefault(Function(r) r.Name = editName)
+                If x.Attribute("FormatType") IsNot Nothing AndAlso c.DisplayFormat.FormatType = FormatType.None Then c.DisplayFormat.FormatType = CType(CInt(x.Attribute("FormatType")), FormatType) : c.DisplayFormat.FormatString = CStr(x.Attribute("FormatString"))
                 c.Fixed = CType(CInt(If(x.Attribute("Fixed"), New XAttribute("Fixed", 0))), FixedStyle)
                 c.SortOrder = CType(CInt(x.Attribute("SortOrder")), ColumnSortOrder)
                 c.SortIndex = CInt(x.Attribute("SortIndex"))
