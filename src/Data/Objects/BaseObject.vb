@@ -63,6 +63,12 @@ Namespace Data.Objects
             End If
         End Sub
 
+        ''' <summary>A record read (again) from its store holds no changes.</summary>
+        Protected Overrides Sub OnLoaded()
+            MyBase.OnLoaded()
+            fIsModified = False
+        End Sub
+
 #Region "Validation"
         ''' <summary>Adds one message per broken rule of the record.</summary>
         Protected Overridable Sub Validate(errors As List(Of String))

@@ -675,6 +675,8 @@ Namespace DevExpress.Xpo
                 If Not newObjects.Contains(o) Then
                     ReloadFromSource(o)
                     toSave.Remove(o)
+                    o.OnLoaded()
+                    o.RaiseChanged(New ObjectChangeEventArgs(Me, o, ObjectChangeReason.Reset, Nothing, Nothing, Nothing))
                 End If
             Next
             ResetCollections()
