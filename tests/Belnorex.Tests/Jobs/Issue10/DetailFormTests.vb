@@ -169,6 +169,37 @@ Public Class DetailFormTests
     End Sub
 
     <Fact>
+    Public Sub AReportOfTheRecordOpensInTheReportViewerOnTheRecordsKey()
+        SignIn("sam")
+        RunSta(Sub()
+                   Dim f = Open(Of Sale)(73)
+                   Dim menu = DirectCast(Item(f, "basemnuReport"), BarSubItem)
+                   WaitFor(Function() menu.ItemLinks.Cast(Of BarItemLink).Any(Function(l) l.Item.Caption = "Sale summary"))
+                   menu.ItemLinks.Cast(Of BarItemLink).First(Function(l) l.Item.Caption = "Sale summary").Item.PerformClick()
+                   Dim viewer = Handler.OpenForms.OfType(Of frmReportViewer).Single()
+                   Assert.Equal(127, viewer.Report.ID)
+                   Assert.Equal("[ID] = 73", viewer.Criteria.ToString)
+                   CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ANewNestedRecordIsSavedIntoItsParentFormsSession()
+        SignIn("sam")
+        RunSta(Sub()
+                   Dim parent = Open(Of Sale)(73)
+                   Dim child = DirectCast(Handler.OpenNestedDetailForm(GetType(MobileContract), parent.Session, parent), BaseDetailForm)
+                   WaitFor(Function() child.DetailItem IsNot Nothing)
+                   Assert.True(child.DetailItem.IsNew)
+                   FindControl(Of TextEdit)(child, "txtMobileNumber").EditValue = "0400111222"
+                   Assert.True(child.Save())
+                   Assert.Contains(parent.Session.This.GetObjectsToSave().OfType(Of MobileContract), Function(m) m.MobileNumber = "0400111222")
+                   Assert.Contains(child, parent.ChildForms)
+                   CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ARecordLockedByAnotherUserOpensReadOnly()
         SignIn("sam")
         Dim other As New BmsClient(CommunicationModule.Setting("AppServer", "local"), 24, "mary", "Mary Manager")
