@@ -36,6 +36,7 @@ Namespace xUi
                 Dim dealer = OpenActions.Get(Of ActionNewWithDealer)()
                 If dealer IsNot Nothing Then PresetMember(item, GetType(Dealer), "Dealer", Session.GetObjectByKey(Of Dealer)(dealer.Data))
             End If
+            loadFinish = Date.Now
             Return item
         End Function
 
