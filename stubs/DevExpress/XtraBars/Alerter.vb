@@ -102,8 +102,9 @@ Namespace DevExpress.XtraBars.Alerter
                 Controls.Add(btn)
                 x += 28
             Next
+            ' Raised once the click's mouse-up has finished, as the handler may close this form.
             For Each c In New Control() {pic, lbl, link}
-                AddHandler c.Click, Sub() fOwnerControl.RaiseAlertClick(Me)
+                AddHandler c.Click, Sub() BeginInvoke(New Action(Sub() fOwnerControl.RaiseAlertClick(Me)))
             Next
             AddHandler Click, Sub() fOwnerControl.RaiseAlertClick(Me)
         End Sub
