@@ -2,6 +2,7 @@ Imports DevExpress.XtraEditors
 Imports Belnorex.Actions
 Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
+Imports Belnorex.xUtils
 
 ''' <summary>A sale: its client, vendor services and qualifications, call plans, mobile contracts, payments, fees, materials, item values, notes and attachments.</summary>
 Public Class frmSale
@@ -10,6 +11,8 @@ Public Class frmSale
     Friend ClientView As Control
     Friend WithEvents txtClientReference As TextEdit
     Friend WithEvents dteSaleDate As DateEdit
+    Friend WithEvents lkpDealer As BelnorexLookupEdit
+    Friend WithEvents lkpCategory As BelnorexLookupEdit
     Friend GridVendorService As Control
     Friend GridQualification As Control
     Friend GridCallPlan As Control
@@ -31,6 +34,8 @@ Public Class frmSale
         ClientView.Height = 110
         txtClientReference = New TextEdit With {.Name = "txtClientReference", .Tag = "Client Reference"}
         dteSaleDate = New DateEdit With {.Name = "dteSaleDate", .Tag = "Sale Date"}
+        lkpDealer = New BelnorexLookupEdit With {.Name = "lkpDealer", .Tag = "Dealer"}
+        lkpCategory = New BelnorexLookupEdit With {.Name = "lkpCategory", .Tag = "Category"}
         GridVendorService = NewControl("BelnorexGridVendorService")
         GridQualification = NewControl("BelnorexGridVendorServiceQualification")
         GridCallPlan = NewControl("BelnorexGridCallPlan")
@@ -46,7 +51,7 @@ Public Class frmSale
         CommitChangesOnSave = True
         Dim layout = CreateLayout(Me, New Size(960, 520))
         Dim tabs = AddTabs(layout)
-        AddPage(tabs, "Sale", ClientView, txtClientReference, dteSaleDate)
+        AddPage(tabs, "Sale", ClientView, txtClientReference, dteSaleDate, lkpDealer, lkpCategory)
         AddPage(tabs, "Services", GridVendorService)
         AddPage(tabs, "Qualifications", GridQualification)
         AddPage(tabs, "Call Plans", GridCallPlan)
@@ -65,9 +70,16 @@ Public Class frmSale
         Return GetType(Sale)
     End Function
 
+    Protected Overrides Sub SetupLookups()
+        lkpDealer.SetupLookupEditAsync(Of Dealer)()
+        lkpCategory.SetupLookupEditAsync(Of SaleCategory)()
+    End Sub
+
     Protected Overrides Sub BindControls()
         Bind(txtClientReference, Sale.Fields.ClientReference)
         Bind(dteSaleDate, Sale.Fields.SaleDate)
+        Bind(lkpDealer, Sale.Fields.Dealer, BindType.Key)
+        Bind(lkpCategory, Sale.Fields.Category, BindType.Key)
         Dim rec = TryCast(DetailItem, Sale)
         If rec Is Nothing Then Return
         SetMember(ClientView, "Client", rec.Client)

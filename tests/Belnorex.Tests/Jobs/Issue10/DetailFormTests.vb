@@ -112,6 +112,26 @@ Public Class DetailFormTests
     End Sub
 
     <Fact>
+    Public Sub ANewSaleWithItsDealerAndCategoryPickedIsSavedAndClosed()
+        SignIn("sam")
+        RunSta(Sub()
+                   Dim f = Open(Of Sale)(actions:=New FormActionCollection(New ActionNewWithClient(42)))
+                   FindControl(Of LookUpEdit)(f, "lkpDealer").EditValue = 19
+                   FindControl(Of LookUpEdit)(f, "lkpCategory").EditValue = 69
+                   FindControl(Of TextEdit)(f, "txtClientReference").EditValue = "HC-NEW"
+                   Item(f, "basemnuSaveClose").PerformClick()
+                   Assert.True(f.IsDisposed OrElse Not f.Visible)
+                   CloseAll()
+               End Sub)
+        Using s = DataModule.CreateSession()
+            Dim sale = s.FindObject(Of Sale)(DevExpress.Data.Filtering.CriteriaOperator.Parse("ClientReference = 'HC-NEW'"))
+            Assert.Equal(42, sale.Client.ID)
+            Assert.Equal(19, sale.Dealer.ID)
+            Assert.Equal(69, sale.Category.ID)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ASaleOpensByTheIdItsActionCarriesAndASingleInstanceActionBringsItForward()
         SignIn("sam")
         RunSta(Sub()
