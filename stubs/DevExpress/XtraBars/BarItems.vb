@@ -281,7 +281,6 @@ Namespace DevExpress.XtraBars
             v.Tag = link
             Views.Add(v)
             AddHandler v.Disposed, Sub() Views.Remove(v)
-            UpdateView(v)
             Return v
         End Function
 
@@ -913,7 +912,10 @@ Namespace DevExpress.XtraBars
                     AddViews(c.ItemLinks, target, inMenu, host)
                     Continue For
                 End If
-                target.Add(l.Item.MakeView(l, inMenu, host))
+                ' Added before it is updated, so the view knows whether it sits in a menu.
+                Dim v = l.Item.MakeView(l, inMenu, host)
+                target.Add(v)
+                l.Item.UpdateView(v)
             Next
         End Sub
     End Class
