@@ -22,13 +22,11 @@ Namespace xUi
 
         ''' <summary>
         ''' Loads the record the form was opened for (in the background): the key given, or the id
-        ''' an ActionOpenID carries; with ActionOpenNested in a nested unit of work of the form's
-        ''' session. A new record gets the client of ActionNewWithClient and the dealer of
-        ''' ActionNewWithDealer.
+        ''' an ActionOpenID carries. A new record gets the client of ActionNewWithClient and the
+        ''' dealer of ActionNewWithDealer.
         ''' </summary>
         Private Function LoadObject() As BaseObject
             If DetailKey Is Nothing Then DetailKey = OpenActions?.Get(Of ActionOpenID)()?.Data
-            If OpenActions IsNot Nothing AndAlso OpenActions.Contains(Of ActionOpenNested)() Then Session = Session.BeginNestedSession()
             Dim item = GetDetailItem()
             If item IsNot Nothing AndAlso item.IsNew AndAlso OpenActions IsNot Nothing Then
                 Dim client = OpenActions.Get(Of ActionNewWithClient)()
@@ -39,6 +37,19 @@ Namespace xUi
             loadFinish = Date.Now
             Return item
         End Function
+
+        ''' <summary>
+        ''' With ActionView the record's item (a mobile of a sale) opens once the record is loaded,
+        ''' nested in this form with ActionOpenNested, otherwise in a form of its own.
+        ''' </summary>
+        Private Sub BaseDetailForm_ItemChangedView() Handles Me.ItemChanged
+            Dim view = OpenActions?.Get(Of ActionView)()
+            If view Is Nothing OrElse DetailItem Is Nothing OrElse DefaultFormHandler.Handler Is Nothing Then Return
+            OpenActions.Actions.Remove(view)
+            Dim item As BaseObject = Session.GetObjectByKey(Of MobileContract)(view.Data)
+            If item Is Nothing Then Return
+            If OpenActions.Contains(Of ActionOpenNested)() Then DefaultFormHandler.Handler.OpenNestedDetailForm(item, Me) Else DefaultFormHandler.Handler.OpenDetailForm(item.GetType, item, Nothing)
+        End Sub
 
         ''' <summary>Sets the record's member of the given type (the one with the given name first).</summary>
         Private Shared Sub PresetMember(item As BaseObject, memberType As Type, preferredName As String, value As Object)

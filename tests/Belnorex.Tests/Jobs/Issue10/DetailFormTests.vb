@@ -144,6 +144,23 @@ Public Class DetailFormTests
     End Sub
 
     <Fact>
+    Public Sub ASaleOpenedToViewItsMobileShowsItNestedAndStoresItWithTheSale()
+        SignIn("sam")
+        RunSta(Sub()
+                   Dim f = Open(Of Sale)(73, New FormActionCollection(New ActionView(ActionView.ItemTypeEnum.Mobiles, 104), New ActionOpenNested))
+                   Dim child = DirectCast(f.ChildForms.Single(), BaseDetailForm)
+                   WaitFor(Function() child.DetailItem IsNot Nothing)
+                   Assert.Equal(104, child.DetailItem.GetID)
+                   FindControl(Of TextEdit)(child, "txtMobileNumber").EditValue = "0400999999"
+                   Assert.True(child.Save())
+                   child.Close()
+                   Assert.True(f.Save())
+                   CloseAll()
+               End Sub)
+        Assert.Equal("0400999999", Stored(Of MobileContract)(104).MobileNumber)
+    End Sub
+
+    <Fact>
     Public Sub ClosingWithUnsavedChangesAsksAndSaves()
         SignIn("sam")
         RunSta(Sub()
