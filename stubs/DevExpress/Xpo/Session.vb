@@ -675,7 +675,6 @@ Namespace DevExpress.Xpo
                 If Not newObjects.Contains(o) Then
                     ReloadFromSource(o)
                     toSave.Remove(o)
-                    o.OnLoaded()
                     o.RaiseChanged(New ObjectChangeEventArgs(Me, o, ObjectChangeReason.Reset, Nothing, Nothing, Nothing))
                 End If
             Next
@@ -816,6 +815,7 @@ Namespace DevExpress.Xpo
             Finally
                 obj.fLoading -= 1
             End Try
+            obj.OnLoaded()
         End Sub
 
         ''' <summary>The parent's collection mapped into this unit, then adjusted by the references changed here.</summary>
