@@ -38,7 +38,10 @@ Public Class frmClient
         GridSiteNote = NewControl("BelnorexGridClientSiteNote")
         GridInterestLevels = NewControl("BelnorexGridInterestLevels")
         GridSaleMonitor = NewControl("BelnorexGridSaleMonitor")
-        AddHandler DirectCast(GridSaleMonitor, BelnorexGridSaleMonitor).NewSaleClick, Sub() DefaultFormHandler.Handler.OpenDetailForm(Of Sale)(New FormActionCollection(New ActionNewWithClient(CInt(DetailKey))))
+        Dim sales = DirectCast(GridSaleMonitor, BelnorexGridSaleMonitor)
+        AddHandler sales.NewSaleClick, Sub() DefaultFormHandler.Handler.OpenDetailForm(Of Sale)(New FormActionCollection(New ActionNewWithClient(CInt(DetailKey))))
+        ' The client's sales load when the Sales page is first shown, as its Load button does.
+        AddHandler sales.Load, Sub() If sales.ClientID > 0 Then sales.btnLoad.PerformClick()
         ClientPart = NewControl("BelnorexClientPart")
         GridNoteList = NewControl("BelnorexGridNoteList")
         GridAttachment = NewControl("BelnorexGridAttachment")
@@ -80,6 +83,10 @@ Public Class frmClient
         SetMember(ClientPart, "Client", client)
         SetMember(GridNoteList, "Collection", New XPCollection(Of Note)(Session.This, Note.Fields.LinkType = CInt(NotePageType.Client) And Note.Fields.LinkID = client.ID))
         SetMember(GridAttachment, "DetailItem", client)
+    End Sub
+
+    Public Overrides Sub MakeNoteVisible(Note As Data.Objects.Note)
+        ShowNote(Me, LayoutControlTabGroup, GridNoteList, Note)
     End Sub
 
 End Class

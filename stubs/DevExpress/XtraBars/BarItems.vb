@@ -912,7 +912,7 @@ Namespace DevExpress.XtraBars
                     AddViews(c.ItemLinks, target, inMenu, host)
                     Continue For
                 End If
-                ' Added before it is updated, so the view knows whether it sits in a menu.
+                ' Updated once in its strip, so that a menu item keeps its caption beside its image.
                 Dim v = l.Item.MakeView(l, inMenu, host)
                 target.Add(v)
                 l.Item.UpdateView(v)
