@@ -55,6 +55,7 @@ Namespace Data.Objects
         End Property
 
         Private fReportsTo As Contact
+        <Association("Contact-Reports")>
         Public Property ReportsTo As Contact
             Get
                 Return fReportsTo
@@ -66,17 +67,25 @@ Namespace Data.Objects
 
         <Aggregated>
         <Association("Contact-Emails")>
-        Public ReadOnly Property Emails As XPCollection(Of ContactEmail)
+        Public ReadOnly Property EmailAddresses As XPCollection(Of ContactEmail)
             Get
-                Return GetCollection(Of ContactEmail)(NameOf(Emails))
+                Return GetCollection(Of ContactEmail)(NameOf(EmailAddresses))
             End Get
         End Property
 
         <Aggregated>
         <Association("Contact-Phones")>
-        Public ReadOnly Property Phones As XPCollection(Of ContactPhone)
+        Public ReadOnly Property PhoneNumbers As XPCollection(Of ContactPhone)
             Get
-                Return GetCollection(Of ContactPhone)(NameOf(Phones))
+                Return GetCollection(Of ContactPhone)(NameOf(PhoneNumbers))
+            End Get
+        End Property
+
+        ''' <summary>The contacts who report to this one.</summary>
+        <Association("Contact-Reports")>
+        Public ReadOnly Property Reports As XPCollection(Of Contact)
+            Get
+                Return GetCollection(Of Contact)(NameOf(Reports))
             End Get
         End Property
 
@@ -138,8 +147,9 @@ Namespace Data.Objects
                     Return New Contact.FieldsClass(GetNestedName("ReportsTo"))
                 End Get
             End Property
-            Public ReadOnly Emails As OperandProperty = P("Emails")
-            Public ReadOnly Phones As OperandProperty = P("Phones")
+            Public ReadOnly EmailAddresses As OperandProperty = P("EmailAddresses")
+            Public ReadOnly PhoneNumbers As OperandProperty = P("PhoneNumbers")
+            Public ReadOnly Reports As OperandProperty = P("Reports")
             Public ReadOnly Property PrimaryEmail As ContactEmail.FieldsClass
                 Get
                     Return New ContactEmail.FieldsClass(GetNestedName("PrimaryEmail"))

@@ -20,7 +20,7 @@ Namespace Data.Objects
                 Return fContact
             End Get
             Set(value As Contact)
-                SetPropertyValue(NameOf(Contact), fContact, value)
+                If SetPropertyValue(NameOf(Contact), fContact, value) Then UpdatePrimary()
             End Set
         End Property
 
@@ -50,7 +50,7 @@ Namespace Data.Objects
                 Return fIsPrimary
             End Get
             Set(value As Boolean)
-                SetPropertyValue(NameOf(IsPrimary), fIsPrimary, value)
+                If SetPropertyValue(NameOf(IsPrimary), fIsPrimary, value) Then UpdatePrimary()
             End Set
         End Property
 
@@ -63,6 +63,19 @@ Namespace Data.Objects
                 SetPropertyValue(NameOf(Comment), fComment, value)
             End Set
         End Property
+
+        ''' <summary>Keeps the contact's PrimaryPhone on the one marked primary.</summary>
+        Private Sub UpdatePrimary()
+            If Contact Is Nothing Then Return
+            If IsPrimary Then
+                For Each other In Contact.PhoneNumbers.Where(Function(x) x IsNot Me)
+                    other.IsPrimary = False
+                Next
+                Contact.PrimaryPhone = Me
+            ElseIf Contact.PrimaryPhone Is Me Then
+                Contact.PrimaryPhone = Nothing
+            End If
+        End Sub
 
         Public Shadows Class FieldsClass
             Inherits BaseObjectWithID.FieldsClass

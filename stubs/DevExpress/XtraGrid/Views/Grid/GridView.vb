@@ -27,6 +27,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private fEditorRow As Integer
         Private fEditorOldValue As Object
         Private fExpandedMasters As New Dictionary(Of Object, BaseView)(RowComparer.Instance)
+        Private ReadOnly fExpandedRelation As New Dictionary(Of Object, Integer)(RowComparer.Instance)
+        ''' <summary>The tab headers over a detail whose master row has several relations.</summary>
+        Private ReadOnly fRelationTabs As New Dictionary(Of BaseView, Control)
         Private fFindPanelVisible As Boolean
         Private fAutoFillColumn As GridColumn
         Private fRowHeight As Integer = -1
@@ -474,7 +477,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Finally
                 fSyncing = False
             End Try
-            If fExpandedMasters.Count > 0 OrElse fDividerRows.Count > 0 Then PlaceDetails()
+            If fExpandedMasters.Count > 0 OrElse fDividerRows.Count > 0 Then
+                PlaceDetails()
+            ElseIf TypeOf ParentView Is GridView AndAlso fDgv.Parent?.Parent IsNot Nothing Then
+                CType(ParentView, GridView).PlaceDetails() ' a detail already placed under its master row grows or shrinks with its rows
+            End If
         End Sub
 
         Private Sub SyncCurrentCell()
@@ -1177,6 +1184,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Friend Sub OnDgvMouseDown(e As MouseEventArgs)
             RaiseMouse(0, New MouseEventArgs(e.Button, e.Clicks, ToGridPoint(e.Location).X, ToGridPoint(e.Location).Y, e.Delta))
+            If e.Button = MouseButtons.Left Then
+                Dim hit = CalcHitInfoDgv(e.Location)
+                If hit.HitTest = GridHitTest.MasterRowButton Then SetMasterRowExpanded(hit.RowHandle, Not GetMasterRowExpanded(hit.RowHandle))
+            End If
             If e.Button = MouseButtons.Right Then
                 Dim hi = CalcHitInfoDgv(e.Location)
                 If hi.InRow AndAlso Not IsRowSelected(hi.RowHandle) Then FocusedRowHandle = hi.RowHandle
@@ -1323,9 +1334,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If IsGroupRow(h) AndAlso e.Button = MouseButtons.Left Then
                 Dim hi = CalcHitInfoDgv(fDgv.PointToClient(Control.MousePosition))
                 If hi.HitTest = GridHitTest.RowGroupButton Then SetRowExpanded(h, Not GetRowExpanded(h))
-            End If
-            If e.ColumnIndex < 0 AndAlso IsDataRow(h) AndAlso e.Button = MouseButtons.Left AndAlso IsMasterRow(h) AndAlso e.X < 16 Then
-                If GetMasterRowExpanded(h) Then CollapseMasterRow(h) Else BelnorexMasterRow(h)
             End If
             If fCheckColumn IsNot Nothing AndAlso e.ColumnIndex = fCheckColumn.Index AndAlso e.Button = MouseButtons.Left Then
                 If IsGroupRow(h) Then
@@ -1620,18 +1628,18 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Function
 
         Public Function GetMasterRowExpandedEx(rowHandle As Integer, relationIndex As Integer) As Boolean
-            Return GetMasterRowExpanded(rowHandle)
+            Return GetMasterRowExpanded(rowHandle) AndAlso fExpandedRelation(GetRow(rowHandle)) = relationIndex
         End Function
 
         Public Function GetDetailView(rowHandle As Integer, relationIndex As Integer) As BaseView
+            Return If(GetMasterRowExpandedEx(rowHandle, relationIndex), GetVisibleDetailView(rowHandle), Nothing)
+        End Function
+
+        Public Function GetVisibleDetailView(rowHandle As Integer) As BaseView
             Dim row = GetRow(rowHandle)
             Dim v As BaseView = Nothing
             If row IsNot Nothing Then fExpandedMasters.TryGetValue(row, v)
             Return v
-        End Function
-
-        Public Function GetVisibleDetailView(rowHandle As Integer) As BaseView
-            Return GetDetailView(rowHandle, 0)
         End Function
 
         ''' <summary>Expands a master row (DevExpress: ExpandMasterRow): its detail view shows under the row.</summary>
@@ -1658,6 +1666,12 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim v As BaseView = Nothing
             If Not fExpandedMasters.TryGetValue(row, v) Then Return
             fExpandedMasters.Remove(row)
+            fExpandedRelation.Remove(row)
+            Dim tabs As Control = Nothing
+            If v IsNot Nothing AndAlso fRelationTabs.TryGetValue(v, tabs) Then
+                fRelationTabs.Remove(v)
+                tabs.Dispose()
+            End If
             If v IsNot Nothing Then
                 v.DetachFromGrid()
                 v.ParentView = Nothing
@@ -1687,8 +1701,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Public Sub SetMasterRowExpandedEx(rowHandle As Integer, relationIndex As Integer, expand As Boolean)
             If Not IsDataRow(rowHandle) Then Return
-            If expand = GetMasterRowExpanded(rowHandle) Then Return
+            If expand = GetMasterRowExpanded(rowHandle) AndAlso (Not expand OrElse GetMasterRowExpandedEx(rowHandle, relationIndex)) Then Return
             Dim row = GetRow(rowHandle)
+            If expand AndAlso GetMasterRowExpanded(rowHandle) Then DropDetail(row)
             If Not expand Then
                 Dim c As New MasterRowCanBelnorexEventArgs(rowHandle, relationIndex)
                 RaiseEvent MasterRowCollapsing(Me, c)
@@ -1715,13 +1730,28 @@ Namespace DevExpress.XtraGrid.Views.Grid
             dv.ParentView = Me
             dv.SourceRowHandle = rowHandle
             fExpandedMasters(row) = dv
+            fExpandedRelation(row) = relationIndex
+            dv.SetDataSource(GridControl, list, "")
             If fDgv IsNot Nothing Then
                 Dim host = dv.HostControl
                 host.Dock = DockStyle.None
                 host.Visible = False
                 fDgv.Controls.Add(host)
+                Dim count = GetRelationCount(rowHandle)
+                If count > 1 Then
+                    Dim tabs As New FlowLayoutPanel With {.Visible = False, .BackColor = SystemColors.Control}
+                    For i = 0 To count - 1
+                        Dim index = i
+                        Dim level = GridControl.LevelTree.Find(GetRelationName(rowHandle, i))
+                        Dim caption = If(level?.LevelTemplate IsNot Nothing AndAlso level.LevelTemplate.ViewCaption <> "", level.LevelTemplate.ViewCaption, GetRelationDisplayName(rowHandle, i))
+                        Dim tab As New RadioButton With {.Appearance = System.Windows.Forms.Appearance.Button, .AutoSize = True, .Text = caption, .Checked = i = relationIndex, .Margin = Padding.Empty}
+                        AddHandler tab.Click, Sub() fDgv.BeginInvoke(New Action(Sub() SetMasterRowExpandedEx(FindRow(row), index, True)))
+                        tabs.Controls.Add(tab)
+                    Next
+                    fDgv.Controls.Add(tabs)
+                    fRelationTabs(dv) = tabs
+                End If
             End If
-            dv.SetDataSource(GridControl, list, "")
             PlaceDetails()
             RaiseEvent MasterRowExpanded(Me, New CustomMasterRowEventArgs(rowHandle, relationIndex))
             OnRowRefresh(rowHandle)
@@ -1729,13 +1759,16 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Private fDividerRows As New List(Of Integer)
 
+        Private Const TabsHeight = 26
+
         Private Shared Function DetailHeight(v As BaseView) As Integer
             Dim cv = TryCast(v, ColumnView)
             If cv Is Nothing Then Return 150
             Dim gv = TryCast(v, GridView)
-            Dim h = If(gv Is Nothing OrElse gv.OptionsView.ShowColumnHeaders, 26, 2) + Math.Max(cv.RowCount, 1) * 22 + If(gv IsNot Nothing AndAlso gv.OptionsView.ShowFooter, 24, 0) + 4
+            Dim h = If(gv Is Nothing OrElse gv.OptionsView.ShowColumnHeaders, 26, 2) + (Math.Max(cv.RowCount, 1) + If(gv IsNot Nothing AndAlso gv.HasNewItemRow(), 1, 0)) * 22 + If(gv IsNot Nothing AndAlso gv.OptionsView.ShowFooter, 24, 0) + 4
             If gv IsNot Nothing Then h += gv.fExpandedMasters.Values.Sum(Function(d) DetailHeight(d))
-            Return Math.Max(40, Math.Min(h, 400))
+            Dim parent = TryCast(v.ParentView, GridView)
+            Return Math.Max(40, Math.Min(h, 400)) + If(parent IsNot Nothing AndAlso parent.fRelationTabs.ContainsKey(v), TabsHeight, 0)
         End Function
 
         ''' <summary>Puts each expanded detail view under its master row (the row is made taller for it).</summary>
@@ -1754,6 +1787,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 For Each kv In fExpandedMasters
                     Dim host = kv.Value.HostControl
                     Dim di = DisplayIndexOf(FindRow(kv.Key))
+                    Dim tabs As Control = Nothing
+                    fRelationTabs.TryGetValue(kv.Value, tabs)
+                    If tabs IsNot Nothing Then tabs.Visible = False
                     If di < 0 OrElse di >= fDgv.RowCount Then
                         host.Visible = False
                         Continue For
@@ -1769,6 +1805,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     End If
                     Dim indent = If(fDgv.RowHeadersVisible, fDgv.RowHeadersWidth, 0) + 12
                     host.Bounds = New Rectangle(indent, r.Bottom - height, Math.Max(fDgv.ClientSize.Width - indent - SystemInformation.VerticalScrollBarWidth, 50), height - 1)
+                    If tabs IsNot Nothing Then
+                        tabs.Bounds = New Rectangle(host.Left, host.Top, host.Width, TabsHeight)
+                        host.Bounds = New Rectangle(host.Left, host.Top + TabsHeight, host.Width, host.Height - TabsHeight)
+                        tabs.Visible = True
+                    End If
                     host.Visible = True
                 Next
             Finally
