@@ -707,13 +707,15 @@ Namespace DevExpress.XtraEditors
             Text = If(b.Kind = ButtonPredefines.Glyph, b.Caption, If(b.Kind = ButtonPredefines.OK AndAlso Image Is Nothing, If(b.Caption = String.Empty, "OK", b.Caption), String.Empty))
             TextImageRelation = If(Image IsNot Nothing AndAlso Text <> String.Empty, TextImageRelation.ImageBeforeText, TextImageRelation.Overlay)
             Enabled = b.Enabled
-            Dim w = If(Image IsNot Nothing, Image.Width + 6, 0) + If(Text <> String.Empty, TextRenderer.MeasureText(Text, Font).Width + 8, 0)
+            Dim w = If(Image IsNot Nothing, Image.Width + 6, 0) + If(Text <> String.Empty, TextRenderer.MeasureText(Text, Font, Size.Empty, TextFormatFlags.NoPadding).Width + 8, 0)
             Width = If(b.Width > 0, b.Width, Math.Max(18, w))
             Dock = If(b.IsLeft, DockStyle.Left, DockStyle.Right)
             Invalidate()
         End Sub
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)
+            ' A caption the button's own drawing leaves out because the editor is too low for its margins.
+            If Image Is Nothing AndAlso Text <> String.Empty AndAlso Height - 8 < Font.Height Then TextRenderer.DrawText(e.Graphics, Text, Font, ClientRectangle, If(Enabled, SystemColors.ControlText, SystemColors.GrayText), TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter Or TextFormatFlags.NoPadding)
             If Not ShowsGlyph Then Return
             Dim g = e.Graphics
             g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias

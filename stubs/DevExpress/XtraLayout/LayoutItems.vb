@@ -503,8 +503,9 @@ Namespace DevExpress.XtraLayout
             Dim it As New LayoutControlItem With {.Text = text}
             it.TextVisible = Not String.IsNullOrEmpty(text)
             AddItem(it)
+            Dim height = If(control Is Nothing, 0, control.Height) ' before the item lays the control out at its own height
             it.Control = control
-            If control IsNot Nothing Then it.Size = New Size(it.Width, Math.Max(24, control.Height + 4))
+            If control IsNot Nothing Then it.Size = New Size(it.Width, Math.Max(24, height + 4))
             Return it
         End Function
 
