@@ -53,7 +53,7 @@ Friend Module DetailLayout
             last = page.AddItem(TryCast(c.Tag, String), c)
         Next
         ' The last control, unless an editor, takes the rest of the page.
-        If last IsNot Nothing AndAlso Not TypeOf last.Control Is DevExpress.XtraEditors.BaseEdit Then last.Size = New Size(last.Size.Width, Math.Max(last.Size.Height, page.Size.Height - last.Location.Y - 24))
+        If last IsNot Nothing AndAlso Not TypeOf last.Control Is DevExpress.XtraEditors.BaseEdit Then last.Size = New Size(last.Size.Width, Math.Max(24, page.Size.Height - last.Location.Y - 24))
         Return page
     End Function
 

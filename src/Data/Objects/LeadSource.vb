@@ -11,13 +11,14 @@ Namespace Data.Objects
     <ActiveFlagField("Inactive")>
     Public Class LeadSource
         Inherits BaseObjectWithID
+        Implements xUi.ITreeListItem
 
         Public Sub New(session As Session)
             MyBase.New(session)
         End Sub
 
         Private fTitle As String
-        Public Property Title As String
+        Public Property Title As String Implements xUi.ITreeListItem.Title
             Get
                 Return fTitle
             End Get
@@ -36,6 +37,45 @@ Namespace Data.Objects
             End Set
         End Property
 
+        Private fParent As LeadSource
+        ''' <summary>The lead source this one sits under in the tree (Nothing at the top).</summary>
+        <Association("LeadSource-Details")>
+        Public Property Parent As LeadSource
+            Get
+                Return fParent
+            End Get
+            Set(value As LeadSource)
+                SetPropertyValue(NameOf(Parent), fParent, value)
+            End Set
+        End Property
+
+        <Association("LeadSource-Details")>
+        Public ReadOnly Property Details As XPCollection(Of LeadSource)
+            Get
+                Return GetCollection(Of LeadSource)(NameOf(Details))
+            End Get
+        End Property
+
+        <NonPersistent>
+        Public Property ParentID As Integer Implements xUi.ITreeListItem.ParentID
+            Get
+                Return If(Parent Is Nothing, 0, Parent.ID)
+            End Get
+            Set(value As Integer)
+                Parent = If(value = 0, Nothing, Session.GetObjectByKey(Of LeadSource)(value))
+            End Set
+        End Property
+
+        <NonPersistent>
+        Private Property TreeID As Integer Implements xUi.ITreeListItem.ID
+            Get
+                Return ID
+            End Get
+            Set(value As Integer)
+                ID = value
+            End Set
+        End Property
+
         Public Shadows Class FieldsClass
             Inherits BaseObjectWithID.FieldsClass
             Public Sub New()
@@ -45,6 +85,11 @@ Namespace Data.Objects
             End Sub
             Public ReadOnly Title As OperandProperty = P("Title")
             Public ReadOnly Inactive As OperandProperty = P("Inactive")
+            Public ReadOnly Property Parent As LeadSource.FieldsClass
+                Get
+                    Return New LeadSource.FieldsClass(GetNestedName("Parent"))
+                End Get
+            End Property
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class

@@ -64,6 +64,8 @@ Namespace DevExpress.Xpo
 
         Public Property Criteria As CriteriaOperator
             Get
+                ' An association end with no criteria of its own selects the objects that point to its owner.
+                If fCriteria Is Nothing AndAlso IsAssociation AndAlso RefMember IsNot Nothing AndAlso Not RefMember.IsCollection Then Return New BinaryOperator(New OperandProperty(RefMember.Name), New OperandValue(Owner), BinaryOperatorType.Equal)
                 Return fCriteria
             End Get
             Set(value As CriteriaOperator)
