@@ -464,7 +464,17 @@ Namespace DevExpress.XtraGrid.Columns
 
     Public Class LayoutViewColumn
         Inherits GridColumn
+        Private fLayoutViewField As Views.Layout.LayoutViewField
+        ' A column placed on the template card is shown.
         Public Property LayoutViewField As Views.Layout.LayoutViewField
+            Get
+                Return fLayoutViewField
+            End Get
+            Set(value As Views.Layout.LayoutViewField)
+                fLayoutViewField = value
+                If value IsNot Nothing AndAlso Not Visible Then Visible = True
+            End Set
+        End Property
     End Class
 
 End Namespace

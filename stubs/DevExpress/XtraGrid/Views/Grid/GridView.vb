@@ -920,6 +920,22 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 Return
             End If
             Dim c = ColumnAt(e.ColumnIndex)
+            If c IsNot Nothing AndAlso IsDataRow(h) AndAlso CustomDrawCellEvent Is Nothing Then
+                ' A buttons-only editor shows its buttons in every cell (as its editor docks them, from the right).
+                Dim buttons = TryCast(GetRowCellRepositoryItem(h, c), RepositoryItemButtonEdit)
+                If buttons Is Nothing OrElse buttons.TextEditStyle <> DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor Then Return
+                e.PaintBackground(e.CellBounds, False)
+                Dim x = e.CellBounds.Right - 1
+                For Each b In buttons.Buttons.Cast(Of DevExpress.XtraEditors.Controls.EditorButton)().Where(Function(eb) eb.Visible).Reverse()
+                    Dim caption = If(b.Caption <> "", b.Caption, If(b.Kind = DevExpress.XtraEditors.Controls.ButtonPredefines.Delete OrElse b.Kind = DevExpress.XtraEditors.Controls.ButtonPredefines.Close, "X", If(b.Kind = DevExpress.XtraEditors.Controls.ButtonPredefines.Glyph, "", "...")))
+                    Dim w = If(b.Width > 0, b.Width, Math.Max(18, TextRenderer.MeasureText(caption, fDgv.Font, Size.Empty, TextFormatFlags.NoPadding).Width + 8))
+                    x -= w
+                    Dim r As New Rectangle(Math.Max(x, e.CellBounds.Left), e.CellBounds.Top + 1, Math.Min(w, e.CellBounds.Right - Math.Max(x, e.CellBounds.Left)), Math.Min(e.CellBounds.Height, BaseRowHeight()) - 2)
+                    If r.Width > 0 Then ButtonRenderer.DrawButton(e.Graphics, r, caption, fDgv.Font, False, If(b.Enabled, VisualStyles.PushButtonState.Normal, VisualStyles.PushButtonState.Disabled))
+                Next
+                e.Handled = True
+                Return
+            End If
             If c Is Nothing OrElse Not IsDataRow(h) OrElse CustomDrawCellEvent Is Nothing Then Return
             Dim selected = IsRowSelected(h) OrElse h = fFocused
             Dim app = GetCellAppearance(h, e.RowIndex, c)
@@ -1360,6 +1376,14 @@ Namespace DevExpress.XtraGrid.Views.Grid
                         End If
                     ElseIf Not (OptionsSelection.MultiSelect AndAlso (Control.ModifierKeys And (Keys.Control Or Keys.Shift)) <> 0) Then
                         ShowEditor()
+                        ' A click on a buttons-only cell presses the button under the pointer in the editor it opened.
+                        Dim be = TryCast(ActiveEditor, ButtonEdit)
+                        If be IsNot Nothing AndAlso be.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor Then
+                            be.PerformLayout()
+                            Dim p = be.PointToClient(Control.MousePosition)
+                            Dim hit = be.Properties.Buttons.Cast(Of DevExpress.XtraEditors.Controls.EditorButton)().FirstOrDefault(Function(b) b.Visible AndAlso be.GetButtonBounds(b).Contains(p))
+                            If hit IsNot Nothing AndAlso hit.Enabled Then be.PerformClick(hit)
+                        End If
                     End If
                 End If
             End If
@@ -1765,6 +1789,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim cv = TryCast(v, ColumnView)
             If cv Is Nothing Then Return 150
             Dim gv = TryCast(v, GridView)
+            Dim lv = TryCast(v, DevExpress.XtraGrid.Views.Layout.LayoutView)
+            If lv IsNot Nothing Then Return Math.Max(lv.CardMinSize.Height, lv.VisibleColumns.Length * 20 + 6) + 2 * Math.Max(lv.CardHorzInterval, 1) + 8 ' one row of cards
             Dim h = If(gv Is Nothing OrElse gv.OptionsView.ShowColumnHeaders, 26, 2) + (Math.Max(cv.RowCount, 1) + If(gv IsNot Nothing AndAlso gv.HasNewItemRow(), 1, 0)) * 22 + If(gv IsNot Nothing AndAlso gv.OptionsView.ShowFooter, 24, 0) + 4
             If gv IsNot Nothing Then h += gv.fExpandedMasters.Values.Sum(Function(d) DetailHeight(d))
             Dim parent = TryCast(v.ParentView, GridView)

@@ -85,6 +85,17 @@ Namespace DevExpress.XtraGrid.Views.Layout
             Return New LayoutViewColumn
         End Function
 
+        Public Overrides Sub Assign(v As BaseView, copyEvents As Boolean)
+            MyBase.Assign(v, copyEvents)
+            Dim lv = TryCast(v, LayoutView)
+            If lv Is Nothing Then Return
+            CardMinSize = lv.CardMinSize : CardHorzInterval = lv.CardHorzInterval : CardVertInterval = lv.CardVertInterval
+            For Each c In Columns.OfType(Of LayoutViewColumn)()
+                Dim source = lv.Columns.OfType(Of LayoutViewColumn)().FirstOrDefault(Function(x) x.Name = c.Name)
+                If source IsNot Nothing Then c.LayoutViewField = source.LayoutViewField
+            Next
+        End Sub
+
         Protected Overrides Function CreateHostControl() As Control
             fPanel = New CardPanel(Me, AddressOf BuildCard)
             AddHandler fPanel.CardDoubleClick, Sub(h) ShowEditor()
@@ -113,6 +124,24 @@ Namespace DevExpress.XtraGrid.Views.Layout
                     card.Controls.Add(New Label With {.Text = c.GetCaption() & ":", .Location = New Point(loc.X + 2, loc.Y + 2), .Size = New Size(capWidth, height), .AutoEllipsis = True})
                 Else
                     capWidth = 0
+                End If
+                Dim buttons = TryCast(c.ColumnEdit, DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit)
+                If buttons IsNot Nothing AndAlso buttons.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor Then
+                    ' A buttons-only editor shows its buttons on the card; a click acts on this card's row.
+                    Dim x = loc.X + capWidth + 6
+                    For Each b In buttons.Buttons.Cast(Of DevExpress.XtraEditors.Controls.EditorButton)().Where(Function(eb) eb.Visible)
+                        Dim pressed = b
+                        Dim button As New Button With {.Text = b.Caption, .Location = New Point(x, loc.Y + 2), .AutoSize = True, .Height = height, .Enabled = b.Enabled}
+                        AddHandler button.Click, Sub()
+                                                     If GridControl IsNot Nothing Then GridControl.FocusedView = Me
+                                                     FocusedRowHandle = rowHandle
+                                                     buttons.RaiseButtonClick(New DevExpress.XtraEditors.Controls.ButtonPressedEventArgs(pressed))
+                                                 End Sub
+                        card.Controls.Add(button)
+                        x += button.Width + 2
+                    Next
+                    y += height + 2
+                    Continue For
                 End If
                 card.Controls.Add(New Label With {.Text = GetRowCellDisplayText(rowHandle, c), .Location = New Point(loc.X + capWidth + 6, loc.Y + 2), .Size = New Size(If(field IsNot Nothing AndAlso field.Size.Width > 0, field.Size.Width - capWidth - 6, 150), height), .AutoEllipsis = True, .Anchor = AnchorStyles.Left Or AnchorStyles.Top Or AnchorStyles.Right})
                 y += height + 2
