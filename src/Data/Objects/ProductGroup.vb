@@ -38,7 +38,6 @@ Namespace Data.Objects
         End Property
 
         Private fParent As ProductGroup
-        ''' <summary>The product group this one sits under in the tree (Nothing at the top).</summary>
         <Association("ProductGroup-Details")>
         Public Property Parent As ProductGroup
             Get
@@ -56,17 +55,17 @@ Namespace Data.Objects
             End Get
         End Property
 
+        ''' <summary>The tree pickers place each record under its parent (0: at the top).</summary>
         <NonPersistent>
         Public Property ParentID As Integer Implements xUi.ITreeListItem.ParentID
             Get
-                Return If(Parent Is Nothing, 0, Parent.ID)
+                Return If(Parent?.ID, 0)
             End Get
             Set(value As Integer)
                 Parent = If(value = 0, Nothing, Session.GetObjectByKey(Of ProductGroup)(value))
             End Set
         End Property
 
-        <NonPersistent>
         Private Property TreeID As Integer Implements xUi.ITreeListItem.ID
             Get
                 Return ID
@@ -85,11 +84,6 @@ Namespace Data.Objects
             End Sub
             Public ReadOnly Title As OperandProperty = P("Title")
             Public ReadOnly Inactive As OperandProperty = P("Inactive")
-            Public ReadOnly Property Parent As ProductGroup.FieldsClass
-                Get
-                    Return New ProductGroup.FieldsClass(GetNestedName("Parent"))
-                End Get
-            End Property
         End Class
         Public Shared Shadows ReadOnly Property Fields As New FieldsClass()
     End Class
