@@ -307,9 +307,9 @@ Namespace Data.Objects
                     UnitSellPrice = Part.UnitSellPrice
                     If Vendor Is Nothing Then Vendor = Part.Supplier?.Vendor
                 Case NameOf(Markup)
-                    If UnitCostPrice <> 0 Then UnitSellPrice = Math.Round(UnitCostPrice * (1 + Markup / 100D), 2)
+                    If UnitCostPrice <> 0 Then UnitSellPrice = Math.Round(UnitCostPrice * (1 + Markup), 2) ' a fraction: the grid shows it as a percentage
                 Case NameOf(UnitCostPrice), NameOf(UnitSellPrice)
-                    Dim m = If(UnitCostPrice = 0, 0D, Math.Round((UnitSellPrice - UnitCostPrice) / UnitCostPrice * 100D, 2))
+                    Dim m = If(UnitCostPrice = 0, 0D, Math.Round((UnitSellPrice - UnitCostPrice) / UnitCostPrice, 4))
                     If m <> Markup Then SetPropertyValue(NameOf(Markup), fMarkup, m)
             End Select
         End Sub

@@ -242,10 +242,10 @@ Public Class Issue13Tests
     <Fact>
     Public Sub MarkupAndSellPriceFollowEachOther()
         Using s = DataModule.CreateSession()
-            Dim m As New Material(s) With {.UnitCostPrice = 8D, .Markup = 25D}
+            Dim m As New Material(s) With {.UnitCostPrice = 8D, .Markup = 0.25D}
             Assert.Equal(10D, m.UnitSellPrice)
             m.UnitSellPrice = 12D
-            Assert.Equal(50D, m.Markup)
+            Assert.Equal(0.5D, m.Markup)
         End Using
     End Sub
 
