@@ -45,6 +45,14 @@ Namespace DevExpress.XtraEditors
             Return SizeFromClientSize(New Size(w, h))
         End Function
 
+        ' Mono keeps a reused dialog's last result, so closing it from its frame gave that answer again.
+        Private fShownBefore As Boolean
+        Protected Overrides Sub OnVisibleChanged(e As EventArgs)
+            If Visible AndAlso Modal AndAlso fShownBefore Then DialogResult = DialogResult.None
+            If Visible Then fShownBefore = True
+            MyBase.OnVisibleChanged(e)
+        End Sub
+
         Public ReadOnly Property LookAndFeel As UserLookAndFeel
         Public ReadOnly Property IconOptions As FormIconOptions
         Public ReadOnly Property Appearance As New AppearanceObject

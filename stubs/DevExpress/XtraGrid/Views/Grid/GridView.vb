@@ -192,6 +192,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 DropDetail(row)
             Next
             MyBase.SetDataSource(grid, dataSource, dataMember)
+            ' Columns built before the list's types were known show a yes/no field as text until rebuilt.
+            If fDgv IsNot Nothing AndAlso fDgv.Columns.Cast(Of DataGridViewColumn)().Any(Function(dc) TypeOf dc.Tag Is GridColumn AndAlso (TypeOf dc Is DataGridViewCheckBoxColumn) <> IsCheckColumn(DirectCast(dc.Tag, GridColumn))) Then LayoutChanged()
         End Sub
 
         Protected Overrides Function HasNewItemRow() As Boolean
