@@ -45,14 +45,6 @@ Namespace DevExpress.XtraEditors
             Return SizeFromClientSize(New Size(w, h))
         End Function
 
-        ' Mono keeps a reused dialog's last result, so closing it from its frame gave that answer again.
-        Private fShownBefore As Boolean
-        Protected Overrides Sub OnVisibleChanged(e As EventArgs)
-            If Visible AndAlso Modal AndAlso fShownBefore Then DialogResult = DialogResult.None
-            If Visible Then fShownBefore = True
-            MyBase.OnVisibleChanged(e)
-        End Sub
-
         Public ReadOnly Property LookAndFeel As UserLookAndFeel
         Public ReadOnly Property IconOptions As FormIconOptions
         Public ReadOnly Property Appearance As New AppearanceObject
@@ -61,6 +53,22 @@ Namespace DevExpress.XtraEditors
         Public Property HtmlText As String
 
         Protected Overridable Sub OnLookAndFeelChanged()
+        End Sub
+
+        Private fShownBefore As Boolean
+
+        ' Hiding a modal dialog ends it; Mono then leaves the forms it disabled disabled (Windows enables them again).
+        ' Mono also keeps a reused dialog's last result, so closing it from its frame gave that answer again.
+        Protected Overrides Sub OnVisibleChanged(e As EventArgs)
+            If Visible AndAlso Modal AndAlso fShownBefore Then DialogResult = DialogResult.None
+            If Visible Then fShownBefore = True
+            MyBase.OnVisibleChanged(e)
+            If Visible OrElse Not Modal Then Return
+            Dim forms = Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot Me).ToList()
+            If forms.Any(Function(f) f.Modal AndAlso f.Visible) Then Return
+            For Each f In forms
+                f.Enabled = True
+            Next
         End Sub
     End Class
 

@@ -304,13 +304,17 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Sub
 
         ''' <summary>ColumnAutoWidth: the columns share the width in proportion to their widths; AutoFillColumn takes what is left.</summary>
+        Protected Friend Overridable Function AutoWidthApplies() As Boolean
+            Return OptionsView.ColumnAutoWidth
+        End Function
+
         Private Sub ApplyAutoWidth()
             If fDgv Is Nothing OrElse fDgv.Columns.Count = 0 Then Return
-            If Not OptionsView.ColumnAutoWidth AndAlso fAutoFillColumn Is Nothing Then Return
+            If Not AutoWidthApplies() AndAlso fAutoFillColumn Is Nothing Then Return
             Dim avail = fDgv.ClientSize.Width - If(fDgv.RowHeadersVisible, fDgv.RowHeadersWidth, 0) - SystemInformation.VerticalScrollBarWidth - 2
             If fCheckColumn IsNot Nothing Then avail -= fCheckColumn.Width
             Dim cols = fDgv.Columns.Cast(Of DataGridViewColumn)().Where(Function(d) d IsNot fCheckColumn AndAlso TypeOf d.Tag Is GridColumn).ToList()
-            If avail <= cols.Count * 10 OrElse cols.Count = 0 Then Return
+            If cols.Count = 0 OrElse avail < cols.Sum(Function(d) CType(d.Tag, GridColumn).MinWidth) Then Return
             Dim was = fSyncing
             fSyncing = True
             Try
@@ -436,6 +440,19 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Return t Is GetType(Boolean) OrElse t Is GetType(Boolean?)
         End Function
 
+        ''' <summary>A check cell's state: its check editor's ValueChecked/ValueUnchecked, else a Boolean.</summary>
+        Private Function IsChecked(c As GridColumn, v As Object) As Boolean
+            Dim ri = TryCast(c.ColumnEdit, DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit)
+            If ri IsNot Nothing Then Return ri.GetCheckState(v) = CheckState.Checked
+            Return TypeOf v Is Boolean AndAlso CBool(v)
+        End Function
+
+        Private Function ToggledValue(c As GridColumn, v As Object) As Object
+            Dim ri = TryCast(c.ColumnEdit, DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit)
+            If ri IsNot Nothing Then Return ri.GetValue(If(IsChecked(c, v), CheckState.Unchecked, CheckState.Checked))
+            Return Not IsChecked(c, v)
+        End Function
+
         Private Function IsMasterView() As Boolean
             Return OptionsDetail.EnableMasterViewMode AndAlso (HasMasterRowHandlers() OrElse (GridControl IsNot Nothing AndAlso GridControl.LevelTree.Nodes.Count > 0 AndAlso ParentView Is Nothing))
         End Function
@@ -447,7 +464,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private fLayoutSignature As String
 
         Private Function LayoutSignature() As String
-            Return String.Join("|", OptionsView.ShowPreview, PreviewFieldName, PreviewLineCount, OptionsView.ShowAutoFilterRow, CheckBoxSelect, OptionsSelection.MultiSelect, OptionsView.ShowColumnHeaders, OptionsView.ShowIndicator, OptionsView.ColumnAutoWidth, OptionsView.ShowGroupedColumns, OptionsView.NewItemRowPosition, OptionsDetail.EnableMasterViewMode)
+            Return String.Join("|", OptionsView.ShowPreview, PreviewFieldName, PreviewLineCount, OptionsView.ShowAutoFilterRow, CheckBoxSelect, OptionsSelection.MultiSelect, OptionsView.ShowColumnHeaders, OptionsView.ShowIndicator, OptionsView.ColumnAutoWidth, OptionsView.ShowGroupedColumns, OptionsView.NewItemRowPosition, OptionsDetail.EnableMasterViewMode,
+                               String.Concat(GetDisplayColumns().Select(Function(c) If(IsCheckColumn(c), "c", "t"))))
         End Function
 
         Private Sub SyncRowCount()
@@ -474,7 +492,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     fFooter.Height = If(bvi IsNot Nothing, bvi.FooterPanelHeight, If(FooterPanelHeight > 0, FooterPanelHeight, 22))
                 End If
                 fFooter.Invalidate()
-                fFindPanel.Visible = fFindPanelVisible OrElse OptionsFind.AlwaysVisible
+                fFindPanel.Visible = Not IsDetailView AndAlso (fFindPanelVisible OrElse OptionsFind.AlwaysVisible)
                 UpdatePanels()
             Finally
                 fSyncing = False
@@ -830,10 +848,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 Return If(TypeOf dc Is DataGridViewCheckBoxColumn, CObj(False), "")
             End If
             If IsGroupRow(h) Then Return If(TypeOf dc Is DataGridViewCheckBoxColumn, CObj(False), "")
-            If TypeOf dc Is DataGridViewCheckBoxColumn Then
-                Dim v = GetRowCellValue(h, c)
-                Return If(TypeOf v Is Boolean, v, False)
-            End If
+            If TypeOf dc Is DataGridViewCheckBoxColumn Then Return IsChecked(c, GetRowCellValue(h, c))
             Return GetRowCellDisplayText(h, c)
         End Function
 
@@ -1215,6 +1230,14 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Friend Sub OnDgvMouseUp(e As MouseEventArgs)
             Dim gp = ToGridPoint(e.Location)
             RaiseMouse(1, New MouseEventArgs(e.Button, e.Clicks, gp.X, gp.Y, e.Delta))
+            ' The expand button sits in the row header, whose clicks Mono's DataGridView reports as no cell click.
+            Dim ht = fDgv.HitTest(e.X, e.Y)
+            If e.Button = MouseButtons.Left AndAlso e.X < 16 AndAlso ht.Type = DataGridViewHitTestType.RowHeader Then
+                Dim h = HandleAt(ht.RowIndex)
+                If IsDataRow(h) AndAlso IsMasterRow(h) Then
+                    If GetMasterRowExpanded(h) Then CollapseMasterRow(h) Else BelnorexMasterRow(h)
+                End If
+            End If
             If e.Button <> MouseButtons.Right Then Return
             Dim hi = CalcHitInfoDgv(e.Location)
             hi.HitPoint = gp
@@ -1316,6 +1339,14 @@ Namespace DevExpress.XtraGrid.Views.Grid
             EndUpdate()
         End Sub
 
+        ''' <summary>The expand button in a master row's indicator opens or closes its detail.</summary>
+        Friend Sub OnDgvRowHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
+            Dim h = HandleAt(e.RowIndex)
+            If IsDataRow(h) AndAlso e.Button = MouseButtons.Left AndAlso IsMasterRow(h) AndAlso e.X < 16 Then
+                If GetMasterRowExpanded(h) Then CollapseMasterRow(h) Else BelnorexMasterRow(h)
+            End If
+        End Sub
+
         Friend Sub OnDgvCellMouseClick(e As DataGridViewCellMouseEventArgs)
             Dim gp = ToGridPoint(fDgv.PointToClient(Control.MousePosition))
             Dim margs As New MouseEventArgs(e.Button, e.Clicks, gp.X, gp.Y, 0)
@@ -1340,8 +1371,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 If col IsNot Nothing AndAlso IsCheckColumn(col) AndAlso CanEditCell(h, col) Then
                     If RaiseShowingEditor() Then
                         If Not NewRowPending Then AddNewRow()
-                        Dim v = GetRowCellValue(h, col)
-                        SetRowCellValue(h, col, Not (TypeOf v Is Boolean AndAlso CBool(v)))
+                        SetRowCellValue(h, col, ToggledValue(col, GetRowCellValue(h, col)))
                     End If
                 Else
                     ShowEditor()
@@ -1365,6 +1395,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     InvertRowSelection(h)
                 End If
             End If
+            ' The grid's first current cell raises no change when clicked, so the clicked column is focused here.
+            If IsDataRow(h) AndAlso col IsNot Nothing AndAlso e.Button = MouseButtons.Left AndAlso FocusedColumn IsNot col Then FocusedColumn = col
             Dim rowArgs As New RowClickEventArgs(margs, h)
             RaiseEvent RowClick(Me, rowArgs)
             If IsDataRow(h) AndAlso col IsNot Nothing Then
@@ -1373,8 +1405,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 If e.Button = MouseButtons.Left AndAlso Not cellArgs.Handled AndAlso Not rowArgs.Handled Then
                     If IsCheckColumn(col) AndAlso CanEditCell(h, col) Then
                         If RaiseShowingEditor() Then
-                            Dim v = GetRowCellValue(h, col)
-                            SetRowCellValue(h, col, Not (TypeOf v Is Boolean AndAlso CBool(v)))
+                            SetRowCellValue(h, col, ToggledValue(col, GetRowCellValue(h, col)))
                         End If
                     ElseIf Not (OptionsSelection.MultiSelect AndAlso (Control.ModifierKeys And (Keys.Control Or Keys.Shift)) <> 0) Then
                         ShowEditor()
@@ -1459,7 +1490,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If fDgv Is Nothing OrElse ActiveEditor IsNot Nothing Then Return
             Dim h = fFocused
             Dim c = FocusedColumn
-            If Not CanEditCell(h, c) Then Return
+            ' A read-only view still opens its editors (their buttons work), read-only.
+            Dim readOnlyCell = c IsNot Nothing AndAlso OptionsBehavior.ReadOnly
+            If Not CanEditCell(h, c) AndAlso Not (readOnlyCell AndAlso OptionsBehavior.Editable AndAlso c.OptionsColumn.AllowEdit AndAlso Not c.OptionsColumn.ReadOnly AndAlso IsDataRow(h)) Then Return
             Dim di = DisplayIndexOf(h)
             Dim ci = DgvIndexOf(c)
             If di < 0 OrElse ci < 0 Then Return
@@ -1485,6 +1518,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 editor = Nothing
             End Try
             If editor Is Nothing Then editor = New TextEdit
+            If readOnlyCell Then editor.Properties.ReadOnly = True
             MakeRowVisible(h)
             Dim r = fDgv.GetCellDisplayRectangle(ci, di, False)
             If r.Width <= 0 OrElse r.Height <= 0 Then Return
@@ -1610,6 +1644,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim e As New MasterRowGetRelationNameEventArgs(rowHandle, relationIndex) With {.RelationName = GetRelationName(rowHandle, relationIndex)}
             RaiseEvent MasterRowGetRelationDisplayCaption(Me, e)
             Return e.RelationName
+        End Function
+
+        Protected Overrides Function FindPreviewText(row As Object) As String
+            If Not OptionsFind.SearchInPreview OrElse Not OptionsView.ShowPreview OrElse PreviewFieldName = "" Then Return ""
+            Return If(GetFieldValue(row, PreviewFieldName)?.ToString(), "")
         End Function
 
         Public Function IsMasterRow(rowHandle As Integer) As Boolean
@@ -1740,6 +1779,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 OnRowRefresh(rowHandle)
                 Return
             End If
+            If Not IsMasterRow(rowHandle) Then Return
             Dim ex As New MasterRowCanBelnorexEventArgs(rowHandle, relationIndex)
             RaiseEvent MasterRowExpanding(Me, ex)
             If Not ex.Allow Then Return
@@ -1793,7 +1833,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim gv = TryCast(v, GridView)
             Dim lv = TryCast(v, DevExpress.XtraGrid.Views.Layout.LayoutView)
             If lv IsNot Nothing Then Return Math.Max(lv.CardMinSize.Height, lv.VisibleColumns.Length * 20 + 6) + 2 * Math.Max(lv.CardHorzInterval, 1) + 8 ' one row of cards
-            Dim h = If(gv Is Nothing OrElse gv.OptionsView.ShowColumnHeaders, 26, 2) + (Math.Max(cv.RowCount, 1) + If(gv IsNot Nothing AndAlso gv.HasNewItemRow(), 1, 0)) * 22 + If(gv IsNot Nothing AndAlso gv.OptionsView.ShowFooter, 24, 0) + 4
+            Dim h = If(gv Is Nothing OrElse gv.OptionsView.ShowColumnHeaders, 26, 2) + (Math.Max(cv.RowCount, 1) + If(gv IsNot Nothing AndAlso gv.HasNewItemRow(), 1, 0)) * If(gv Is Nothing, 22, gv.BaseRowHeight() + gv.PreviewHeight()) + If(gv IsNot Nothing AndAlso gv.OptionsView.ShowFooter, 24, 0) + 4
             If gv IsNot Nothing Then h += gv.fExpandedMasters.Values.Sum(Function(d) DetailHeight(d))
             Dim parent = TryCast(v.ParentView, GridView)
             Return Math.Max(40, Math.Min(h, 400)) + If(parent IsNot Nothing AndAlso parent.fRelationTabs.ContainsKey(v), TabsHeight, 0)
@@ -2104,6 +2144,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
             MyBase.OnMouseUp(e)
+            Dim ht = HitTest(e.X, e.Y)
+            If ht.Type = DataGridViewHitTestType.RowHeader Then fView.OnDgvRowHeaderMouseClick(New DataGridViewCellMouseEventArgs(-1, ht.RowIndex, e.X, e.Y - ht.RowY, e))
             fView.OnDgvMouseUp(e)
         End Sub
 
