@@ -714,7 +714,7 @@ Namespace DevExpress.XtraEditors
             Text = If(b.Kind = ButtonPredefines.Glyph, b.Caption, If(b.Kind = ButtonPredefines.OK AndAlso Image Is Nothing, If(b.Caption = String.Empty, "OK", b.Caption), String.Empty))
             TextImageRelation = If(Image IsNot Nothing AndAlso Text <> String.Empty, TextImageRelation.ImageBeforeText, TextImageRelation.Overlay)
             Enabled = b.Enabled
-            Dim w = If(Image IsNot Nothing, Image.Width + 6, 0) + If(Text <> String.Empty, TextRenderer.MeasureText(Text, Font).Width + 8, 0)
+            Dim w = If(Image IsNot Nothing, Image.Width + 6, 0) + If(Text <> String.Empty, TextRenderer.MeasureText(Text, Font, Size.Empty, TextFormatFlags.NoPadding).Width + 8, 0)
             Width = If(b.Width > 0, b.Width, Math.Max(18, w))
             Dock = If(b.IsLeft, DockStyle.Left, DockStyle.Right)
             Invalidate()

@@ -27,6 +27,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private fEditorRow As Integer
         Private fEditorOldValue As Object
         Private fExpandedMasters As New Dictionary(Of Object, BaseView)(RowComparer.Instance)
+        Private ReadOnly fExpandedRelation As New Dictionary(Of Object, Integer)(RowComparer.Instance)
+        ''' <summary>The tab headers over a detail whose master row has several relations.</summary>
+        Private ReadOnly fRelationTabs As New Dictionary(Of BaseView, Control)
         Private fFindPanelVisible As Boolean
         Private fAutoFillColumn As GridColumn
         Private fRowHeight As Integer = -1
@@ -189,6 +192,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 DropDetail(row)
             Next
             MyBase.SetDataSource(grid, dataSource, dataMember)
+            ' Columns built before the list's types were known show a yes/no field as text until rebuilt.
+            If fDgv IsNot Nothing AndAlso fDgv.Columns.Cast(Of DataGridViewColumn)().Any(Function(dc) TypeOf dc.Tag Is GridColumn AndAlso (TypeOf dc Is DataGridViewCheckBoxColumn) <> IsCheckColumn(DirectCast(dc.Tag, GridColumn))) Then LayoutChanged()
         End Sub
 
         Protected Overrides Function HasNewItemRow() As Boolean
@@ -492,7 +497,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Finally
                 fSyncing = False
             End Try
-            If fExpandedMasters.Count > 0 OrElse fDividerRows.Count > 0 Then PlaceDetails()
+            If fExpandedMasters.Count > 0 OrElse fDividerRows.Count > 0 Then
+                PlaceDetails()
+            ElseIf TypeOf ParentView Is GridView AndAlso fDgv.Parent?.Parent IsNot Nothing Then
+                CType(ParentView, GridView).PlaceDetails() ' a detail already placed under its master row grows or shrinks with its rows
+            End If
         End Sub
 
         Private Sub SyncCurrentCell()
@@ -928,6 +937,22 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 Return
             End If
             Dim c = ColumnAt(e.ColumnIndex)
+            If c IsNot Nothing AndAlso IsDataRow(h) AndAlso CustomDrawCellEvent Is Nothing Then
+                ' A buttons-only editor shows its buttons in every cell (as its editor docks them, from the right).
+                Dim buttons = TryCast(GetRowCellRepositoryItem(h, c), RepositoryItemButtonEdit)
+                If buttons Is Nothing OrElse buttons.TextEditStyle <> DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor Then Return
+                e.PaintBackground(e.CellBounds, False)
+                Dim x = e.CellBounds.Right - 1
+                For Each b In buttons.Buttons.Cast(Of DevExpress.XtraEditors.Controls.EditorButton)().Where(Function(eb) eb.Visible).Reverse()
+                    Dim caption = If(b.Caption <> "", b.Caption, If(b.Kind = DevExpress.XtraEditors.Controls.ButtonPredefines.Delete OrElse b.Kind = DevExpress.XtraEditors.Controls.ButtonPredefines.Close, "X", If(b.Kind = DevExpress.XtraEditors.Controls.ButtonPredefines.Glyph, "", "...")))
+                    Dim w = If(b.Width > 0, b.Width, Math.Max(18, TextRenderer.MeasureText(caption, fDgv.Font, Size.Empty, TextFormatFlags.NoPadding).Width + 8))
+                    x -= w
+                    Dim r As New Rectangle(Math.Max(x, e.CellBounds.Left), e.CellBounds.Top + 1, Math.Min(w, e.CellBounds.Right - Math.Max(x, e.CellBounds.Left)), Math.Min(e.CellBounds.Height, BaseRowHeight()) - 2)
+                    If r.Width > 0 Then ButtonRenderer.DrawButton(e.Graphics, r, caption, fDgv.Font, False, If(b.Enabled, VisualStyles.PushButtonState.Normal, VisualStyles.PushButtonState.Disabled))
+                Next
+                e.Handled = True
+                Return
+            End If
             If c Is Nothing OrElse Not IsDataRow(h) OrElse CustomDrawCellEvent Is Nothing Then Return
             Dim selected = IsRowSelected(h) OrElse h = fFocused
             Dim app = GetCellAppearance(h, e.RowIndex, c)
@@ -1192,6 +1217,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Friend Sub OnDgvMouseDown(e As MouseEventArgs)
             RaiseMouse(0, New MouseEventArgs(e.Button, e.Clicks, ToGridPoint(e.Location).X, ToGridPoint(e.Location).Y, e.Delta))
+            If e.Button = MouseButtons.Left Then
+                Dim hit = CalcHitInfoDgv(e.Location)
+                If hit.HitTest = GridHitTest.MasterRowButton Then SetMasterRowExpanded(hit.RowHandle, Not GetMasterRowExpanded(hit.RowHandle))
+            End If
             If e.Button = MouseButtons.Right Then
                 Dim hi = CalcHitInfoDgv(e.Location)
                 If hi.InRow AndAlso Not IsRowSelected(hi.RowHandle) Then FocusedRowHandle = hi.RowHandle
@@ -1380,6 +1409,14 @@ Namespace DevExpress.XtraGrid.Views.Grid
                         End If
                     ElseIf Not (OptionsSelection.MultiSelect AndAlso (Control.ModifierKeys And (Keys.Control Or Keys.Shift)) <> 0) Then
                         ShowEditor()
+                        ' A click on a buttons-only cell presses the button under the pointer in the editor it opened.
+                        Dim be = TryCast(ActiveEditor, ButtonEdit)
+                        If be IsNot Nothing AndAlso be.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor Then
+                            be.PerformLayout()
+                            Dim p = be.PointToClient(Control.MousePosition)
+                            Dim hit = be.Properties.Buttons.Cast(Of DevExpress.XtraEditors.Controls.EditorButton)().FirstOrDefault(Function(b) b.Visible AndAlso be.GetButtonBounds(b).Contains(p))
+                            If hit IsNot Nothing AndAlso hit.Enabled Then be.PerformClick(hit)
+                        End If
                     End If
                 End If
             End If
@@ -1656,18 +1693,18 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Function
 
         Public Function GetMasterRowExpandedEx(rowHandle As Integer, relationIndex As Integer) As Boolean
-            Return GetMasterRowExpanded(rowHandle)
+            Return GetMasterRowExpanded(rowHandle) AndAlso fExpandedRelation(GetRow(rowHandle)) = relationIndex
         End Function
 
         Public Function GetDetailView(rowHandle As Integer, relationIndex As Integer) As BaseView
+            Return If(GetMasterRowExpandedEx(rowHandle, relationIndex), GetVisibleDetailView(rowHandle), Nothing)
+        End Function
+
+        Public Function GetVisibleDetailView(rowHandle As Integer) As BaseView
             Dim row = GetRow(rowHandle)
             Dim v As BaseView = Nothing
             If row IsNot Nothing Then fExpandedMasters.TryGetValue(row, v)
             Return v
-        End Function
-
-        Public Function GetVisibleDetailView(rowHandle As Integer) As BaseView
-            Return GetDetailView(rowHandle, 0)
         End Function
 
         ''' <summary>Expands a master row (DevExpress: ExpandMasterRow): its detail view shows under the row.</summary>
@@ -1694,6 +1731,12 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim v As BaseView = Nothing
             If Not fExpandedMasters.TryGetValue(row, v) Then Return
             fExpandedMasters.Remove(row)
+            fExpandedRelation.Remove(row)
+            Dim tabs As Control = Nothing
+            If v IsNot Nothing AndAlso fRelationTabs.TryGetValue(v, tabs) Then
+                fRelationTabs.Remove(v)
+                tabs.Dispose()
+            End If
             If v IsNot Nothing Then
                 v.DetachFromGrid()
                 v.ParentView = Nothing
@@ -1723,8 +1766,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Public Sub SetMasterRowExpandedEx(rowHandle As Integer, relationIndex As Integer, expand As Boolean)
             If Not IsDataRow(rowHandle) Then Return
-            If expand = GetMasterRowExpanded(rowHandle) Then Return
+            If expand = GetMasterRowExpanded(rowHandle) AndAlso (Not expand OrElse GetMasterRowExpandedEx(rowHandle, relationIndex)) Then Return
             Dim row = GetRow(rowHandle)
+            If expand AndAlso GetMasterRowExpanded(rowHandle) Then DropDetail(row)
             If Not expand Then
                 Dim c As New MasterRowCanBelnorexEventArgs(rowHandle, relationIndex)
                 RaiseEvent MasterRowCollapsing(Me, c)
@@ -1752,13 +1796,28 @@ Namespace DevExpress.XtraGrid.Views.Grid
             dv.ParentView = Me
             dv.SourceRowHandle = rowHandle
             fExpandedMasters(row) = dv
+            fExpandedRelation(row) = relationIndex
+            dv.SetDataSource(GridControl, list, "")
             If fDgv IsNot Nothing Then
                 Dim host = dv.HostControl
                 host.Dock = DockStyle.None
                 host.Visible = False
                 fDgv.Controls.Add(host)
+                Dim count = GetRelationCount(rowHandle)
+                If count > 1 Then
+                    Dim tabs As New FlowLayoutPanel With {.Visible = False, .BackColor = SystemColors.Control}
+                    For i = 0 To count - 1
+                        Dim index = i
+                        Dim level = GridControl.LevelTree.Find(GetRelationName(rowHandle, i))
+                        Dim caption = If(level?.LevelTemplate IsNot Nothing AndAlso level.LevelTemplate.ViewCaption <> "", level.LevelTemplate.ViewCaption, GetRelationDisplayName(rowHandle, i))
+                        Dim tab As New RadioButton With {.Appearance = System.Windows.Forms.Appearance.Button, .AutoSize = True, .Text = caption, .Checked = i = relationIndex, .Margin = Padding.Empty}
+                        AddHandler tab.Click, Sub() fDgv.BeginInvoke(New Action(Sub() SetMasterRowExpandedEx(FindRow(row), index, True)))
+                        tabs.Controls.Add(tab)
+                    Next
+                    fDgv.Controls.Add(tabs)
+                    fRelationTabs(dv) = tabs
+                End If
             End If
-            dv.SetDataSource(GridControl, list, "")
             PlaceDetails()
             RaiseEvent MasterRowExpanded(Me, New CustomMasterRowEventArgs(rowHandle, relationIndex))
             OnRowRefresh(rowHandle)
@@ -1766,13 +1825,18 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Private fDividerRows As New List(Of Integer)
 
+        Private Const TabsHeight = 26
+
         Private Shared Function DetailHeight(v As BaseView) As Integer
             Dim cv = TryCast(v, ColumnView)
             If cv Is Nothing Then Return 150
             Dim gv = TryCast(v, GridView)
-            Dim h = If(gv Is Nothing OrElse gv.OptionsView.ShowColumnHeaders, 26, 2) + Math.Max(cv.RowCount, 1) * If(gv Is Nothing, 22, gv.BaseRowHeight() + gv.PreviewHeight()) + If(gv IsNot Nothing AndAlso gv.OptionsView.ShowFooter, 24, 0) + 4
+            Dim lv = TryCast(v, DevExpress.XtraGrid.Views.Layout.LayoutView)
+            If lv IsNot Nothing Then Return Math.Max(lv.CardMinSize.Height, lv.VisibleColumns.Length * 20 + 6) + 2 * Math.Max(lv.CardHorzInterval, 1) + 8 ' one row of cards
+            Dim h = If(gv Is Nothing OrElse gv.OptionsView.ShowColumnHeaders, 26, 2) + (Math.Max(cv.RowCount, 1) + If(gv IsNot Nothing AndAlso gv.HasNewItemRow(), 1, 0)) * If(gv Is Nothing, 22, gv.BaseRowHeight() + gv.PreviewHeight()) + If(gv IsNot Nothing AndAlso gv.OptionsView.ShowFooter, 24, 0) + 4
             If gv IsNot Nothing Then h += gv.fExpandedMasters.Values.Sum(Function(d) DetailHeight(d))
-            Return Math.Max(40, Math.Min(h, 400))
+            Dim parent = TryCast(v.ParentView, GridView)
+            Return Math.Max(40, Math.Min(h, 400)) + If(parent IsNot Nothing AndAlso parent.fRelationTabs.ContainsKey(v), TabsHeight, 0)
         End Function
 
         ''' <summary>Puts each expanded detail view under its master row (the row is made taller for it).</summary>
@@ -1791,6 +1855,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 For Each kv In fExpandedMasters
                     Dim host = kv.Value.HostControl
                     Dim di = DisplayIndexOf(FindRow(kv.Key))
+                    Dim tabs As Control = Nothing
+                    fRelationTabs.TryGetValue(kv.Value, tabs)
+                    If tabs IsNot Nothing Then tabs.Visible = False
                     If di < 0 OrElse di >= fDgv.RowCount Then
                         host.Visible = False
                         Continue For
@@ -1806,6 +1873,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     End If
                     Dim indent = If(fDgv.RowHeadersVisible, fDgv.RowHeadersWidth, 0) + 12
                     host.Bounds = New Rectangle(indent, r.Bottom - height, Math.Max(fDgv.ClientSize.Width - indent - SystemInformation.VerticalScrollBarWidth, 50), height - 1)
+                    If tabs IsNot Nothing Then
+                        tabs.Bounds = New Rectangle(host.Left, host.Top, host.Width, TabsHeight)
+                        host.Bounds = New Rectangle(host.Left, host.Top + TabsHeight, host.Width, host.Height - TabsHeight)
+                        tabs.Visible = True
+                    End If
                     host.Visible = True
                 Next
             Finally
