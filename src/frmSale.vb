@@ -2,6 +2,7 @@ Imports DevExpress.XtraEditors
 Imports Belnorex.Actions
 Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
+Imports Belnorex.xUtils
 
 ''' <summary>A sale: its client, vendor services and qualifications, call plans, mobile contracts, payments, fees, materials, item values, notes and attachments.</summary>
 Public Class frmSale
@@ -10,6 +11,9 @@ Public Class frmSale
     Friend ClientView As Control
     Friend WithEvents txtClientReference As TextEdit
     Friend WithEvents dteSaleDate As DateEdit
+    Friend WithEvents lkpDealer As BelnorexLookupEdit
+    Friend WithEvents lkpCategory As BelnorexLookupEdit
+    Friend WithEvents btnTBSPTOrder As ButtonEdit
     Friend GridVendorService As Control
     Friend GridQualification As Control
     Friend GridCallPlan As Control
@@ -31,6 +35,10 @@ Public Class frmSale
         ClientView.Height = 110
         txtClientReference = New TextEdit With {.Name = "txtClientReference", .Tag = "Client Reference"}
         dteSaleDate = New DateEdit With {.Name = "dteSaleDate", .Tag = "Sale Date"}
+        lkpDealer = New BelnorexLookupEdit With {.Name = "lkpDealer", .Tag = "Dealer"}
+        lkpCategory = New BelnorexLookupEdit With {.Name = "lkpCategory", .Tag = "Category"}
+        btnTBSPTOrder = New ButtonEdit With {.Name = "btnTBSPTOrder", .Tag = "TBSPT Site"}
+        btnTBSPTOrder.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.DisableTextEditor
         GridVendorService = NewControl("BelnorexGridVendorService")
         GridQualification = NewControl("BelnorexGridVendorServiceQualification")
         GridCallPlan = NewControl("BelnorexGridCallPlan")
@@ -46,7 +54,7 @@ Public Class frmSale
         CommitChangesOnSave = True
         Dim layout = CreateLayout(Me, New Size(960, 520))
         Dim tabs = AddTabs(layout)
-        AddPage(tabs, "Sale", ClientView, txtClientReference, dteSaleDate)
+        AddPage(tabs, "Sale", ClientView, txtClientReference, dteSaleDate, lkpDealer, lkpCategory, btnTBSPTOrder)
         AddPage(tabs, "Services", GridVendorService)
         AddPage(tabs, "Qualifications", GridQualification)
         AddPage(tabs, "Call Plans", GridCallPlan)
@@ -65,9 +73,17 @@ Public Class frmSale
         Return GetType(Sale)
     End Function
 
+    Protected Overrides Sub SetupLookups()
+        lkpDealer.SetupLookupEditAsync(Of Dealer)()
+        lkpCategory.SetupLookupEditAsync(Of SaleCategory)()
+    End Sub
+
     Protected Overrides Sub BindControls()
         Bind(txtClientReference, Sale.Fields.ClientReference)
         Bind(dteSaleDate, Sale.Fields.SaleDate)
+        Bind(lkpDealer, Sale.Fields.Dealer, BindType.Key)
+        Bind(lkpCategory, Sale.Fields.Category, BindType.Key)
+        Bind(btnTBSPTOrder, Sale.Fields.TBSPTSite)
         Dim rec = TryCast(DetailItem, Sale)
         If rec Is Nothing Then Return
         SetMember(ClientView, "Client", rec.Client)
@@ -75,12 +91,24 @@ Public Class frmSale
         SetMember(GridQualification, "Collection", rec.Qualifications)
         SetMember(GridCallPlan, "Collection", rec.CallPlans)
         SetMember(GridMobileContract, "Collection", rec.MobileContracts)
+        SetMember(GridMobileContract, "IsReadOnly", rec.IsReadOnly)
         SetMember(GridPayment, "Collection", rec.Payments)
         SetMember(GridFee, "Collection", rec.Fees)
         SetMember(GridMaterial, "Collection", rec.Materials)
         SetMember(GridItemValue, "Collection", rec.ItemValues)
         SetMember(GridNoteList, "Collection", rec.Notes)
         SetMember(GridAttachment, "DetailItem", rec)
+    End Sub
+
+    Public Overrides Sub MakeNoteVisible(Note As Data.Objects.Note)
+        ShowNote(Me, LayoutControlTabGroup, GridNoteList, Note)
+    End Sub
+
+    ''' <summary>Links the sale to a site of a pricing-tool order (frmTBSPTFind).</summary>
+    Private Sub btnTBSPTOrder_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles btnTBSPTOrder.ButtonClick
+        Using f As New frmTBSPTFind(DefaultFormHandler.Handler.GetTBSPTServer(), DirectCast(DetailItem, Sale))
+            f.ShowDialog(Me)
+        End Using
     End Sub
 
 End Class

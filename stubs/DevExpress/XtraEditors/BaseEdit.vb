@@ -57,7 +57,10 @@ Namespace DevExpress.XtraEditors
 
         Public Custom Event EditValueChanged As EventHandler
             AddHandler(value As EventHandler)
-                AddHandler Properties.EditValueChanged, value
+                ' Mono's Binding keeps this handler after it is removed from DataBindings: a removed binding writes back no more.
+                Dim b = TryCast(value.Target, System.Windows.Forms.Binding), h = value
+                If b IsNot Nothing Then h = Sub(s, e) If DataBindings.Cast(Of Object).Contains(b) Then value(s, e)
+                AddHandler Properties.EditValueChanged, h
             End AddHandler
             RemoveHandler(value As EventHandler)
                 RemoveHandler Properties.EditValueChanged, value
@@ -312,7 +315,7 @@ Namespace DevExpress.XtraEditors
 
         ''' <summary>Hooks a child control's input events to this editor's.</summary>
         Protected Sub ForwardEvents(c As Control)
-            AddHandler c.KeyDown, Sub(s, e) OnKeyDown(e)
+            If Not TypeOf c Is TextBoxMaskBox Then AddHandler c.KeyDown, Sub(s, e) OnKeyDown(e)
             AddHandler c.KeyUp, Sub(s, e) OnKeyUp(e)
             AddHandler c.KeyPress, Sub(s, e) OnKeyPress(e)
             AddHandler c.Click, Sub(s, e) OnClick(e)
@@ -351,6 +354,10 @@ Namespace DevExpress.XtraEditors
             If (keyData = Keys.Down OrElse keyData = (Keys.Alt Or Keys.Down)) AndAlso TypeOf OwnerEdit Is PopupBaseEdit Then Return True
             Return MyBase.IsInputKey(keyData)
         End Function
+        ''' <summary>A key pressed in the box is the editor's KeyDown (raised once, not again as the box's own).</summary>
+        Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+            OwnerEdit.SendKey(e)
+        End Sub
     End Class
 
     ''' <summary>A text editor hosting a TextBox; typed text becomes EditValue (parsed to the value's type).</summary>
@@ -434,7 +441,7 @@ Namespace DevExpress.XtraEditors
         End Sub
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
-            If e.KeyCode = Keys.Enter AndAlso fPending AndAlso Not Properties.ValidateOnEnterKey AndAlso fBox IsNot Nothing Then
+            If e.KeyCode = Keys.Enter AndAlso fPending AndAlso Not Properties.ValidateOnEnterKey AndAlso fBox IsNot Nothing AndAlso Not fBox.Multiline Then
                 ' Enter does not validate: the key handlers read the typed text as the value; it is committed after them unless they set one.
                 fPendingTimer?.Stop()
                 fPending = False
@@ -707,7 +714,7 @@ Namespace DevExpress.XtraEditors
             Text = If(b.Kind = ButtonPredefines.Glyph, b.Caption, If(b.Kind = ButtonPredefines.OK AndAlso Image Is Nothing, If(b.Caption = String.Empty, "OK", b.Caption), String.Empty))
             TextImageRelation = If(Image IsNot Nothing AndAlso Text <> String.Empty, TextImageRelation.ImageBeforeText, TextImageRelation.Overlay)
             Enabled = b.Enabled
-            Dim w = If(Image IsNot Nothing, Image.Width + 6, 0) + If(Text <> String.Empty, TextRenderer.MeasureText(Text, Font).Width + 8, 0)
+            Dim w = If(Image IsNot Nothing, Image.Width + 6, 0) + If(Text <> String.Empty, TextRenderer.MeasureText(Text, Font, Size.Empty, TextFormatFlags.NoPadding).Width + 8, 0)
             Width = If(b.Width > 0, b.Width, Math.Max(18, w))
             Dock = If(b.IsLeft, DockStyle.Left, DockStyle.Right)
             Invalidate()

@@ -80,6 +80,22 @@ Namespace DevExpress.XtraEditors
 
         Protected Overridable Sub OnLookAndFeelChanged()
         End Sub
+
+        Private fShownBefore As Boolean
+
+        ' Hiding a modal dialog ends it; Mono then leaves the forms it disabled disabled (Windows enables them again).
+        ' Mono also keeps a reused dialog's last result, so closing it from its frame gave that answer again.
+        Protected Overrides Sub OnVisibleChanged(e As EventArgs)
+            If Visible AndAlso Modal AndAlso fShownBefore Then DialogResult = DialogResult.None
+            If Visible Then fShownBefore = True
+            MyBase.OnVisibleChanged(e)
+            If Visible OrElse Not Modal Then Return
+            Dim forms = Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot Me).ToList()
+            If forms.Any(Function(f) f.Modal AndAlso f.Visible) Then Return
+            For Each f In forms
+                f.Enabled = True
+            Next
+        End Sub
     End Class
 
     Public Class XtraUserControl

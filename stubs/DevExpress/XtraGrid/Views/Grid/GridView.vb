@@ -27,6 +27,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private fEditorRow As Integer
         Private fEditorOldValue As Object
         Private fExpandedMasters As New Dictionary(Of Object, BaseView)(RowComparer.Instance)
+        Private ReadOnly fExpandedRelation As New Dictionary(Of Object, Integer)(RowComparer.Instance)
+        ''' <summary>The tab headers over a detail whose master row has several relations.</summary>
+        Private ReadOnly fRelationTabs As New Dictionary(Of BaseView, Control)
         Private fFindPanelVisible As Boolean
         Private fAutoFillColumn As GridColumn
         Private fRowHeight As Integer = -1
@@ -189,6 +192,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 DropDetail(row)
             Next
             MyBase.SetDataSource(grid, dataSource, dataMember)
+            ' Columns built before the list's types were known show a yes/no field as text until rebuilt.
+            If fDgv IsNot Nothing AndAlso fDgv.Columns.Cast(Of DataGridViewColumn)().Any(Function(dc) TypeOf dc.Tag Is GridColumn AndAlso (TypeOf dc Is DataGridViewCheckBoxColumn) <> IsCheckColumn(DirectCast(dc.Tag, GridColumn))) Then LayoutChanged()
         End Sub
 
         Protected Overrides Function HasNewItemRow() As Boolean
@@ -299,13 +304,17 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Sub
 
         ''' <summary>ColumnAutoWidth: the columns share the width in proportion to their widths; AutoFillColumn takes what is left.</summary>
+        Protected Friend Overridable Function AutoWidthApplies() As Boolean
+            Return OptionsView.ColumnAutoWidth
+        End Function
+
         Private Sub ApplyAutoWidth()
             If fDgv Is Nothing OrElse fDgv.Columns.Count = 0 Then Return
-            If Not OptionsView.ColumnAutoWidth AndAlso fAutoFillColumn Is Nothing Then Return
+            If Not AutoWidthApplies() AndAlso fAutoFillColumn Is Nothing Then Return
             Dim avail = fDgv.ClientSize.Width - If(fDgv.RowHeadersVisible, fDgv.RowHeadersWidth, 0) - SystemInformation.VerticalScrollBarWidth - 2
             If fCheckColumn IsNot Nothing Then avail -= fCheckColumn.Width
             Dim cols = fDgv.Columns.Cast(Of DataGridViewColumn)().Where(Function(d) d IsNot fCheckColumn AndAlso TypeOf d.Tag Is GridColumn).ToList()
-            If avail <= cols.Count * 10 OrElse cols.Count = 0 Then Return
+            If cols.Count = 0 OrElse avail < cols.Sum(Function(d) CType(d.Tag, GridColumn).MinWidth) Then Return
             Dim was = fSyncing
             fSyncing = True
             Try
@@ -431,6 +440,19 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Return t Is GetType(Boolean) OrElse t Is GetType(Boolean?)
         End Function
 
+        ''' <summary>A check cell's state: its check editor's ValueChecked/ValueUnchecked, else a Boolean.</summary>
+        Private Function IsChecked(c As GridColumn, v As Object) As Boolean
+            Dim ri = TryCast(c.ColumnEdit, DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit)
+            If ri IsNot Nothing Then Return ri.GetCheckState(v) = CheckState.Checked
+            Return TypeOf v Is Boolean AndAlso CBool(v)
+        End Function
+
+        Private Function ToggledValue(c As GridColumn, v As Object) As Object
+            Dim ri = TryCast(c.ColumnEdit, DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit)
+            If ri IsNot Nothing Then Return ri.GetValue(If(IsChecked(c, v), CheckState.Unchecked, CheckState.Checked))
+            Return Not IsChecked(c, v)
+        End Function
+
         Private Function IsMasterView() As Boolean
             Return OptionsDetail.EnableMasterViewMode AndAlso (HasMasterRowHandlers() OrElse (GridControl IsNot Nothing AndAlso GridControl.LevelTree.Nodes.Count > 0 AndAlso ParentView Is Nothing))
         End Function
@@ -442,7 +464,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private fLayoutSignature As String
 
         Private Function LayoutSignature() As String
-            Return String.Join("|", OptionsView.ShowPreview, PreviewFieldName, PreviewLineCount, OptionsView.ShowAutoFilterRow, CheckBoxSelect, OptionsSelection.MultiSelect, OptionsView.ShowColumnHeaders, OptionsView.ShowIndicator, OptionsView.ColumnAutoWidth, OptionsView.ShowGroupedColumns, OptionsView.NewItemRowPosition, OptionsDetail.EnableMasterViewMode)
+            Return String.Join("|", OptionsView.ShowPreview, PreviewFieldName, PreviewLineCount, OptionsView.ShowAutoFilterRow, CheckBoxSelect, OptionsSelection.MultiSelect, OptionsView.ShowColumnHeaders, OptionsView.ShowIndicator, OptionsView.ColumnAutoWidth, OptionsView.ShowGroupedColumns, OptionsView.NewItemRowPosition, OptionsDetail.EnableMasterViewMode,
+                               String.Concat(GetDisplayColumns().Select(Function(c) If(IsCheckColumn(c), "c", "t"))))
         End Function
 
         Private Sub SyncRowCount()
@@ -469,12 +492,16 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     fFooter.Height = If(bvi IsNot Nothing, bvi.FooterPanelHeight, If(FooterPanelHeight > 0, FooterPanelHeight, 22))
                 End If
                 fFooter.Invalidate()
-                fFindPanel.Visible = fFindPanelVisible OrElse OptionsFind.AlwaysVisible
+                fFindPanel.Visible = Not IsDetailView AndAlso (fFindPanelVisible OrElse OptionsFind.AlwaysVisible)
                 UpdatePanels()
             Finally
                 fSyncing = False
             End Try
-            If fExpandedMasters.Count > 0 OrElse fDividerRows.Count > 0 Then PlaceDetails()
+            If fExpandedMasters.Count > 0 OrElse fDividerRows.Count > 0 Then
+                PlaceDetails()
+            ElseIf TypeOf ParentView Is GridView AndAlso fDgv.Parent?.Parent IsNot Nothing Then
+                CType(ParentView, GridView).PlaceDetails() ' a detail already placed under its master row grows or shrinks with its rows
+            End If
         End Sub
 
         Private Sub SyncCurrentCell()
@@ -821,10 +848,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 Return If(TypeOf dc Is DataGridViewCheckBoxColumn, CObj(False), "")
             End If
             If IsGroupRow(h) Then Return If(TypeOf dc Is DataGridViewCheckBoxColumn, CObj(False), "")
-            If TypeOf dc Is DataGridViewCheckBoxColumn Then
-                Dim v = GetRowCellValue(h, c)
-                Return If(TypeOf v Is Boolean, v, False)
-            End If
+            If TypeOf dc Is DataGridViewCheckBoxColumn Then Return IsChecked(c, GetRowCellValue(h, c))
             Return GetRowCellDisplayText(h, c)
         End Function
 
@@ -913,6 +937,22 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 Return
             End If
             Dim c = ColumnAt(e.ColumnIndex)
+            If c IsNot Nothing AndAlso IsDataRow(h) AndAlso CustomDrawCellEvent Is Nothing Then
+                ' A buttons-only editor shows its buttons in every cell (as its editor docks them, from the right).
+                Dim buttons = TryCast(GetRowCellRepositoryItem(h, c), RepositoryItemButtonEdit)
+                If buttons Is Nothing OrElse buttons.TextEditStyle <> DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor Then Return
+                e.PaintBackground(e.CellBounds, False)
+                Dim x = e.CellBounds.Right - 1
+                For Each b In buttons.Buttons.Cast(Of DevExpress.XtraEditors.Controls.EditorButton)().Where(Function(eb) eb.Visible).Reverse()
+                    Dim caption = If(b.Caption <> "", b.Caption, If(b.Kind = DevExpress.XtraEditors.Controls.ButtonPredefines.Delete OrElse b.Kind = DevExpress.XtraEditors.Controls.ButtonPredefines.Close, "X", If(b.Kind = DevExpress.XtraEditors.Controls.ButtonPredefines.Glyph, "", "...")))
+                    Dim w = If(b.Width > 0, b.Width, Math.Max(18, TextRenderer.MeasureText(caption, fDgv.Font, Size.Empty, TextFormatFlags.NoPadding).Width + 8))
+                    x -= w
+                    Dim r As New Rectangle(Math.Max(x, e.CellBounds.Left), e.CellBounds.Top + 1, Math.Min(w, e.CellBounds.Right - Math.Max(x, e.CellBounds.Left)), Math.Min(e.CellBounds.Height, BaseRowHeight()) - 2)
+                    If r.Width > 0 Then ButtonRenderer.DrawButton(e.Graphics, r, caption, fDgv.Font, False, If(b.Enabled, VisualStyles.PushButtonState.Normal, VisualStyles.PushButtonState.Disabled))
+                Next
+                e.Handled = True
+                Return
+            End If
             If c Is Nothing OrElse Not IsDataRow(h) OrElse CustomDrawCellEvent Is Nothing Then Return
             Dim selected = IsRowSelected(h) OrElse h = fFocused
             Dim app = GetCellAppearance(h, e.RowIndex, c)
@@ -1177,6 +1217,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Friend Sub OnDgvMouseDown(e As MouseEventArgs)
             RaiseMouse(0, New MouseEventArgs(e.Button, e.Clicks, ToGridPoint(e.Location).X, ToGridPoint(e.Location).Y, e.Delta))
+            If e.Button = MouseButtons.Left Then
+                Dim hit = CalcHitInfoDgv(e.Location)
+                If hit.HitTest = GridHitTest.MasterRowButton Then SetMasterRowExpanded(hit.RowHandle, Not GetMasterRowExpanded(hit.RowHandle))
+            End If
             If e.Button = MouseButtons.Right Then
                 Dim hi = CalcHitInfoDgv(e.Location)
                 If hi.InRow AndAlso Not IsRowSelected(hi.RowHandle) Then FocusedRowHandle = hi.RowHandle
@@ -1186,6 +1230,14 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Friend Sub OnDgvMouseUp(e As MouseEventArgs)
             Dim gp = ToGridPoint(e.Location)
             RaiseMouse(1, New MouseEventArgs(e.Button, e.Clicks, gp.X, gp.Y, e.Delta))
+            ' The expand button sits in the row header, whose clicks Mono's DataGridView reports as no cell click.
+            Dim ht = fDgv.HitTest(e.X, e.Y)
+            If e.Button = MouseButtons.Left AndAlso e.X < 16 AndAlso ht.Type = DataGridViewHitTestType.RowHeader Then
+                Dim h = HandleAt(ht.RowIndex)
+                If IsDataRow(h) AndAlso IsMasterRow(h) Then
+                    If GetMasterRowExpanded(h) Then CollapseMasterRow(h) Else BelnorexMasterRow(h)
+                End If
+            End If
             If e.Button <> MouseButtons.Right Then Return
             Dim hi = CalcHitInfoDgv(e.Location)
             hi.HitPoint = gp
@@ -1287,6 +1339,14 @@ Namespace DevExpress.XtraGrid.Views.Grid
             EndUpdate()
         End Sub
 
+        ''' <summary>The expand button in a master row's indicator opens or closes its detail.</summary>
+        Friend Sub OnDgvRowHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
+            Dim h = HandleAt(e.RowIndex)
+            If IsDataRow(h) AndAlso e.Button = MouseButtons.Left AndAlso IsMasterRow(h) AndAlso e.X < 16 Then
+                If GetMasterRowExpanded(h) Then CollapseMasterRow(h) Else BelnorexMasterRow(h)
+            End If
+        End Sub
+
         Friend Sub OnDgvCellMouseClick(e As DataGridViewCellMouseEventArgs)
             Dim gp = ToGridPoint(fDgv.PointToClient(Control.MousePosition))
             Dim margs As New MouseEventArgs(e.Button, e.Clicks, gp.X, gp.Y, 0)
@@ -1311,8 +1371,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 If col IsNot Nothing AndAlso IsCheckColumn(col) AndAlso CanEditCell(h, col) Then
                     If RaiseShowingEditor() Then
                         If Not NewRowPending Then AddNewRow()
-                        Dim v = GetRowCellValue(h, col)
-                        SetRowCellValue(h, col, Not (TypeOf v Is Boolean AndAlso CBool(v)))
+                        SetRowCellValue(h, col, ToggledValue(col, GetRowCellValue(h, col)))
                     End If
                 Else
                     ShowEditor()
@@ -1323,9 +1382,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If IsGroupRow(h) AndAlso e.Button = MouseButtons.Left Then
                 Dim hi = CalcHitInfoDgv(fDgv.PointToClient(Control.MousePosition))
                 If hi.HitTest = GridHitTest.RowGroupButton Then SetRowExpanded(h, Not GetRowExpanded(h))
-            End If
-            If e.ColumnIndex < 0 AndAlso IsDataRow(h) AndAlso e.Button = MouseButtons.Left AndAlso IsMasterRow(h) AndAlso e.X < 16 Then
-                If GetMasterRowExpanded(h) Then CollapseMasterRow(h) Else BelnorexMasterRow(h)
             End If
             If fCheckColumn IsNot Nothing AndAlso e.ColumnIndex = fCheckColumn.Index AndAlso e.Button = MouseButtons.Left Then
                 If IsGroupRow(h) Then
@@ -1339,6 +1395,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     InvertRowSelection(h)
                 End If
             End If
+            ' The grid's first current cell raises no change when clicked, so the clicked column is focused here.
+            If IsDataRow(h) AndAlso col IsNot Nothing AndAlso e.Button = MouseButtons.Left AndAlso FocusedColumn IsNot col Then FocusedColumn = col
             Dim rowArgs As New RowClickEventArgs(margs, h)
             RaiseEvent RowClick(Me, rowArgs)
             If IsDataRow(h) AndAlso col IsNot Nothing Then
@@ -1347,11 +1405,18 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 If e.Button = MouseButtons.Left AndAlso Not cellArgs.Handled AndAlso Not rowArgs.Handled Then
                     If IsCheckColumn(col) AndAlso CanEditCell(h, col) Then
                         If RaiseShowingEditor() Then
-                            Dim v = GetRowCellValue(h, col)
-                            SetRowCellValue(h, col, Not (TypeOf v Is Boolean AndAlso CBool(v)))
+                            SetRowCellValue(h, col, ToggledValue(col, GetRowCellValue(h, col)))
                         End If
                     ElseIf Not (OptionsSelection.MultiSelect AndAlso (Control.ModifierKeys And (Keys.Control Or Keys.Shift)) <> 0) Then
                         ShowEditor()
+                        ' A click on a buttons-only cell presses the button under the pointer in the editor it opened.
+                        Dim be = TryCast(ActiveEditor, ButtonEdit)
+                        If be IsNot Nothing AndAlso be.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor Then
+                            be.PerformLayout()
+                            Dim p = be.PointToClient(Control.MousePosition)
+                            Dim hit = be.Properties.Buttons.Cast(Of DevExpress.XtraEditors.Controls.EditorButton)().FirstOrDefault(Function(b) b.Visible AndAlso be.GetButtonBounds(b).Contains(p))
+                            If hit IsNot Nothing AndAlso hit.Enabled Then be.PerformClick(hit)
+                        End If
                     End If
                 End If
             End If
@@ -1425,7 +1490,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If fDgv Is Nothing OrElse ActiveEditor IsNot Nothing Then Return
             Dim h = fFocused
             Dim c = FocusedColumn
-            If Not CanEditCell(h, c) Then Return
+            ' A read-only view still opens its editors (their buttons work), read-only.
+            Dim readOnlyCell = c IsNot Nothing AndAlso OptionsBehavior.ReadOnly
+            If Not CanEditCell(h, c) AndAlso Not (readOnlyCell AndAlso OptionsBehavior.Editable AndAlso c.OptionsColumn.AllowEdit AndAlso Not c.OptionsColumn.ReadOnly AndAlso IsDataRow(h)) Then Return
             Dim di = DisplayIndexOf(h)
             Dim ci = DgvIndexOf(c)
             If di < 0 OrElse ci < 0 Then Return
@@ -1451,6 +1518,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 editor = Nothing
             End Try
             If editor Is Nothing Then editor = New TextEdit
+            If readOnlyCell Then editor.Properties.ReadOnly = True
             MakeRowVisible(h)
             Dim r = fDgv.GetCellDisplayRectangle(ci, di, False)
             If r.Width <= 0 OrElse r.Height <= 0 Then Return
@@ -1578,6 +1646,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Return e.RelationName
         End Function
 
+        Protected Overrides Function FindPreviewText(row As Object) As String
+            If Not OptionsFind.SearchInPreview OrElse Not OptionsView.ShowPreview OrElse PreviewFieldName = "" Then Return ""
+            Return If(GetFieldValue(row, PreviewFieldName)?.ToString(), "")
+        End Function
+
         Public Function IsMasterRow(rowHandle As Integer) As Boolean
             If Not IsDataRow(rowHandle) OrElse Not OptionsDetail.EnableMasterViewMode Then Return False
             Dim n = GetRelationCount(rowHandle)
@@ -1620,18 +1693,18 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Function
 
         Public Function GetMasterRowExpandedEx(rowHandle As Integer, relationIndex As Integer) As Boolean
-            Return GetMasterRowExpanded(rowHandle)
+            Return GetMasterRowExpanded(rowHandle) AndAlso fExpandedRelation(GetRow(rowHandle)) = relationIndex
         End Function
 
         Public Function GetDetailView(rowHandle As Integer, relationIndex As Integer) As BaseView
+            Return If(GetMasterRowExpandedEx(rowHandle, relationIndex), GetVisibleDetailView(rowHandle), Nothing)
+        End Function
+
+        Public Function GetVisibleDetailView(rowHandle As Integer) As BaseView
             Dim row = GetRow(rowHandle)
             Dim v As BaseView = Nothing
             If row IsNot Nothing Then fExpandedMasters.TryGetValue(row, v)
             Return v
-        End Function
-
-        Public Function GetVisibleDetailView(rowHandle As Integer) As BaseView
-            Return GetDetailView(rowHandle, 0)
         End Function
 
         ''' <summary>Expands a master row (DevExpress: ExpandMasterRow): its detail view shows under the row.</summary>
@@ -1658,6 +1731,12 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim v As BaseView = Nothing
             If Not fExpandedMasters.TryGetValue(row, v) Then Return
             fExpandedMasters.Remove(row)
+            fExpandedRelation.Remove(row)
+            Dim tabs As Control = Nothing
+            If v IsNot Nothing AndAlso fRelationTabs.TryGetValue(v, tabs) Then
+                fRelationTabs.Remove(v)
+                tabs.Dispose()
+            End If
             If v IsNot Nothing Then
                 v.DetachFromGrid()
                 v.ParentView = Nothing
@@ -1687,8 +1766,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Public Sub SetMasterRowExpandedEx(rowHandle As Integer, relationIndex As Integer, expand As Boolean)
             If Not IsDataRow(rowHandle) Then Return
-            If expand = GetMasterRowExpanded(rowHandle) Then Return
+            If expand = GetMasterRowExpanded(rowHandle) AndAlso (Not expand OrElse GetMasterRowExpandedEx(rowHandle, relationIndex)) Then Return
             Dim row = GetRow(rowHandle)
+            If expand AndAlso GetMasterRowExpanded(rowHandle) Then DropDetail(row)
             If Not expand Then
                 Dim c As New MasterRowCanBelnorexEventArgs(rowHandle, relationIndex)
                 RaiseEvent MasterRowCollapsing(Me, c)
@@ -1699,6 +1779,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 OnRowRefresh(rowHandle)
                 Return
             End If
+            If Not IsMasterRow(rowHandle) Then Return
             Dim ex As New MasterRowCanBelnorexEventArgs(rowHandle, relationIndex)
             RaiseEvent MasterRowExpanding(Me, ex)
             If Not ex.Allow Then Return
@@ -1715,13 +1796,28 @@ Namespace DevExpress.XtraGrid.Views.Grid
             dv.ParentView = Me
             dv.SourceRowHandle = rowHandle
             fExpandedMasters(row) = dv
+            fExpandedRelation(row) = relationIndex
+            dv.SetDataSource(GridControl, list, "")
             If fDgv IsNot Nothing Then
                 Dim host = dv.HostControl
                 host.Dock = DockStyle.None
                 host.Visible = False
                 fDgv.Controls.Add(host)
+                Dim count = GetRelationCount(rowHandle)
+                If count > 1 Then
+                    Dim tabs As New FlowLayoutPanel With {.Visible = False, .BackColor = SystemColors.Control}
+                    For i = 0 To count - 1
+                        Dim index = i
+                        Dim level = GridControl.LevelTree.Find(GetRelationName(rowHandle, i))
+                        Dim caption = If(level?.LevelTemplate IsNot Nothing AndAlso level.LevelTemplate.ViewCaption <> "", level.LevelTemplate.ViewCaption, GetRelationDisplayName(rowHandle, i))
+                        Dim tab As New RadioButton With {.Appearance = System.Windows.Forms.Appearance.Button, .AutoSize = True, .Text = caption, .Checked = i = relationIndex, .Margin = Padding.Empty}
+                        AddHandler tab.Click, Sub() fDgv.BeginInvoke(New Action(Sub() SetMasterRowExpandedEx(FindRow(row), index, True)))
+                        tabs.Controls.Add(tab)
+                    Next
+                    fDgv.Controls.Add(tabs)
+                    fRelationTabs(dv) = tabs
+                End If
             End If
-            dv.SetDataSource(GridControl, list, "")
             PlaceDetails()
             RaiseEvent MasterRowExpanded(Me, New CustomMasterRowEventArgs(rowHandle, relationIndex))
             OnRowRefresh(rowHandle)
@@ -1729,13 +1825,18 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Private fDividerRows As New List(Of Integer)
 
+        Private Const TabsHeight = 26
+
         Private Shared Function DetailHeight(v As BaseView) As Integer
             Dim cv = TryCast(v, ColumnView)
             If cv Is Nothing Then Return 150
             Dim gv = TryCast(v, GridView)
-            Dim h = If(gv Is Nothing OrElse gv.OptionsView.ShowColumnHeaders, 26, 2) + Math.Max(cv.RowCount, 1) * 22 + If(gv IsNot Nothing AndAlso gv.OptionsView.ShowFooter, 24, 0) + 4
+            Dim lv = TryCast(v, DevExpress.XtraGrid.Views.Layout.LayoutView)
+            If lv IsNot Nothing Then Return Math.Max(lv.CardMinSize.Height, lv.VisibleColumns.Length * 20 + 6) + 2 * Math.Max(lv.CardHorzInterval, 1) + 8 ' one row of cards
+            Dim h = If(gv Is Nothing OrElse gv.OptionsView.ShowColumnHeaders, 26, 2) + (Math.Max(cv.RowCount, 1) + If(gv IsNot Nothing AndAlso gv.HasNewItemRow(), 1, 0)) * If(gv Is Nothing, 22, gv.BaseRowHeight() + gv.PreviewHeight()) + If(gv IsNot Nothing AndAlso gv.OptionsView.ShowFooter, 24, 0) + 4
             If gv IsNot Nothing Then h += gv.fExpandedMasters.Values.Sum(Function(d) DetailHeight(d))
-            Return Math.Max(40, Math.Min(h, 400))
+            Dim parent = TryCast(v.ParentView, GridView)
+            Return Math.Max(40, Math.Min(h, 400)) + If(parent IsNot Nothing AndAlso parent.fRelationTabs.ContainsKey(v), TabsHeight, 0)
         End Function
 
         ''' <summary>Puts each expanded detail view under its master row (the row is made taller for it).</summary>
@@ -1754,6 +1855,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 For Each kv In fExpandedMasters
                     Dim host = kv.Value.HostControl
                     Dim di = DisplayIndexOf(FindRow(kv.Key))
+                    Dim tabs As Control = Nothing
+                    fRelationTabs.TryGetValue(kv.Value, tabs)
+                    If tabs IsNot Nothing Then tabs.Visible = False
                     If di < 0 OrElse di >= fDgv.RowCount Then
                         host.Visible = False
                         Continue For
@@ -1769,6 +1873,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     End If
                     Dim indent = If(fDgv.RowHeadersVisible, fDgv.RowHeadersWidth, 0) + 12
                     host.Bounds = New Rectangle(indent, r.Bottom - height, Math.Max(fDgv.ClientSize.Width - indent - SystemInformation.VerticalScrollBarWidth, 50), height - 1)
+                    If tabs IsNot Nothing Then
+                        tabs.Bounds = New Rectangle(host.Left, host.Top, host.Width, TabsHeight)
+                        host.Bounds = New Rectangle(host.Left, host.Top + TabsHeight, host.Width, host.Height - TabsHeight)
+                        tabs.Visible = True
+                    End If
                     host.Visible = True
                 Next
             Finally
@@ -2035,6 +2144,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
             MyBase.OnMouseUp(e)
+            Dim ht = HitTest(e.X, e.Y)
+            If ht.Type = DataGridViewHitTestType.RowHeader Then fView.OnDgvRowHeaderMouseClick(New DataGridViewCellMouseEventArgs(-1, ht.RowIndex, e.X, e.Y - ht.RowY, e))
             fView.OnDgvMouseUp(e)
         End Sub
 
