@@ -1,4 +1,6 @@
+Imports System.Reflection
 Imports System.Threading
+Imports DevExpress.XtraEditors
 
 ''' <summary>
 ''' Runs a test body on an STA thread, as the program's UI runs, and drives open dialogs the way a user would.
@@ -44,5 +46,76 @@ Public Module UiRunner
     Public Function FindControl(Of T As Control)(parent As Control, name As String) As T
         Return DirectCast(parent.Controls.Find(name, True).Single(), T)
     End Function
+
+    ''' <summary>Lets the message loop run until the condition holds (10 s at most).</summary>
+    Public Sub WaitFor(condition As Func(Of Boolean))
+        Dim until = Date.Now.AddSeconds(10)
+        Do Until condition() OrElse Date.Now > until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        Assert.True(condition(), "timed out; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(x) x.GetType.Name & " " & x.Text & " " & String.Join("|", x.Controls.Cast(Of Control).Select(Function(c) c.Text)))))
+    End Sub
+
+    ''' <summary>A private or public property or field of owner, looked up on its type and the types it derives from.</summary>
+    Public Function Member(owner As Object, name As String) As Object
+        Dim t = owner.GetType
+        Do While t IsNot Nothing
+            Dim p = t.GetProperty(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly)
+            If p IsNot Nothing Then Return p.GetValue(owner)
+            Dim f = t.GetField(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly)
+            If f IsNot Nothing Then Return f.GetValue(owner)
+            t = t.BaseType
+        Loop
+        Throw New MissingMemberException(owner.GetType.Name, name)
+    End Function
+
+    Public Function Member(Of T)(owner As Object, name As String) As T
+        Return DirectCast(Member(owner, name), T)
+    End Function
+
+    Public Function Invoke(owner As Object, name As String, ParamArray args As Object()) As Object
+        Return owner.GetType.GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(owner, args)
+    End Function
+
+    ''' <summary>Answers the next message box with the given button, keeping its caption and text in seen if given.</summary>
+    Public Sub Answer(result As DialogResult, Optional seen As List(Of String) = Nothing)
+        WhenShown(Of XtraMessageBoxForm)(Sub(f)
+                                             seen?.Add(f.Text & ": " & String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                                             f.DialogResult = result
+                                         End Sub)
+    End Sub
+
+    Public Function AllControls(parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
+
+    ''' <summary>Every control of type T under the open forms.</summary>
+    Public Function Descendants(Of T As Control)() As IEnumerable(Of T)
+        Return Application.OpenForms.Cast(Of Control).ToList.SelectMany(Function(f) {f}.Concat(AllControls(f))).ToList.OfType(Of T)()
+    End Function
+
+    Public Function FindButton(parent As Control, text As String) As Button
+        For Each c As Control In parent.Controls
+            If TypeOf c Is Button AndAlso c.Text = text AndAlso c.Visible Then Return DirectCast(c, Button)
+            Dim inner = FindButton(c, text)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>Reloads the list (as Refresh does) until it shows the given number of rows; a load already running is let finish first.</summary>
+    Public Sub Reload(monitor As Belnorex.xUi.BaseMonitor, rows As Integer)
+        Dim until = Date.Now.AddSeconds(10)
+        Do Until Date.Now > until
+            If monitor.GridControl.Enabled Then
+                If monitor.GridView.RowCount = rows Then Return
+                monitor.LoadData()
+            End If
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        Assert.Equal(rows, monitor.GridView.RowCount)
+    End Sub
 
 End Module

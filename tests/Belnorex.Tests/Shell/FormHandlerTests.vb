@@ -6,52 +6,18 @@ Imports Belnorex.xUi
 
 ''' <summary>The routes of the program's form handler, each with the seed data in a fresh data file.</summary>
 Public Class FormHandlerTests
-    Inherits DataTestBase
-
-    Private ReadOnly Handler As New FormHandler
-
-    Public Sub New()
-        DataModule.SignIn("admin")
-        CommunicationModule.Connect(DataModule.CurrentUserId, "admin", "Alex Admin")
-        DefaultFormHandler.RegisterHandler(Handler)
-    End Sub
+    Inherits JobTestBase
 
     ''' <summary>A form any test can open by type.</summary>
     Public Class PlainForm
         Inherits Form
     End Class
 
-    ''' <summary>Lets the form's message loop run until the condition holds (10 s at most).</summary>
-    Private Shared Sub WaitFor(condition As Func(Of Boolean))
-        Dim until = Date.Now.AddSeconds(10)
-        Do Until condition() OrElse Date.Now > until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        Assert.True(condition(), "timed out")
-    End Sub
-
     Private Shared Function Loaded(f As Form) As BaseObject
         Dim detail = DirectCast(f, IDetailForm)
         WaitFor(Function() detail.DetailItem IsNot Nothing)
         Return detail.DetailItem
     End Function
-
-    ''' <summary>Closes the forms the test opened, letting the work they started in the background finish on this thread first.</summary>
-    Private Sub CloseAll()
-        Dim until = Date.Now.AddSeconds(1)
-        Do While Date.Now < until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        For Each f In Handler.OpenForms.ToList
-            If TypeOf f Is IDetailForm Then DirectCast(f, IDetailForm).IgnoreChangesOnClose = True
-            f.Close()
-            f.Dispose()
-        Next
-        ' Signing out releases the record locks the forms took.
-        CommunicationModule.CurrentBmsClient.Disconnect()
-    End Sub
 
     <Fact>
     Public Sub ADetailFormOpensByIdForItsRecordType()

@@ -22,15 +22,6 @@ Public Class DetailFormTests
         DefaultFormHandler.RegisterHandler(Handler)
     End Sub
 
-    Private Shared Sub WaitFor(condition As Func(Of Boolean))
-        Dim until = Date.Now.AddSeconds(10)
-        Do Until condition() OrElse Date.Now > until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        Assert.True(condition(), "timed out")
-    End Sub
-
     Private Function Open(Of T As BaseObject)(Optional id As Object = Nothing, Optional actions As FormActionCollection = Nothing) As BaseDetailForm
         Dim f = DirectCast(Handler.OpenDetailForm(GetType(T), id, actions), BaseDetailForm)
         WaitFor(Function() f.DetailItem IsNot Nothing)

@@ -8,45 +8,10 @@ Imports DevExpress.XtraEditors
 
 ''' <summary>J03-J06: the sales monitor as the program opens it, its filters, an exported list and the base controls it rests on.</summary>
 Public Class MonitorTests
-    Inherits DataTestBase
-
-    Private ReadOnly Handler As New FormHandler
-
-    Public Sub New()
-        DataModule.SignIn("admin")
-        CommunicationModule.Connect(DataModule.CurrentUserId, "admin", "Alex Admin")
-        DefaultFormHandler.RegisterHandler(Handler)
-    End Sub
-
-    Private Shared Sub WaitFor(condition As Func(Of Boolean))
-        Dim until = Date.Now.AddSeconds(10)
-        Do Until condition() OrElse Date.Now > until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-        Assert.True(condition(), "timed out")
-    End Sub
+    Inherits JobTestBase
 
     Private Shared Function View(monitor As Form) As DevExpress.XtraGrid.Views.Grid.GridView
         Return DirectCast(FindControl(Of DevExpress.XtraGrid.GridControl)(monitor, "grdMain").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
-    End Function
-
-    ''' <summary>Reloads the list (as Refresh does) until it shows the given number of rows; a load already running is let finish first.</summary>
-    Private Shared Sub Reload(monitor As BaseMonitor, rows As Integer)
-        Dim until = Date.Now.AddSeconds(10)
-        Do Until Date.Now > until
-            If monitor.GridControl.Enabled Then
-                If monitor.GridView.RowCount = rows Then Return
-                monitor.LoadData()
-            End If
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-        Assert.Equal(rows, monitor.GridView.RowCount)
-    End Sub
-
-    Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
     End Function
 
     <Fact>

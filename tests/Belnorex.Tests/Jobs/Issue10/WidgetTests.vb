@@ -7,24 +7,7 @@ Imports DevExpress.XtraEditors
 
 ''' <summary>J71, J74, J75: the progress splash, the lookup plumbing and the reusable editors.</summary>
 Public Class WidgetTests
-    Inherits DataTestBase
-
-    Private ReadOnly Handler As New FormHandler
-
-    Public Sub New()
-        DataModule.SignIn("admin")
-        CommunicationModule.Connect(DataModule.CurrentUserId, "admin", "Alex Admin")
-        DefaultFormHandler.RegisterHandler(Handler)
-    End Sub
-
-    Private Shared Sub WaitFor(condition As Func(Of Boolean))
-        Dim until = Date.Now.AddSeconds(10)
-        Do Until condition() OrElse Date.Now > until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        Assert.True(condition(), "timed out")
-    End Sub
+    Inherits JobTestBase
 
     ''' <summary>Client 42's form on its Interest page, as a user opens it from the client list.</summary>
     Private Function OpenInterestPage() As BelnorexGridInterestLevels
@@ -35,15 +18,6 @@ Public Class WidgetTests
         Application.DoEvents()
         Return FindControl(Of BelnorexGridInterestLevels)(f, "BelnorexGridInterestLevels")
     End Function
-
-    Private Sub CloseAll()
-        For Each f In Handler.OpenForms.ToList
-            If TypeOf f Is IDetailForm Then DirectCast(f, IDetailForm).IgnoreChangesOnClose = True
-            f.Close()
-            f.Dispose()
-        Next
-        CommunicationModule.CurrentBmsClient.Disconnect()
-    End Sub
 
     <Fact>
     Public Sub J71_TheProgressSplashShowsTheShareOfItsMaxAndClosesWithTheBlock()

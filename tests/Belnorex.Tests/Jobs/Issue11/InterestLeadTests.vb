@@ -13,10 +13,6 @@ Namespace Jobs.Issue11
             Return AllControls(f).OfType(Of IButtonControl).First(Function(b) DirectCast(b, Control).Text.Replace("&", "") = text)
         End Function
 
-        Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
-            Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
-        End Function
-
         <Fact>
         Public Sub ALeadSaleIsCreatedAndSavedForTheClient()
             RunUi(Sub()

@@ -32,28 +32,11 @@ Public Class PricingToolTests
         DefaultFormHandler.RegisterHandler(Handler)
     End Sub
 
-    Private Shared Sub WaitFor(condition As Func(Of Boolean))
-        Dim until = Date.Now.AddSeconds(10)
-        Do Until condition() OrElse Date.Now > until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        Assert.True(condition(), "timed out")
-    End Sub
-
-    Private Shared Function Member(Of T)(owner As Object, name As String) As T
-        Return DirectCast(owner.GetType.GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(owner), T)
-    End Function
-
     ''' <summary>Clicks the visible button with this text, as a user does.</summary>
     Private Shared Sub Click(parent As Control, text As String)
         DirectCast(AllControls(parent).First(Function(b) TypeOf b Is IButtonControl AndAlso b.Text = text AndAlso b.Visible), IButtonControl).PerformClick()
         Application.DoEvents()
     End Sub
-
-    Private Shared Function AllControls(parent As Control) As IEnumerable(Of Control)
-        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
-    End Function
 
     Private Function OpenDetail(Of T As BaseObject)(id As Integer) As BaseDetailForm
         Dim f = DirectCast(Handler.OpenDetailForm(Of T)(id), BaseDetailForm)

@@ -8,30 +8,7 @@ Imports DevExpress.XtraEditors
 
 ''' <summary>Issue 12: sales, vendor services, products, call plans and the pricing tool, opened through the program's form handler on the seed data.</summary>
 Public Class SaleJobsTests
-    Inherits DataTestBase
-
-    Private ReadOnly Handler As New FormHandler
-
-    Public Sub New()
-        DataModule.SignIn("admin")
-        CommunicationModule.Connect(DataModule.CurrentUserId, "admin", "Alex Admin")
-        DefaultFormHandler.RegisterHandler(Handler)
-    End Sub
-
-    Private Shared Sub WaitFor(condition As Func(Of Boolean))
-        Dim until = Date.Now.AddSeconds(10)
-        Do Until condition() OrElse Date.Now > until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        Assert.True(condition(), "timed out")
-    End Sub
-
-    Private Shared Function Member(Of T)(owner As Object, name As String) As T
-        Dim flags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-        Dim p = owner.GetType.GetProperty(name, flags)
-        Return DirectCast(If(p IsNot Nothing, p.GetValue(owner), owner.GetType.GetField(name, flags).GetValue(owner)), T)
-    End Function
+    Inherits JobTestBase
 
     ''' <summary>Opens the sale through the handler and returns its form once the record is loaded.</summary>
     Private Function OpenSale(id As Integer) As BaseDetailForm
@@ -45,27 +22,6 @@ Public Class SaleJobsTests
         Dim tabs = f.LayoutControlTabGroup
         tabs.SelectedTabPage = tabs.TabPages.Cast(Of DevExpress.XtraLayout.LayoutGroup).First(Function(p) p.Text = caption)
         Application.DoEvents()
-    End Sub
-
-    ''' <summary>Answers the next message box with the given button.</summary>
-    Private Shared Sub Answer(result As DialogResult)
-        WhenShown(Of XtraMessageBoxForm)(Sub(m)
-                                             m.DialogResult = result
-                                         End Sub)
-    End Sub
-
-    Private Sub CloseAll()
-        Dim until = Date.Now.AddSeconds(1)
-        Do While Date.Now < until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        For Each f In Handler.OpenForms.ToList
-            If TypeOf f Is IDetailForm Then DirectCast(f, IDetailForm).IgnoreChangesOnClose = True
-            f.Close()
-            f.Dispose()
-        Next
-        CommunicationModule.CurrentBmsClient.Disconnect()
     End Sub
 
     <Fact>

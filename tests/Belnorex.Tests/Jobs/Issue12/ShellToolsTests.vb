@@ -16,21 +16,6 @@ Public Class ShellToolsTests
         DefaultFormHandler.RegisterHandler(Handler)
     End Sub
 
-    Private Shared Sub WaitFor(condition As Func(Of Boolean))
-        Dim until = Date.Now.AddSeconds(10)
-        Do Until condition() OrElse Date.Now > until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        Assert.True(condition(), "timed out")
-    End Sub
-
-    Private Shared Function Member(Of T)(owner As Object, name As String) As T
-        Dim flags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-        Dim p = owner.GetType.GetProperty(name, flags)
-        Return DirectCast(If(p IsNot Nothing, p.GetValue(owner), owner.GetType.GetField(name, flags).GetValue(owner)), T)
-    End Function
-
     ''' <summary>Clicks the main window's menu item with this caption and returns the window it opened.</summary>
     Private Function Open(Of T As Control)(caption As String) As T
         Using main As New frmMain

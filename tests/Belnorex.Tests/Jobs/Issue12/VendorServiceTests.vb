@@ -8,34 +8,7 @@ Imports DevExpress.XtraEditors
 
 ''' <summary>Issue 12: a sale's vendor services, product picker, DPT import, commissions, mobile contracts, payments and fees, opened through the program's form handler.</summary>
 Public Class VendorServiceTests
-    Inherits DataTestBase
-
-    Private ReadOnly Handler As New FormHandler
-
-    Public Sub New()
-        DataModule.SignIn("admin")
-        CommunicationModule.Connect(DataModule.CurrentUserId, "admin", "Alex Admin")
-        DefaultFormHandler.RegisterHandler(Handler)
-    End Sub
-
-    Private Shared Sub WaitFor(condition As Func(Of Boolean))
-        Dim until = Date.Now.AddSeconds(10)
-        Do Until condition() OrElse Date.Now > until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        Assert.True(condition(), "timed out")
-    End Sub
-
-    Private Shared Function Member(Of T)(owner As Object, name As String) As T
-        Dim flags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-        Dim p = owner.GetType.GetProperty(name, flags)
-        Return DirectCast(If(p IsNot Nothing, p.GetValue(owner), owner.GetType.GetField(name, flags).GetValue(owner)), T)
-    End Function
-
-    Private Shared Function Invoke(owner As Object, name As String, ParamArray args As Object()) As Object
-        Return owner.GetType.GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(owner, args)
-    End Function
+    Inherits JobTestBase
 
     ''' <summary>Opens the sale through the handler, shows the tab page with this caption and returns the named control on it.</summary>
     Private Function OpenSalePage(Of T As Control)(id As Integer, page As String, name As String, ByRef form As BaseDetailForm) As T
@@ -47,39 +20,6 @@ Public Class VendorServiceTests
         Application.DoEvents()
         Return FindControl(Of T)(f, name)
     End Function
-
-    ''' <summary>Every control of type T under the open forms.</summary>
-    Private Shared Function Descendants(Of T As Control)() As IEnumerable(Of T)
-        Dim all As New List(Of Control)
-        Dim walk As Action(Of Control) = Sub(c)
-                                             all.Add(c)
-                                             For Each x As Control In c.Controls
-                                                 walk(x)
-                                             Next
-                                         End Sub
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-            walk(f)
-        Next
-        Return all.OfType(Of T)()
-    End Function
-
-    Private Shared Sub Answer(result As DialogResult)
-        WhenShown(Of XtraMessageBoxForm)(Sub(m) m.DialogResult = result)
-    End Sub
-
-    Private Sub CloseAll()
-        Dim until = Date.Now.AddSeconds(1)
-        Do While Date.Now < until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        For Each f In Handler.OpenForms.ToList
-            If TypeOf f Is IDetailForm Then DirectCast(f, IDetailForm).IgnoreChangesOnClose = True
-            f.Close()
-            f.Dispose()
-        Next
-        CommunicationModule.CurrentBmsClient.Disconnect()
-    End Sub
 
     <Fact>
     Public Sub J25_TheMultiplierIsSetForAllSelectedServices()

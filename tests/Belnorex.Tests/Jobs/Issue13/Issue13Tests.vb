@@ -10,36 +10,7 @@ Imports DevExpress.XtraGrid.Views.Base
 
 ''' <summary>Jobs J43-J48: materials, parts, purchase orders, actions, expenses and custom values, through the program's own forms.</summary>
 Public Class Issue13Tests
-    Inherits DataTestBase
-
-    Private ReadOnly Handler As New FormHandler
-
-    Public Sub New()
-        DataModule.SignIn("admin")
-        CommunicationModule.Connect(DataModule.CurrentUserId, "admin", "Alex Admin")
-        DefaultFormHandler.RegisterHandler(Handler)
-    End Sub
-
-    Private Shared Sub WaitFor(condition As Func(Of Boolean))
-        Dim until = Date.Now.AddSeconds(10)
-        Do Until condition() OrElse Date.Now > until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        Assert.True(condition(), "timed out; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(x) x.GetType.Name & " " & x.Text & " " & String.Join("|", x.Controls.Cast(Of Control).Select(Function(c) c.Text)))))
-    End Sub
-
-    Private Shared Function Member(o As Object, name As String) As Object
-        Dim t = o.GetType
-        Do While t IsNot Nothing
-            Dim p = t.GetProperty(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly)
-            If p IsNot Nothing Then Return p.GetValue(o)
-            Dim f = t.GetField(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly)
-            If f IsNot Nothing Then Return f.GetValue(o)
-            t = t.BaseType
-        Loop
-        Throw New MissingMemberException(o.GetType.Name, name)
-    End Function
+    Inherits JobTestBase
 
     ''' <summary>Answers the next message box with the given button and returns its text.</summary>
     ''' <summary>Answers each message box that shows, in turn, with the next of the given buttons, and keeps their texts.</summary>
@@ -61,13 +32,6 @@ Public Class Issue13Tests
         target.GetType.GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, {e.GetType}, Nothing).Invoke(target, {e})
     End Sub
 
-    Private Shared Sub Answer(result As DialogResult, Optional seen As List(Of String) = Nothing)
-        WhenShown(Of XtraMessageBoxForm)(Sub(f)
-                                             seen?.Add(f.Text & ": " & String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
-                                             f.DialogResult = result
-                                         End Sub)
-    End Sub
-
     ''' <summary>Types text into an editor's box and presses Enter, as a user does.</summary>
     Private Shared Sub TypeAndEnter(edit As Control, text As String)
         edit.Controls.OfType(Of TextBox).First().Text = text
@@ -78,19 +42,6 @@ Public Class Issue13Tests
         WaitFor(Function() DirectCast(f, IDetailForm).DetailItem IsNot Nothing)
         Return f
     End Function
-
-    Private Sub CloseAll()
-        Dim until = Date.Now.AddSeconds(0.5)
-        Do While Date.Now < until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        For Each f In Handler.OpenForms.ToList
-            If TypeOf f Is IDetailForm Then DirectCast(f, IDetailForm).IgnoreChangesOnClose = True
-            f.Close()
-        Next
-        CommunicationModule.CurrentBmsClient.Disconnect()
-    End Sub
 
     <Fact>
     Public Sub J43_AddAPartByCodeToAJobsMaterials()

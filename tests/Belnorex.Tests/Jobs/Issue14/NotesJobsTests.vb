@@ -46,15 +46,6 @@ Public Class NotesJobsTests
         MyBase.Dispose()
     End Sub
 
-    Private Shared Sub WaitFor(condition As Func(Of Boolean))
-        Dim until = Date.Now.AddSeconds(10)
-        Do Until condition() OrElse Date.Now > until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        Assert.True(condition(), "timed out")
-    End Sub
-
     Private Sub CloseAll()
         Dim until = Date.Now.AddSeconds(1)
         Do While Date.Now < until

@@ -8,15 +8,6 @@ Imports Belnorex.xUi
 Public Class NotesRulesTests
     Inherits DataTestBase
 
-    Private Shared Sub WaitFor(condition As Func(Of Boolean))
-        Dim until = Date.Now.AddSeconds(10)
-        Do Until condition() OrElse Date.Now > until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        Assert.True(condition(), "timed out")
-    End Sub
-
     <Fact>
     Public Sub AGroupMessageReachesEveryOtherSignedInUserAndADirectOneOnlyItsUser()
         RunSta(Sub()

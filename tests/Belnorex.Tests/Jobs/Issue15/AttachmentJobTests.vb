@@ -7,15 +7,7 @@ Imports Belnorex.xUi
 
 ''' <summary>J58 and the attachments tab's refusal of an unsaved record, on the seed data.</summary>
 Public Class AttachmentJobTests
-    Inherits DataTestBase
-
-    Private ReadOnly Handler As New FormHandler
-
-    Public Sub New()
-        DataModule.SignIn("admin")
-        CommunicationModule.Connect(DataModule.CurrentUserId, "admin", "Alex Admin")
-        DefaultFormHandler.RegisterHandler(Handler)
-    End Sub
+    Inherits JobTestBase
 
     <Fact>
     Public Sub J58_TheDownloadWindowFetchesAnHttpFileAndCopiesAFile()

@@ -25,33 +25,6 @@ Public Class MonitorFilterTests
         CommunicationModule.CurrentBmsClient.Disconnect()
     End Sub
 
-    Private Shared Sub WaitFor(condition As Func(Of Boolean))
-        Dim until = Date.Now.AddSeconds(10)
-        Do Until condition() OrElse Date.Now > until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-        Assert.True(condition(), "timed out")
-    End Sub
-
-    ''' <summary>Reloads the list (as Refresh does) until it shows the given number of rows; a load already running is let finish first.</summary>
-    Private Shared Sub Reload(monitor As BaseMonitor, rows As Integer)
-        Dim until = Date.Now.AddSeconds(10)
-        Do Until Date.Now > until
-            If monitor.GridControl.Enabled Then
-                If monitor.GridView.RowCount = rows Then Return
-                monitor.LoadData()
-            End If
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-        Assert.Equal(rows, monitor.GridView.RowCount)
-    End Sub
-
-    Private Shared Function AllControls(c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
-    End Function
-
     <Fact>
     Public Sub J61_ThePivotTabulatesTheListAndItsChartIsSavedAsAPicture()
         Dim file = Path.Combine(Folder, "chart.png")
