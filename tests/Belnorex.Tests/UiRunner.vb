@@ -118,4 +118,29 @@ Public Module UiRunner
         Assert.Equal(rows, monitor.GridView.RowCount)
     End Sub
 
+    ''' <summary>Closes the forms the test opened, letting the work they started in the background finish on this thread first, and signs out.</summary>
+    Public Sub CloseAll(handler As FormHandler)
+        Dim until = Date.Now.AddSeconds(1)
+        Do While Date.Now < until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        For Each f In handler.OpenForms.Concat(Application.OpenForms.Cast(Of Form)).Distinct.ToList
+            If TypeOf f Is Belnorex.xUi.IDetailForm Then DirectCast(f, Belnorex.xUi.IDetailForm).IgnoreChangesOnClose = True
+            f.Close()
+            If Not f.IsDisposed Then f.Dispose()
+        Next
+        ' Signing out releases the record locks the forms took.
+        Belnorex.Communication.CommunicationModule.CurrentBmsClient.Disconnect()
+    End Sub
+
+    ''' <summary>The DPT workbook shipped for these tests, found from the build folder up to the source tree.</summary>
+    Public Function DptWorkbook() As String
+        Dim d = New IO.DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until IO.File.Exists(IO.Path.Combine(d.FullName, "tests", "Belnorex.Tests", "Jobs", "Issue12", "DPT.xlsx"))
+            d = d.Parent
+        Loop
+        Return IO.Path.Combine(d.FullName, "tests", "Belnorex.Tests", "Jobs", "Issue12", "DPT.xlsx")
+    End Function
+
 End Module

@@ -64,19 +64,14 @@ Public MustInherit Class JobTestBase
         Return f
     End Function
 
-    ''' <summary>Closes the forms the test opened, letting the work they started in the background finish on this thread first, and signs out.</summary>
+    ''' <summary>Clicks the tab page with this caption, as a user does to see its grid.</summary>
+    Protected Shared Sub ShowPage(f As BaseDetailForm, caption As String)
+        Dim tabs = f.LayoutControlTabGroup
+        tabs.SelectedTabPage = tabs.TabPages.Cast(Of DevExpress.XtraLayout.LayoutGroup).First(Function(p) p.Text = caption)
+        Application.DoEvents()
+    End Sub
+
     Protected Sub CloseAll()
-        Dim until = Date.Now.AddSeconds(1)
-        Do While Date.Now < until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        For Each f In Handler.OpenForms.Concat(Application.OpenForms.Cast(Of Form)).Distinct.ToList
-            If TypeOf f Is IDetailForm Then DirectCast(f, IDetailForm).IgnoreChangesOnClose = True
-            f.Close()
-            If Not f.IsDisposed Then f.Dispose()
-        Next
-        ' Signing out releases the record locks the forms took.
-        CommunicationModule.CurrentBmsClient.Disconnect()
+        UiRunner.CloseAll(Handler)
     End Sub
 End Class

@@ -44,15 +44,6 @@ Public Class DetailFormTests
         End Using
     End Function
 
-    Private Sub CloseAll()
-        For Each f In Handler.OpenForms.ToList
-            If TypeOf f Is IDetailForm Then DirectCast(f, IDetailForm).IgnoreChangesOnClose = True
-            f.Close()
-            f.Dispose()
-        Next
-        CommunicationModule.CurrentBmsClient.Disconnect()
-    End Sub
-
     <Fact>
     Public Sub SaveStoresAnEditCancelReloadsTheStoredValuesAndF4Closes()
         SignIn("sam")
@@ -73,7 +64,7 @@ Public Class DetailFormTests
 
                    f.GetType.GetMethod("OnKeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {New KeyEventArgs(Keys.F4)})
                    Assert.True(f.IsDisposed OrElse Not f.Visible)
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
     End Sub
 
@@ -95,7 +86,7 @@ Public Class DetailFormTests
                    Item(f, "basemnuCancel").PerformClick()
                    Application.DoEvents()
                    Assert.True(f.IsDisposed OrElse Not f.Visible)
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
         Using s = DataModule.CreateSession()
             Assert.Equal(count, s.GetObjectCount(Of Sale)(Nothing))
@@ -112,7 +103,7 @@ Public Class DetailFormTests
                    FindControl(Of TextEdit)(f, "txtClientReference").EditValue = "HC-NEW"
                    Item(f, "basemnuSaveClose").PerformClick()
                    Assert.True(f.IsDisposed OrElse Not f.Visible)
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
         Using s = DataModule.CreateSession()
             Dim sale = s.FindObject(Of Sale)(DevExpress.Data.Filtering.CriteriaOperator.Parse("ClientReference = 'HC-NEW'"))
@@ -130,7 +121,7 @@ Public Class DetailFormTests
                    Assert.Equal(73, f.DetailItem.GetID)
                    Assert.Same(f, Handler.OpenDetailForm(Of Sale)(New FormActionCollection(New ActionSingleInstance)))
                    Assert.Single(Handler.OpenForms.OfType(Of IDetailForm))
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
     End Sub
 
@@ -146,7 +137,7 @@ Public Class DetailFormTests
                    Assert.True(child.Save())
                    child.Close()
                    Assert.True(f.Save())
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
         Assert.Equal("0400999999", Stored(Of MobileContract)(104).MobileNumber)
     End Sub
@@ -165,7 +156,7 @@ Public Class DetailFormTests
                    f.Close()
                    Assert.Equal("Record modified", caption)
                    Assert.True(f.IsDisposed OrElse Not f.Visible)
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
         Assert.Equal("HC-ON-CLOSE", Stored(Of Sale)(73).ClientReference)
     End Sub
@@ -188,7 +179,7 @@ Public Class DetailFormTests
                                      Dim menu = DirectCast(Item(f, "basemnuReport"), BarSubItem)
                                      WaitFor(Function() menu.ItemLinks.Cast(Of BarItemLink).Any(Function(l) l.Item.Caption = "Refresh Report Listing"))
                                      titles = menu.ItemLinks.Cast(Of BarItemLink).Select(Function(l) l.Item.Caption).ToList
-                                     CloseAll()
+                                     CloseAll(Handler)
                                  End Sub)
                           Return titles
                       End Function
@@ -207,7 +198,7 @@ Public Class DetailFormTests
                    Dim viewer = Handler.OpenForms.OfType(Of frmReportViewer).Single()
                    Assert.Equal(127, viewer.Report.ID)
                    Assert.Equal("[ID] = 73", viewer.Criteria.ToString)
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
     End Sub
 
@@ -223,7 +214,7 @@ Public Class DetailFormTests
                    Assert.True(child.Save())
                    Assert.Contains(parent.Session.This.GetObjectsToSave().OfType(Of MobileContract), Function(m) m.MobileNumber = "0400111222")
                    Assert.Contains(child, parent.ChildForms)
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
     End Sub
 
@@ -249,7 +240,7 @@ Public Class DetailFormTests
                        Dim label = FindControl(Of LabelControl)(f, "baselblReadOnly")
                        Assert.Matches("locked by Mary Manager at\s+\w+ \d+/\d+/\d+ \d+:\d+", label.Text)
                        Assert.True(FindControl(Of TextEdit)(f, "txtClientReference").Properties.ReadOnly)
-                       CloseAll()
+                       CloseAll(Handler)
                    End Sub)
         Finally
             other.Disconnect()
@@ -280,7 +271,7 @@ Public Class DetailFormTests
                    WaitFor(Function() status.IsCompleted)
                    Assert.True(FindControl(Of TextEdit)(f, "txtClientReference").Properties.ReadOnly)
                    Assert.Equal(0, CommunicationModule.CurrentBmsClient.IsObjectLocked(GetType(Sale), 73, 0).LockedByUserId)
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
         Assert.Equal("HC-IDLE", Stored(Of Sale)(73).ClientReference)
     End Sub

@@ -11,11 +11,8 @@ Public Class WidgetTests
 
     ''' <summary>Client 42's form on its Interest page, as a user opens it from the client list.</summary>
     Private Function OpenInterestPage() As BelnorexGridInterestLevels
-        Dim f = DirectCast(Handler.OpenDetailForm(Of Entity)(42), BaseDetailForm)
-        WaitFor(Function() f.DetailItem IsNot Nothing)
-        Dim tabs = f.LayoutControlTabGroup
-        tabs.SelectedTabPage = tabs.TabPages.Cast(Of DevExpress.XtraLayout.LayoutGroup).First(Function(p) p.Text = "Interest")
-        Application.DoEvents()
+        Dim f = OpenDetail(Of Entity)(42)
+        ShowPage(f, "Interest")
         Return FindControl(Of BelnorexGridInterestLevels)(f, "BelnorexGridInterestLevels")
     End Function
 

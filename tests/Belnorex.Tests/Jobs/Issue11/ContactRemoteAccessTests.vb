@@ -10,11 +10,8 @@ Namespace Jobs.Issue11
         Inherits JobTestBase
 
         Private Function OpenClient(page As String) As BaseDetailForm
-            Dim f = DirectCast(Handler.OpenDetailForm(Of Entity)(42), BaseDetailForm)
-            WaitFor(Function() f.DetailItem IsNot Nothing)
-            Dim tabs = f.LayoutControlTabGroup
-            tabs.SelectedTabPage = tabs.TabPages.Cast(Of DevExpress.XtraLayout.LayoutGroup).First(Function(p) p.Text = page)
-            Application.DoEvents()
+            Dim f = OpenDetail(Of Entity)(42)
+            ShowPage(f, page)
             Return f
         End Function
 

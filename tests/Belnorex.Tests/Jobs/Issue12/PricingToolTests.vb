@@ -44,15 +44,6 @@ Public Class PricingToolTests
         Return f
     End Function
 
-    Private Sub CloseAll()
-        For Each f In Handler.OpenForms.ToList
-            If TypeOf f Is IDetailForm Then DirectCast(f, IDetailForm).IgnoreChangesOnClose = True
-            f.Close()
-            f.Dispose()
-        Next
-        CommunicationModule.CurrentBmsClient.Disconnect()
-    End Sub
-
     Private Shared Sub LinkSummitBuilders()
         Using s = DataModule.CreateSession()
             Dim link As New EntityTBSPTLink(s) With {.Entity = s.GetObjectByKey(Of Entity)(43), .Tool = s.GetObjectByKey(Of QuoteTool)(15), .CustomerId = 5002}
@@ -81,7 +72,7 @@ Public Class PricingToolTests
                    Dim sale = DirectCast(f.DetailItem, Sale)
                    Assert.Equal(2002, sale.TBSPTSite)
                    Assert.Equal(52, sale.TBSPTClientLink.ID)
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
     End Sub
 
@@ -113,7 +104,7 @@ Public Class PricingToolTests
         LinkSummitBuilders()
         RunSta(Sub()
                    LinkThroughTheWizard(44, Sub(d) Member(Of CheckEdit)(d, "chkIsSite").Checked = True)
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
         Using s = DataModule.CreateSession()
             Dim link = s.GetObjectByKey(Of Entity)(44).TBSPTLinks.Cast(Of EntityTBSPTLink).Single()
@@ -136,7 +127,7 @@ Public Class PricingToolTests
                                               End Sub)
                    Dim edit = FindControl(Of TBSPTLinkEdit)(f, "xUi.TBSPTLinkEdit")
                    edit.PerformClick(edit.Properties.Buttons.Cast(Of Controls.EditorButton).Single(Function(b) b.Caption = "Update TBSPT Tools"))
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
         Using s = DataModule.CreateSession()
             Assert.Equal("5 Spring Street", s.GetObjectByKey(Of Entity)(42).Street)

@@ -10,20 +10,6 @@ Imports DevExpress.XtraEditors
 Public Class SaleJobsTests
     Inherits JobTestBase
 
-    ''' <summary>Opens the sale through the handler and returns its form once the record is loaded.</summary>
-    Private Function OpenSale(id As Integer) As BaseDetailForm
-        Dim f = DirectCast(Handler.OpenDetailForm(Of Sale)(id), BaseDetailForm)
-        WaitFor(Function() f.DetailItem IsNot Nothing)
-        Return f
-    End Function
-
-    ''' <summary>Clicks the tab page with this caption, as a user does to see its grid.</summary>
-    Private Shared Sub ShowPage(f As BaseDetailForm, caption As String)
-        Dim tabs = f.LayoutControlTabGroup
-        tabs.SelectedTabPage = tabs.TabPages.Cast(Of DevExpress.XtraLayout.LayoutGroup).First(Function(p) p.Text = caption)
-        Application.DoEvents()
-    End Sub
-
     <Fact>
     Public Sub J24_AClientsSalesAreListedAndOpen()
         RunSta(Sub()
@@ -46,7 +32,7 @@ Public Class SaleJobsTests
     <Fact>
     Public Sub J25_SupersedeSkipsSubmittedServices()
         RunSta(Sub()
-                   Dim f = OpenSale(73)
+                   Dim f = OpenDetail(Of Sale)(73)
                    Dim grid = FindControl(Of BelnorexGridVendorService)(f, "BelnorexGridVendorService")
                    ShowPage(f, "Services")
                    grid.gridProduct_AddProduct(grid, New AddProductEventArgs(79, 1))
@@ -66,7 +52,7 @@ Public Class SaleJobsTests
     <Fact>
     Public Sub J34_AddedCallPlansTakeTheMultiplierOfTheFocusedPlanForAll()
         RunSta(Sub()
-                  Dim f = OpenSale(73)
+                  Dim f = OpenDetail(Of Sale)(73)
                   ShowPage(f, "Call Plans")
                   Dim grid = FindControl(Of BelnorexGridCallPlan)(f, "BelnorexGridCallPlan")
                   Dim plans = DirectCast(grid.Collection, DevExpress.Xpo.XPCollection(Of CallPlan))
@@ -97,7 +83,7 @@ Public Class SaleJobsTests
     <Fact>
     Public Sub J32_ANewMobileContractIsRefusedOnAReadOnlyRecord()
         RunSta(Sub()
-                  Dim f = OpenSale(73)
+                  Dim f = OpenDetail(Of Sale)(73)
                   ShowPage(f, "Mobiles")
                   Dim grid = FindControl(Of BelnorexGridSaleMobileContract)(f, "BelnorexGridSaleMobileContract")
                   grid.IsReadOnly = True
@@ -113,7 +99,7 @@ Public Class SaleJobsTests
     <Fact>
     Public Sub J26_AFixedServiceIsSavedIntoTheSaleAfterTheUserIsAskedToCorrectIt()
         RunSta(Sub()
-                  Dim f = OpenSale(74)
+                  Dim f = OpenDetail(Of Sale)(74)
                   ShowPage(f, "Services")
                   Dim grid = FindControl(Of BelnorexGridVendorService)(f, "BelnorexGridVendorService")
                   Member(Of DevExpress.XtraBars.BarItem)(grid, "BarButtonItem6").PerformClick()
@@ -131,20 +117,11 @@ Public Class SaleJobsTests
               End Sub)
     End Sub
 
-    ''' <summary>The DPT workbook shipped for these tests, found from the build folder up to the source tree.</summary>
-    Private Shared Function DptFile() As String
-        Dim d = New IO.DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until IO.File.Exists(IO.Path.Combine(d.FullName, "tests", "Belnorex.Tests", "Jobs", "Issue12", "DPT.xlsx"))
-            d = d.Parent
-        Loop
-        Return IO.Path.Combine(d.FullName, "tests", "Belnorex.Tests", "Jobs", "Issue12", "DPT.xlsx")
-    End Function
-
     <Fact>
     Public Sub J28_DptLinesMatchByCommissionCodeEffectiveDatesAndAlias()
         RunSta(Sub()
-                  Dim f = OpenSale(73)
-                  Using dpt As New frmBelnorexGridVendorServiceDPTResult(f, DirectCast(f.DetailItem, Sale), IO.File.OpenRead(DptFile()), "DPT.xlsx", True)
+                  Dim f = OpenDetail(Of Sale)(73)
+                  Using dpt As New frmBelnorexGridVendorServiceDPTResult(f, DirectCast(f.DetailItem, Sale), IO.File.OpenRead(DptWorkbook()), "DPT.xlsx", True)
                       dpt.Show(f)
                       WaitFor(Function() Not Member(Of Control)(dpt, "prgUnknown").Visible AndAlso dpt.DPTLines.Count = 4)
                       Dim lines = dpt.DPTLines.ToDictionary(Function(l) l.Row)
@@ -180,7 +157,7 @@ Public Class SaleJobsTests
     <Fact>
     Public Sub J29_ExportGridPutsTheSaleSummaryAndQualificationsOnTheClipboardAsHtml()
         RunSta(Sub()
-                  Dim f = OpenSale(74)
+                  Dim f = OpenDetail(Of Sale)(74)
                   ShowPage(f, "Qualifications")
                   Dim grid = FindControl(Of BelnorexGridVendorServiceQualification)(f, "BelnorexGridVendorServiceQualification")
                   Clipboard.Clear()
@@ -195,7 +172,7 @@ Public Class SaleJobsTests
     <Fact>
     Public Sub J30_AQualificationIsEmailedToAUserAndTheNotificationKept()
         RunSta(Sub()
-                  Dim f = OpenSale(74)
+                  Dim f = OpenDetail(Of Sale)(74)
                   ShowPage(f, "Qualifications")
                   Dim grid = FindControl(Of BelnorexGridVendorServiceQualification)(f, "BelnorexGridVendorServiceQualification")
                   WhenShown(Of frmSQNotifyUser)(Sub(d)

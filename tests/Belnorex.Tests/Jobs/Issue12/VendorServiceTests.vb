@@ -12,13 +12,9 @@ Public Class VendorServiceTests
 
     ''' <summary>Opens the sale through the handler, shows the tab page with this caption and returns the named control on it.</summary>
     Private Function OpenSalePage(Of T As Control)(id As Integer, page As String, name As String, ByRef form As BaseDetailForm) As T
-        form = DirectCast(Handler.OpenDetailForm(Of Sale)(id), BaseDetailForm)
-        Dim f = form
-        WaitFor(Function() f.DetailItem IsNot Nothing)
-        Dim tabs = f.LayoutControlTabGroup
-        tabs.SelectedTabPage = tabs.TabPages.Cast(Of DevExpress.XtraLayout.LayoutGroup).First(Function(p) p.Text = page)
-        Application.DoEvents()
-        Return FindControl(Of T)(f, name)
+        form = OpenDetail(Of Sale)(id)
+        ShowPage(form, page)
+        Return FindControl(Of T)(form, name)
     End Function
 
     <Fact>
@@ -127,14 +123,6 @@ Public Class VendorServiceTests
                    CloseAll()
                End Sub)
     End Sub
-
-    Private Shared Function DptWorkbook() As String
-        Dim d = New IO.DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until IO.File.Exists(IO.Path.Combine(d.FullName, "tests", "Belnorex.Tests", "Jobs", "Issue12", "DPT.xlsx"))
-            d = d.Parent
-        Loop
-        Return IO.Path.Combine(d.FullName, "tests", "Belnorex.Tests", "Jobs", "Issue12", "DPT.xlsx")
-    End Function
 
     <Fact>
     Public Sub J31_ASplitOfTheServiceCommissionIsKeptAsADealerShare()

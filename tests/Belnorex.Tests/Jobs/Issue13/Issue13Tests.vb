@@ -38,9 +38,7 @@ Public Class Issue13Tests
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(edit, {New KeyEventArgs(Keys.Enter)})
     End Sub
     Private Function OpenJob() As BaseDetailForm
-        Dim f = DirectCast(Handler.OpenDetailForm(Of Job)(116), BaseDetailForm)
-        WaitFor(Function() DirectCast(f, IDetailForm).DetailItem IsNot Nothing)
-        Return f
+        Return OpenDetail(Of Job)(116)
     End Function
 
     <Fact>

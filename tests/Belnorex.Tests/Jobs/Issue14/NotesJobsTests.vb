@@ -46,20 +46,6 @@ Public Class NotesJobsTests
         MyBase.Dispose()
     End Sub
 
-    Private Sub CloseAll()
-        Dim until = Date.Now.AddSeconds(1)
-        Do While Date.Now < until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        For Each f In Handler.OpenForms.ToList
-            If TypeOf f Is IDetailForm Then DirectCast(f, IDetailForm).IgnoreChangesOnClose = True
-            f.Close()
-            f.Dispose()
-        Next
-        CommunicationModule.CurrentBmsClient.Disconnect()
-    End Sub
-
     Private Shared Function Find(Of T As Control)(parent As Control) As T
         If TypeOf parent Is T Then Return DirectCast(parent, T)
         For Each c As Control In parent.Controls
@@ -88,7 +74,7 @@ Public Class NotesJobsTests
                        Assert.Equal(73, saved.Sale.ID)
                        Assert.Equal("sam", saved.NoteBy.Username)
                    End Using
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
     End Sub
 
@@ -181,7 +167,7 @@ Public Class NotesJobsTests
                    Dim sale = Handler.OpenForms.OfType(Of frmSale).Single()
                    WaitFor(Function() DirectCast(sale, IDetailForm).DetailItem IsNot Nothing)
                    Assert.Equal(73, DirectCast(sale, BaseDetailForm).DetailKey)
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
     End Sub
 
