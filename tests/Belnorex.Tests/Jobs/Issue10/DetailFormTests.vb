@@ -1,4 +1,3 @@
-Imports System.Threading
 Imports DevExpress.XtraBars
 Imports DevExpress.XtraEditors
 Imports Belnorex.Actions

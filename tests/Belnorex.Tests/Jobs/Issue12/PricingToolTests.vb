@@ -1,6 +1,4 @@
 Imports System.IO
-Imports System.Reflection
-Imports System.Threading
 Imports Belnorex.Communication
 Imports Belnorex.Communication.Services
 Imports Belnorex.Data

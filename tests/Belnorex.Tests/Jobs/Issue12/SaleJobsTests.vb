@@ -1,4 +1,3 @@
-Imports System.Threading
 Imports System.Reflection
 Imports Belnorex.Communication
 Imports Belnorex.Data

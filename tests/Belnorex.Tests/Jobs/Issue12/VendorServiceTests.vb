@@ -1,5 +1,3 @@
-Imports System.Threading
-Imports System.Reflection
 Imports Belnorex.Communication
 Imports Belnorex.Data
 Imports Belnorex.Data.Objects

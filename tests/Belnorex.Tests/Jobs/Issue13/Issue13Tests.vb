@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports System.Threading
 Imports Belnorex.Communication
 Imports Belnorex.Data
 Imports Belnorex.Data.Objects

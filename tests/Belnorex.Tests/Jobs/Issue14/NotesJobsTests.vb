@@ -1,4 +1,3 @@
-Imports System.Threading
 Imports Belnorex.Communication
 Imports Belnorex.Data
 Imports Belnorex.Data.Objects
