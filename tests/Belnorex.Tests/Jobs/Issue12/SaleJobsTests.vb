@@ -12,8 +12,7 @@ Public Class SaleJobsTests
     <Fact>
     Public Sub J24_AClientsSalesAreListedAndOpen()
         RunSta(Sub()
-                   Dim f = DirectCast(Handler.OpenDetailForm(Of Entity)(42), BaseDetailForm)
-                   WaitFor(Function() f.DetailItem IsNot Nothing)
+                   Dim f = OpenDetail(Of Entity)(42)
                    ShowPage(f, "Sales")
                    Dim grid = FindControl(Of BelnorexGridSaleMonitor)(f, "BelnorexGridSaleMonitor")
                    WaitFor(Function() grid.RowCount > 0)

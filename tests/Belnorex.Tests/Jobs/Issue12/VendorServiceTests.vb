@@ -176,9 +176,7 @@ Public Class VendorServiceTests
                    pv.UpdateCurrentRow()
                    Dim paid = payments.PaymentCollection.Single(Function(p) p.Amount = 200D)
                    Assert.Equal(220D, paid.AmountIncGST)
-                   Dim tabs = f.LayoutControlTabGroup
-                   tabs.SelectedTabPage = tabs.TabPages.Cast(Of DevExpress.XtraLayout.LayoutGroup).First(Function(p) p.Text = "Fees")
-                   Application.DoEvents()
+                   ShowPage(f, "Fees")
                    Dim fees = FindControl(Of BelnorexGridSaleFee)(f, "BelnorexGridSaleFee")
                    Dim fv = Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(fees, "grdvFee")
                    fv.AddNewRow()

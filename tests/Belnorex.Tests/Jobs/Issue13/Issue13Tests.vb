@@ -159,8 +159,7 @@ Public Class Issue13Tests
     <Fact>
     Public Sub J48_ASalesCustomValuesLoadFromATemplateTakeTypedValuesAndAreDeleted()
         RunSta(Sub()
-                              Dim f = DirectCast(Handler.OpenDetailForm(Of Sale)(73), BaseDetailForm)
-                   WaitFor(Function() DirectCast(f, IDetailForm).DetailItem IsNot Nothing)
+                   Dim f = OpenDetail(Of Sale)(73)
                    f.LayoutControlTabGroup.SelectedTabPageIndex = 8
                    Dim grid = FindControl(Of BelnorexGridItemValue)(f, "xUi.BelnorexGridItemValue")
                    Dim view = DirectCast(Member(grid, "gvTask"), DevExpress.XtraGrid.Views.Grid.GridView)
