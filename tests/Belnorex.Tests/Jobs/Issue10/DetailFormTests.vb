@@ -1,4 +1,3 @@
-Imports System.Threading
 Imports DevExpress.XtraBars
 Imports DevExpress.XtraEditors
 Imports Belnorex.Actions
@@ -20,15 +19,6 @@ Public Class DetailFormTests
             CommunicationModule.Connect(DataModule.CurrentUserId, user, s.GetCurrentUser().Fullname)
         End Using
         DefaultFormHandler.RegisterHandler(Handler)
-    End Sub
-
-    Private Shared Sub WaitFor(condition As Func(Of Boolean))
-        Dim until = Date.Now.AddSeconds(10)
-        Do Until condition() OrElse Date.Now > until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        Assert.True(condition(), "timed out")
     End Sub
 
     Private Function Open(Of T As BaseObject)(Optional id As Object = Nothing, Optional actions As FormActionCollection = Nothing) As BaseDetailForm
@@ -53,15 +43,6 @@ Public Class DetailFormTests
         End Using
     End Function
 
-    Private Sub CloseAll()
-        For Each f In Handler.OpenForms.ToList
-            If TypeOf f Is IDetailForm Then DirectCast(f, IDetailForm).IgnoreChangesOnClose = True
-            f.Close()
-            f.Dispose()
-        Next
-        CommunicationModule.CurrentBmsClient.Disconnect()
-    End Sub
-
     <Fact>
     Public Sub SaveStoresAnEditCancelReloadsTheStoredValuesAndF4Closes()
         SignIn("sam")
@@ -82,7 +63,7 @@ Public Class DetailFormTests
 
                    f.GetType.GetMethod("OnKeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {New KeyEventArgs(Keys.F4)})
                    Assert.True(f.IsDisposed OrElse Not f.Visible)
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
     End Sub
 
@@ -104,7 +85,7 @@ Public Class DetailFormTests
                    Item(f, "basemnuCancel").PerformClick()
                    Application.DoEvents()
                    Assert.True(f.IsDisposed OrElse Not f.Visible)
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
         Using s = DataModule.CreateSession()
             Assert.Equal(count, s.GetObjectCount(Of Sale)(Nothing))
@@ -121,7 +102,7 @@ Public Class DetailFormTests
                    FindControl(Of TextEdit)(f, "txtClientReference").EditValue = "HC-NEW"
                    Item(f, "basemnuSaveClose").PerformClick()
                    Assert.True(f.IsDisposed OrElse Not f.Visible)
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
         Using s = DataModule.CreateSession()
             Dim sale = s.FindObject(Of Sale)(DevExpress.Data.Filtering.CriteriaOperator.Parse("ClientReference = 'HC-NEW'"))
@@ -139,7 +120,7 @@ Public Class DetailFormTests
                    Assert.Equal(73, f.DetailItem.GetID)
                    Assert.Same(f, Handler.OpenDetailForm(Of Sale)(New FormActionCollection(New ActionSingleInstance)))
                    Assert.Single(Handler.OpenForms.OfType(Of IDetailForm))
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
     End Sub
 
@@ -155,7 +136,7 @@ Public Class DetailFormTests
                    Assert.True(child.Save())
                    child.Close()
                    Assert.True(f.Save())
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
         Assert.Equal("0400999999", Stored(Of MobileContract)(104).MobileNumber)
     End Sub
@@ -174,7 +155,7 @@ Public Class DetailFormTests
                    f.Close()
                    Assert.Equal("Record modified", caption)
                    Assert.True(f.IsDisposed OrElse Not f.Visible)
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
         Assert.Equal("HC-ON-CLOSE", Stored(Of Sale)(73).ClientReference)
     End Sub
@@ -197,7 +178,7 @@ Public Class DetailFormTests
                                      Dim menu = DirectCast(Item(f, "basemnuReport"), BarSubItem)
                                      WaitFor(Function() menu.ItemLinks.Cast(Of BarItemLink).Any(Function(l) l.Item.Caption = "Refresh Report Listing"))
                                      titles = menu.ItemLinks.Cast(Of BarItemLink).Select(Function(l) l.Item.Caption).ToList
-                                     CloseAll()
+                                     CloseAll(Handler)
                                  End Sub)
                           Return titles
                       End Function
@@ -216,7 +197,7 @@ Public Class DetailFormTests
                    Dim viewer = Handler.OpenForms.OfType(Of frmReportViewer).Single()
                    Assert.Equal(127, viewer.Report.ID)
                    Assert.Equal("[ID] = 73", viewer.Criteria.ToString)
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
     End Sub
 
@@ -232,7 +213,7 @@ Public Class DetailFormTests
                    Assert.True(child.Save())
                    Assert.Contains(parent.Session.This.GetObjectsToSave().OfType(Of MobileContract), Function(m) m.MobileNumber = "0400111222")
                    Assert.Contains(child, parent.ChildForms)
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
     End Sub
 
@@ -258,7 +239,7 @@ Public Class DetailFormTests
                        Dim label = FindControl(Of LabelControl)(f, "baselblReadOnly")
                        Assert.Matches("locked by Mary Manager at\s+\w+ \d+/\d+/\d+ \d+:\d+", label.Text)
                        Assert.True(FindControl(Of TextEdit)(f, "txtClientReference").Properties.ReadOnly)
-                       CloseAll()
+                       CloseAll(Handler)
                    End Sub)
         Finally
             other.Disconnect()
@@ -289,7 +270,7 @@ Public Class DetailFormTests
                    WaitFor(Function() status.IsCompleted)
                    Assert.True(FindControl(Of TextEdit)(f, "txtClientReference").Properties.ReadOnly)
                    Assert.Equal(0, CommunicationModule.CurrentBmsClient.IsObjectLocked(GetType(Sale), 73, 0).LockedByUserId)
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
         Assert.Equal("HC-IDLE", Stored(Of Sale)(73).ClientReference)
     End Sub

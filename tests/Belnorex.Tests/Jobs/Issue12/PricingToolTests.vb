@@ -1,6 +1,4 @@
 Imports System.IO
-Imports System.Reflection
-Imports System.Threading
 Imports Belnorex.Communication
 Imports Belnorex.Communication.Services
 Imports Belnorex.Data
@@ -32,43 +30,17 @@ Public Class PricingToolTests
         DefaultFormHandler.RegisterHandler(Handler)
     End Sub
 
-    Private Shared Sub WaitFor(condition As Func(Of Boolean))
-        Dim until = Date.Now.AddSeconds(10)
-        Do Until condition() OrElse Date.Now > until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        Assert.True(condition(), "timed out")
-    End Sub
-
-    Private Shared Function Member(Of T)(owner As Object, name As String) As T
-        Return DirectCast(owner.GetType.GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(owner), T)
-    End Function
-
     ''' <summary>Clicks the visible button with this text, as a user does.</summary>
     Private Shared Sub Click(parent As Control, text As String)
         DirectCast(AllControls(parent).First(Function(b) TypeOf b Is IButtonControl AndAlso b.Text = text AndAlso b.Visible), IButtonControl).PerformClick()
         Application.DoEvents()
     End Sub
 
-    Private Shared Function AllControls(parent As Control) As IEnumerable(Of Control)
-        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
-    End Function
-
     Private Function OpenDetail(Of T As BaseObject)(id As Integer) As BaseDetailForm
         Dim f = DirectCast(Handler.OpenDetailForm(Of T)(id), BaseDetailForm)
         WaitFor(Function() f.DetailItem IsNot Nothing)
         Return f
     End Function
-
-    Private Sub CloseAll()
-        For Each f In Handler.OpenForms.ToList
-            If TypeOf f Is IDetailForm Then DirectCast(f, IDetailForm).IgnoreChangesOnClose = True
-            f.Close()
-            f.Dispose()
-        Next
-        CommunicationModule.CurrentBmsClient.Disconnect()
-    End Sub
 
     Private Shared Sub LinkSummitBuilders()
         Using s = DataModule.CreateSession()
@@ -98,7 +70,7 @@ Public Class PricingToolTests
                    Dim sale = DirectCast(f.DetailItem, Sale)
                    Assert.Equal(2002, sale.TBSPTSite)
                    Assert.Equal(52, sale.TBSPTClientLink.ID)
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
     End Sub
 
@@ -130,7 +102,7 @@ Public Class PricingToolTests
         LinkSummitBuilders()
         RunSta(Sub()
                    LinkThroughTheWizard(44, Sub(d) Member(Of CheckEdit)(d, "chkIsSite").Checked = True)
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
         Using s = DataModule.CreateSession()
             Dim link = s.GetObjectByKey(Of Entity)(44).TBSPTLinks.Cast(Of EntityTBSPTLink).Single()
@@ -153,7 +125,7 @@ Public Class PricingToolTests
                                               End Sub)
                    Dim edit = FindControl(Of TBSPTLinkEdit)(f, "xUi.TBSPTLinkEdit")
                    edit.PerformClick(edit.Properties.Buttons.Cast(Of Controls.EditorButton).Single(Function(b) b.Caption = "Update TBSPT Tools"))
-                   CloseAll()
+                   CloseAll(Handler)
                End Sub)
         Using s = DataModule.CreateSession()
             Assert.Equal("5 Spring Street", s.GetObjectByKey(Of Entity)(42).Street)

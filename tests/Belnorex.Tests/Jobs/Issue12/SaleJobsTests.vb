@@ -1,4 +1,3 @@
-Imports System.Threading
 Imports System.Reflection
 Imports Belnorex.Communication
 Imports Belnorex.Data
@@ -8,71 +7,12 @@ Imports DevExpress.XtraEditors
 
 ''' <summary>Issue 12: sales, vendor services, products, call plans and the pricing tool, opened through the program's form handler on the seed data.</summary>
 Public Class SaleJobsTests
-    Inherits DataTestBase
-
-    Private ReadOnly Handler As New FormHandler
-
-    Public Sub New()
-        DataModule.SignIn("admin")
-        CommunicationModule.Connect(DataModule.CurrentUserId, "admin", "Alex Admin")
-        DefaultFormHandler.RegisterHandler(Handler)
-    End Sub
-
-    Private Shared Sub WaitFor(condition As Func(Of Boolean))
-        Dim until = Date.Now.AddSeconds(10)
-        Do Until condition() OrElse Date.Now > until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        Assert.True(condition(), "timed out")
-    End Sub
-
-    Private Shared Function Member(Of T)(owner As Object, name As String) As T
-        Dim flags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-        Dim p = owner.GetType.GetProperty(name, flags)
-        Return DirectCast(If(p IsNot Nothing, p.GetValue(owner), owner.GetType.GetField(name, flags).GetValue(owner)), T)
-    End Function
-
-    ''' <summary>Opens the sale through the handler and returns its form once the record is loaded.</summary>
-    Private Function OpenSale(id As Integer) As BaseDetailForm
-        Dim f = DirectCast(Handler.OpenDetailForm(Of Sale)(id), BaseDetailForm)
-        WaitFor(Function() f.DetailItem IsNot Nothing)
-        Return f
-    End Function
-
-    ''' <summary>Clicks the tab page with this caption, as a user does to see its grid.</summary>
-    Private Shared Sub ShowPage(f As BaseDetailForm, caption As String)
-        Dim tabs = f.LayoutControlTabGroup
-        tabs.SelectedTabPage = tabs.TabPages.Cast(Of DevExpress.XtraLayout.LayoutGroup).First(Function(p) p.Text = caption)
-        Application.DoEvents()
-    End Sub
-
-    ''' <summary>Answers the next message box with the given button.</summary>
-    Private Shared Sub Answer(result As DialogResult)
-        WhenShown(Of XtraMessageBoxForm)(Sub(m)
-                                             m.DialogResult = result
-                                         End Sub)
-    End Sub
-
-    Private Sub CloseAll()
-        Dim until = Date.Now.AddSeconds(1)
-        Do While Date.Now < until
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        For Each f In Handler.OpenForms.ToList
-            If TypeOf f Is IDetailForm Then DirectCast(f, IDetailForm).IgnoreChangesOnClose = True
-            f.Close()
-            f.Dispose()
-        Next
-        CommunicationModule.CurrentBmsClient.Disconnect()
-    End Sub
+    Inherits JobTestBase
 
     <Fact>
     Public Sub J24_AClientsSalesAreListedAndOpen()
         RunSta(Sub()
-                   Dim f = DirectCast(Handler.OpenDetailForm(Of Entity)(42), BaseDetailForm)
-                   WaitFor(Function() f.DetailItem IsNot Nothing)
+                   Dim f = OpenDetail(Of Entity)(42)
                    ShowPage(f, "Sales")
                    Dim grid = FindControl(Of BelnorexGridSaleMonitor)(f, "BelnorexGridSaleMonitor")
                    WaitFor(Function() grid.RowCount > 0)
@@ -90,7 +30,7 @@ Public Class SaleJobsTests
     <Fact>
     Public Sub J25_SupersedeSkipsSubmittedServices()
         RunSta(Sub()
-                   Dim f = OpenSale(73)
+                   Dim f = OpenDetail(Of Sale)(73)
                    Dim grid = FindControl(Of BelnorexGridVendorService)(f, "BelnorexGridVendorService")
                    ShowPage(f, "Services")
                    grid.gridProduct_AddProduct(grid, New AddProductEventArgs(79, 1))
@@ -110,7 +50,7 @@ Public Class SaleJobsTests
     <Fact>
     Public Sub J34_AddedCallPlansTakeTheMultiplierOfTheFocusedPlanForAll()
         RunSta(Sub()
-                  Dim f = OpenSale(73)
+                  Dim f = OpenDetail(Of Sale)(73)
                   ShowPage(f, "Call Plans")
                   Dim grid = FindControl(Of BelnorexGridCallPlan)(f, "BelnorexGridCallPlan")
                   Dim plans = DirectCast(grid.Collection, DevExpress.Xpo.XPCollection(Of CallPlan))
@@ -141,7 +81,7 @@ Public Class SaleJobsTests
     <Fact>
     Public Sub J32_ANewMobileContractIsRefusedOnAReadOnlyRecord()
         RunSta(Sub()
-                  Dim f = OpenSale(73)
+                  Dim f = OpenDetail(Of Sale)(73)
                   ShowPage(f, "Mobiles")
                   Dim grid = FindControl(Of BelnorexGridSaleMobileContract)(f, "BelnorexGridSaleMobileContract")
                   grid.IsReadOnly = True
@@ -157,7 +97,7 @@ Public Class SaleJobsTests
     <Fact>
     Public Sub J26_AFixedServiceIsSavedIntoTheSaleAfterTheUserIsAskedToCorrectIt()
         RunSta(Sub()
-                  Dim f = OpenSale(74)
+                  Dim f = OpenDetail(Of Sale)(74)
                   ShowPage(f, "Services")
                   Dim grid = FindControl(Of BelnorexGridVendorService)(f, "BelnorexGridVendorService")
                   Member(Of DevExpress.XtraBars.BarItem)(grid, "BarButtonItem6").PerformClick()
@@ -175,20 +115,11 @@ Public Class SaleJobsTests
               End Sub)
     End Sub
 
-    ''' <summary>The DPT workbook shipped for these tests, found from the build folder up to the source tree.</summary>
-    Private Shared Function DptFile() As String
-        Dim d = New IO.DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until IO.File.Exists(IO.Path.Combine(d.FullName, "tests", "Belnorex.Tests", "Jobs", "Issue12", "DPT.xlsx"))
-            d = d.Parent
-        Loop
-        Return IO.Path.Combine(d.FullName, "tests", "Belnorex.Tests", "Jobs", "Issue12", "DPT.xlsx")
-    End Function
-
     <Fact>
     Public Sub J28_DptLinesMatchByCommissionCodeEffectiveDatesAndAlias()
         RunSta(Sub()
-                  Dim f = OpenSale(73)
-                  Using dpt As New frmBelnorexGridVendorServiceDPTResult(f, DirectCast(f.DetailItem, Sale), IO.File.OpenRead(DptFile()), "DPT.xlsx", True)
+                  Dim f = OpenDetail(Of Sale)(73)
+                  Using dpt As New frmBelnorexGridVendorServiceDPTResult(f, DirectCast(f.DetailItem, Sale), IO.File.OpenRead(DptWorkbook()), "DPT.xlsx", True)
                       dpt.Show(f)
                       WaitFor(Function() Not Member(Of Control)(dpt, "prgUnknown").Visible AndAlso dpt.DPTLines.Count = 4)
                       Dim lines = dpt.DPTLines.ToDictionary(Function(l) l.Row)
@@ -224,7 +155,7 @@ Public Class SaleJobsTests
     <Fact>
     Public Sub J29_ExportGridPutsTheSaleSummaryAndQualificationsOnTheClipboardAsHtml()
         RunSta(Sub()
-                  Dim f = OpenSale(74)
+                  Dim f = OpenDetail(Of Sale)(74)
                   ShowPage(f, "Qualifications")
                   Dim grid = FindControl(Of BelnorexGridVendorServiceQualification)(f, "BelnorexGridVendorServiceQualification")
                   Clipboard.Clear()
@@ -239,7 +170,7 @@ Public Class SaleJobsTests
     <Fact>
     Public Sub J30_AQualificationIsEmailedToAUserAndTheNotificationKept()
         RunSta(Sub()
-                  Dim f = OpenSale(74)
+                  Dim f = OpenDetail(Of Sale)(74)
                   ShowPage(f, "Qualifications")
                   Dim grid = FindControl(Of BelnorexGridVendorServiceQualification)(f, "BelnorexGridVendorServiceQualification")
                   WhenShown(Of frmSQNotifyUser)(Sub(d)
