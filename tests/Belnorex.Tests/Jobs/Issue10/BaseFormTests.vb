@@ -31,6 +31,7 @@ Public Class BaseFormTests
     End Sub
 
     Private Sub CloseAll()
+        Pump(1) ' the work the forms started in the background finishes on this thread first
         For Each f In Handler.OpenForms.AsEnumerable.Reverse.ToList
             If TypeOf f Is IDetailForm Then DirectCast(f, IDetailForm).IgnoreChangesOnClose = True
             f.Close()
