@@ -1144,6 +1144,33 @@ Namespace DevExpress.XtraEditors.Repository
         Protected Overridable Sub OnDataSourceChanged()
             fKeyIndex = Nothing
             OnPropertiesChanged()
+            PassListToClones()
+        End Sub
+
+        ' Clones made before the list arrived take this item's settings once it has one.
+        Private fPendingClones As List(Of RepositoryItemLookUpEditBase)
+
+        Public Overrides Function Clone() As Object
+            Dim item = MyBase.Clone()
+            If fDataSource Is Nothing Then
+                If fPendingClones Is Nothing Then fPendingClones = New List(Of RepositoryItemLookUpEditBase)
+                fPendingClones.Add(DirectCast(item, RepositoryItemLookUpEditBase))
+            End If
+            Return item
+        End Function
+
+        Public Overrides Sub EndUpdate()
+            MyBase.EndUpdate()
+            PassListToClones()
+        End Sub
+
+        Private Sub PassListToClones()
+            If fPendingClones Is Nothing OrElse fDataSource Is Nothing OrElse IsLockUpdate Then Return
+            Dim clones = fPendingClones
+            fPendingClones = Nothing
+            For Each c In clones
+                c.Assign(Me)
+            Next
         End Sub
 
         Public Property DisplayMember As String
