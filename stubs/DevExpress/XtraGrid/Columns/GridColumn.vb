@@ -390,6 +390,19 @@ Namespace DevExpress.XtraGrid.Columns
             End Get
         End Property
 
+        ' Named columns taken out of the view, so a restored layout brings back the same objects.
+        Private ReadOnly fDropped As New Dictionary(Of String, GridColumn)
+
+        Friend Function TakeDropped(name As String) As GridColumn
+            Dim c As GridColumn = Nothing
+            If name IsNot Nothing AndAlso fDropped.TryGetValue(name, c) Then fDropped.Remove(name)
+            Return c
+        End Function
+
+        Private Sub Drop(c As GridColumn)
+            If Not String.IsNullOrEmpty(c.Name) Then fDropped(c.Name) = c
+        End Sub
+
         Protected Overrides Sub InsertItem(index As Integer, item As GridColumn)
             MyBase.InsertItem(index, item)
             item.View = fView
@@ -399,6 +412,7 @@ Namespace DevExpress.XtraGrid.Columns
         Protected Overrides Sub RemoveItem(index As Integer)
             Dim c = Me(index)
             MyBase.RemoveItem(index)
+            Drop(c)
             c.SetVisibleIndexCore(-1)
             c.View = Nothing
             fView.OnColumnsChanged(c)
@@ -407,6 +421,7 @@ Namespace DevExpress.XtraGrid.Columns
         Protected Overrides Sub ClearItems()
             For Each c In Me
                 c.View = Nothing
+                Drop(c)
             Next
             MyBase.ClearItems()
             fView.OnColumnsChanged(Nothing)

@@ -53,6 +53,7 @@ Public Class VendorServiceTests
                    Dim sites = Member(Of System.ComponentModel.BindingList(Of Entity))(grid, "SitesCollection")
                    WaitFor(Function() sites.Count = 2)
                    Assert.Equal("Harbour Cafe - New Site", sites.Single(Function(x) x.ID <> 42).TradingName)
+                   WaitFor(Function() DirectCast(view.GetRow(0), VendorService).Site?.TradingName = "Harbour Cafe - New Site")
                    CloseAll()
                End Sub)
     End Sub

@@ -1613,7 +1613,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                 If c Is Nothing Then c = Columns.FirstOrDefault(Function(k) k.FieldName = field AndAlso (String.IsNullOrEmpty(name) OrElse k.Name = ""))
                 If c Is Nothing Then
                     If options.Columns.RemoveOldColumns Then Continue For
-                    c = CreateColumn()
+                    c = If(Columns.TakeDropped(name), CreateColumn())
                     c.Name = name
                     c.FieldName = field
                     Columns.Add(c)
