@@ -1230,14 +1230,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Friend Sub OnDgvMouseUp(e As MouseEventArgs)
             Dim gp = ToGridPoint(e.Location)
             RaiseMouse(1, New MouseEventArgs(e.Button, e.Clicks, gp.X, gp.Y, e.Delta))
-            ' The expand button sits in the row header, whose clicks Mono's DataGridView reports as no cell click.
-            Dim ht = fDgv.HitTest(e.X, e.Y)
-            If e.Button = MouseButtons.Left AndAlso e.X < 16 AndAlso ht.Type = DataGridViewHitTestType.RowHeader Then
-                Dim h = HandleAt(ht.RowIndex)
-                If IsDataRow(h) AndAlso IsMasterRow(h) Then
-                    If GetMasterRowExpanded(h) Then CollapseMasterRow(h) Else BelnorexMasterRow(h)
-                End If
-            End If
             If e.Button <> MouseButtons.Right Then Return
             Dim hi = CalcHitInfoDgv(e.Location)
             hi.HitPoint = gp
@@ -1337,14 +1329,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
             column.SortOrder = order
             column.SortIndex = 0
             EndUpdate()
-        End Sub
-
-        ''' <summary>The expand button in a master row's indicator opens or closes its detail.</summary>
-        Friend Sub OnDgvRowHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
-            Dim h = HandleAt(e.RowIndex)
-            If IsDataRow(h) AndAlso e.Button = MouseButtons.Left AndAlso IsMasterRow(h) AndAlso e.X < 16 Then
-                If GetMasterRowExpanded(h) Then CollapseMasterRow(h) Else BelnorexMasterRow(h)
-            End If
         End Sub
 
         Friend Sub OnDgvCellMouseClick(e As DataGridViewCellMouseEventArgs)
@@ -1835,6 +1819,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If lv IsNot Nothing Then Return Math.Max(lv.CardMinSize.Height, lv.VisibleColumns.Length * 20 + 6) + 2 * Math.Max(lv.CardHorzInterval, 1) + 8 ' one row of cards
             Dim h = If(gv Is Nothing OrElse gv.OptionsView.ShowColumnHeaders, 26, 2) + (Math.Max(cv.RowCount, 1) + If(gv IsNot Nothing AndAlso gv.HasNewItemRow(), 1, 0)) * If(gv Is Nothing, 22, gv.BaseRowHeight() + gv.PreviewHeight()) + If(gv IsNot Nothing AndAlso gv.OptionsView.ShowFooter, 24, 0) + 4
             If gv IsNot Nothing Then h += gv.fExpandedMasters.Values.Sum(Function(d) DetailHeight(d))
+            If gv IsNot Nothing AndAlso Not gv.OptionsView.ColumnAutoWidth Then h += SystemInformation.HorizontalScrollBarHeight
             Dim parent = TryCast(v.ParentView, GridView)
             Return Math.Max(40, Math.Min(h, 400)) + If(parent IsNot Nothing AndAlso parent.fRelationTabs.ContainsKey(v), TabsHeight, 0)
         End Function
@@ -2096,6 +2081,23 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Protected Overrides Sub OnCellPainting(e As DataGridViewCellPaintingEventArgs)
             MyBase.OnCellPainting(e)
             fView.OnDgvCellPainting(e)
+            If e.Handled OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
+            ' Mono centres a check box over the row's preview too and draws a strikeout font without its line: both are drawn here.
+            Dim r As New Rectangle(e.CellBounds.X, e.CellBounds.Y, e.CellBounds.Width, Math.Min(fView.BaseRowHeight(), e.CellBounds.Height))
+            Dim selected = (e.State And DataGridViewElementStates.Selected) <> 0
+            If TypeOf Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn Then
+                e.Paint(e.ClipBounds, DataGridViewPaintParts.All And Not (DataGridViewPaintParts.ContentForeground Or DataGridViewPaintParts.ContentBackground))
+                ControlPaint.DrawCheckBox(e.Graphics, New Rectangle(r.X + (r.Width - 13) \ 2, r.Y + (r.Height - 13) \ 2, 13, 13), If(TypeOf e.Value Is Boolean AndAlso CBool(e.Value), ButtonState.Checked, ButtonState.Normal) Or ButtonState.Flat)
+                e.Handled = True
+            ElseIf e.CellStyle.Font IsNot Nothing AndAlso e.CellStyle.Font.Strikeout AndAlso TypeOf e.FormattedValue Is String AndAlso CStr(e.FormattedValue) <> "" Then
+                e.Paint(e.ClipBounds, DataGridViewPaintParts.All)
+                Dim w = Math.Min(TextRenderer.MeasureText(CStr(e.FormattedValue), e.CellStyle.Font, Size.Empty, TextFormatFlags.NoPadding).Width, r.Width - 4)
+                Dim x = If(e.CellStyle.Alignment = DataGridViewContentAlignment.MiddleRight, r.Right - w - 2, If(e.CellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter, r.X + (r.Width - w) \ 2, r.X + 2))
+                Using p As New Pen(If(selected, e.CellStyle.SelectionForeColor, e.CellStyle.ForeColor))
+                    e.Graphics.DrawLine(p, x, r.Y + r.Height \ 2, x + w, r.Y + r.Height \ 2)
+                End Using
+                e.Handled = True
+            End If
         End Sub
 
         Protected Overrides Sub OnRowPrePaint(e As DataGridViewRowPrePaintEventArgs)
@@ -2144,8 +2146,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
             MyBase.OnMouseUp(e)
-            Dim ht = HitTest(e.X, e.Y)
-            If ht.Type = DataGridViewHitTestType.RowHeader Then fView.OnDgvRowHeaderMouseClick(New DataGridViewCellMouseEventArgs(-1, ht.RowIndex, e.X, e.Y - ht.RowY, e))
             fView.OnDgvMouseUp(e)
         End Sub
 
