@@ -402,12 +402,33 @@ Namespace DevExpress.XtraEditors
                     fList.DataSource = src
                 Else
                     fFullSource = src
-                    fList.DataSource = LookUpListHelper.GetList(src).Cast(Of Object).Where(matches).ToList()
+                    fList.DataSource = New FilteredRows(src, LookUpListHelper.GetList(src).Cast(Of Object).Where(matches))
                 End If
                 fList.DisplayMember = dm : fList.ValueMember = vm
             End If
             RestoreItemStates(saved)
         End Sub
+
+        ''' <summary>The rows a search filter keeps, described by their source's item properties, so DisplayMember and ValueMember still read them.</summary>
+        Private Class FilteredRows
+            Inherits List(Of Object)
+            Implements ITypedList
+
+            Private ReadOnly fSource As Object
+
+            Public Sub New(source As Object, rows As IEnumerable(Of Object))
+                MyBase.New(rows)
+                fSource = source
+            End Sub
+
+            Public Function GetItemProperties(listAccessors As PropertyDescriptor()) As PropertyDescriptorCollection Implements ITypedList.GetItemProperties
+                Return ListBindingHelper.GetListItemProperties(fSource, listAccessors)
+            End Function
+
+            Public Function GetListName(listAccessors As PropertyDescriptor()) As String Implements ITypedList.GetListName
+                Return String.Empty
+            End Function
+        End Class
 
         Protected Overridable Function SaveItemStates() As Object
             Return Nothing
