@@ -453,6 +453,21 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Return Not IsChecked(c, v)
         End Function
 
+        ''' <summary>A click on a check cell goes through the column's check editor, as with a real one: its EditValueChanging may refuse the change, and its EditValueChanged and CheckedChanged run before the row takes the value.</summary>
+        Private Sub ToggleCheckCell(h As Integer, c As GridColumn)
+            Dim old = GetRowCellValue(h, c), value = ToggledValue(c, old)
+            Dim ri = TryCast(c.ColumnEdit, RepositoryItemCheckEdit)
+            If ri IsNot Nothing Then
+                Dim e As New DevExpress.XtraEditors.Controls.ChangingEventArgs(old, value)
+                ri.RaiseEditValueChanging(e)
+                If e.Cancel Then Return
+                value = e.NewValue
+                ri.RaiseEditValueChanged(EventArgs.Empty)
+                ri.RaiseCheckedChanged(EventArgs.Empty)
+            End If
+            SetRowCellValue(h, c, value)
+        End Sub
+
         Private Function IsMasterView() As Boolean
             Return OptionsDetail.EnableMasterViewMode AndAlso (HasMasterRowHandlers() OrElse (GridControl IsNot Nothing AndAlso GridControl.LevelTree.Nodes.Count > 0 AndAlso ParentView Is Nothing))
         End Function
@@ -1355,7 +1370,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 If col IsNot Nothing AndAlso IsCheckColumn(col) AndAlso CanEditCell(h, col) Then
                     If RaiseShowingEditor() Then
                         If Not NewRowPending Then AddNewRow()
-                        SetRowCellValue(h, col, ToggledValue(col, GetRowCellValue(h, col)))
+                        ToggleCheckCell(h, col)
                     End If
                 Else
                     ShowEditor()
@@ -1389,7 +1404,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 If e.Button = MouseButtons.Left AndAlso Not cellArgs.Handled AndAlso Not rowArgs.Handled Then
                     If IsCheckColumn(col) AndAlso CanEditCell(h, col) Then
                         If RaiseShowingEditor() Then
-                            SetRowCellValue(h, col, ToggledValue(col, GetRowCellValue(h, col)))
+                            ToggleCheckCell(h, col)
                         End If
                     ElseIf Not (OptionsSelection.MultiSelect AndAlso (Control.ModifierKeys And (Keys.Control Or Keys.Shift)) <> 0) Then
                         ShowEditor()
