@@ -328,6 +328,8 @@ Namespace DevExpress.XtraEditors
 
         Protected Overrides Sub Dispose(disposing As Boolean)
             If disposing AndAlso fErrorProvider IsNot Nothing Then
+                ' Mono leaves a disposed provider's icon on the parent (a grid keeps a closed cell editor's error icon): it is cleared first.
+                fErrorProvider.Clear()
                 fErrorProvider.Dispose()
                 fErrorProvider = Nothing
             End If
@@ -474,11 +476,13 @@ Namespace DevExpress.XtraEditors
             Return MyBase.DoValidate(closeMode)
         End Function
 
-        ''' <summary>Typed text: ParseEditValue may convert it, otherwise the text is parsed to the value type.</summary>
+        ''' <summary>Typed text: ParseEditValue may convert it, otherwise the text is parsed to the value type (text that does not parse keeps the value and sets TextInvalid).</summary>
         Protected Overridable Sub OnBoxTextChanged(text As String)
             Dim pe As New ConvertEditValueEventArgs(text)
             Properties.RaiseParseEditValue(pe)
-            Dim value = If(pe.Handled, pe.Value, Properties.ParseText(text, EditValue))
+            Dim parsed = True
+            Dim value = If(pe.Handled, pe.Value, Properties.ParseText(text, EditValue, parsed))
+            TextInvalid = Not parsed
             If Not pe.Handled AndAlso text = String.Empty AndAlso (EditValue Is Nothing OrElse TypeOf EditValue Is DBNull) Then Return
             SetEditValue(value, True)
         End Sub
@@ -502,7 +506,11 @@ Namespace DevExpress.XtraEditors
             Return DisplayText
         End Function
 
+        ''' <summary>True while the typed text does not parse to the value's type (the value is left as it was).</summary>
+        Friend Property TextInvalid As Boolean
+
         Protected Sub SetBoxText(shown As String)
+            TextInvalid = False
             If fBox.Text = shown Then Return
             fUpdating = True
             Try

@@ -594,8 +594,8 @@ Namespace DevExpress.XtraEditors.Repository
             Return MyBase.GetDisplayText(format, editValue)
         End Function
 
-        ''' <summary>Typed text as a value: the Mask type (numeric or date) decides the value type.</summary>
-        Public Overridable Function ParseText(text As String, oldValue As Object) As Object
+        ''' <summary>Typed text as a value: the Mask type (numeric or date) decides the value type; text that does not parse to it keeps oldValue and clears parsed.</summary>
+        Public Overridable Function ParseText(text As String, oldValue As Object, Optional ByRef parsed As Boolean = True) As Object
             If String.IsNullOrEmpty(text) Then Return If(oldValue Is Nothing, Nothing, If(TypeOf oldValue Is String, CObj(String.Empty), Nothing))
             Dim target As Type = Nothing
             If oldValue IsNot Nothing AndAlso Not TypeOf oldValue Is String AndAlso Not TypeOf oldValue Is DBNull Then target = oldValue.GetType()
@@ -614,7 +614,8 @@ Namespace DevExpress.XtraEditors.Repository
                 End If
                 Return Convert.ChangeType(text, t)
             Catch ex As Exception
-                Return text
+                parsed = False
+                Return oldValue
             End Try
         End Function
     End Class

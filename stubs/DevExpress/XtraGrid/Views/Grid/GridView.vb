@@ -1579,6 +1579,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Public Overrides Function PostEditor() As Boolean
             If ActiveEditor Is Nothing Then Return True
+            ' Typed text that does not parse to the cell's type is refused: the cell stays in edit with its invalid-value message.
+            If TypeOf ActiveEditor Is TextEdit AndAlso DirectCast(ActiveEditor, TextEdit).TextInvalid Then ActiveEditor.ErrorText = "Invalid Value" : Return False
             Dim v = ActiveEditor.EditValue
             Dim result As Object = Nothing
             If Not RaiseValidatingEditor(v, result) Then Return False
