@@ -38,7 +38,7 @@ Public Class frmMain
         mnuRecentClients = AddMenu(mnuRecords, "Recent Clients")
         mnuRecentSales = AddMenu(mnuRecords, "Recent Sales")
         AddButton(mnuFile, "New Client", Sub() OpenNamed("frmNewClient", FormHandlerBase.OpenFormType.Normal))
-        AddButton(mnuTools, "Select Dealer", Sub() OpenNamed("frmSelectDealer", FormHandlerBase.OpenFormType.Modal))
+        AddButton(mnuTools, "Select Dealer", AddressOf ShowDealer)
         AddButton(mnuTools, "Part Search", Sub() OpenNamed("frmSelectPart", FormHandlerBase.OpenFormType.Modal))
         AddButton(mnuTools, "Purchase Orders", Sub() OpenNamed("xUi.frmSelectPurchaseOrder", FormHandlerBase.OpenFormType.Modal))
         AddButton(mnuTools, "Product Catalogue", Sub() ShowControl("Product Catalogue", CreateNamed("BelnorexGridVendorServiceProduct")))
@@ -112,6 +112,18 @@ Public Class frmMain
             panel.Controls.Add(New Label With {.Text = e.Name, .Dock = DockStyle.Top})
         Next
         ShowControl("ABR Lookup", panel)
+    End Sub
+
+    ''' <summary>The dealer picked in the dealer search, shown in the dealer display.</summary>
+    Private Sub ShowDealer()
+        Dim dealer As Dealer = Nothing
+        Using s = Data.DataModule.CreateSession("Dealer")
+            If Not frmSelectDealer.Search(s, dealer) Then Return
+            Dim display As New BelnorexDealerInfoDisplay
+            display.lblTradingName.Text = dealer.TradingName
+            display.lblOfficePhone.Text = dealer.Phone
+            ShowControl(dealer.TradingName, display)
+        End Using
     End Sub
 
     ''' <summary>The role editor on the role picked from the list.</summary>
