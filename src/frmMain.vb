@@ -159,9 +159,11 @@ Public Class frmMain
         diag.StartTest()
     End Sub
 
-    ''' <summary>The pricing-tool server's desktop (the PricingToolServer setting, "host[:port]", by default this machine), in a resolution picked above it.</summary>
+    ''' <summary>The pricing-tool server's desktop (the PricingToolServer setting, "host[:port]", by default this machine), in a resolution picked above it, signed in with the password asked for.</summary>
     Private Sub ShowPricingToolDesktop()
-        Dim rdp As New RDPClient8 With {.Server = CommunicationModule.Setting("PricingToolServer", "localhost")}
+        Dim pwd = PasswordBox.Show("Password for the pricing tool server:", "Pricing Tool Remote Desktop", False)
+        If Not pwd.Result Then Return
+        Dim rdp As New RDPClient8 With {.Server = CommunicationModule.Setting("PricingToolServer", "localhost"), .Password = pwd.Password}
         Using s = Data.DataModule.CreateSession("Desktop")
             rdp.Username = s.GetCurrentUser().Username
         End Using

@@ -37,6 +37,7 @@ Public Class ShellToolsTests
                    Dim server As New System.Net.Sockets.TcpListener(System.Net.IPAddress.Loopback, 0)
                    server.Start()
                    Try
+                       WhenShown(Of PasswordBox)(Sub(p) FindControl(Of SimpleButton)(p, "btnOK").PerformClick())
                        Dim rdp = Open(Of RDPClient8)("Pricing Tool Remote Desktop")
                        Dim window = rdp.FindForm()
                        Dim screen = Member(Of Control)(rdp, "MSRDP")
