@@ -256,6 +256,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             fSyncing = True
             Try
                 fDgv.SuspendLayout()
+                fDgv.ScrollToFirstColumn()
                 fDgv.Columns.Clear()
                 fCheckColumn = Nothing
                 Dim canFreeze = True
@@ -2229,6 +2230,12 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Protected Overrides Sub OnDataError(displayErrorDialogIfNoHandler As Boolean, e As DataGridViewDataErrorEventArgs)
             e.ThrowException = False
+        End Sub
+
+        ''' <summary>Scrolls back to the first column: Mono keeps the first column it shows while the columns are cleared, and then reads past the new ones.</summary>
+        Friend Sub ScrollToFirstColumn()
+            HorizontalScrollBar.Value = 0
+            OnResize(EventArgs.Empty)
         End Sub
     End Class
 
