@@ -9,6 +9,12 @@ Public Class GridInputTests
         Return AllControls(grid).OfType(Of DataGridView).First()
     End Function
 
+    ''' <summary>Holds Ctrl down (or lets it go) as Mono's X11 keyboard records it, which Control.ModifierKeys reads.</summary>
+    Private Shared Sub HoldCtrl(down As Boolean)
+        Dim keyboard = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUIX11").GetField("Keyboard", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing)
+        Member(Of Byte())(keyboard, "key_state_table")(Keys.ControlKey) = If(down, CByte(&H80), CByte(0))
+    End Sub
+
     <Fact>
     Public Sub J59_TheDefaultViewComesBackAfterTheListWasScrolledSideways()
         RunSta(Sub()
@@ -23,6 +29,25 @@ Public Class GridInputTests
                    dgv.Refresh()
                    WaitFor(Function() monitor.GridControl.Enabled AndAlso monitor.GridView.RowCount = 2)
                    Assert.Equal(73, monitor.GridView.GetRowCellValue(0, "ID"))
+                   CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J49_CtrlRInTheNotesGridMakesOneReply()
+        RunSta(Sub()
+                   Dim f = OpenDetail(Of Sale)(73)
+                   ShowPage(f, "Notes")
+                   Dim notes = FindControl(Of BelnorexGridNoteList)(f, "BelnorexGridNoteList")
+                   WaitFor(Function() FindControl(Of Control)(notes, "gcNote").Tag Is Nothing AndAlso notes.Collection IsNot Nothing AndAlso Member(notes, "CurrentBoundNote") IsNot Nothing)
+                   Dim before = notes.Collection.Count
+                   HoldCtrl(True)
+                   Try
+                       Invoke(InnerGrid(FindControl(Of Control)(notes, "gcNote")), "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.R))
+                   Finally
+                       HoldCtrl(False)
+                   End Try
+                   Assert.Equal(before + 1, notes.Collection.Count)
                    CloseAll()
                End Sub)
     End Sub

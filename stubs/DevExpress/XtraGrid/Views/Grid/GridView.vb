@@ -2164,7 +2164,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
             fView.OnDgvKeyDown(e)
             If e.KeyCode = Keys.Enter AndAlso Not e.Control AndAlso Not e.Alt Then e.Handled = True
-            If Not e.Handled Then MyBase.OnKeyDown(e)
+            ' The key was raised as the grid control's; the inner grid only moves its cell on it and raises no KeyDown of its own.
+            If Not e.Handled Then e.Handled = ProcessDataGridViewKey(e)
         End Sub
 
         ' Enter is the grid's key (open the editor, or the program's own use of it); it does not move the row.
