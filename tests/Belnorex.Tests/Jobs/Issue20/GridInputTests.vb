@@ -15,6 +15,43 @@ Public Class GridInputTests
         Member(Of Byte())(keyboard, "key_state_table")(Keys.ControlKey) = If(down, CByte(&H80), CByte(0))
     End Sub
 
+    ''' <summary>A left click on the right end of a cell (where a cell's buttons sit), as Mono's grid gets it.</summary>
+    Private Shared Sub ClickCell(dgv As DataGridView, column As Integer, row As Integer)
+        Dim r = dgv.GetCellDisplayRectangle(column, row, False)
+        Dim p As New Point(r.Right - 6, r.Top + r.Height \ 2)
+        Cursor.Position = dgv.PointToScreen(p)
+        Invoke(dgv, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0))
+        Invoke(dgv, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0))
+        Invoke(dgv, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0))
+    End Sub
+
+    <Fact>
+    Public Sub J35_ThePlanSelectorsSelectButtonPicksItsRow()
+        RunSta(Sub()
+                   Dim f = OpenDetail(Of Sale)(73)
+                   ShowPage(f, "Call Plans")
+                   Dim grid = FindControl(Of BelnorexGridCallPlan)(f, "BelnorexGridCallPlan")
+                   Dim view = Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(grid, "grdvCallplan")
+                   WhenShown(Of frmSelectCallplan)(Sub(dlg)
+                                                       Dim picker = Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(dlg, "grdvSelectCallPlan")
+                                                       WaitFor(Function() picker.DataRowCount = 2)
+                                                       Dim row = Enumerable.Range(0, 2).Single(Function(i) CStr(picker.GetRowCellValue(i, "Title")) = "Business 36")
+                                                       Dim dgv = InnerGrid(Member(Of Control)(dlg, "grdSelectCallPlan"))
+                                                       ClickCell(dgv, dgv.Columns.Cast(Of DataGridViewColumn).Single(Function(c) c.Tag Is Member(dlg, "gcSelectButton")).Index, row)
+                                                   End Sub)
+                   view.FocusedRowHandle = DevExpress.XtraGrid.GridControl.NewItemRowHandle
+                   view.FocusedColumn = Member(Of DevExpress.XtraGrid.Columns.GridColumn)(grid, "colProduct")
+                   view.ShowEditor()
+                   AllControls(view.ActiveEditor).OfType(Of TextBox).Single().Text = "Bus"
+                   view.ActiveEditor.DoValidate()
+                   view.CloseEditor()
+                   Dim plans = DirectCast(grid.Collection, DevExpress.Xpo.XPCollection(Of CallPlan))
+                   Assert.Equal(2, plans.Count)
+                   Assert.Equal(95, plans(1).Product?.ID)
+                   CloseAll()
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub J59_TheDefaultViewComesBackAfterTheListWasScrolledSideways()
         RunSta(Sub()

@@ -1394,13 +1394,14 @@ Namespace DevExpress.XtraGrid.Views.Grid
                         End If
                     ElseIf Not (OptionsSelection.MultiSelect AndAlso (Control.ModifierKeys And (Keys.Control Or Keys.Shift)) <> 0) Then
                         ShowEditor()
-                        ' A click on a buttons-only cell presses the button under the pointer in the editor it opened.
+                        ' A click on a buttons-only cell presses the button under the pointer in the editor it opened,
+                        ' once Mono's grid has done with the click (the button may close the form and unbind the grid).
                         Dim be = TryCast(ActiveEditor, ButtonEdit)
                         If be IsNot Nothing AndAlso be.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor Then
                             be.PerformLayout()
                             Dim p = be.PointToClient(Control.MousePosition)
                             Dim hit = be.Properties.Buttons.Cast(Of DevExpress.XtraEditors.Controls.EditorButton)().FirstOrDefault(Function(b) b.Visible AndAlso be.GetButtonBounds(b).Contains(p))
-                            If hit IsNot Nothing AndAlso hit.Enabled Then be.PerformClick(hit)
+                            If hit IsNot Nothing AndAlso hit.Enabled Then fDgv.BeginInvoke(New MethodInvoker(Sub() If ActiveEditor Is be Then be.PerformClick(hit)))
                         End If
                     End If
                 End If
