@@ -53,6 +53,22 @@ Public Class GridInputTests
     End Sub
 
     <Fact>
+    Public Sub J34_AReadOnlyColumnsMigrateButtonMigratesThePlan()
+        RunSta(Sub()
+                   Dim f = OpenDetail(Of Sale)(73)
+                   ShowPage(f, "Call Plans")
+                   Dim grid = FindControl(Of BelnorexGridCallPlan)(f, "BelnorexGridCallPlan")
+                   Dim view = Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(grid, "grdvCallplan")
+                   Dim dgv = InnerGrid(Member(Of Control)(grid, "grdCallplan"))
+                   ClickCell(dgv, dgv.Columns.Cast(Of DataGridViewColumn).Single(Function(c) c.Tag Is Member(grid, "colMigrate")).Index, 0)
+                   Dim migrate = AllControls(view.ActiveEditor).Single(Function(c) c.GetType.Name = "EditorButtonControl" AndAlso c.Text = "Migrate")
+                   Invoke(migrate, "OnClick", EventArgs.Empty)
+                   Assert.True(DirectCast(grid.Collection, DevExpress.Xpo.XPCollection(Of CallPlan)).Single().IsMigrated)
+                   CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub J59_TheDefaultViewComesBackAfterTheListWasScrolledSideways()
         RunSta(Sub()
                    Handler.OpenMonitor(Of Sale)()

@@ -1476,9 +1476,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If fDgv Is Nothing OrElse ActiveEditor IsNot Nothing Then Return
             Dim h = fFocused
             Dim c = FocusedColumn
-            ' A read-only view still opens its editors (their buttons work), read-only.
-            Dim readOnlyCell = c IsNot Nothing AndAlso OptionsBehavior.ReadOnly
-            If Not CanEditCell(h, c) AndAlso Not (readOnlyCell AndAlso OptionsBehavior.Editable AndAlso c.OptionsColumn.AllowEdit AndAlso Not c.OptionsColumn.ReadOnly AndAlso IsDataRow(h)) Then Return
+            ' A read-only view still opens its editors (their buttons work), read-only; a read-only column opens
+            ' only an editor with buttons, so double-clicking its other cells still opens the row.
+            Dim readOnlyCell = c IsNot Nothing AndAlso (OptionsBehavior.ReadOnly OrElse c.OptionsColumn.ReadOnly)
+            If Not CanEditCell(h, c) AndAlso Not (readOnlyCell AndAlso OptionsBehavior.Editable AndAlso c.OptionsColumn.AllowEdit AndAlso (Not c.OptionsColumn.ReadOnly OrElse TypeOf GetRowCellRepositoryItem(h, c) Is RepositoryItemButtonEdit) AndAlso IsDataRow(h)) Then Return
             Dim di = DisplayIndexOf(h)
             Dim ci = DgvIndexOf(c)
             If di < 0 OrElse ci < 0 Then Return
