@@ -256,6 +256,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             fSyncing = True
             Try
                 fDgv.SuspendLayout()
+                fDgv.ScrollToFirstColumn()
                 fDgv.Columns.Clear()
                 fCheckColumn = Nothing
                 Dim canFreeze = True
@@ -1408,13 +1409,14 @@ Namespace DevExpress.XtraGrid.Views.Grid
                         End If
                     ElseIf Not (OptionsSelection.MultiSelect AndAlso (Control.ModifierKeys And (Keys.Control Or Keys.Shift)) <> 0) Then
                         ShowEditor()
-                        ' A click on a buttons-only cell presses the button under the pointer in the editor it opened.
+                        ' A click on a buttons-only cell presses the button under the pointer in the editor it opened,
+                        ' once Mono's grid has done with the click (the button may close the form and unbind the grid).
                         Dim be = TryCast(ActiveEditor, ButtonEdit)
                         If be IsNot Nothing AndAlso be.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor Then
                             be.PerformLayout()
                             Dim p = be.PointToClient(Control.MousePosition)
                             Dim hit = be.Properties.Buttons.Cast(Of DevExpress.XtraEditors.Controls.EditorButton)().FirstOrDefault(Function(b) b.Visible AndAlso be.GetButtonBounds(b).Contains(p))
-                            If hit IsNot Nothing AndAlso hit.Enabled Then be.PerformClick(hit)
+                            If hit IsNot Nothing AndAlso hit.Enabled Then fDgv.BeginInvoke(New MethodInvoker(Sub() If ActiveEditor Is be Then be.PerformClick(hit)))
                         End If
                     End If
                 End If
@@ -1489,9 +1491,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If fDgv Is Nothing OrElse ActiveEditor IsNot Nothing Then Return
             Dim h = fFocused
             Dim c = FocusedColumn
-            ' A read-only view still opens its editors (their buttons work), read-only.
-            Dim readOnlyCell = c IsNot Nothing AndAlso OptionsBehavior.ReadOnly
-            If Not CanEditCell(h, c) AndAlso Not (readOnlyCell AndAlso OptionsBehavior.Editable AndAlso c.OptionsColumn.AllowEdit AndAlso Not c.OptionsColumn.ReadOnly AndAlso IsDataRow(h)) Then Return
+            ' A read-only view still opens its editors (their buttons work), read-only; a read-only column opens
+            ' only an editor with buttons, so double-clicking its other cells still opens the row.
+            Dim readOnlyCell = c IsNot Nothing AndAlso (OptionsBehavior.ReadOnly OrElse c.OptionsColumn.ReadOnly)
+            If Not CanEditCell(h, c) AndAlso Not (readOnlyCell AndAlso OptionsBehavior.Editable AndAlso c.OptionsColumn.AllowEdit AndAlso (Not c.OptionsColumn.ReadOnly OrElse TypeOf GetRowCellRepositoryItem(h, c) Is RepositoryItemButtonEdit) AndAlso IsDataRow(h)) Then Return
             Dim di = DisplayIndexOf(h)
             Dim ci = DgvIndexOf(c)
             If di < 0 OrElse ci < 0 Then Return
@@ -2180,7 +2183,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
             fView.OnDgvKeyDown(e)
             If e.KeyCode = Keys.Enter AndAlso Not e.Control AndAlso Not e.Alt Then e.Handled = True
-            If Not e.Handled Then MyBase.OnKeyDown(e)
+            ' The key was raised as the grid control's; the inner grid only moves its cell on it and raises no KeyDown of its own.
+            If Not e.Handled Then e.Handled = ProcessDataGridViewKey(e)
         End Sub
 
         ' Enter is the grid's key (open the editor, or the program's own use of it); it does not move the row.
@@ -2246,6 +2250,12 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Protected Overrides Sub OnDataError(displayErrorDialogIfNoHandler As Boolean, e As DataGridViewDataErrorEventArgs)
             e.ThrowException = False
+        End Sub
+
+        ''' <summary>Scrolls back to the first column: Mono keeps the first column it shows while the columns are cleared, and then reads past the new ones.</summary>
+        Friend Sub ScrollToFirstColumn()
+            HorizontalScrollBar.Value = 0
+            OnResize(EventArgs.Empty)
         End Sub
     End Class
 
