@@ -3,13 +3,14 @@ Imports Belnorex.Data
 Imports Belnorex.xUi
 
 ''' <summary>
-''' The program's start: opens the data store, signs in the user the settings name, connects to
-''' the application server, registers the form handler and shows the main window.
+''' The program's start: opens the data store, signs in the user named on the command line (else
+''' the one the settings name), connects to the application server (the AppServer setting, host:port),
+''' registers the form handler and shows the main window.
 ''' </summary>
 Public Module Program
 
     <STAThread>
-    Public Sub Main()
+    Public Sub Main(args As String())
         Application.EnableVisualStyles()
         Application.SetCompatibleTextRenderingDefault(False)
         ' The UI thread's context first: under Mono the first WinForms context serves every later one.
@@ -18,15 +19,21 @@ Public Module Program
         splash.Start()
         splash.UpdateLabel("Opening the data store")
         DataModule.Initialize()
-        If Not DataModule.SignIn() Then
+        If Not DataModule.SignIn(args.FirstOrDefault()) Then
             splash.Stop()
-            MessageBox.Show("The user named in the settings cannot sign in.", "Belnorex")
+            MessageBox.Show("The user named on the command line or in the settings cannot sign in.", "Belnorex")
             Return
         End If
         splash.UpdateLabel("Connecting to the application server")
         Using s = DataModule.CreateSession("Start")
             Dim user = s.GetCurrentUser()
-            CommunicationModule.Connect(user.ID, user.Username, user.Fullname)
+            Try
+                CommunicationModule.Connect(user.ID, user.Username, user.Fullname)
+            Catch ex As System.Net.Sockets.SocketException
+                splash.Stop()
+                MessageBox.Show($"The application server {CommunicationModule.Setting("AppServer", "localhost:7700")} cannot be reached: {ex.Message}", "Belnorex")
+                Return
+            End Try
             BaseForm.ShowHeader = user.Settings.ShowHeader
         End Using
         splash.UpdateLabel("Loading the program")

@@ -36,10 +36,10 @@ Namespace Communication
             Return IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Setting(key, defaultValue))
         End Function
 
-        ''' <summary>Signs the user in to the application server the AppServer setting names and makes it the current client.</summary>
+        ''' <summary>Signs the user in to the application server the AppServer setting names (host:port) and makes it the current client.</summary>
         Public Shared Function Connect(userId As Integer, username As String, fullname As String) As BmsClient
             CurrentBmsClient?.Disconnect()
-            CurrentBmsClient = New BmsClient(Setting("AppServer", "local"), userId, username, fullname)
+            CurrentBmsClient = New BmsClient(Setting("AppServer", "localhost:7700"), userId, username, fullname)
             Return CurrentBmsClient
         End Function
     End Class

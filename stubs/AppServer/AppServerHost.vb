@@ -1,23 +1,12 @@
-' Stands in for the program's application server: record locks, users awaiting a record and chat between the users signed in to it.
+' Stands in for the program's application server: record locks, users awaiting a record and chat between the users signed in to it
+' (served over TCP by AppServerProgram.vb).
 Namespace AppServer
 
-    ''' <summary>One application server, kept in the process and found by the name the client's setting gives.</summary>
+    ''' <summary>The state the application server program (AppServerProgram) keeps for the programs connected to it.</summary>
     Public Class AppServerHost
-        Private Shared ReadOnly Hosts As New Dictionary(Of String, AppServerHost)(StringComparer.OrdinalIgnoreCase)
         Private ReadOnly Locks As New Dictionary(Of String, RecordLock)
         Private ReadOnly Awaiting As New Dictionary(Of String, List(Of AwaitingEntry))
         Private ReadOnly Sessions As New List(Of ServerSession)
-
-        Public Shared Function Open(name As String) As AppServerHost
-            SyncLock Hosts
-                Dim host As AppServerHost = Nothing
-                If Not Hosts.TryGetValue(If(name, ""), host) Then
-                    host = New AppServerHost
-                    Hosts(If(name, "")) = host
-                End If
-                Return host
-            End SyncLock
-        End Function
 
         Public Function SignIn(userId As Integer, username As String, fullname As String,
                                onMessage As Action(Of ChatMessage), onPresence As Action(Of ServerSession, Boolean)) As ServerSession

@@ -20,7 +20,7 @@ Public Class CommunicationTests
 
     <Fact>
     Public Sub ARecordLockedByAnotherUserReportsWhoAndWhen()
-        Dim server = Guid.NewGuid().ToString()
+        Dim server = DataTestBase.StartAppServer()
         Dim alice As New BmsClient(server, 1, "alice", "Alice Able")
         Dim bob As New BmsClient(server, 2, "bob", "Bob Baker")
         Dim before = Date.Now
@@ -82,7 +82,7 @@ Public Class CommunicationTests
 
     <Fact>
     Public Sub AChatMessageReachesTheOtherSignedInUser()
-        Dim server = Guid.NewGuid().ToString()
+        Dim server = DataTestBase.StartAppServer()
         Dim alice As New BmsClient(server, 1, "alice", "Alice Able")
         Dim bob As New BmsClient(server, 2, "bob", "Bob Baker")
         Dim received As ChatMessageModel = Nothing

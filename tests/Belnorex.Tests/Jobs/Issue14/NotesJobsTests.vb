@@ -193,7 +193,7 @@ Public Class NotesJobsTests
                        Dim dock As New DevExpress.XtraBars.Docking.DockManager() With {.Form = main}
                        main.Show()
                        Dim controller As New xUi.Chat.ChatController(CommunicationModule.CurrentBmsClient) With {.ChatContainer = New xUi.Chat.ChatContainerDock(dock)}
-                       Dim mary As New Services.BmsClient("local", 24, "mary", "Mary Manager")
+                       Dim mary As New Services.BmsClient(CommunicationModule.Setting("AppServer", Nothing), 24, "mary", "Mary Manager")
                        Dim got As New List(Of SignalR.ChatMessageModel)
                        AddHandler mary.ChatMessageReceived, Sub(o, m) got.Add(m)
                        controller.StartChat("mary")

@@ -12,7 +12,8 @@ Public Class NotesRulesTests
     Public Sub AGroupMessageReachesEveryOtherSignedInUserAndADirectOneOnlyItsUser()
         RunSta(Sub()
                    Dim got As New Dictionary(Of String, List(Of SignalR.ChatMessageModel))
-                   Dim clients = {New Services.BmsClient("routing", 25, "sam", "Sam Sales"), New Services.BmsClient("routing", 24, "mary", "Mary Manager"), New Services.BmsClient("routing", 26, "tom", "Tom Tech")}
+                   Dim server = StartAppServer()
+                   Dim clients = {New Services.BmsClient(server, 25, "sam", "Sam Sales"), New Services.BmsClient(server, 24, "mary", "Mary Manager"), New Services.BmsClient(server, 26, "tom", "Tom Tech")}
                    For i = 0 To 2
                        Dim list As New List(Of SignalR.ChatMessageModel)
                        got({"sam", "mary", "tom"}(i)) = list
