@@ -100,7 +100,6 @@ Namespace Communication.Services
                     End Select
                 Loop
             Catch ex As IOException
-            Catch ex As ObjectDisposedException
             End Try
             SyncLock Replies
                 For Each r In Replies.Values
