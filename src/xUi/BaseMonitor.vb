@@ -537,6 +537,10 @@ Public Class BaseMonitor
         End Using
     End Sub
 
+    Private Sub CloseButton_ItemClick(sender As Object, e As ItemClickEventArgs) Handles CloseButton.ItemClick
+        Me.Close()
+    End Sub
+
     Private Sub ExportMonitor(ByVal extension As String, ByVal filter As String, ByVal exportoptions As ExportOptionsBase, ByVal action As Action(Of String, ExportOptionsBase))
         Using save As New SaveFileDialog
             save.AddExtension = True
