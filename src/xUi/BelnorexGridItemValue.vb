@@ -200,7 +200,8 @@ Public Class BelnorexGridItemValue
                     Case Objects.ItemField.ValueTypeEnum.Date, Objects.ItemField.ValueTypeEnum.DateTime
                         tsk.ValueDate = e.Value
                     Case Objects.ItemField.ValueTypeEnum.Number
-                        tsk.ValueNumber = e.Value
+                        ' The masked text editor hands the number over as text.
+                        tsk.ValueNumber = If(IsNumeric(e.Value), CDec(e.Value), CType(Nothing, Decimal?))
                     Case Objects.ItemField.ValueTypeEnum.IsNull
                         tsk.Value = e.Value
                 End Select
