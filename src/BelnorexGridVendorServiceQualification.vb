@@ -33,7 +33,7 @@ Public Class BelnorexGridVendorServiceQualification
     Inherits BaseDetailCollectionControl
 
     Private Fields As VendorServiceQualification.FieldsClass = VendorServiceQualification.Fields
-    Private fSiteCollection As BindingList(Of Entity)
+    Private fSiteCollection As New BindingList(Of Entity)
     Private fGCache As GraphicsCache
 
     Private btnAddQualification As BelnorexBarItem(Of BarButtonItem)
@@ -174,6 +174,13 @@ Public Class BelnorexGridVendorServiceQualification
 
     Protected Overrides Sub OnCollectionChanged()
         MyBase.OnCollectionChanged()
+        ' The sites offered are the sale's client and that client's sites.
+        SiteCollection.Clear()
+        If Sale?.Client Is Nothing Then Exit Sub
+        SiteCollection.Add(Sale.Client)
+        For Each clientSite In Sale.Client.Sites
+            SiteCollection.Add(clientSite)
+        Next
     End Sub
 
     Protected Overrides Sub OnDatasourceChanged()
