@@ -262,6 +262,7 @@ Public Class BelnorexGridVendorServiceAddMobility
 
 
 	Public Async Function LoadAROsAsync() As Task
+		viewAROs = ProductView(New BinaryOperator(VendorServiceProduct.Fields.IsAro, New OperandValue(True), BinaryOperatorType.Equal))
 		Await Task.Run(Sub()
 
 						   ' Reading Count makes the view fetch its rows on a worker thread. The
@@ -272,12 +273,14 @@ Public Class BelnorexGridVendorServiceAddMobility
 		Await xAPI.Bind(luARO, viewAROs.TargetCollection)
 	End Function
 	Public Async Function LoadDevicesAsync() As Task
+		viewDevices = ProductView(New BinaryOperator(VendorServiceProduct.Fields.IsDevice, New OperandValue(True), BinaryOperatorType.Equal))
 		Await Task.Run(Sub()
 						   Dim loadedCount As Integer = viewDevices.Count
 					   End Sub)
 		Await xAPI.Bind(sluDevice, viewDevices.TargetCollection)
 	End Function
 	Public Async Function LoadFamiliesAsync() As Task
+		viewFamilies = New XPView(fSession.This, GetType(VendorServiceProductDescriptor), "ID;Description", New BinaryOperator(VendorServiceProductDescriptor.Fields.ServiceType, New OperandValue(VendorServiceTypeEnum.Mobility), BinaryOperatorType.Equal))
 		Await Task.Run(Sub()
 
 						   Dim loadedCount As Integer = viewFamilies.Count
@@ -286,6 +289,7 @@ Public Class BelnorexGridVendorServiceAddMobility
 		Await xAPI.Bind(luPlanFamily, viewFamilies.TargetCollection)
 	End Function
 	Public Async Function LoadMROsAsync() As Task
+		viewMROs = ProductView(New BinaryOperator(VendorServiceProduct.Fields.IsMro, New OperandValue(True), BinaryOperatorType.Equal))
 		Await Task.Run(Sub()
 
 						   Dim loadedCount As Integer = viewMROs.Count
@@ -294,6 +298,7 @@ Public Class BelnorexGridVendorServiceAddMobility
 		Await xAPI.Bind(luMRO, viewMROs.TargetCollection)
 	End Function
 	Public Async Function LoadPlansAsync() As Task
+		viewPlans = ProductView(VendorServiceProductQuery.ProductCriteria(VendorServiceTypeEnum.Mobility, luPlanFamily.EditValue, Nothing, Nothing, Nothing, False))
 		Await Task.Run(Sub()
 
 						   Dim loadedCount As Integer = viewPlans.Count

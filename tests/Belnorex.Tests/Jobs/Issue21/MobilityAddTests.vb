@@ -1,0 +1,46 @@
+Imports Belnorex.Data.Objects
+Imports Belnorex.xUi
+Imports DevExpress.XtraEditors
+
+''' <summary>Issue 21 item 17: the Mobile Service add panel.</summary>
+Public Class MobilityAddTests
+    Inherits JobTestBase
+
+    ''' <summary>The rows the lookup lists, -1 while it has no list.</summary>
+    Private Shared Function Rows(edit As LookUpEditBase) As Integer
+        Return If(TryCast(edit.Properties.DataSource, IList)?.Count, -1)
+    End Function
+
+    <Fact>
+    Public Sub J26_AMobileServiceIsAddedWithAPlanOfTheChosenFamilyAndADevice()
+        RunSta(Sub()
+                   Dim f = OpenDetail(Of Sale)(73)
+                   ShowPage(f, "Services")
+                   Dim grid = FindControl(Of BelnorexGridVendorService)(f, "BelnorexGridVendorService")
+                   Member(Of DevExpress.XtraBars.BarItem)(grid, "BarButtonItem8").PerformClick()
+                   Dim panel = Application.OpenForms.OfType(Of BaseForm).SelectMany(Function(x) x.Controls.OfType(Of BelnorexGridVendorServiceAddMobility)).Single()
+                   Dim family = Member(Of LookUpEdit)(panel, "luPlanFamily")
+                   Dim plan = Member(Of SearchLookUpEdit)(panel, "sluPlan")
+                   Dim device = Member(Of SearchLookUpEdit)(panel, "sluDevice")
+                   WaitFor(Function() Rows(family) = 1 AndAlso Rows(device) = 1 AndAlso Rows(Member(Of LookUpEdit)(panel, "luMRO")) = 0 AndAlso Rows(Member(Of LookUpEdit)(panel, "luARO")) = 0)
+                   ' The user opens the Plan and Mobile Device groups with their header buttons.
+                   For Each group In {"lcgPlan", "lcgMobileDevice"}
+                       Dim g = Member(Of DevExpress.XtraLayout.LayoutControlGroup)(panel, group)
+                       Invoke(Member(panel, "LayoutControl1"), "PressHeaderButton", g, g.CustomHeaderButtons(0))
+                   Next
+                   family.EditValue = 78
+                   family.ShowPopup()
+                   family.ClosePopup()
+                   WaitFor(Function() Rows(plan) = 1)
+                   plan.EditValue = 80
+                   device.EditValue = 81
+                   Member(Of BaseEdit)(panel, "txtSerial").EditValue = "RZ8W9999"
+                   Member(Of BaseEdit)(panel, "txtServiceNumber").EditValue = "0400999888"
+                   Member(Of SimpleButton)(panel, "basebtnSaveAndClose").PerformClick()
+                   Dim added = grid.VendorServiceCollection.Single(Function(v) v.ServiceNumber = "0400999888")
+                   Assert.Equal(80, added.Product.ID)
+                   Assert.Equal(81, added.DeviceProduct.ID)
+                   CloseAll()
+               End Sub)
+    End Sub
+End Class
