@@ -186,11 +186,12 @@ Public Class BelnorexGridCallPlan
 
     Private Sub grdvCallplan_PopupMenuShowing(sender As Object, e As PopupMenuShowingEventArgs) Handles grdvCallplan.PopupMenuShowing, gvReconcilliation.PopupMenuShowing, gvPayments.PopupMenuShowing
         If Not IsReadOnly Then
-            ' Row menu items apply only while the normal view is showing, not during
-            ' reconciliation.
+            ' The normal view's row menu edits the plans and starts a reconciliation; the
+            ' reconciliation view's row menu finishes or cancels it.
             If grdCallplan.MainView Is grdvCallplan Then
                 If e.MenuType = GridMenuType.Row AndAlso e.HitInfo.InRow AndAlso grdvCallplan.IsDataRow(e.HitInfo.RowHandle) Then
                     TryCast(e.Menu, DXSubMenuItem).Items.Add(New DXMenuItem("Delete", AddressOf DeleteRow_ItemClick, Images.Delete16) With {.Tag = e.HitInfo.RowHandle})
+                    TryCast(e.Menu, DXSubMenuItem).Items.Add(New DXMenuItem("Reconcile", AddressOf ReconciliationStart_ItemClick, Images.Agreement16) With {.BeginGroup = True})
                     Dim CurRow = TryCast(grdvCallplan.GetRow(e.HitInfo.RowHandle), CallPlan)
                     If CurRow IsNot Nothing AndAlso CurRow.Sale IsNot Nothing Then
                         If CurRow.Sale.Status IsNot Nothing AndAlso Not CurRow.Sale.Status.IsSold Then
@@ -203,6 +204,9 @@ Public Class BelnorexGridCallPlan
                 If e.MenuType = GridMenuType.Row AndAlso e.HitInfo.InRow AndAlso grdvCallplan.IsNewItemRow(e.HitInfo.RowHandle) Then
                     TryCast(e.Menu, DXSubMenuItem).Items.Add(New DXMenuItem("Add Muliple Items", AddressOf AddMultipleItems_ItemClick, Images.Add16) With {.Tag = e.HitInfo})
                 End If
+            ElseIf sender Is gvReconcilliation AndAlso e.MenuType = GridMenuType.Row AndAlso e.HitInfo.InRow Then
+                TryCast(e.Menu, DXSubMenuItem).Items.Add(New DXMenuItem("Finish Reconciliation", AddressOf ReconciliationFinish_ItemClick, Images.Agreement16))
+                TryCast(e.Menu, DXSubMenuItem).Items.Add(New DXMenuItem("Cancel Reconciliation", AddressOf ReconciliationCancel_ItemClick, Images.Cancel16))
             End If
             ' Payment rows live in detail views cloned from gvPayments, so the view is matched by
             ' name. The row is deleted through the clone that raised the menu.
