@@ -191,7 +191,6 @@ Public Class BelnorexGridCallPlan
             If grdCallplan.MainView Is grdvCallplan Then
                 If e.MenuType = GridMenuType.Row AndAlso e.HitInfo.InRow AndAlso grdvCallplan.IsDataRow(e.HitInfo.RowHandle) Then
                     TryCast(e.Menu, DXSubMenuItem).Items.Add(New DXMenuItem("Delete", AddressOf DeleteRow_ItemClick, Images.Delete16) With {.Tag = e.HitInfo.RowHandle})
-                    TryCast(e.Menu, DXSubMenuItem).Items.Add(New DXMenuItem("Reconcile", AddressOf ReconciliationStart_ItemClick, Images.Agreement16) With {.BeginGroup = True})
                     Dim CurRow = TryCast(grdvCallplan.GetRow(e.HitInfo.RowHandle), CallPlan)
                     If CurRow IsNot Nothing AndAlso CurRow.Sale IsNot Nothing Then
                         If CurRow.Sale.Status IsNot Nothing AndAlso Not CurRow.Sale.Status.IsSold Then
@@ -200,6 +199,7 @@ Public Class BelnorexGridCallPlan
                             TryCast(e.Menu, DXSubMenuItem).Items.Add(New DXMenuItem("Delete All", AddressOf DeleteRow_ItemClick, Images.Cancel16) With {.Tag = "all", .BeginGroup = True})
                         End If
                     End If
+                    TryCast(e.Menu, DXSubMenuItem).Items.Add(New DXMenuItem("Reconcile", AddressOf ReconciliationStart_ItemClick, Images.Agreement16) With {.BeginGroup = True})
                 End If
                 If e.MenuType = GridMenuType.Row AndAlso e.HitInfo.InRow AndAlso grdvCallplan.IsNewItemRow(e.HitInfo.RowHandle) Then
                     TryCast(e.Menu, DXSubMenuItem).Items.Add(New DXMenuItem("Add Muliple Items", AddressOf AddMultipleItems_ItemClick, Images.Add16) With {.Tag = e.HitInfo})
