@@ -78,7 +78,12 @@ Namespace Extensions
             End If
             ' A control property can hold only one binding, and adding a second one throws, so any
             ' existing binding on it is dropped first.
-            If (Control.DataBindings.Item(ControlProperty) IsNot Nothing) Then Control.DataBindings.Remove(Control.DataBindings.Item(ControlProperty))
+            If (Control.DataBindings.Item(ControlProperty) IsNot Nothing) Then
+                ' Under Mono a removed binding still writes the control's value into its old
+                ' object, so it stops updating its source first.
+                Control.DataBindings.Item(ControlProperty).DataSourceUpdateMode = DataSourceUpdateMode.Never
+                Control.DataBindings.Remove(Control.DataBindings.Item(ControlProperty))
+            End If
             ' A Nothing DataSource only removes the old binding, which leaves the property
             ' unbound.
             If DataSource IsNot Nothing Then
@@ -134,6 +139,9 @@ Namespace Extensions
         ''' into the bound object. The method then recurses into child controls.
         ''' </summary>
         Public Sub Unbind(Control As Control)
+            For Each b As Binding In Control.DataBindings
+                b.DataSourceUpdateMode = DataSourceUpdateMode.Never
+            Next
             Control.DataBindings.Clear()
             If TypeOf Control Is BaseEdit Then
                 CType(Control, BaseEdit).EditValue = Nothing

@@ -145,6 +145,7 @@ Public Class BaseControl
         ' An existing binding on the same property is removed first. Passing Nothing as dataSource
         ' therefore only unbinds.
         If control.DataBindings(controlProperty) IsNot Nothing Then
+            control.DataBindings(controlProperty).DataSourceUpdateMode = DataSourceUpdateMode.Never
             control.DataBindings.Remove(control.DataBindings(controlProperty))
         End If
 
