@@ -20,7 +20,12 @@ Partial Class frmNoteNotifyUser
         SetupLookupEditAsync(Of UserNotificationGroup)(luAddGroup)
         SetupLookupEditAsync(Of UserNotificationGroup)(rluDistribution)
         Dim s = Session
-        Task.Run(Sub() SetupUserLookup(s.GetView(Of User)(Nothing, False, False, True))).DoNotAwait()
+        ' The view holds what the user lookup shows and AddUser reads.
+        Dim users = s.GetView(Of User)(Nothing, False, False, True)
+        For Each field In {User.Fields.Fullname, User.Fields.DisplayName, User.Fields.Dealer.TradingName, User.Fields.EmailAddress, User.Fields.EmailAddressENS}
+            users.AddProperty(field)
+        Next
+        Task.Run(Sub() SetupUserLookup(users)).DoNotAwait()
     End Sub
 
 End Class
