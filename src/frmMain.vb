@@ -43,7 +43,8 @@ Public Class frmMain
         AddButton(mnuTools, "Purchase Orders", Sub() OpenNamed("xUi.frmSelectPurchaseOrder", FormHandlerBase.OpenFormType.Modal))
         AddButton(mnuTools, "Product Catalogue", Sub() ShowControl("Product Catalogue", CreateNamed("BelnorexGridVendorServiceProduct")))
         AddButton(mnuTools, "ABR Lookup", AddressOf ShowAbrLookup)
-        AddButton(mnuTools, "Saved Views", Sub() OpenNamed("frmUICustomisationManage", FormHandlerBase.OpenFormType.Modal, "frmSaleMonitorgrdvMain"))
+        ' Reflection fills no optional parameter, so the view data (none) is passed.
+        AddButton(mnuTools, "Saved Views", Sub() OpenNamed("frmUICustomisationManage", FormHandlerBase.OpenFormType.Modal, "frmSaleMonitorgrdvMain", Nothing))
         AddButton(mnuTools, "User Roles", AddressOf ShowRoles)
         AddButton(mnuTools, "User Quote Tools", AddressOf ShowQuoteTools)
         AddButton(mnuTools, "Remote Site Test", AddressOf ShowRemoteSiteTest)
