@@ -63,6 +63,13 @@ Friend Module DetailLayout
                               End Sub
     End Sub
 
+    ''' <summary>The header shows the record's client: its trading name as the title, and its first contact.</summary>
+    Sub SetHeader(form As xUi.BaseDetailForm, client As Data.Objects.Entity)
+        form.HeaderDetailTitle = client?.TradingName
+        form.HeaderContactName = client?.Contact1DisplayName
+        form.HeaderContactPhone = client?.Contact1Phone
+    End Sub
+
     Function AddPage(tabs As TabbedControlGroup, caption As String, ParamArray items As Control()) As LayoutControlGroup
         Dim page = tabs.AddTabPage(caption)
         ' An editor's caption is its Tag; grids and views go in without one.

@@ -71,6 +71,7 @@ Public Class frmClient
     Protected Overrides Sub BindControls()
         Dim client = TryCast(DetailItem, Entity)
         If client Is Nothing Then Return
+        SetHeader(Me, client)
         SetMember(ClientView, "Client", client)
         If Not TypeOf Address Is Label Then DirectCast(Address, Object).BindObject(client, Entity.Fields.Street, Entity.Fields.Street2, Entity.Fields.Suburb, Entity.Fields.State, Entity.Fields.PostCode, Entity.Fields.Country)
         SetMember(TBSPTLink, "EditValue", client)

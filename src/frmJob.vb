@@ -52,6 +52,7 @@ Public Class frmJob
         Bind(dteCallDate, Job.Fields.CallDate)
         Dim rec = TryCast(DetailItem, Job)
         If rec Is Nothing Then Return
+        SetHeader(Me, rec.Client)
         SetMember(GridMaterial, "Collection", rec.Materials)
         SetMember(GridAction, "Collection", rec.Actions)
         SetMember(GridExpense, "Collection", rec.Expenses)

@@ -86,6 +86,7 @@ Public Class frmSale
         Bind(btnTBSPTOrder, Sale.Fields.TBSPTSite)
         Dim rec = TryCast(DetailItem, Sale)
         If rec Is Nothing Then Return
+        SetHeader(Me, rec.Client)
         SetMember(ClientView, "Client", rec.Client)
         SetMember(GridVendorService, "Collection", rec.VendorServices)
         SetMember(GridQualification, "Collection", rec.Qualifications)
