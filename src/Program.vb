@@ -40,7 +40,13 @@ Public Module Program
         Dim main As New frmMain
         handler.MainWindow = main
         splash.Stop()
+        AddHandler Application.ThreadException, AddressOf ReportThreadException
         Application.Run(main)
+    End Sub
+
+    ''' <summary>An exception that escapes a UI event is reported by the form handler, and the program carries on.</summary>
+    Private Sub ReportThreadException(sender As Object, e As Threading.ThreadExceptionEventArgs)
+        DefaultFormHandler.Handler.ErrorOccured($"An error occurred{Environment.NewLine}{Environment.NewLine}{e.Exception.Message}", e.Exception)
     End Sub
 
 End Module
