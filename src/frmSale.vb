@@ -84,10 +84,10 @@ Public Class frmSale
         Bind(lkpDealer, Sale.Fields.Dealer, BindType.Key)
         Bind(lkpCategory, Sale.Fields.Category, BindType.Key)
         Bind(btnTBSPTOrder, Sale.Fields.TBSPTSite)
+        Bind(ClientView, Sale.Fields.Client)
         Dim rec = TryCast(DetailItem, Sale)
         If rec Is Nothing Then Return
         SetHeader(Me, rec.Client)
-        SetMember(ClientView, "Client", rec.Client)
         SetMember(GridVendorService, "Collection", rec.VendorServices)
         SetMember(GridQualification, "Collection", rec.Qualifications)
         SetMember(GridCallPlan, "Collection", rec.CallPlans)

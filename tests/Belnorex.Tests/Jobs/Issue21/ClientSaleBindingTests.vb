@@ -11,7 +11,7 @@ Namespace Jobs.Issue21
         Inherits JobTestBase
 
         <Fact>
-        Public Sub ChangingTheCardsClientLeavesBothClientsAsTheyWere()
+        Public Sub ChangingTheCardsClientIsTheSalesClientAndLeavesBothClientsAsTheyWere()
             RunUi(Sub()
                       Dim f = OpenDetail(Of Sale)(74)
                       ShowPage(f, "Sale")
@@ -29,6 +29,7 @@ Namespace Jobs.Issue21
             Using s = DataModule.CreateSession()
                 Dim harbour = s.GetObjectByKey(Of Entity)(42), summit = s.GetObjectByKey(Of Entity)(43)
                 Assert.Equal({"Harbour Cafe", "51824753556", "38", "Chris", "Chris Cook"}, {harbour.TradingName, harbour.ABN, CStr(harbour.Industry.ID), harbour.Contact1FirstName, harbour.Contact1DisplayName})
+                Assert.Equal(42, s.GetObjectByKey(Of Sale)(74).Client.ID)
                 Assert.Equal({"Summit Builders", "33102417032", "39", "Dana", "Dana Stone"}, {summit.TradingName, summit.ABN, CStr(summit.Industry.ID), summit.Contact1FirstName, summit.Contact1DisplayName})
             End Using
         End Sub

@@ -25,7 +25,7 @@ Namespace Jobs.Issue21
                                                      failing.Close()
                                                      main.Close()
                                                  End Sub)
-                           Program.Main()
+                           Program.Main({})
                        End Sub)
             Finally
                 Dim report = [Delegate].CreateDelegate(GetType(ThreadExceptionEventHandler), GetType(Program).GetMethod("ReportThreadException", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static))
