@@ -92,7 +92,10 @@ Namespace xUi
             If DetailItem Is Nothing Then Return
             Dim member = If(BindMode = BindType.Key OrElse BindMode = BindType.NestedKey, dataMember & "!Key", dataMember)
             Dim old = control.DataBindings(controlProperty)
-            If old IsNot Nothing Then control.DataBindings.Remove(old)
+            If old IsNot Nothing Then
+                old.DataSourceUpdateMode = DataSourceUpdateMode.Never
+                control.DataBindings.Remove(old)
+            End If
             control.DataBindings.Add(New Binding(controlProperty, DetailItem, member, True, DataSourceUpdateMode.OnPropertyChanged))
         End Sub
 
