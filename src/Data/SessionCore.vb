@@ -38,9 +38,9 @@ Namespace Data
             Return s.FindObject(Of T)(New BinaryOperator(New OperandProperty("IsDefault"), New OperandValue(True), BinaryOperatorType.Equal))
         End Function
 
-        Sub Audit(auditEvent As String, comment As String)
+        Sub Audit(auditEvent As String, comment As String, Optional linkTable As String = Nothing, Optional value As String = Nothing)
             Using s = DataModule.CreateSession("Audit")
-                Dim a As New Audit(s.This) With {.AuditEvent = auditEvent, .Comment = comment}
+                Dim a As New Audit(s.This) With {.AuditEvent = auditEvent, .Comment = comment, .LinkTable = linkTable, .Value = value}
                 a.Save()
                 s.CommitChanges()
             End Using

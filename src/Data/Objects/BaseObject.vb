@@ -20,6 +20,9 @@ Namespace Data.Objects
         Private fLockedBy As User
         Private fLockedOn As Date?
         Private fLockChecked As Boolean
+        ' Made on the first change: a new record's AfterConstruction changes it before the field
+        ' initialisers of this class run.
+        Private fChangedFields As HashSet(Of String)
 
         Public Sub New(session As Session)
             MyBase.New(session)
@@ -57,6 +60,10 @@ Namespace Data.Objects
             MyBase.OnChanged(propertyName, oldValue, newValue)
             If IsLoading Then Return
             TryCast(Session, ISessionActivity)?.NotifyModified()
+            If propertyName IsNot Nothing Then
+                If fChangedFields Is Nothing Then fChangedFields = New HashSet(Of String)
+                fChangedFields.Add(propertyName)
+            End If
             If Not fIsModified Then
                 fIsModified = True
                 RaiseEvent ModifiedStateChanged()
@@ -67,6 +74,7 @@ Namespace Data.Objects
         Protected Overrides Sub OnLoaded()
             MyBase.OnLoaded()
             fIsModified = False
+            fChangedFields = Nothing
         End Sub
 
 #Region "Validation"
@@ -176,8 +184,17 @@ Namespace Data.Objects
             If commitChanges AndAlso TypeOf Session Is UnitOfWork Then DirectCast(Session, UnitOfWork).CommitChanges()
         End Sub
 
+        ''' <summary>
+        ''' A record written to the store gets an Audit row: its type as LinkTable and, in Value, its
+        ''' ID and the persistent fields changed since it was read or last saved.
+        ''' </summary>
         Protected Overrides Sub OnSaved()
             MyBase.OnSaved()
+            If fChangedFields IsNot Nothing AndAlso Not TypeOf Me Is Audit AndAlso Not TypeOf Session Is NestedUnitOfWork Then
+                Dim fields = fChangedFields.Select(Function(n) ClassInfo.FindMember(n)).Where(Function(m) m IsNot Nothing AndAlso m.IsPersistent).ToList
+                If fields.Count > 0 Then SessionCore.Audit("Saved", Nothing, Me.GetType.Name, New XElement("Audit", New XElement("ID", GetID), fields.Select(Function(m) New XElement(m.Name, m.GetValue(Me)))).ToString)
+            End If
+            fChangedFields = Nothing
             OnCommitted()
         End Sub
 
