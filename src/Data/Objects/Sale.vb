@@ -505,14 +505,14 @@ Namespace Data.Objects
             End Get
         End Property
 
-        <PersistentAlias("[TotalGrossProfit] * IsNull([DealerAssignments].Max([AssignmentPercent]), 100) / 100")>
+        <PersistentAlias("[TotalGrossProfit] * IsNull([DealerAssignments].Max([AssignmentPercent]), 1)")>
         Public ReadOnly Property Rep1TotalGrossProfit As Decimal
             Get
                 Return If(EvaluateAlias(NameOf(Rep1TotalGrossProfit)), 0)
             End Get
         End Property
 
-        <PersistentAlias("[TotalRepGrossProfit] * IsNull([DealerAssignments].Max([AssignmentPercent]), 100) / 100")>
+        <PersistentAlias("[TotalRepGrossProfit] * IsNull([DealerAssignments].Max([AssignmentPercent]), 1)")>
         Public ReadOnly Property Rep1ContractGrossProfit As Decimal
             Get
                 Return If(EvaluateAlias(NameOf(Rep1ContractGrossProfit)), 0)
@@ -532,10 +532,10 @@ Namespace Data.Objects
         End Property
 
         ''' <summary>
-        ''' Gives the sale to a dealer (and its sale person) with a split of the sale; the first
-        ''' dealer assigned becomes the sale's dealer.
+        ''' Gives the sale to a dealer (and its sale person) with a split of the sale (a fraction,
+        ''' 1 being all of it); the first dealer assigned becomes the sale's dealer.
         ''' </summary>
-        Public Function AssignDealer(dealer As Dealer, salePerson As User, Optional split As Decimal = 100D) As SaleDealerAssignment
+        Public Function AssignDealer(dealer As Dealer, salePerson As User, Optional split As Decimal = 1D) As SaleDealerAssignment
             If dealer Is Nothing Then Return Nothing
             Dim a = DealerAssignments.FirstOrDefault(Function(x) x.Dealer Is dealer)
             If a Is Nothing Then
@@ -571,7 +571,7 @@ Namespace Data.Objects
             If Client Is Nothing Then errors.Add("Client is required")
             If Dealer Is Nothing Then errors.Add("Dealer is required")
             If Category Is Nothing Then errors.Add("Category is required")
-            If DealerAssignments.Count > 0 AndAlso DealerAssignments.Sum(Function(a) a.AssignmentPercent) > 100D Then errors.Add("Dealer splits add up to more than 100%")
+            If DealerAssignments.Count > 0 AndAlso DealerAssignments.Sum(Function(a) a.AssignmentPercent) > 1D Then errors.Add("Dealer splits add up to more than 100%")
         End Sub
 
         Public Overrides ReadOnly Property ReadOnlyReason As List(Of String)

@@ -25,7 +25,7 @@ Namespace Data.Objects
                               If(p.Item1 = VendorServiceCommission.ProductTypeEnum.Installation, SaleCommissionType.Installation, SaleCommissionType.Standard))
                 For Each a In service.Sale.DealerAssignments.Where(Function(x) x.AssignmentPercent > 0)
                     Dim sc As New SaleCommission(service.Session) With {.SaleDealerAssignment = a, .Dealer = a.Dealer, .CommissionType = type,
-                        .BaseSaleCommission = p.Item2.TotalBaseSaleCommission * a.AssignmentPercent / 100D, .Multiplier = service.SaleCommissionMultiplier,
+                        .BaseSaleCommission = p.Item2.TotalBaseSaleCommission * a.AssignmentPercent, .Multiplier = service.SaleCommissionMultiplier,
                         .Quantity = service.Quantity, .DateExpected = service.GetBestSubmissionDate.AddMonths(1)}
                     c.SaleCommissions.Add(sc)
                 Next

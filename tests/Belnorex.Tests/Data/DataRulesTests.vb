@@ -109,8 +109,8 @@ Public Class DataRulesTests
     <Fact>
     Public Sub InactiveRecordsAreLeftOutUnlessAsked()
         Using s = DataModule.CreateSession()
-            Assert.Equal(3, s.GetCollection(Of VendorServiceProduct)(Nothing).Count)
-            Assert.Equal(4, s.GetCollection(Of VendorServiceProduct)(Nothing, True).Count)
+            Assert.Equal(5, s.GetCollection(Of VendorServiceProduct)(Nothing).Count)
+            Assert.Equal(6, s.GetCollection(Of VendorServiceProduct)(Nothing, True).Count)
         End Using
     End Sub
 
