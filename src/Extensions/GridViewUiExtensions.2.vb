@@ -27,6 +27,9 @@ Namespace Extensions
         ''' <summary>
         ''' Shows a column as described (the one of that name when the grid has it already): its
         ''' field, or its expression for calculated columns, caption, editor, sorting and summary.
+        ''' An expression column stays bound to its own name, so GridDataHelper.LoadData runs the
+        ''' expression (an aggregate or join too) in the view's query; the calculated field menu
+        ''' makes its column unbound, evaluated by the grid.
         ''' It can be edited only when the grid's columns are editable and it is not locked.
         ''' </summary>
         <Runtime.CompilerServices.Extension>
@@ -38,7 +41,6 @@ Namespace Extensions
             End If
             If info.IsOperatorField Then
                 col.FieldName = info.Name
-                col.UnboundType = UnboundColumnType.Object
                 col.UnboundExpression = info.Field
             Else
                 col.FieldName = info.Field
