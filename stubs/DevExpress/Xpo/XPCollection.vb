@@ -267,7 +267,7 @@ Namespace DevExpress.Xpo
             Return index >= 0 AndAlso index < Count
         End Function
 
-        ''' <summary>Adds to the list only (no association change).</summary>
+        ''' <summary>Adds to the list; on a one-to-many association end it also points the object's reference at the owner.</summary>
         Public Function BaseAdd(newObject As Object) As Integer
             Load()
             Dim i = fObjects.IndexOf(newObject)
@@ -279,6 +279,7 @@ Namespace DevExpress.Xpo
             Dim index = Visible.IndexOf(newObject)
             If index >= 0 Then OnListChanged(New ListChangedEventArgs(ListChangedType.ItemAdded, index))
             OnCollectionChanged(New XPCollectionChangedEventArgs(XPCollectionChangedType.AfterAdd, newObject, index))
+            If IsAssociation AndAlso RefMember IsNot Nothing AndAlso Not RefMember.IsCollection AndAlso RefMember.GetValue(newObject) IsNot Owner Then RefMember.SetValue(newObject, Owner)
             Return index
         End Function
 
