@@ -172,8 +172,9 @@ Namespace DevExpress.XtraEditors
         End Function
 
         Protected Overridable Function GetPopupSize(form As PopupBaseForm) As Size
-            If Not Properties.PopupFormSize.IsEmpty Then Return Properties.PopupFormSize
-            Return New Size(Math.Max(Width, 200), 200)
+            ' A zero part of PopupFormSize means the default for that part.
+            Dim s = Properties.PopupFormSize
+            Return New Size(If(s.Width > 0, s.Width, Math.Max(Width, 200)), If(s.Height > 0, s.Height, 200))
         End Function
 
         Public Overridable Sub ShowPopup()
@@ -734,9 +735,10 @@ Namespace DevExpress.XtraEditors
         End Function
 
         Protected Overrides Function GetPopupSize(form As PopupBaseForm) As Size
-            If Not Properties.PopupFormSize.IsEmpty Then Return Properties.PopupFormSize
+            ' A zero part of PopupFormSize means the default for that part.
+            Dim p = Properties.PopupFormSize
             Dim s = CType(form.Tag, Size)
-            Return New Size(Math.Max(Width, s.Width + 2), s.Height + 2 + If(Properties.ShowPopupCloseButton, 22, 0))
+            Return New Size(If(p.Width > 0, p.Width, Math.Max(Width, s.Width + 2)), If(p.Height > 0, p.Height, s.Height + 2 + If(Properties.ShowPopupCloseButton, 22, 0)))
         End Function
 
         Protected Overrides Sub OnPopupClosing(form As PopupBaseForm)
