@@ -1,4 +1,4 @@
-' Stand-in for DevExpress.XtraCharts: a placeholder chart control that holds the settings it is given.
+' Stand-in for DevExpress.XtraCharts: a chart control that holds the settings it is given and draws its bound series plainly.
 Imports System.Drawing.Imaging
 Imports System.IO
 
@@ -111,13 +111,18 @@ Namespace DevExpress.XtraCharts
         Public Property Visible As Boolean = True
     End Class
 
-    ''' <summary>Holds the chart settings and data source and paints a plain frame naming the view.</summary>
+    ''' <summary>
+    ''' Holds the chart settings and data source. The series template is bound to the data source's rows (a series per
+    ''' SeriesDataMember value, a point per row from ArgumentDataMember and the first value member); the points are drawn
+    ''' as bars, or as lines for the line, spline, area and point views, over their argument labels with a value scale.
+    ''' </summary>
     Public Class ChartControl
         Inherits Control
         Implements ISupportInitialize
 
         Private fDataSource As Object
         Private fDiagram As Diagram = New XYDiagram
+        Private Shared ReadOnly Palette As Color() = {Color.SteelBlue, Color.IndianRed, Color.SeaGreen, Color.Goldenrod, Color.MediumPurple, Color.Chocolate, Color.Teal, Color.HotPink}
 
         Public Event BoundDataChanged As EventHandler
 
@@ -147,7 +152,11 @@ Namespace DevExpress.XtraCharts
                 Return fDataSource
             End Get
             Set(value As Object)
+                Dim old = TryCast(ListBindingHelper.GetList(fDataSource), IBindingList)
+                If old IsNot Nothing Then RemoveHandler old.ListChanged, AddressOf Data_ListChanged
                 fDataSource = value
+                Dim list = TryCast(ListBindingHelper.GetList(value), IBindingList)
+                If list IsNot Nothing Then AddHandler list.ListChanged, AddressOf Data_ListChanged
                 Invalidate()
                 RaiseEvent BoundDataChanged(Me, EventArgs.Empty)
             End Set
@@ -161,11 +170,98 @@ Namespace DevExpress.XtraCharts
             RaiseEvent BoundDataChanged(Me, EventArgs.Empty)
         End Sub
 
+        Private Sub Data_ListChanged(sender As Object, e As ListChangedEventArgs)
+            Invalidate()
+        End Sub
+
+        ''' <summary>The points of the series template over the data source: per series name its values by argument; the arguments in row order.</summary>
+        Private Function BoundSeries(arguments As List(Of String)) As Dictionary(Of String, Dictionary(Of String, Double))
+            Dim series As New Dictionary(Of String, Dictionary(Of String, Double))
+            Dim list = TryCast(ListBindingHelper.GetList(fDataSource), IList)
+            If list Is Nothing Then Return series
+            Dim props = ListBindingHelper.GetListItemProperties(list)
+            Dim find = Function(name As String) If(String.IsNullOrEmpty(name), Nothing, props.Find(name.Split(";"c)(0), True))
+            Dim seriesMember = find(If(String.IsNullOrEmpty(SeriesDataMember), SeriesTemplate.SeriesDataMember, SeriesDataMember))
+            Dim argumentMember = find(SeriesTemplate.ArgumentDataMember), valueMember = find(SeriesTemplate.ValueDataMembersSerializable)
+            If argumentMember Is Nothing OrElse valueMember Is Nothing Then Return series
+            For Each row In list
+                Dim value = valueMember.GetValue(row)
+                If Not IsNumeric(value) Then Continue For
+                Dim name = If(seriesMember Is Nothing, String.Empty, Convert.ToString(seriesMember.GetValue(row)))
+                Dim argument = Convert.ToString(argumentMember.GetValue(row))
+                If Not series.ContainsKey(name) Then series(name) = New Dictionary(Of String, Double)
+                series(name)(argument) = CDbl(value)
+                If Not arguments.Contains(argument) Then arguments.Add(argument)
+            Next
+            Return series
+        End Function
+
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)
-            e.Graphics.DrawRectangle(SystemPens.ControlDark, 0, 0, Width - 1, Height - 1)
-            TextRenderer.DrawText(e.Graphics, $"{SeriesTemplate.View.ViewType} chart", Font, ClientRectangle, SystemColors.GrayText,
-                                  TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+            Dim g = e.Graphics
+            g.DrawRectangle(SystemPens.ControlDark, 0, 0, Width - 1, Height - 1)
+            Dim arguments As New List(Of String)
+            Dim series = BoundSeries(arguments)
+            Dim type = SeriesTemplate.View.ViewType
+            If series.Count = 0 Then
+                TextRenderer.DrawText(g, $"{type} chart", Font, ClientRectangle, SystemColors.GrayText, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+                Return
+            End If
+            Dim values = series.Values.SelectMany(Function(p) p.Values).ToList()
+            Dim top = Math.Max(0, values.Max()), bottom = Math.Min(0, values.Min())
+            If top = bottom Then top = bottom + 1
+            Dim label = Function(v As Double) v.ToString("#,0.##")
+            Dim lineHeight = Font.Height
+            Dim legendWidth = If(Legend.Visible, CInt(Math.Min(Width * Legend.MaxHorizontalPercentage / 100, series.Keys.Max(Function(k) TextRenderer.MeasureText(k, Font).Width) + 28)), 0)
+            Dim scaleWidth = Math.Max(TextRenderer.MeasureText(label(top), Font).Width, TextRenderer.MeasureText(label(bottom), Font).Width) + 6
+            Dim plot = Rectangle.FromLTRB(8 + scaleWidth, 8 + lineHeight \ 2, Width - 8 - legendWidth, Height - 12 - lineHeight)
+            If plot.Width < 10 OrElse plot.Height < 10 Then Return
+            Dim y = Function(v As Double) CInt(plot.Bottom - (v - bottom) / (top - bottom) * plot.Height)
+            For i = 0 To 4
+                Dim v = bottom + (top - bottom) * i / 4
+                g.DrawLine(Pens.Gainsboro, plot.Left, y(v), plot.Right, y(v))
+                TextRenderer.DrawText(g, label(v), Font, New Rectangle(0, y(v) - lineHeight \ 2, plot.Left - 4, lineHeight), ForeColor, TextFormatFlags.Right)
+            Next
+            g.DrawLine(SystemPens.ControlDark, plot.Left, y(0), plot.Right, y(0))
+            g.DrawLine(SystemPens.ControlDark, plot.Left, plot.Top, plot.Left, plot.Bottom)
+            Dim slot = plot.Width / arguments.Count
+            For a = 0 To arguments.Count - 1
+                TextRenderer.DrawText(g, arguments(a), Font, New Rectangle(CInt(plot.Left + a * slot), plot.Bottom + 4, CInt(slot), lineHeight), ForeColor,
+                                      TextFormatFlags.HorizontalCenter Or TextFormatFlags.EndEllipsis)
+            Next
+            Dim asLines = {ViewType.Point, ViewType.Line, ViewType.StepLine, ViewType.Spline, ViewType.Area, ViewType.StackedArea, ViewType.Line3D, ViewType.Area3D}.Contains(type)
+            Dim barWidth = slot * 0.8 / series.Count
+            Dim s = 0
+            For Each item In series
+                Dim color = Palette(s Mod Palette.Length)
+                Dim points = arguments.Select(Function(arg, a) New With {.Argument = arg, .Index = a}).Where(Function(p) item.Value.ContainsKey(p.Argument)).
+                    Select(Function(p) New Point(CInt(plot.Left + (p.Index + 0.5) * slot), y(item.Value(p.Argument)))).ToArray()
+                If asLines Then
+                    Using pen As New Pen(color, 2)
+                        If points.Length > 1 Then g.DrawLines(pen, points)
+                    End Using
+                    Using brush As New SolidBrush(color)
+                        For Each p In points
+                            g.FillEllipse(brush, p.X - 3, p.Y - 3, 7, 7)
+                        Next
+                    End Using
+                Else
+                    Using brush As New SolidBrush(color)
+                        For a = 0 To arguments.Count - 1
+                            If Not item.Value.ContainsKey(arguments(a)) Then Continue For
+                            Dim v = y(item.Value(arguments(a)))
+                            g.FillRectangle(brush, CInt(plot.Left + a * slot + slot * 0.1 + s * barWidth), Math.Min(v, y(0)), Math.Max(1, CInt(barWidth) - 1), Math.Abs(v - y(0)))
+                        Next
+                    End Using
+                End If
+                If legendWidth > 0 Then
+                    Using brush As New SolidBrush(color)
+                        g.FillRectangle(brush, plot.Right + 12, plot.Top + s * lineHeight + 2, lineHeight - 4, lineHeight - 4)
+                    End Using
+                    TextRenderer.DrawText(g, item.Key, Font, New Rectangle(plot.Right + 12 + lineHeight, plot.Top + s * lineHeight, legendWidth - 16 - lineHeight, lineHeight), ForeColor, TextFormatFlags.EndEllipsis)
+                End If
+                s += 1
+            Next
         End Sub
 
         Public Sub ExportToImage(fileName As String, format As ImageFormat)

@@ -56,14 +56,54 @@ Namespace DevExpress.XtraPivotGrid
         DisplayText
     End Enum
 
+    ''' <summary>What the pivot gives a bound chart; a change fills the chart data again.</summary>
     Public Class PivotGridOptionsChartDataSource
+        Friend Owner As PivotGridControl
+        Private fColumnGrandTotals As Boolean, fByColumns As Boolean = True, fRowGrandTotals As Boolean, fSelectionOnly As Boolean = True
+
         Public Property FieldValuesProvideMode As PivotChartFieldValuesProvideMode
-        Public Property ProvideColumnGrandTotals As Boolean
         Public Property ProvideColumnTotals As Boolean
-        Public Property ProvideDataByColumns As Boolean = True
-        Public Property ProvideRowGrandTotals As Boolean
         Public Property ProvideRowTotals As Boolean
-        Public Property SelectionOnly As Boolean = True
+
+        Public Property ProvideColumnGrandTotals As Boolean
+            Get
+                Return fColumnGrandTotals
+            End Get
+            Set(value As Boolean)
+                fColumnGrandTotals = value
+                Owner?.FillChartData()
+            End Set
+        End Property
+
+        Public Property ProvideDataByColumns As Boolean
+            Get
+                Return fByColumns
+            End Get
+            Set(value As Boolean)
+                fByColumns = value
+                Owner?.FillChartData()
+            End Set
+        End Property
+
+        Public Property ProvideRowGrandTotals As Boolean
+            Get
+                Return fRowGrandTotals
+            End Get
+            Set(value As Boolean)
+                fRowGrandTotals = value
+                Owner?.FillChartData()
+            End Set
+        End Property
+
+        Public Property SelectionOnly As Boolean
+            Get
+                Return fSelectionOnly
+            End Get
+            Set(value As Boolean)
+                fSelectionOnly = value
+                Owner?.FillChartData()
+            End Set
+        End Property
     End Class
 
     Public Class PivotGridOptionsView
@@ -285,11 +325,12 @@ Namespace DevExpress.XtraPivotGrid
     ''' <summary>
     ''' Groups the data source's rows by the row- and column-area fields and shows the data-area fields
     ''' summarised per group (with grand totals) in a read-only grid. Field headers above the grid open the
-    ''' field menu (area, group interval and the PopupMenuShowing additions).
+    ''' field menu (area, group interval and the PopupMenuShowing additions). As a list source it gives a chart its cells
+    ''' as Series, Arguments and Values rows (OptionsChartDataSource).
     ''' </summary>
     Public Class PivotGridControl
         Inherits Control
-        Implements ISupportInitialize, IPivotGridViewInfoDataOwner
+        Implements ISupportInitialize, IPivotGridViewInfoDataOwner, IListSource
 
         Private fDataSource As Object
         Private fLock As Integer
@@ -297,6 +338,15 @@ Namespace DevExpress.XtraPivotGrid
         Private ReadOnly fGrid As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False, .AllowUserToDeleteRows = False,
             .RowHeadersVisible = False, .BackgroundColor = SystemColors.Window, .SelectionMode = DataGridViewSelectionMode.CellSelect}
         Private fRowFieldCount As Integer
+        Private ReadOnly fChartCells As New List(Of ChartCell)
+        Private ReadOnly fChartData As New DataTable
+
+        ''' <summary>A shown cell: its place in the table, its summary value, and whether it is in the grand total row or a grand total column.</summary>
+        Private Class ChartCell
+            Public Row, Column As Integer
+            Public Value As Object
+            Public TotalRow, TotalColumn As Boolean
+        End Class
 
         Public Event CustomCellDisplayText(sender As Object, e As PivotCellDisplayTextEventArgs)
         Public Event CustomGroupInterval(sender As Object, e As PivotCustomGroupIntervalEventArgs)
@@ -309,6 +359,11 @@ Namespace DevExpress.XtraPivotGrid
             Controls.Add(fGrid)
             Controls.Add(fHeaders)
             AddHandler fGrid.CellMouseClick, AddressOf Grid_CellMouseClick
+            fChartData.Columns.Add("Series", GetType(String))
+            fChartData.Columns.Add("Arguments", GetType(String))
+            fChartData.Columns.Add("Values", GetType(Double))
+            OptionsChartDataSource.Owner = Me
+            AddHandler fGrid.SelectionChanged, Sub() If OptionsChartDataSource.SelectionOnly Then FillChartData()
         End Sub
 
         Public ReadOnly Property Fields As PivotGridFieldCollection
@@ -424,11 +479,13 @@ Namespace DevExpress.XtraPivotGrid
             Dim list = SourceList()
             Dim rowFields = AreaFields(PivotArea.RowArea), colFields = AreaFields(PivotArea.ColumnArea), dataFields = AreaFields(PivotArea.DataArea)
             fRowFieldCount = rowFields.Count
+            fChartCells.Clear()
             For Each f In rowFields
                 table.Columns.Add(f.Caption, GetType(String))
             Next
             If list Is Nothing OrElse dataFields.Count = 0 Then
                 fGrid.DataSource = table
+                FillChartData()
                 Return
             End If
             Dim rows = list.Cast(Of Object).Select(Function(r) New With {
@@ -457,24 +514,58 @@ Namespace DevExpress.XtraPivotGrid
                 table.Columns.Add(n, GetType(String))
             Next
             Dim groups = rows.GroupBy(Function(r) KeyOf(r.Row)).OrderBy(Function(g) g.First().Row, New ListComparer).ToList()
-            Dim addRow = Sub(labels As IEnumerable(Of Object), members As IEnumerable(Of Object))
+            Dim addRow = Sub(labels As IEnumerable(Of Object), members As IEnumerable(Of Object), total As Boolean)
                              Dim values As New List(Of Object)(labels.Select(Function(v) CObj(Convert.ToString(v))))
                              For Each c In colNames
                                  Dim di = c.Item2
                                  Dim key = c.Item1
                                  Dim cell = members.Where(Function(m) key Is Nothing OrElse KeyOf(CObj(m).Col) = key).Select(Function(m) CObj(m).Data(di)).ToList()
-                                 values.Add(CellText(dataFields(di), Summarise(cell, dataFields(di).SummaryType)))
+                                 Dim value = Summarise(cell, dataFields(di).SummaryType)
+                                 fChartCells.Add(New ChartCell With {.Row = table.Rows.Count, .Column = values.Count, .Value = value, .TotalRow = total, .TotalColumn = key Is Nothing})
+                                 values.Add(CellText(dataFields(di), value))
                              Next
                              table.Rows.Add(values.ToArray())
                          End Sub
             For Each g In groups
-                addRow(g.First().Row, g.Cast(Of Object))
+                addRow(g.First().Row, g.Cast(Of Object), False)
             Next
             If OptionsView.ShowColumnGrandTotals AndAlso (groups.Count > 1 OrElse rowFields.Count = 0) Then
-                addRow(rowFields.Select(Function(f, i) CObj(If(i = 0, "Grand Total", ""))), rows.Cast(Of Object))
+                addRow(rowFields.Select(Function(f, i) CObj(If(i = 0, "Grand Total", ""))), rows.Cast(Of Object), True)
             End If
             fGrid.DataSource = table
+            FillChartData()
         End Sub
+
+        ''' <summary>
+        ''' The chart data: a row per shown numeric cell, its series the row's field values and its argument the column's
+        ''' (the other way round with ProvideDataByColumns); grand totals only where asked for, and with SelectionOnly and
+        ''' more than one cell selected only the selected cells.
+        ''' </summary>
+        Friend Sub FillChartData()
+            fChartData.Clear()
+            Dim table = TryCast(fGrid.DataSource, DataTable)
+            If table Is Nothing Then Return
+            Dim o = OptionsChartDataSource
+            Dim selectedOnly = o.SelectionOnly AndAlso fGrid.SelectedCells.Count > 1
+            For Each c In fChartCells
+                If Not IsNumeric(c.Value) OrElse c.TotalRow AndAlso Not o.ProvideColumnGrandTotals OrElse c.TotalColumn AndAlso Not o.ProvideRowGrandTotals Then Continue For
+                If selectedOnly AndAlso Not fGrid.Rows(c.Row).Cells(c.Column).Selected Then Continue For
+                Dim row = table.Rows(c.Row)
+                Dim rowText = String.Join(" | ", Enumerable.Range(0, fRowFieldCount).Select(Function(i) CStr(row(i))).Where(Function(t) t <> ""))
+                Dim columnText = table.Columns(c.Column).ColumnName.TrimEnd()
+                fChartData.Rows.Add(If(o.ProvideDataByColumns, columnText, rowText), If(o.ProvideDataByColumns, rowText, columnText), CDbl(c.Value))
+            Next
+        End Sub
+
+        Private Function GetList() As IList Implements IListSource.GetList
+            Return fChartData.DefaultView
+        End Function
+
+        Private ReadOnly Property ContainsListCollection As Boolean Implements IListSource.ContainsListCollection
+            Get
+                Return False
+            End Get
+        End Property
 
         Private Class ListComparer
             Implements IComparer(Of List(Of Object))
