@@ -546,10 +546,12 @@ Namespace DevExpress.XtraPivotGrid
             Dim table = TryCast(fGrid.DataSource, DataTable)
             If table Is Nothing Then Return
             Dim o = OptionsChartDataSource
-            Dim selectedOnly = o.SelectionOnly AndAlso fGrid.SelectedCells.Count > 1
+            ' The selected cells by table row and column (the shown rows follow the grid's sort).
+            Dim selected = If(o.SelectionOnly AndAlso fGrid.SelectedCells.Count > 1, fGrid.SelectedCells.Cast(Of DataGridViewCell).
+                Select(Function(x) Tuple.Create(table.Rows.IndexOf(DirectCast(x.OwningRow.DataBoundItem, DataRowView).Row), x.ColumnIndex)).ToList(), Nothing)
             For Each c In fChartCells
                 If Not IsNumeric(c.Value) OrElse c.TotalRow AndAlso Not o.ProvideColumnGrandTotals OrElse c.TotalColumn AndAlso Not o.ProvideRowGrandTotals Then Continue For
-                If selectedOnly AndAlso Not fGrid.Rows(c.Row).Cells(c.Column).Selected Then Continue For
+                If selected IsNot Nothing AndAlso Not selected.Contains(Tuple.Create(c.Row, c.Column)) Then Continue For
                 Dim row = table.Rows(c.Row)
                 Dim rowText = String.Join(" | ", Enumerable.Range(0, fRowFieldCount).Select(Function(i) CStr(row(i))).Where(Function(t) t <> ""))
                 Dim columnText = table.Columns(c.Column).ColumnName.TrimEnd()
