@@ -25,6 +25,8 @@ Namespace DevExpress.Xpo
 
         Friend ConstructingForLoad As Boolean
         Private ReadOnly identity As New Dictionary(Of String, List(Of PersistentBase))
+        ' Held while objects are fetched into the session: views may load on several worker threads at once.
+        Friend ReadOnly FetchLock As New Object
         Private ReadOnly toSave As New List(Of PersistentBase)
         Private ReadOnly toDelete As New List(Of PersistentBase)
         Private ReadOnly newObjects As New HashSet(Of Object)(RefComparer.Instance)
@@ -303,9 +305,11 @@ Namespace DevExpress.Xpo
             Dim result As New List(Of Object)
             If ci Is Nothing Then Return result
             Dim seen As New HashSet(Of Object)(RefComparer.Instance)
-            For Each o In FetchAll(ci)
-                If seen.Add(o) AndAlso Not o.IsDeleted Then result.Add(o)
-            Next
+            SyncLock FetchLock
+                For Each o In FetchAll(ci)
+                    If seen.Add(o) AndAlso Not o.IsDeleted Then result.Add(o)
+                Next
+            End SyncLock
             If inTransaction Then
                 For Each o In newObjects
                     If ci.ClassType.IsInstanceOfType(o) AndAlso Not DirectCast(o, PersistentBase).IsDeleted AndAlso seen.Add(o) Then result.Add(o)
@@ -762,6 +766,12 @@ Namespace DevExpress.Xpo
             Dim p = TryCast(obj, PersistentBase)
             If p Is Nothing Then Return obj
             If p.Session Is Me Then Return p
+            SyncLock FetchLock
+                Return GetNestedCopy(p)
+            End SyncLock
+        End Function
+
+        Private Function GetNestedCopy(p As PersistentBase) As PersistentBase
             If p.Session IsNot Parent AndAlso TypeOf Parent Is NestedUnitOfWork Then p = DirectCast(DirectCast(Parent, NestedUnitOfWork).GetNestedObject(p), PersistentBase)
             Dim n As PersistentBase = Nothing
             If toNested.TryGetValue(p, n) Then Return n
