@@ -70,6 +70,17 @@ Friend Module DetailLayout
         form.HeaderContactPhone = client?.Contact1Phone
     End Sub
 
+    ''' <summary>The notes linked to a client or job; a note added to them gets that link (a sale's notes get it through Note.Sale).</summary>
+    Function LinkedNotes(session As DevExpress.Xpo.Session, linkType As Data.Objects.NotePageType, linkID As Integer) As DevExpress.Xpo.XPCollection(Of Data.Objects.Note)
+        Dim notes As New DevExpress.Xpo.XPCollection(Of Data.Objects.Note)(session, Data.Objects.Note.Fields.LinkType = CInt(linkType) And Data.Objects.Note.Fields.LinkID = linkID)
+        AddHandler notes.CollectionChanged, Sub(s, e)
+                                                If e.CollectionChangedType <> DevExpress.Xpo.XPCollectionChangedType.BeforeAdd Then Return
+                                                DirectCast(e.ChangedObject, Data.Objects.Note).LinkType = linkType
+                                                DirectCast(e.ChangedObject, Data.Objects.Note).LinkID = linkID
+                                            End Sub
+        Return notes
+    End Function
+
     Function AddPage(tabs As TabbedControlGroup, caption As String, ParamArray items As Control()) As LayoutControlGroup
         Dim page = tabs.AddTabPage(caption)
         ' An editor's caption is its Tag; grids and views go in without one.

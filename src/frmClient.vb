@@ -82,14 +82,7 @@ Public Class frmClient
         SetMember(GridInterestLevels, "Collection", client.InterestLevels)
         SetMember(GridSaleMonitor, "ClientID", client.ID)
         SetMember(ClientPart, "Client", client)
-        Dim notes As New XPCollection(Of Note)(Session.This, Note.Fields.LinkType = CInt(NotePageType.Client) And Note.Fields.LinkID = client.ID)
-        ' A note added on the page gets the record's link (a sale's notes get it through Note.Sale).
-        AddHandler notes.CollectionChanged, Sub(s, e)
-                                                If e.CollectionChangedType <> XPCollectionChangedType.BeforeAdd Then Return
-                                                DirectCast(e.ChangedObject, Note).LinkType = NotePageType.Client
-                                                DirectCast(e.ChangedObject, Note).LinkID = client.ID
-                                            End Sub
-        SetMember(GridNoteList, "Collection", notes)
+        SetMember(GridNoteList, "Collection", LinkedNotes(Session.This, NotePageType.Client, client.ID))
         SetMember(GridAttachment, "DetailItem", client)
     End Sub
 

@@ -56,14 +56,7 @@ Public Class frmJob
         SetMember(GridMaterial, "Collection", rec.Materials)
         SetMember(GridAction, "Collection", rec.Actions)
         SetMember(GridExpense, "Collection", rec.Expenses)
-        Dim notes As New XPCollection(Of Note)(Session.This, Note.Fields.LinkType = CInt(NotePageType.Job) And Note.Fields.LinkID = rec.ID)
-        ' A note added on the page gets the record's link (a sale's notes get it through Note.Sale).
-        AddHandler notes.CollectionChanged, Sub(s, e)
-                                                If e.CollectionChangedType <> XPCollectionChangedType.BeforeAdd Then Return
-                                                DirectCast(e.ChangedObject, Note).LinkType = NotePageType.Job
-                                                DirectCast(e.ChangedObject, Note).LinkID = rec.ID
-                                            End Sub
-        SetMember(GridNoteList, "Collection", notes)
+        SetMember(GridNoteList, "Collection", LinkedNotes(Session.This, NotePageType.Job, rec.ID))
         SetMember(GridAttachment, "DetailItem", rec)
     End Sub
 
