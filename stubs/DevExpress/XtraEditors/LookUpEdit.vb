@@ -269,9 +269,7 @@ Namespace DevExpress.XtraEditors
         Protected Overrides Function GetPopupSize(form As PopupBaseForm) As Size
             Dim w = If(Properties.PopupWidth > 0, Properties.PopupWidth, Math.Max(Width, GetPopupColumns().Sum(Function(c) c.Width) + 24))
             If Properties.PopupWidthMode = PopupWidthMode.UseEditorWidth Then w = Width
-            ' A zero part of PopupFormSize means the default for that part.
-            Dim s = Properties.PopupFormSize
-            Return New Size(If(s.Width > 0, s.Width, w), If(s.Height > 0, s.Height, 200))
+            Return PopupFormSizeOr(New Size(w, 200))
         End Function
 
         Protected Overrides Sub OnPopupShown(form As PopupBaseForm)

@@ -172,9 +172,13 @@ Namespace DevExpress.XtraEditors
         End Function
 
         Protected Overridable Function GetPopupSize(form As PopupBaseForm) As Size
-            ' A zero part of PopupFormSize means the default for that part.
+            Return PopupFormSizeOr(New Size(Math.Max(Width, 200), 200))
+        End Function
+
+        ''' <summary>Properties.PopupFormSize, where a zero part means that part of the default size.</summary>
+        Protected Function PopupFormSizeOr(defaultSize As Size) As Size
             Dim s = Properties.PopupFormSize
-            Return New Size(If(s.Width > 0, s.Width, Math.Max(Width, 200)), If(s.Height > 0, s.Height, 200))
+            Return New Size(If(s.Width > 0, s.Width, defaultSize.Width), If(s.Height > 0, s.Height, defaultSize.Height))
         End Function
 
         Public Overridable Sub ShowPopup()
@@ -735,10 +739,8 @@ Namespace DevExpress.XtraEditors
         End Function
 
         Protected Overrides Function GetPopupSize(form As PopupBaseForm) As Size
-            ' A zero part of PopupFormSize means the default for that part.
-            Dim p = Properties.PopupFormSize
             Dim s = CType(form.Tag, Size)
-            Return New Size(If(p.Width > 0, p.Width, Math.Max(Width, s.Width + 2)), If(p.Height > 0, p.Height, s.Height + 2 + If(Properties.ShowPopupCloseButton, 22, 0)))
+            Return PopupFormSizeOr(New Size(Math.Max(Width, s.Width + 2), s.Height + 2 + If(Properties.ShowPopupCloseButton, 22, 0)))
         End Function
 
         Protected Overrides Sub OnPopupClosing(form As PopupBaseForm)
