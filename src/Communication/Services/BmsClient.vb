@@ -34,7 +34,7 @@ Namespace Communication.Services
             fUsername = username
             fFullname = fullname
             Dim parts = serverAddress.Split(":"c)
-            Connection = New TcpClient(parts(0), If(parts.Length > 1, CInt(parts(1)), 7700))
+            Connection = New TcpClient(parts(0), If(parts.Length > 1, CInt(parts(1)), AppServer.AppServerProgram.DefaultPort))
             Writer = New StreamWriter(Connection.GetStream(), New UTF8Encoding(False)) With {.AutoFlush = True}
             Call New Thread(AddressOf Listen) With {.IsBackground = True}.Start()
             Request("SignIn", userId, username, fullname)
@@ -71,7 +71,7 @@ Namespace Communication.Services
             SyncLock Replies
                 LastRequest += 1
                 Replies(LastRequest) = reply
-                Writer.WriteLine(JoinFields({CStr(LastRequest), command}.Concat(args.Select(Function(a) a?.ToString()))))
+                Writer.WriteLine(AppServer.AppServerProgram.JoinFields({CStr(LastRequest), command}.Concat(args.Select(Function(a) a?.ToString()))))
             End SyncLock
             Return reply.Task.Result
         End Function
@@ -83,7 +83,7 @@ Namespace Communication.Services
                 Do
                     Dim line = reader.ReadLine()
                     If line Is Nothing Then Exit Do
-                    Dim f = SplitFields(line)
+                    Dim f = AppServer.AppServerProgram.SplitFields(line)
                     Select Case f(0)
                         Case "R"
                             Dim reply As TaskCompletionSource(Of String()) = Nothing
@@ -108,15 +108,6 @@ Namespace Communication.Services
                 Replies.Clear()
             End SyncLock
         End Sub
-
-        Private Shared Function JoinFields(fields As IEnumerable(Of String)) As String
-            Return String.Join(vbTab, fields.Select(Function(f) If(f, "").Replace("\", "\\").Replace(vbTab, "\t").Replace(vbCr, "\r").Replace(vbLf, "\n")))
-        End Function
-
-        Private Shared Function SplitFields(line As String) As String()
-            Return line.Split(vbTab(0)).Select(Function(f) Text.RegularExpressions.Regex.Replace(f, "\\(.)",
-                Function(m) If(m.Groups(1).Value = "t", vbTab, If(m.Groups(1).Value = "r", vbCr, If(m.Groups(1).Value = "n", vbLf, m.Groups(1).Value))))).ToArray()
-        End Function
 #End Region
 
 #Region "Record locks"
