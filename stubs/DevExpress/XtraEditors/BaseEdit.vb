@@ -55,12 +55,14 @@ Namespace DevExpress.XtraEditors
         Public Property EnterMoveNextControl As Boolean
         Public Property AutoSizeInLayoutControl As Boolean
 
+        Private Event BindingWrite As EventHandler
         Public Custom Event EditValueChanged As EventHandler
             AddHandler(value As EventHandler)
                 ' Mono's Binding keeps this handler after it is removed from DataBindings: a removed binding writes back no more.
                 Dim b = TryCast(value.Target, System.Windows.Forms.Binding), h = value
                 If b IsNot Nothing Then h = Sub(s, e) If DataBindings.Cast(Of Object).Contains(b) Then value(s, e)
-                AddHandler Properties.EditValueChanged, h
+                ' A binding writes the new value to its object before the program's handlers run (OnEditValueChanged), so they read it there.
+                If b IsNot Nothing Then AddHandler BindingWrite, h Else AddHandler Properties.EditValueChanged, h
             End AddHandler
             RemoveHandler(value As EventHandler)
                 RemoveHandler Properties.EditValueChanged, value
@@ -171,6 +173,7 @@ Namespace DevExpress.XtraEditors
         Protected Overridable Sub OnEditValueChanged()
             UpdateDisplay()
             If fViewInfo IsNot Nothing Then fViewInfo.EditValue = fEditValue
+            RaiseEvent BindingWrite(Me, EventArgs.Empty)
             fProperties.RaiseEditValueChanged(EventArgs.Empty)
             Invalidate()
         End Sub
