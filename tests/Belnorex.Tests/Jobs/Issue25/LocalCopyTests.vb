@@ -1,0 +1,29 @@
+Imports System.IO
+Imports Belnorex.xUi
+
+Namespace Jobs.Issue25
+
+    ''' <summary>J58: Tools > Download a File given a path copies the file (kernel32 CopyFileEx through the dllmap).</summary>
+    Public Class LocalCopyTests
+        Inherits JobTestBase
+
+        <Fact>
+        Public Sub APathIsCopiedOverAnExistingFileNotLinked()
+            Dim source = Path.Combine(Folder, "source.bin"), copy = Path.Combine(Folder, "copy.bin")
+            Dim data = New Byte(2500000) {}
+            Call New Random(3).NextBytes(data)
+            File.WriteAllBytes(source, data)
+            File.WriteAllText(copy, "old content")
+            RunSta(Sub()
+                       Using dlg As New frmDownloadFile(source, copy)
+                           Assert.Equal(DialogResult.OK, dlg.ShowDialog())
+                       End Using
+                   End Sub)
+            Assert.Equal(data, File.ReadAllBytes(copy))
+            File.AppendAllText(copy, "more")
+            Assert.Equal(data, File.ReadAllBytes(source))
+        End Sub
+
+    End Class
+
+End Namespace
