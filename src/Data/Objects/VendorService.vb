@@ -506,7 +506,7 @@ Namespace Data.Objects
                         If AnnualRetailRevenue = 0 Then AnnualRetailRevenue = Product.AnnualRetailRevenue
                     End If
                     If Not IsManualCommission Then SaleUtils.RecalculateSaleVendorCommission(Me)
-                Case NameOf(AroProduct), NameOf(MroProduct), NameOf(DeviceProduct), NameOf(BonusProduct), NameOf(InstallationProduct), NameOf(Quantity), NameOf(SaleCommissionMultiplier)
+                Case NameOf(Sale), NameOf(AroProduct), NameOf(MroProduct), NameOf(DeviceProduct), NameOf(BonusProduct), NameOf(InstallationProduct), NameOf(Quantity), NameOf(SaleCommissionMultiplier)
                     If Not IsManualCommission Then SaleUtils.RecalculateSaleVendorCommission(Me)
                 Case NameOf(IsSubmitted)
                     SubmittedOn = If(IsSubmitted, Date.Now, CType(Nothing, Date?))

@@ -866,8 +866,20 @@ Namespace DevExpress.Xpo
             Next
             For Each n In saved
                 Dim p = toParent(n)
+                ' Handed over as they are: the parent copy takes the values loading, so its change logic does not run
+                ' again (what it makes is copied too); the collection ends of its references are kept in step here.
+                Dim refs = p.ClassInfo.Members.Where(Function(m) m.IsAssociation AndAlso m.ReferenceType IsNot Nothing AndAlso If(m.GetAssociatedMember()?.IsCollection, False)).Select(Function(m) (m, Owner:=TryCast(m.GetValue(p), PersistentBase))).ToList()
+                p.fLoading += 1
                 CopyValues(n, p, AddressOf GetParentObject)
+                p.fLoading -= 1
+                For Each r In refs
+                    Dim c As XPBaseCollection = Nothing
+                    Dim owner = TryCast(r.m.GetValue(p), PersistentBase)
+                    If owner IsNot r.Owner AndAlso r.Owner IsNot Nothing AndAlso r.Owner.fCollections.TryGetValue(r.m.GetAssociatedMember().Name, c) Then c.BaseRemove(p)
+                    If owner IsNot Nothing AndAlso owner.fCollections.TryGetValue(r.m.GetAssociatedMember().Name, c) Then c.BaseAdd(p)
+                Next
                 Parent.MarkChanged(p)
+                p.RaiseChanged(New ObjectChangeEventArgs(Parent, p, ObjectChangeReason.Reset, Nothing, Nothing, Nothing))
             Next
             For Each n In saved
                 For Each m In n.ClassInfo.Members
