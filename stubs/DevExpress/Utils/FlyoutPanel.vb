@@ -88,6 +88,7 @@ Namespace DevExpress.Utils
                 Case Else : p = New Point(ownerRect.Left + (ownerRect.Width - Width) \ 2, ownerRect.Bottom - Height)
             End Select
             Location = New Point(Math.Max(0, p.X), Math.Max(0, p.Y))
+            If Not Visible Then AddHandler host.Layout, AddressOf StayOnTop
             Visible = True
             BringToFront()
             RaiseEvent Shown(Me, New FlyoutPanelEventArgs)
@@ -103,11 +104,17 @@ Namespace DevExpress.Utils
             RaiseEvent Hiding(Me, e)
             If e.Cancel Then Return
             Visible = False
+            RemoveHandler Parent.Layout, AddressOf StayOnTop
             If fHomeParent IsNot Nothing AndAlso Parent IsNot fHomeParent Then
                 Parent = fHomeParent
                 Bounds = fHomeBounds
             End If
             RaiseEvent Hidden(Me, EventArgs.Empty)
+        End Sub
+
+        ''' <summary>A shown panel stays above its host's other controls (a control brought to the front raises the host's Layout).</summary>
+        Private Sub StayOnTop(sender As Object, e As LayoutEventArgs)
+            If CType(sender, Control).Controls.GetChildIndex(Me, False) > 0 Then BringToFront()
         End Sub
 
         Private Sub BuildButtonBar()

@@ -1857,7 +1857,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     End If
                 Next
                 fDividerRows.Clear()
-                For Each kv In fExpandedMasters
+                For Each kv In fExpandedMasters.OrderBy(Function(m) DisplayIndexOf(FindRow(m.Key))) ' top row first: a taller row above moves the rows below it
                     Dim host = kv.Value.HostControl
                     Dim di = DisplayIndexOf(FindRow(kv.Key))
                     Dim tabs As Control = Nothing
