@@ -12,6 +12,7 @@ Namespace Data.Objects
     <NonPersistent>
     Public MustInherit Class BaseObject
         Inherits XPCustomObject
+        Implements DevExpress.XtraEditors.DXErrorProvider.IDXDataErrorInfo
 
         Public Event Saved(obj As BaseObject)
         Public Event ModifiedStateChanged()
@@ -103,6 +104,17 @@ Namespace Data.Objects
             Dim e = Errors
             If e.Count = 0 Then Return
             info.ErrorText = String.Join(Environment.NewLine, e)
+        End Sub
+
+        Private Sub GetObjectError(info As DevExpress.XtraEditors.DXErrorProvider.ErrorInfo) Implements DevExpress.XtraEditors.DXErrorProvider.IDXDataErrorInfo.GetError
+            GetError(info)
+        End Sub
+
+        ''' <summary>The broken rules whose message names the property in words (TradingName: "trading name").</summary>
+        Private Sub GetPropertyError(propertyName As String, info As DevExpress.XtraEditors.DXErrorProvider.ErrorInfo) Implements DevExpress.XtraEditors.DXErrorProvider.IDXDataErrorInfo.GetPropertyError
+            Dim words = "\b" & Text.RegularExpressions.Regex.Replace(propertyName, "(?<=[a-z0-9])(?=[A-Z])", " ") & "\b"
+            Dim e = Errors.Where(Function(m) Text.RegularExpressions.Regex.IsMatch(m, words, Text.RegularExpressions.RegexOptions.IgnoreCase)).ToList
+            If e.Count > 0 Then info.ErrorText = String.Join(Environment.NewLine, e)
         End Sub
 #End Region
 

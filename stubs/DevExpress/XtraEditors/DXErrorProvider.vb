@@ -116,10 +116,14 @@ Namespace DevExpress.XtraEditors.DXErrorProvider
 
         Public Sub SetError(control As Control, errorText As String, errorType As ErrorType)
             If control Is Nothing Then Return
+            ' Mono adds an icon window to the control's parent on its first SetError, which a
+            ' TableLayoutPanel lays out as a cell; a control without an error gets none.
             If String.IsNullOrEmpty(errorText) Then
-                fErrors.Remove(control)
+                If Not fErrors.Remove(control) Then Return
             Else
                 fErrors(control) = New ErrorInfo(errorText, errorType)
+                ' Left of the control, beside its label: a layout fills editors to its right edge, which clips an icon there.
+                fProvider.SetIconAlignment(control, ErrorIconAlignment.MiddleLeft)
             End If
             fProvider.SetError(control, If(errorText, String.Empty))
         End Sub
