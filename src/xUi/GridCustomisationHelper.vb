@@ -1107,9 +1107,9 @@ Public Class GridCustomisationHelper
         Set(value As UICustomisation)
             fCurrentUICustomisation = value
             ' Saved data must contain the type name of the current customisation info class. With
-            ' a Nothing value the comparison yields Nothing rather than False, so no message is
+            ' a Nothing value the comparison yields True rather than False, so no message is
             ' shown.
-            If fCurrentUICustomisation?.Data.Contains(GetGridViewCustomisationInfo.GetType.Name) = False Then
+            If If(fCurrentUICustomisation?.Data?.Contains(GetGridViewCustomisationInfo.GetType.Name), fCurrentUICustomisation Is Nothing) = False Then
                 XtraMessageBox.Show("This view is no longer compatible with this version of BMS, please recreate it", "Incorrect BMS Version")
                 fCurrentUICustomisation = Nothing
             End If
