@@ -635,6 +635,7 @@ Public Class BaseMonitor
 
     Private Sub GridCustomisation_ViewChanged(ByVal sender As Object, ByVal e As EventArgs)
         SetMonitorViewInfo(CType(sender, GridViewCustomisationInfo))
+        IsDefaultViewLoaded = True
         ' After the over-10,000 stop only Refresh lists all records.
         If Not HasLoadedData AndAlso NoRecordsReturnedText.EndsWith("to list all records.") Then Exit Sub
         LoadData()

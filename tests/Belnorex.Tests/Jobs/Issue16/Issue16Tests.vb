@@ -77,8 +77,6 @@ Public Class Issue16Tests
             Task.Run(Async Function()
                          Dim m = UICustomisationManager.Current
                          Const key = "frmSaleMonitorgrdvMain"
-                         m.Session.GetObjectByKey(Of UICustomisation)(129).StartupDefault = True
-                         Await m.CommitChangesAsync()
                          Assert.Equal(129, (Await m.GetDefaultAnyAsync(key)).ID)
                          Assert.Null(Await m.GetDefaultGlobalAsync(key))
                          Dim mine = Await m.CreateAsync(key, "")
