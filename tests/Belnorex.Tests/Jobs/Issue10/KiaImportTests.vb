@@ -25,16 +25,17 @@ Public Class KiaImportTests
             RunSta(Sub()
                        Using f As New frmKIAImport()
                            f.Show()
+                           Dim grid = FindControl(Of DevExpress.XtraGrid.GridControl)(f, "gcMain")
                            FindControl(Of DevExpress.XtraEditors.ButtonEdit)(f, "txtKIA").EditValue = accdb
                            Dim start = FindControl(Of DevExpress.XtraEditors.SimpleButton)(f, "btnStart")
                            start.PerformClick()
+                           ' As the form does: the import has ended when Start is enabled again and the main log says so.
                            Dim until = Date.Now.AddSeconds(30)
-                           Do Until start.Enabled OrElse Date.Now > until
+                           Do Until start.Enabled AndAlso CType(grid.DataSource, IEnumerable(Of ImportLog)).Count = 3 AndAlso CType(grid.DataSource, IEnumerable(Of ImportLog)).First.Messages.Any(Function(m) m.Contains("Finished") OrElse m.Contains("Cancelled")) OrElse Date.Now > until
                                Application.DoEvents()
                                Threading.Thread.Sleep(20)
                            Loop
-                           Application.DoEvents()
-                           logs = CType(FindControl(Of DevExpress.XtraGrid.GridControl)(f, "gcMain").DataSource, IEnumerable(Of ImportLog)).ToList()
+                           logs = CType(grid.DataSource, IEnumerable(Of ImportLog)).ToList()
                            f.Close()
                        End Using
                    End Sub)
