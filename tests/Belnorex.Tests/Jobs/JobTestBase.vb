@@ -71,6 +71,23 @@ Public MustInherit Class JobTestBase
         Application.DoEvents()
     End Sub
 
+    ''' <summary>The sale's vendor service grid, its Services page shown as a user opens it.</summary>
+    Protected Shared Function ShowServices(f As BaseDetailForm) As BelnorexGridVendorService
+        ShowPage(f, "Services")
+        Return FindControl(Of BelnorexGridVendorService)(f, "BelnorexGridVendorService")
+    End Function
+
+    ''' <summary>Clicks the services grid's add button and returns the panel it opens.</summary>
+    Protected Shared Function OpenAddPanel(Of T As Control)(grid As BelnorexGridVendorService, button As String) As T
+        Member(Of DevExpress.XtraBars.BarItem)(grid, button).PerformClick()
+        Return Descendants(Of T).Single
+    End Function
+
+    ''' <summary>The rows the lookup lists, -1 while it has no list.</summary>
+    Protected Shared Function Rows(edit As DevExpress.XtraEditors.LookUpEditBase) As Integer
+        Return If(TryCast(edit.Properties.DataSource, IList)?.Count, -1)
+    End Function
+
     Protected Sub CloseAll()
         UiRunner.CloseAll(Handler)
     End Sub

@@ -29,13 +29,14 @@ Public Class KiaImportTests
                            FindControl(Of DevExpress.XtraEditors.ButtonEdit)(f, "txtKIA").EditValue = accdb
                            Dim start = FindControl(Of DevExpress.XtraEditors.SimpleButton)(f, "btnStart")
                            start.PerformClick()
+                           Dim posted = CType(grid.DataSource, IEnumerable(Of ImportLog))
                            ' As the form does: the import has ended when Start is enabled again and the main log says so.
                            Dim until = Date.Now.AddSeconds(30)
-                           Do Until start.Enabled AndAlso CType(grid.DataSource, IEnumerable(Of ImportLog)).Count = 3 AndAlso CType(grid.DataSource, IEnumerable(Of ImportLog)).First.Messages.Any(Function(m) m.Contains("Finished") OrElse m.Contains("Cancelled")) OrElse Date.Now > until
+                           Do Until start.Enabled AndAlso posted.Count = 3 AndAlso posted.First.Messages.Any(Function(m) m.Contains("Finished") OrElse m.Contains("Cancelled")) OrElse Date.Now > until
                                Application.DoEvents()
                                Threading.Thread.Sleep(20)
                            Loop
-                           logs = CType(grid.DataSource, IEnumerable(Of ImportLog)).ToList()
+                           logs = posted.ToList()
                            f.Close()
                        End Using
                    End Sub)

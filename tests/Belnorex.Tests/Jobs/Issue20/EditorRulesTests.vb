@@ -55,8 +55,7 @@ Namespace Jobs.Issue20
         Public Sub J31_J33_TextThatDoesNotParseKeepsTheValueAndTheGridCellStaysInEdit()
             RunUi(Sub()
                        Dim f = OpenDetail(Of Sale)(73)
-                       ShowPage(f, "Services")
-                       Dim services = FindControl(Of BelnorexGridVendorService)(f, "BelnorexGridVendorService")
+                       Dim services = ShowServices(f)
                        Dim vs = services.VendorServiceCollection.Single
                        Dim typed As New List(Of Decimal), failure As Exception = Nothing
                        Dim timer As New Windows.Forms.Timer With {.Interval = 50, .Enabled = True}

@@ -6,19 +6,12 @@ Imports DevExpress.XtraEditors
 Public Class MobilityAddTests
     Inherits JobTestBase
 
-    ''' <summary>The rows the lookup lists, -1 while it has no list.</summary>
-    Private Shared Function Rows(edit As LookUpEditBase) As Integer
-        Return If(TryCast(edit.Properties.DataSource, IList)?.Count, -1)
-    End Function
-
     <Fact>
     Public Sub J26_AMobileServiceIsAddedWithAPlanOfTheChosenFamilyAndADevice()
         RunSta(Sub()
                    Dim f = OpenDetail(Of Sale)(73)
-                   ShowPage(f, "Services")
-                   Dim grid = FindControl(Of BelnorexGridVendorService)(f, "BelnorexGridVendorService")
-                   Member(Of DevExpress.XtraBars.BarItem)(grid, "BarButtonItem8").PerformClick()
-                   Dim panel = Application.OpenForms.OfType(Of BaseForm).SelectMany(Function(x) x.Controls.OfType(Of BelnorexGridVendorServiceAddMobility)).Single()
+                   Dim grid = ShowServices(f)
+                   Dim panel = OpenAddPanel(Of BelnorexGridVendorServiceAddMobility)(grid, "BarButtonItem8")
                    Dim family = Member(Of LookUpEdit)(panel, "luPlanFamily")
                    Dim plan = Member(Of SearchLookUpEdit)(panel, "sluPlan")
                    Dim device = Member(Of SearchLookUpEdit)(panel, "sluDevice")

@@ -11,8 +11,7 @@ Public Class SeedValueTests
     Public Sub TheSplitShowsAsAWholeDealAndTheDirectPanelListsTheDirectFamilysProducts()
         RunSta(Sub()
                    Dim f = OpenDetail(Of Sale)(73)
-                   ShowPage(f, "Services")
-                   Dim grid = FindControl(Of BelnorexGridVendorService)(f, "BelnorexGridVendorService")
+                   Dim grid = ShowServices(f)
                    Dim vs = grid.VendorServiceCollection.Single
                    Dim percent As String = Nothing
                    Dim timer As New Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
@@ -26,8 +25,7 @@ Public Class SeedValueTests
                    Invoke(grid, "ShowSaleCommissionForm", vs, vs.Product, SaleCommissionType.Standard)
                    Assert.StartsWith("100.0", percent)
 
-                   Member(Of DevExpress.XtraBars.BarItem)(grid, "btnAddDirect").PerformClick()
-                   Dim panel = Descendants(Of BelnorexGridVendorServiceAddGeneric).Single
+                   Dim panel = OpenAddPanel(Of BelnorexGridVendorServiceAddGeneric)(grid, "btnAddDirect")
                    WaitFor(Function() Member(panel, "viewFamilies") IsNot Nothing)
                    Dim family = Member(Of XPView)(panel, "viewFamilies").Cast(Of ViewRecord).Single
                    Member(Of BaseEdit)(panel, "luFamily").EditValue = family("ID")

@@ -6,18 +6,12 @@ Imports DevExpress.XtraEditors
 Public Class CommissionTests
     Inherits JobTestBase
 
-    Private Shared Function Rows(edit As LookUpEditBase) As Integer
-        Return If(TryCast(edit.Properties.DataSource, IList)?.Count, -1)
-    End Function
-
     <Fact>
     Public Sub J26_AFixedServiceSavedThroughItsPanelHasOneCommissionAndOneDealerShare()
         RunSta(Sub()
                    Dim f = OpenDetail(Of Sale)(73)
-                   ShowPage(f, "Services")
-                   Dim grid = FindControl(Of BelnorexGridVendorService)(f, "BelnorexGridVendorService")
-                   Member(Of DevExpress.XtraBars.BarItem)(grid, "BarButtonItem6").PerformClick()
-                   Dim panel = Application.OpenForms.OfType(Of BaseForm).SelectMany(Function(x) x.Controls.OfType(Of BelnorexGridVendorServiceAddGeneric)).Single()
+                   Dim grid = ShowServices(f)
+                   Dim panel = OpenAddPanel(Of BelnorexGridVendorServiceAddGeneric)(grid, "BarButtonItem6")
                    Dim family = Member(Of LookUpEdit)(panel, "luFamily")
                    Dim product = Member(Of SearchLookUpEdit)(panel, "sluProduct")
                    WaitFor(Function() Rows(family) = 1)
@@ -38,8 +32,7 @@ Public Class CommissionTests
     Public Sub J25_AServiceAddedAsAnyProductGetsItsDealerShare()
         RunSta(Sub()
                    Dim f = OpenDetail(Of Sale)(73)
-                   ShowPage(f, "Services")
-                   Dim grid = FindControl(Of BelnorexGridVendorService)(f, "BelnorexGridVendorService")
+                   Dim grid = ShowServices(f)
                    grid.gridProduct_AddProduct(grid, New AddProductEventArgs(79, 1))
                    Dim added = grid.VendorServiceCollection.Single(Function(v) v.ID <> 84)
                    Assert.Single(Assert.Single(added.Commissions).SaleCommissions)

@@ -13,10 +13,7 @@ Namespace Jobs.Issue25
         Public Sub J26_PickingAFixedProductShowsItsServiceNumberAndOrderRef()
             RunUi(Sub()
                       Dim f = OpenDetail(Of Sale)(73)
-                      ShowPage(f, "Services")
-                      Dim grid = FindControl(Of BelnorexGridVendorService)(f, "BelnorexGridVendorService")
-                      Member(Of DevExpress.XtraBars.BarItem)(grid, "BarButtonItem6").PerformClick()
-                      Dim panel = Descendants(Of BelnorexGridVendorServiceAddGeneric).Single
+                      Dim panel = OpenAddPanel(Of BelnorexGridVendorServiceAddGeneric)(ShowServices(f), "BarButtonItem6")
                       Member(Of BaseEdit)(panel, "sluProduct").EditValue = 79
                       For Each item In {"lciServiceNumber", "lciOrderReference"}
                           Assert.Equal(Utils.LayoutVisibility.Always, Member(Of LayoutControlItem)(panel, item).Visibility)

@@ -13,8 +13,7 @@ Namespace Jobs.Issue25
         Public Sub J11_TheSiteFlyoutStaysOnTopThroughTheStatusTick()
             RunUi(Sub()
                       Dim f = OpenDetail(Of Sale)(73)
-                      ShowPage(f, "Services")
-                      Dim view = Member(Of GridView)(FindControl(Of BelnorexGridVendorService)(f, "BelnorexGridVendorService"), "gvServiceBand")
+                      Dim view = Member(Of GridView)(ShowServices(f), "gvServiceBand")
                       view.FocusedRowHandle = 0
                       view.FocusedColumn = view.Columns.ColumnByName("colBandSite")
                       view.ShowEditor()
