@@ -406,6 +406,8 @@ Partial Public Class BelnorexGridVendorServiceAddGeneric
 		Me.sluProduct.Bind(Me.CurrentService, VendorService.Fields.Product, BindType.Key, Nothing)
 		Me.txtQuantity.Bind(Me.CurrentService, VendorService.Fields.Quantity, BindType.Normal, Nothing)
 		txtServiceNumber.Bind(CurrentService, VendorService.Fields.ServiceNumber, BindType.Normal, Nothing)
+		txtOrderRef.Bind(CurrentService, VendorService.Fields.ReferenceNumber, BindType.Normal, Nothing)
+		chkSubmitted.Bind(CurrentService, VendorService.Fields.IsSubmitted, BindType.Normal, Nothing)
 
 		Me.optOrderType.Bind(Me.CurrentService, VendorService.Fields.ContractType, BindType.Normal, Nothing)
 

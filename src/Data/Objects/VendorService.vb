@@ -520,7 +520,6 @@ Namespace Data.Objects
         Protected Overrides Sub Validate(errors As List(Of String))
             If Product Is Nothing Then errors.Add("Product is required")
             If Quantity <= 0 Then errors.Add("Quantity must be more than 0")
-            If IsSubmitted AndAlso String.IsNullOrWhiteSpace(OrderNumber) Then errors.Add("A submitted service needs an order number")
         End Sub
 
         Public Overrides ReadOnly Property ReadOnlyReason As List(Of String)
