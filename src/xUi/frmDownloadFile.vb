@@ -108,6 +108,8 @@ Public Class frmDownloadFile
     End Sub
 
     Private Function CopyProgress(ByVal TotalFileSize As Long, ByVal TotalBytesTransferred As Long, ByVal StreamSize As Long, ByVal StreamBytesTransferred As Long, ByVal dwStreamNumber As Integer, ByVal dwCallbackReason As Integer, ByVal hSourceFile As Integer, ByVal hDestinationFile As Integer, ByVal lpData As Integer) As Integer
+        ' 1 is PROGRESS_CANCEL, returned while Cancel's flag is set and before the closed form is touched.
+        If pbCancel = 1 Then Return 1
         UpdateProgress(TotalBytesTransferred, TotalFileSize)
         ' 0 is PROGRESS_CONTINUE.
         Return 0

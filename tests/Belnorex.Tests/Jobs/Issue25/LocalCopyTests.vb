@@ -24,6 +24,31 @@ Namespace Jobs.Issue25
             Assert.Equal(data, File.ReadAllBytes(source))
         End Sub
 
+        <Fact>
+        Public Sub CancelStopsTheCopyAndItsPartialFileIsRemoved()
+            Dim source = Path.Combine(Folder, "large.bin"), copy = Path.Combine(Folder, "copy.bin")
+            Using s = File.Create(source)
+                s.SetLength(1L << 30)
+            End Using
+            RunSta(Sub()
+                       Using dlg As New frmDownloadFile(source, copy)
+                           Dim timer As New Timer With {.Interval = 20}
+                           AddHandler timer.Tick, Sub()
+                                                      If CInt(Member(Of DevExpress.XtraEditors.ProgressBarControl)(dlg, "ProgressBarControl1").EditValue) = 0 Then Return
+                                                      timer.Dispose()
+                                                      Member(Of DevExpress.XtraEditors.SimpleButton)(dlg, "btnCancel").PerformClick()
+                                                  End Sub
+                           timer.Start()
+                           Assert.Equal(DialogResult.Cancel, dlg.ShowDialog())
+                       End Using
+                   End Sub)
+            Dim until = Date.Now.AddSeconds(10)
+            Do While File.Exists(copy) AndAlso Date.Now < until
+                Threading.Thread.Sleep(50)
+            Loop
+            Assert.False(File.Exists(copy))
+        End Sub
+
     End Class
 
 End Namespace
