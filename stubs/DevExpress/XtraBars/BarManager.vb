@@ -483,6 +483,17 @@ Namespace DevExpress.XtraBars
             FitHeight()
         End Sub
 
+        ''' <summary>
+        ''' After Escape Mono keeps a bar's strip as its keyboard-active strip (Application.KeyboardCapture), and its
+        ''' message loop hands the next key to that strip's handle even once it is disposed: a dock's strips let it go first.
+        ''' </summary>
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            For Each s In Controls.OfType(Of ToolStrip)()
+                GetType(ToolStrip).GetProperty("KeyboardActive", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)?.SetValue(s, False)
+            Next
+            MyBase.Dispose(disposing)
+        End Sub
+
         ''' <summary>Puts the bars in DockRow order (the first row nearest the form edge for top docks).</summary>
         Friend Sub OrderStrips()
             Dim strips = Controls.OfType(Of ToolStrip)().Where(Function(s) TypeOf s.Tag Is Bar).ToList()
