@@ -41,12 +41,8 @@ Namespace Jobs.Issue25
                            timer.Start()
                            Assert.Equal(DialogResult.Cancel, dlg.ShowDialog())
                        End Using
+                       WaitFor(Function() Not File.Exists(copy))
                    End Sub)
-            Dim until = Date.Now.AddSeconds(10)
-            Do While File.Exists(copy) AndAlso Date.Now < until
-                Threading.Thread.Sleep(50)
-            Loop
-            Assert.False(File.Exists(copy))
         End Sub
 
     End Class
