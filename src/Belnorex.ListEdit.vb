@@ -96,9 +96,9 @@ Public Class BelnorexListEdit
 
 
     Private Sub UpdateButtons()
-        btnAddAll.Enabled = lstBase.SelectedItems.Count > 0
+        btnAddAll.Enabled = lstBase.Items.Count > 0
         btnAddOne.Enabled = lstBase.SelectedItems.Count > 0
-        btnRemoveAll.Enabled = lstSelected.SelectedItems.Count > 0
+        btnRemoveAll.Enabled = lstSelected.Items.Count > 0
         btnRemoveOne.Enabled = lstSelected.SelectedItems.Count > 0
     End Sub
 
