@@ -260,6 +260,7 @@ Public Class BelnorexAddress
         If CommunicationModule.CurrentBmsClient Is Nothing Then
             btnMap.Enabled = False
         Else
+            btnMap.Enabled = True
             ' Trim hides the map button when the address is made only of whitespace.
             btnMap.Visible = Not String.IsNullOrEmpty(ToAddress) AndAlso ToAddress.Trim <> String.Empty
         End If
