@@ -287,7 +287,7 @@ Public Class BelnorexClientSelect
             colTileOfficeFax.Bind(.MainFax, BindType.Normal)
             colTileOfficePhone.Bind(.MainPhone, BindType.Normal)
             colTilePostalAddress.Bind(.PostalAddress, BindType.Normal)
-            colTileSector.Bind(.Sector, BindType.Normal)
+            colTileSector.Bind(.Sector.Title, BindType.Normal)
             colTileSuburb.Bind(.Suburb, BindType.Normal)
             colTileTradingName.Bind(.TradingName, BindType.Normal)
             colTileVendor.Bind(.VendorLegacy, BindType.Normal)
