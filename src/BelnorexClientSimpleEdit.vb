@@ -335,6 +335,7 @@ Public Class BelnorexClientSimpleEdit
             If fpClosed Then
                 ' Both controls were created here, so they are disposed here. Disposing pnlClient
                 ' also disposes the FlyoutPanelControl it contains.
+                editClient.Client = Nothing
                 editClient.Dispose()
                 editClient = Nothing
                 pnlClient.Dispose()
