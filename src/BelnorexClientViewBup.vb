@@ -128,7 +128,7 @@ Public Class BelnorexClientViewBup
             Me.lblOpen.Visible = True
             ' "change client" shows only when expanded. OnReadOnlyChanged also hides it when
             ' read-only.
-            Me.lblChange.Visible = Not Me.Collapsed
+            Me.lblChange.Visible = Not Me.IsReadOnly And Not Me.Collapsed
         Finally
             Me.ResumeLayout()
             Me.tblDetails.ResumeLayout()
