@@ -71,8 +71,8 @@ Public Class BelnorexDockPanelAutoHide : Inherits Component
             ' applied as one layout pass.
             .DockManager.BeginUpdate()
             .SuspendLayout()
-            ' Always docks left. DockWhenClosed is not read here.
-            .Dock = DockingStyle.Left
+            ' Docks to the style recorded in DockWhenClosed.
+            .Dock = DockWhenClosed
             .Visibility = DockVisibility.AutoHide
             .HideImmediately()
             .ResumeLayout()
