@@ -52,7 +52,11 @@ Public Class BelnorexFieldItem
         If fRootSession Is Nothing Then Throw New InvalidOperationException("No Session can be created, nothing registered for Data.DataModule.CreateSession()")
         ' Session resolves to the session just created, because a root item has no parent.
         Dim xPClassInfo = Session.This.GetClassInfo(dataType)
-        If xPClassInfo Is Nothing Then Throw New InvalidOperationException($"Invalid datatype provided, cannot obtain XPClassInfo for {dataType.FullName}")
+        If xPClassInfo Is Nothing Then
+            fRootSession.Dispose()
+            fRootSession = Nothing
+            Throw New InvalidOperationException($"Invalid datatype provided, cannot obtain XPClassInfo for {dataType.FullName}")
+        End If
         fClassInfo = xPClassInfo
     End Sub
 
