@@ -69,6 +69,7 @@ Public Class BelnorexFilterControl
 
         Set(ByVal value As Type)
             fDataType = value
+            fClassInfo = Nothing
 
             If value IsNot Nothing Then
                 SourceControl = New XPCollection(Session.This, value, False)
@@ -126,7 +127,7 @@ Public Class BelnorexFilterControlViewInfo
     Protected Function GetMemberInfo(cinfo As XPClassInfo, column As FilterColumn) As XPMemberInfo
         cinfo = GetClassInfo(cinfo, column)
         ' Only the first member of the parsed path is used. An empty path yields Nothing.
-        Dim xPMemberInfos = DevExpress.Xpo.Metadata.Helpers.MemberInfoCollection.ParsePath(cinfo, column.FullName)
+        Dim xPMemberInfos = DevExpress.Xpo.Metadata.Helpers.MemberInfoCollection.ParsePath(cinfo, column.FullName.Substring(column.FullName.LastIndexOf("."c) + 1))
         GetMemberInfo = If(xPMemberInfos.Count > 0, xPMemberInfos(0), Nothing)
     End Function
 
