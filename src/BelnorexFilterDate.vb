@@ -90,6 +90,8 @@ Public Class BelnorexFilterDate
             ElseIf CStr(Me.cboDateFilter.EditValue) = FilterDateType.Custom Then
                 startDate = CDate(Me.dteStartDate.EditValue)
                 endDate = CDate(Me.dteEndDate.EditValue)
+                ' The end runs to 23:59:59 so the whole of the chosen end day is inside the between.
+                If Not endDate = Nothing Then endDate = endDate.Date.AddDays(1).AddSeconds(-1)
             ElseIf CStr(Me.cboDateFilter.EditValue) = FilterDateType.Aged Then
                 ' The start keeps the current time of day, and the end is midnight at the start of
                 ' tomorrow. An age of 30 means from this moment 30 days ago up to the end of
