@@ -23,7 +23,7 @@ Partial Public Class BelnorexFilterDetail
         For Each crit In Criterias
             If crit.FilterType.ContainsField Is Nothing = False Then
 
-                If crit.FilterType.FilterField.PropertyName = True Then
+                If String.IsNullOrEmpty(crit.FilterType.FilterField.PropertyName) = False Then
                     ' The comparison is applied to items of the ContainsField collection, not to
                     ' the parent object.
                     oCriteriaOperator = oCriteriaOperator.AddWith(New ContainsOperator(crit.FilterType.ContainsField, New BinaryOperator(crit.FilterType.FilterField, New OperandValue(crit.Value), crit.Operator)), GroupOperatorType.And)
