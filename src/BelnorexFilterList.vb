@@ -74,9 +74,11 @@ Public Class BelnorexFilterList
                 ' and OnFilterReady is not raised.
                 If result.Exception IsNot Nothing Then
 
-                    XtraMessageBox.Show(String.Format("Error occurred while trying to load Filter List of {0}, error: {1}",
+                    context.Send(Sub(obj)
+                                     XtraMessageBox.Show(Me, String.Format("Error occurred while trying to load Filter List of {0}, error: {1}",
                                                         dataType.Name,
                                                         result.Exception.ToSummaryMessage))
+                                 End Sub, Nothing)
                     BmsErrorReport.Report(result.Exception, "Unexpected Error Occurred")
 
 
