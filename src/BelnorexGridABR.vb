@@ -57,7 +57,7 @@ Public Class BelnorexGridABR
             ElseIf e.Column.Name Is colExtGSTRegistered.Name Then
                 If entity.goodsAndServicesTax IsNot Nothing AndAlso entity.goodsAndServicesTax(0).effectiveTo = CDate(Nothing) Then
                     e.Value = "Registered - effective from " & entity.goodsAndServicesTax(0).effectiveFrom.ToString("dd-MMM-yy")
-                ElseIf entity.goodsAndServicesTax IsNot Nothing AndAlso entity.goodsAndServicesTax(0).effectiveFrom = CDate(Nothing) Then
+                ElseIf entity.goodsAndServicesTax IsNot Nothing AndAlso entity.goodsAndServicesTax(0).effectiveFrom <> CDate(Nothing) Then
                     e.Value = "Unregistered - was effective from " & entity.goodsAndServicesTax(0).effectiveFrom.ToString("dd-MMM-yy") & " to " & entity.goodsAndServicesTax(0).effectiveTo.ToString("dd-MMM-yy")
                 Else
                     e.Value = "Unregistered"
