@@ -26,10 +26,12 @@ Public Class BelnorexGridAttachment
         Return _detailItem
     End Get
     Set(value As BaseObject)
+        If _detailItem IsNot Nothing Then RemoveHandler _detailItem.Saved, AddressOf ItemSaved
         _detailItem = value
         ' Setting Nothing clears the item but leaves Session, the collection and the visible
         ' panels as they were.
         If DetailItem Is Nothing Then Exit Property
+        fAttachmentCollection = Nothing
         ' The collection is loaded in the record's own session so its uncommitted changes are
         ' visible.
         Session = DetailItem.ISession
@@ -125,15 +127,18 @@ End Property
         Dim h = ParentForm
         If h.Owner IsNot Nothing Then h = h.Owner
         If h.MdiParent IsNot Nothing Then h = h.MdiParent
-        Dim dlg = New frmUploadAttachment(FileServer, AttachmentCollection, LinkType, LinkID, dataStream, filename, ParentForm) With {.StartPosition = FormStartPosition.CenterParent}
-        dlg.ShowDialog(ParentForm)
+        Using dlg = New frmUploadAttachment(FileServer, AttachmentCollection, LinkType, LinkID, dataStream, filename, ParentForm) With {.StartPosition = FormStartPosition.CenterParent}
+            dlg.ShowDialog(ParentForm)
+        End Using
 
     End Sub
 
     Private Sub DragDropProcess_ErrorOccurred(sender As Object, ex As Exception) Handles DragDropProcess.ErrorOccurred
-        ' Only this IOException message gets a dialog. Other drag-drop errors show nothing here.
+        ' This IOException message gets a detailed dialog. Other drag-drop errors show their message.
         If TypeOf ex Is IOException AndAlso ex.Message.ToLower.StartsWith("the process cannot access the file") Then
             XtraMessageBox.Show(String.Format("BMS cannot access the file to upload it, this is typically caused by;{0}{1}    The file is already in the process of being uploaded in another record{2}    The file is open in another application such as Office, Acrobat etc.{3}    You don't have permission to read the file{4}{5}Please try again after you have checked for the above mentioned possible reasons", Environment.NewLine, Environment.NewLine, Environment.NewLine, Environment.NewLine, Environment.NewLine, Environment.NewLine), "Cannot access file", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        Else
+            XtraMessageBox.Show(ex.Message)
         End If
     End Sub
 
@@ -184,12 +189,12 @@ End Property
         If (menuItem Is Nothing) OrElse (menuItem.Tag Is Nothing) = True Or IsNumeric(menuItem.Tag) = False Then Exit Sub
         If DevExpress.XtraEditors.XtraMessageBox.Show("Are you sure you wish to delete?", "Delete Item", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
             Dim AttachmentToBeDeleted = TryCast(Me.gvAttachment.GetRow(CType(menuItem.Tag, Integer)), Attachment)
-            ' The local and server copies are removed only when the local file exists. The
-            ' attachment record is deleted either way.
+            ' The local copy is removed only when it exists. The server copy and the
+            ' attachment record are deleted either way.
             If File.Exists(AttachmentToBeDeleted.ToFileInfo.GetLocalFilePath) Then
                 File.Delete(AttachmentToBeDeleted.ToFileInfo.GetLocalFilePath)
-                If FileServer IsNot Nothing Then FileServer.DeleteFile(AttachmentToBeDeleted.ToFileInfo.GetRelativePath, 0)
             End If
+            If FileServer IsNot Nothing Then FileServer.DeleteFile(AttachmentToBeDeleted.ToFileInfo.GetRelativePath, 0)
             AttachmentToBeDeleted.Delete(True)
         End If
     End Sub
@@ -202,8 +207,8 @@ End Property
 
 
     Private Sub SetDatasource()
-        ' Loading waits until the panel is visible and has a record, and happens only once. Later
-        ' loads go through Reload.
+        ' Loading waits until the panel is visible and has a record, and happens once per record.
+        ' Later loads go through Reload.
         If fAttachmentCollection Is Nothing And Visible And DetailItem IsNot Nothing Then
             Reload()
         End If
@@ -255,7 +260,7 @@ End Property
     Dim Session As IBelnorexSession '<-- The session the collection was loaded in
     Public Sub Reload()
         If Session Is Nothing Then Exit Sub
-        ' The collection is built only once. Later calls, Refresh included, just reapply display
+        ' The collection is built only once per record. Later calls just reapply display
         ' fields, the archive filter and the data source to the existing collection.
         If fAttachmentCollection Is Nothing Then
             'check to see if the collection has already been populated on the record into a property
@@ -293,6 +298,7 @@ End Property
 
 
     Private Sub RefreshButton_ItemClick(sender As System.Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles RefreshButton.ItemClick
+        fAttachmentCollection?.Reload()
         Reload()
     End Sub
 
