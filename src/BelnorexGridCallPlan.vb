@@ -329,7 +329,7 @@ Public Class BelnorexGridCallPlan
 
 
     Private Sub OpenCallplan(selectedCallplan As CallPlan)
-        Dim CurObj As BaseObject = CType(grdvCallplan.GetFocusedRow, CallPlan)
+        Dim CurObj As BaseObject = selectedCallplan
         DefaultFormHandler.Handler.OpenNestedDetailForm(CurObj, ParentForm)
     End Sub
 
@@ -387,7 +387,7 @@ Public Class BelnorexGridCallPlan
                     vrsSaleStatus = xSale.Status
                 End If
 
-                Dim rDialogResult As DialogResult = XtraMessageBox.Show($"Do you wish to create a dealer payment for {dAmount:c2} and set the sale to {vrsSaleStatus.Title} status", "Create Dealer Payment", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                Dim rDialogResult As DialogResult = XtraMessageBox.Show($"Do you wish to create a dealer payment for {dAmount:c2} and set the sale to {vrsSaleStatus?.Title} status", "Create Dealer Payment", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                 ' Cancel leaves the reconciliation open with its payments. No keeps the agreement
                 ' payments but creates no dealer payment.
                 If rDialogResult = DialogResult.Cancel Then
