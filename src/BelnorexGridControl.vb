@@ -66,6 +66,7 @@ Public Class BelnorexGridControl
         MyBase.RegisterAvailableViewsCore(collection)
 
         collection.Add(New BelnorexBandedGridViewRegistration)
+        collection.Add(New BelnorexGridViewRegistration)
     End Sub
 End Class
 
