@@ -272,12 +272,14 @@ Partial Public Class BelnorexGridMaterial
                 ' The ratio is the target sale price over the summed total cost of every line in
                 ' the collection. For example, a cost total of 200 and an entered price of 300
                 ' give 1.5, so a line with a unit cost of 10 gets a unit sell of 15.
-                Dim RetailMarkup As Decimal = CDec(Value) / TotalCostSelected
+                If TotalCostSelected <> 0 Then
+                    Dim RetailMarkup As Decimal = CDec(Value) / TotalCostSelected
 
 
-                For Each mat In Me.MaterialCollection
-                    mat.UnitSellPrice = (mat.UnitCostPrice * RetailMarkup)
-                Next
+                    For Each mat In Me.MaterialCollection
+                        mat.UnitSellPrice = (mat.UnitCostPrice * RetailMarkup)
+                    Next
+                End If
             End If
             'handles when errors so return invokes "click" of post function
             DirectCast(sender, DevExpress.XtraEditors.TextEdit).EditValue = String.Empty
@@ -349,8 +351,18 @@ Partial Public Class BelnorexGridMaterial
         End If
     End Sub
 
+    Private fVendorBoldFont As Font
+
     Private Sub grdvMaterial_RowCellStyle(sender As Object, e As RowCellStyleEventArgs) Handles grdvMaterial.RowCellStyle
-        If e.Column Is colVendor AndAlso e.CellValue IsNot Nothing Then e.Appearance.Font = New Font(e.Appearance.Font, FontStyle.Bold)
+        If e.Column Is colVendor AndAlso e.CellValue IsNot Nothing Then
+            If fVendorBoldFont Is Nothing Then fVendorBoldFont = New Font(e.Appearance.Font, FontStyle.Bold)
+            e.Appearance.Font = fVendorBoldFont
+        End If
+    End Sub
+
+    Private Sub BelnorexGridMaterial_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        If fVendorBoldFont IsNot Nothing Then fVendorBoldFont.Dispose()
+        fVendorBoldFont = Nothing
     End Sub
 
     Private Sub grdvMaterial_ShownEditor(sender As Object, e As EventArgs) Handles grdvMaterial.ShownEditor
@@ -397,15 +409,15 @@ Partial Public Class BelnorexGridMaterial
         If Object.ReferenceEquals(e.Column, colPurchaseOrder) Then
             ' Rows without a purchase order group after those with one. For example, comparing
             ' Nothing with 5 gives 1.
-            If e.RowObject1 Is Nothing And e.RowObject2 Is Nothing Then
+            If e.Value1 Is Nothing And e.Value2 Is Nothing Then
                 e.Result = 0
-            ElseIf e.RowObject1 Is Nothing And e.RowObject2 IsNot Nothing Then
+            ElseIf e.Value1 Is Nothing And e.Value2 IsNot Nothing Then
                 e.Result = 1
-            ElseIf e.RowObject1 IsNot Nothing And e.RowObject2 Is Nothing Then
+            ElseIf e.Value1 IsNot Nothing And e.Value2 Is Nothing Then
                 e.Result = -1
             Else
                 ' Non-null values must implement IComparable.
-                e.Result = DirectCast(e.RowObject1, IComparable).CompareTo(e.RowObject2)
+                e.Result = DirectCast(e.Value1, IComparable).CompareTo(e.Value2)
             End If
             e.Handled = True
         End If
