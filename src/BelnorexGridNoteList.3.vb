@@ -112,6 +112,10 @@ Partial Public Class BelnorexGridNoteList
 
         gvNote.RefreshData()
 
+        For Each gv As GridView In gcNote.Views
+            gv.RefreshData()
+        Next
+
     End Sub
 
     Private Sub btnShowNotifications_CheckedChanged(sender As Object, e As ItemClickEventArgs) Handles btnShowNotifications.CheckedChanged
@@ -215,7 +219,7 @@ Partial Public Class BelnorexGridNoteList
                     ' The separator goes below the preview text, not below the row's own bounds.
                     Dim y As Integer = ri.Bounds.Bottom + vi.CalcRowPreviewHeight(i)
                     If Not ((y > vi.ViewRects.Rows.Bottom) Or (y < vi.ViewRects.Rows.Top)) Then
-                        e.Cache.FillRectangle(New SolidBrush(backc), New Rectangle(ri.Bounds.X, y, vi.ViewRects.ColumnTotalWidth + vi.ViewRects.MinIndicatorWidth, 2))
+                        e.Cache.FillRectangle(e.Cache.GetSolidBrush(backc), New Rectangle(ri.Bounds.X, y, vi.ViewRects.ColumnTotalWidth + vi.ViewRects.MinIndicatorWidth, 2))
                     End If
                 Next
             End If
@@ -601,12 +605,18 @@ Partial Public Class BelnorexGridNoteList
 
         Dim view As GridView = CType(sender, GridView)
 
-        ' Only the state column of data rows is styled.
-        If view.IsDataRow(e.RowHandle) = False OrElse e.Column.FieldName = colState.FieldName = False Then Exit Sub
+        ' Only data rows are styled: reminder columns get the strikeout, the state column the colours.
+        If view.IsDataRow(e.RowHandle) = False Then Exit Sub
 
         Dim Note As Note = TryCast(view.GetRow(e.RowHandle), Note)
 
         If Note Is Nothing Then Exit Sub
+
+        If Note.ReminderDone AndAlso (e.Column Is colReminderNote Or e.Column Is colReminderDue Or e.Column Is colReminderFor) Then
+            e.Appearance.FontStyleDelta = e.Appearance.FontStyleDelta Or FontStyle.Strikeout
+        End If
+
+        If e.Column.FieldName = colState.FieldName = False Then Exit Sub
 
         If Note.InternalOnly Then
             e.Appearance.ForeColor = Color.FromArgb(255, 255, 255)
@@ -625,10 +635,6 @@ Partial Public Class BelnorexGridNoteList
         If Note.Category = Note.NoteCategoryEnum.NoteNotification Then
             e.Appearance.ForeColor = Color.Black
             e.Appearance.BackColor = Resources.Colors.[General].Lighter(30)
-        End If
-
-        If Note.ReminderDone AndAlso (e.Column Is colReminderNote Or e.Column Is colReminderDue Or e.Column Is colReminderFor) Then
-            e.Appearance.FontStyleDelta = e.Appearance.FontStyleDelta Or FontStyle.Strikeout
         End If
 
     End Sub
