@@ -19,9 +19,9 @@ Public Class BelnorexGridSaleMobileContract
 
     Public Sub OpenFocusedRow()
         Dim row As MobileContract
-        ' A pending contract wins over the focused row. It is only cleared once
-        ' SelectMobileContract runs against a bound grid.
-        If ContractToMakeVisible IsNot Nothing Then
+        ' A pending contract wins over the focused row while the grid is unbound. It is only
+        ' cleared once SelectMobileContract runs against a bound grid.
+        If ContractToMakeVisible IsNot Nothing AndAlso grdMobileContract.DataSource Is Nothing Then
             row = ContractToMakeVisible
         Else
             row = TryCast(grdvMobileContract.GetFocusedRow(), MobileContract)
@@ -61,6 +61,10 @@ Public Class BelnorexGridSaleMobileContract
 
     Protected Overrides Sub OnCollectionChanged()
         MyBase.OnCollectionChanged()
+
+        If ContractToMakeVisible IsNot Nothing AndAlso grdMobileContract.DataSource IsNot Nothing Then
+            SelectMobileContract(ContractToMakeVisible)
+        End If
 
 
     End Sub
