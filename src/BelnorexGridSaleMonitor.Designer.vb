@@ -84,7 +84,8 @@ Partial Class BelnorexGridSaleMonitor
         Me.colRepTotalContractGrossProfit = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.colRepTotalEquipmentGrossProfit = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.rbtneOpen = New DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit()
-        Me.BarManager1 = New DevExpress.XtraBars.BarManager()
+        Me.components = New System.ComponentModel.Container()
+        Me.BarManager1 = New DevExpress.XtraBars.BarManager(Me.components)
         Me.barMenu = New DevExpress.XtraBars.Bar()
         Me.BarButtonItem1 = New DevExpress.XtraBars.BarButtonItem()
         Me.btnLoad = New DevExpress.XtraBars.BarButtonItem()
@@ -976,7 +977,7 @@ Partial Class BelnorexGridSaleMonitor
         Me.colRepTotalEquipmentGrossProfit.Caption = "Rep Equipment GP"
         Me.colRepTotalEquipmentGrossProfit.DisplayFormat.FormatString = "c2"
         Me.colRepTotalEquipmentGrossProfit.DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
-        Me.colRepTotalEquipmentGrossProfit.FieldName = "Rep1ContractGrossProfit"
+        Me.colRepTotalEquipmentGrossProfit.FieldName = "Rep1EquipmentGrossProfit"
         Me.colRepTotalEquipmentGrossProfit.Name = "colRepTotalEquipmentGrossProfit"
         Me.colRepTotalEquipmentGrossProfit.OptionsColumn.AllowEdit = False
         Me.colRepTotalEquipmentGrossProfit.OptionsColumn.AllowFocus = False
