@@ -335,7 +335,7 @@ Public Class BelnorexGridSaleMonitor
     Private Sub grdvSale_RowCountChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdvSale.RowCountChanged
 
 
-        RaiseEvent RowCountChanged(CInt(colPrimarySale.SummaryText))
+        RaiseEvent RowCountChanged(RowCount)
 
         lblCount.Caption = colPrimarySale.SummaryText
 
