@@ -141,7 +141,7 @@ Partial Public Class BelnorexGridVendorService
         ' Starts at the first visible row. GetGridRowInfo returns Nothing once the index passes
         ' the rows that have been laid out, so the loop stops there and does not run to RowCount.
         For i As Integer = Me.gvServiceBand.TopRowIndex To Me.gvServiceBand.RowCount - 1
-            Dim row As GridRowInfo = viewInfo.GetGridRowInfo(i)
+            Dim row As GridRowInfo = viewInfo.GetGridRowInfo(Me.gvServiceBand.GetVisibleRowHandle(i))
             If row Is Nothing Then
                 Exit For
             End If
@@ -153,7 +153,7 @@ Partial Public Class BelnorexGridVendorService
             ' Draws a 4-pixel strip along the bottom edge of the row. Its width is the column area
             ' plus the row indicator. For example, a row whose bottom is at 120 gets a strip from
             ' y=116 to y=119.
-            e.Cache.FillRectangle(New SolidBrush(ccc), New Rectangle(row.Bounds.X, row.Bounds.Bottom - 4, viewInfo.ViewRects.ColumnTotalWidth + viewInfo.ViewRects.MinIndicatorWidth, 4))
+            e.Cache.FillRectangle(e.Cache.GetSolidBrush(ccc), New Rectangle(row.Bounds.X, row.Bounds.Bottom - 4, viewInfo.ViewRects.ColumnTotalWidth + viewInfo.ViewRects.MinIndicatorWidth, 4))
         Next
     End Sub
 
