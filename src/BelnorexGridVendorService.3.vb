@@ -100,6 +100,8 @@ Partial Public Class BelnorexGridVendorService
         End If
     End Sub
 
+    Private fHookedSites As XPCollection(Of Entity)
+
     ''' <summary>
     ''' Reading this property also rewires event handlers. When the related sale differs from the
     ''' cached one, the old sale and its site collection are unhooked before the new ones are
@@ -114,16 +116,11 @@ Partial Public Class BelnorexGridVendorService
                 If TypeOf relatedObject Is Sale Then newSale = DirectCast(relatedObject, Sale)
             End If
             If fCurrentSale IsNot Nothing AndAlso fCurrentSale IsNot newSale Then
-                Dim siteCollection As XPCollection(Of Entity) = Nothing
-                ' The site collection is chosen the same way as when it was hooked: the parent
-                ' entity's sites if the client has a parent, else the client's own. This keeps
-                ' RemoveHandler aimed at the collection that holds the handler.
-                If fCurrentSale.Client.ParentEntity IsNot Nothing Then
-                    siteCollection = fCurrentSale.Client.ParentEntity.Sites
-                Else
-                    siteCollection = fCurrentSale.Client.Sites
-                End If
-                RemoveHandler siteCollection.CollectionChanged, AddressOf Sites_CollectionChanged
+                ' The site collection is the one kept when it was hooked, even if the client has
+                ' changed since. This keeps RemoveHandler aimed at the collection that holds the
+                ' handler.
+                If fHookedSites IsNot Nothing Then RemoveHandler fHookedSites.CollectionChanged, AddressOf Sites_CollectionChanged
+                fHookedSites = Nothing
                 RemoveHandler fCurrentSale.Changed, AddressOf Sale_Changed
                 fCurrentSale = Nothing
             End If
@@ -131,13 +128,16 @@ Partial Public Class BelnorexGridVendorService
                 fCurrentSale = newSale
                 If fCurrentSale IsNot Nothing Then
                     AddHandler fCurrentSale.Changed, AddressOf Sale_Changed
-                    Dim siteCollection As XPCollection(Of Entity) = Nothing
-                    If fCurrentSale.Client.ParentEntity IsNot Nothing Then
-                        siteCollection = fCurrentSale.Client.ParentEntity.Sites
-                    Else
-                        siteCollection = fCurrentSale.Client.Sites
+                    If fCurrentSale.Client IsNot Nothing Then
+                        Dim siteCollection As XPCollection(Of Entity) = Nothing
+                        If fCurrentSale.Client.ParentEntity IsNot Nothing Then
+                            siteCollection = fCurrentSale.Client.ParentEntity.Sites
+                        Else
+                            siteCollection = fCurrentSale.Client.Sites
+                        End If
+                        AddHandler siteCollection.CollectionChanged, AddressOf Sites_CollectionChanged
+                        fHookedSites = siteCollection
                     End If
-                    AddHandler siteCollection.CollectionChanged, AddressOf Sites_CollectionChanged
                 End If
             End If
             Return fCurrentSale
