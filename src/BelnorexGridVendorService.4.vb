@@ -38,13 +38,13 @@ Partial Public Class BelnorexGridVendorService
 
             ' Order matters here: the green fill goes first so the icon draws over it, and the red
             ' diagonal goes last so it crosses the icon.
-            If obj.IsSubmitted Then e.Cache.FillRectangle(New SolidBrush(Color.Green), e.Bounds)
+            If obj.IsSubmitted Then e.Cache.FillRectangle(e.Cache.GetSolidBrush(Color.Green), e.Bounds)
             If obj.IsMobile Then
                 e.Cache.DrawImage(Images.Mobile16, x, y, 16, 16)
             Else
                 e.Cache.DrawImage(Images.Agreement16, x, y, 16, 16)
             End If
-            If obj.IsCancelled Then e.Cache.DrawLine(New Pen(Color.Red, 2), New Point(e.Bounds.X, e.Bounds.Y), New Point(e.Bounds.X + e.Bounds.Width, e.Bounds.Y + e.Bounds.Height))
+            If obj.IsCancelled Then e.Cache.DrawLine(e.Cache.GetPen(Color.Red, 2), New Point(e.Bounds.X, e.Bounds.Y), New Point(e.Bounds.X + e.Bounds.Width, e.Bounds.Y + e.Bounds.Height))
         End If
     End Sub
 
@@ -64,7 +64,10 @@ Partial Public Class BelnorexGridVendorService
         ' Cancel or closing the box) leaves every row untouched.
         For i As Int32 = 0 To selectionHelper.SelectedCount - 1
             Dim service As VendorService = TryCast(selectionHelper.GetSelectedRow(i), VendorService)
-            If (service.IsCancelled Or service.IsSubmitted) AndAlso XtraMessageBox.Show("You have services selected that are cancelled or submitted, you will not be able to supercede these services, do you wish to proceed and skip these rows?", "Proceed?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation) <> DialogResult.Yes Then Exit Sub
+            If service.IsCancelled Or service.IsSubmitted Then
+                If XtraMessageBox.Show("You have services selected that are cancelled or submitted, you will not be able to supercede these services, do you wish to proceed and skip these rows?", "Proceed?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation) <> DialogResult.Yes Then Exit Sub
+                Exit For
+            End If
         Next
         For i As Int32 = 0 To selectionHelper.SelectedCount - 1
             Dim service As VendorService = TryCast(selectionHelper.GetSelectedRow(i), VendorService)
@@ -102,9 +105,13 @@ Partial Public Class BelnorexGridVendorService
         End Get
         Set(value As Boolean)
             bandMobile.Visible = value
-            ' The filter is AND-ed with Mobile whether value is True or False. It can only keep or
-            ' drop the Mobile flag, never add it.
-            gridProduct.Filter = gridProduct.Filter And BelnorexGridVendorServiceProduct.ProductFilterEnum.Mobile
+            ' The Mobile flag is added when value is True and removed when False. Other flags
+            ' are kept as they are.
+            If value Then
+                gridProduct.Filter = gridProduct.Filter Or BelnorexGridVendorServiceProduct.ProductFilterEnum.Mobile
+            Else
+                gridProduct.Filter = gridProduct.Filter And Not BelnorexGridVendorServiceProduct.ProductFilterEnum.Mobile
+            End If
         End Set
     End Property
 

@@ -22,6 +22,7 @@ Namespace DevExpress.Utils.Drawing
         Implements IDisposable
 
         Private ReadOnly fBrushes As New Dictionary(Of Color, SolidBrush)
+        Private ReadOnly fPens As New Dictionary(Of KeyValuePair(Of Color, Integer), Pen)
 
         Public Sub New(g As Graphics)
             Graphics = g
@@ -40,7 +41,13 @@ Namespace DevExpress.Utils.Drawing
             Return b
         End Function
         Public Function GetPen(color As Color) As Pen
-            Return New Pen(color)
+            Return GetPen(color, 1)
+        End Function
+        Public Function GetPen(color As Color, width As Integer) As Pen
+            Dim key As New KeyValuePair(Of Color, Integer)(color, width)
+            Dim p As Pen = Nothing
+            If Not fPens.TryGetValue(key, p) Then p = New Pen(color, width) : fPens(key) = p
+            Return p
         End Function
         Public Function GetFont(font As Font, style As FontStyle) As Font
             Return New Font(font, style)
@@ -97,6 +104,8 @@ Namespace DevExpress.Utils.Drawing
         Public Sub Dispose() Implements IDisposable.Dispose
             For Each b In fBrushes.Values : b.Dispose() : Next
             fBrushes.Clear()
+            For Each p In fPens.Values : p.Dispose() : Next
+            fPens.Clear()
         End Sub
     End Class
 
