@@ -150,6 +150,7 @@ Partial Public Class BelnorexGridVendorService
         Me.HideBusyOverlay()
 
         If editEntity Is Nothing Then
+            nuow.Dispose()
             Exit Sub
         End If
 
@@ -171,6 +172,7 @@ Partial Public Class BelnorexGridVendorService
         Else
             nuow.DropChanges()
         End If
+        nuow.Dispose()
     End Sub
 
     ''' <summary>
