@@ -113,7 +113,7 @@ Partial Class BelnorexGridVendorServiceAddDirect
         Me.txtSalePrice.Name = "txtSalePrice"
         Me.txtSalePrice.Properties.DisplayFormat.FormatString = "c2"
         Me.txtSalePrice.Properties.DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
-        Me.txtSalePrice.Properties.Mask.EditMask = "\d+(.\d{3})?"
+        Me.txtSalePrice.Properties.Mask.EditMask = "\d+(\.\d{1,2})?"
         Me.txtSalePrice.Properties.Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.RegEx
         Me.txtSalePrice.Properties.Mask.ShowPlaceHolders = False
         Me.txtSalePrice.Size = New System.Drawing.Size(446, 20)
