@@ -337,6 +337,7 @@ Partial Public Class BelnorexGridVendorServiceProduct
                 ' The focused row supplies the main ID. The batch holds every data row that passes
                 ' the current filter, in grid order.
                 Dim rv As ViewRecord = TryCast(gvProduct.GetFocusedRow, ViewRecord)
+                If rv Is Nothing Then Return
                 Dim ape As New AddProductEventArgs(CInt(rv(VendorServiceProduct.Fields.ID)), Decimal.One)
                 Dim prodids As New List(Of Integer)
                 For c = 0 To gvProduct.DataRowCount - 1
@@ -471,11 +472,12 @@ Partial Public Class BelnorexGridVendorServiceProduct
 
     ''' <summary>
     ''' Builds sorted distinct values from the whole cached catalogue, not from the filtered grid
-    ''' rows, and skips obsolete products. It relies on the shared view having been loaded. Matching
+    ''' rows, and skips obsolete products. If the shared view has not been loaded, the list is empty. Matching
     ''' is case-sensitive.
     ''' </summary>
     Private Function GetUniqueList(prop As OperandProperty) As List(Of String)
         GetUniqueList = New List(Of String)
+        If fProductView Is Nothing Then Exit Function
         For Each v As ViewRecord In fProductView
             Dim val As String = CStr(v(prop))
             Dim isObs As Boolean = CBool(v(VendorServiceProduct.Fields.IsObsolete))
