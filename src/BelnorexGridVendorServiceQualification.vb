@@ -297,7 +297,9 @@ Public Class BelnorexGridVendorServiceQualification
             ' the headers or below the last row.
             If R > gvi.ViewRects.Rows.Bottom Or R < gvi.ViewRects.Rows.Top Then Continue For
 
-            e.Cache.FillRectangle(New SolidBrush(BoundaryLineColor), New Rectangle(ri.Bounds.X, R, gvi.ViewRects.ColumnTotalWidth + gvi.ViewRects.MinIndicatorWidth, 2))
+            Using br As New SolidBrush(BoundaryLineColor)
+                e.Cache.FillRectangle(br, New Rectangle(ri.Bounds.X, R, gvi.ViewRects.ColumnTotalWidth + gvi.ViewRects.MinIndicatorWidth, 2))
+            End Using
 
         Next
 
@@ -502,6 +504,8 @@ Public Class BelnorexGridVendorServiceQualification
             End If
 
         Next
+
+        Session.Dispose()
 
     End Function
 
