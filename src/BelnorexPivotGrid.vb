@@ -208,6 +208,7 @@ Public Class BelnorexPivotGrid
             .ProvideColumnTotals = chkColumnTotals.Checked
             .ProvideColumnGrandTotals = chkColumnGrandTotals.Checked
         End With
+        chartMain.SeriesTemplate.LabelsVisibility = If(chkShowLabels.Checked, DefaultBoolean.True, DefaultBoolean.False)
 
         UpdatingPivotChartOptions = False
 

@@ -87,6 +87,16 @@ Namespace DevExpress.XtraCharts
         Public Property SeriesDataMember As String
         Public Property ValueDataMembersSerializable As String
         Public Property View As SeriesViewBase = New LineSeriesView
+        Private fLabelsVisibility As DevExpress.Utils.DefaultBoolean = DevExpress.Utils.DefaultBoolean.Default
+        Public Property LabelsVisibility As DevExpress.Utils.DefaultBoolean
+            Get
+                Return fLabelsVisibility
+            End Get
+            Set(value As DevExpress.Utils.DefaultBoolean)
+                fLabelsVisibility = value
+                Owner?.Invalidate()
+            End Set
+        End Property
 
         Public Sub ChangeView(type As ViewType)
             View = If(type = ViewType.Line, New LineSeriesView, New SeriesViewBase(type))
@@ -253,6 +263,11 @@ Namespace DevExpress.XtraCharts
                             g.FillRectangle(brush, CInt(plot.Left + a * slot + slot * 0.1 + s * barWidth), Math.Min(v, y(0)), Math.Max(1, CInt(barWidth) - 1), Math.Abs(v - y(0)))
                         Next
                     End Using
+                End If
+                If SeriesTemplate.LabelsVisibility = DevExpress.Utils.DefaultBoolean.True Then
+                    For a = 0 To arguments.Count - 1
+                        If item.Value.ContainsKey(arguments(a)) Then TextRenderer.DrawText(g, label(item.Value(arguments(a))), Font, New Rectangle(CInt(plot.Left + a * slot), y(item.Value(arguments(a))) - lineHeight - 4, CInt(slot), lineHeight), color, TextFormatFlags.HorizontalCenter)
+                    Next
                 End If
                 If legendWidth > 0 Then
                     Using brush As New SolidBrush(color)
