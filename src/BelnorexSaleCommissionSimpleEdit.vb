@@ -65,6 +65,7 @@ Public Class BelnorexSaleCommissionSimpleEdit
         Set(value As SaleCommission)
             ' Detach the previous record before switching, so its Changed events and bindings no
             ' longer update this panel.
+            If value Is fSaleCommission Then Exit Property
             If fSaleCommission IsNot Nothing AndAlso value IsNot fSaleCommission Then
                 RemoveHandler fSaleCommission.Changed, AddressOf SaleCommission_Changed
                 Me.Controls.Unbind()
