@@ -37,7 +37,7 @@ Public Class BelnorexVendorServiceSimpleEdit
         Set(value As Belnorex.Data.Objects.Entity)
             ' Unhook before fClient is overwritten, because Client reads fClient and must still
             ' return the old record here.
-            If Me.fClient IsNot Nothing AndAlso Not Object.ReferenceEquals(Me.fClient, value) Then
+            If Me.fClient IsNot Nothing Then
                 RemoveHandler Me.Client.Changed, AddressOf Me.Client_Changed
             End If
             Me.fClient = value
