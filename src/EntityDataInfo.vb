@@ -32,6 +32,7 @@ Public Class EntityDataInfo
 								  End Sub,
 								  SynchronizationContext.Current,
 								  TaskCreationOptions.LongRunning)
+		updateTask.ContinueWith(Sub(t) BmsErrorReport.Report(t.Exception, "EntityDataInfo update failed"), TaskContinuationOptions.OnlyOnFaulted)
 		updateTask.Start()
 	End Sub
 	Private Sub UpdateDealers(ByVal Session As BelnorexSession, Optional ByVal Context As SynchronizationContext = Nothing)
