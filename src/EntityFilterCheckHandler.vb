@@ -99,6 +99,7 @@ Public Class EntityFilterCheckHandler : Implements IDisposable
         For Each n As TreeListNode In rootNode.Nodes
             If (n.Checked Or (n.CheckState = CheckState.Indeterminate)) Then
                 noneChecked = False
+                If n.CheckState = CheckState.Indeterminate Then allChecked = False
             Else
                 allChecked = False
             End If
