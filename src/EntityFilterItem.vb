@@ -27,9 +27,6 @@ Public MustInherit Class EntityFilterItem : Implements INotifyPropertyChanged
     ''' </summary>
     Public Sub AddReminders(ByVal Reminders As Integer)
         Me.Reminders += Reminders
-        If (Not Me.Parent Is Nothing) Then
-            Me.Parent.AddReminders(Reminders)
-        End If
     End Sub
 
     Public MustOverride Function GetFilterItemType() As FilterItemTypes
@@ -95,7 +92,7 @@ Public MustInherit Class EntityFilterItem : Implements INotifyPropertyChanged
             Me.OnChanged("Reminders")
 
             If (Not Me.Parent Is Nothing) Then
-                Me.Parent.AddReminders(Me.Reminders)
+                Me.Parent.AddReminders(difference)
             End If
 
             ' Runs after the parent has been told, so the redraw sees the updated count.
