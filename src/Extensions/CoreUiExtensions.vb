@@ -241,7 +241,7 @@ Namespace Extensions
                 ' Once the running width passes the limit, the current line is written out and
                 ' this word starts the next line with its own width. A word wider than the limit
                 ' is never split and stays whole on its line.
-                If width > pixels Then
+                If width > pixels AndAlso line.Length > 0 Then
                     sb.AppendLine(line.ToString())
                     line.Clear()
                     width = w
