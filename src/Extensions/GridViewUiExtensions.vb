@@ -55,11 +55,11 @@ Namespace Extensions
             ' "colDealerName", while Field keeps the full path.
             Dim col As New ColumnInfo With {.Caption = DevExpress.Data.Helpers.SplitStringHelper.SplitPascalCaseString(fieldName),
                                           .Name = $"col{fieldName.Replace(".", String.Empty)}",
-                                             .Field = $"{fieldName}"
+                                             .Field = $"{fieldName}", .Sorting = sortOrder, .SortingIndex = sortingIndex, .Locked = Locked, .Edit = Edit
                     }
             ' Only ColumnCaption has underscores turned into spaces; Caption keeps them.
             col.ColumnCaption = col.Caption.Replace("_", " ")
-            Return AddColumn(gridView, hostObjectType, col, False, Nothing)
+            Return AddColumn(gridView, hostObjectType, col, IsEditable, LockedColumns)
         End Function
 
 
