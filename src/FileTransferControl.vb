@@ -17,7 +17,7 @@ Public Class FileTransferControl
     End Sub
 
     Sub New(ByRef TransferInfo As FileTransferBase)
-        InitializeComponent()
+        Me.New()
         Transfer = TransferInfo
     End Sub
 
@@ -123,6 +123,13 @@ Public Class FileTransferControl
     Private Sub ShowResumeButton()
         btnPause.Hide()
         btnResume.Show()
+    End Sub
+
+    Private Sub FileTransferControl_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Disposed
+        If fTransfer IsNot Nothing Then
+            RemoveHandler fTransfer.TransferProgressed, AddressOf OnTransferProgressed
+            RemoveHandler fTransfer.StateChanged, AddressOf OnStateChanged
+        End If
     End Sub
 
     Private Sub TableLayoutPanel1_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles TableLayoutPanel1.Paint
