@@ -11,6 +11,7 @@ Public Class GsHelper
     ''' Created on first use and then shared by every caller of this class.
     ''' </summary>
     Private Shared fGsProcessor As GhostscriptProcessor
+    Private Shared ReadOnly fGsLock As New Object
 
 #Region "Public Methods"
 
@@ -36,11 +37,13 @@ Public Class GsHelper
 
     Public Shared ReadOnly Property GsProcessor As GhostscriptProcessor
         Get
-            If fGsProcessor Is Nothing Then
-                ' Reads the whole library from disk, so this throws if the file is missing. Call
-                ' IsGsAvailable first.
-                fGsProcessor = New GhostscriptProcessor(File.ReadAllBytes(GsDllPath))
-            End If
+            SyncLock fGsLock
+                If fGsProcessor Is Nothing Then
+                    ' Reads the whole library from disk, so this throws if the file is missing. Call
+                    ' IsGsAvailable first.
+                    fGsProcessor = New GhostscriptProcessor(File.ReadAllBytes(GsDllPath))
+                End If
+            End SyncLock
             Return fGsProcessor
         End Get
     End Property
@@ -123,18 +126,20 @@ Public Class GsHelper
                             arguments.Add("-f")
                             arguments.Add(inputPath)
 
-                            Dim waitUpTo As Date = Date.Now
+                            SyncLock fGsLock
+                                Dim waitUpTo As Date = Date.Now
 
-                            GsProcessor.Process(arguments.ToArray, New BelnorexGhostScriptIO(stdOutput, errorOutput))
+                                GsProcessor.Process(arguments.ToArray, New BelnorexGhostScriptIO(stdOutput, errorOutput))
 
-                            ' Polls every 500 ms, up to one minute after Process was called.
-                            Do Until IsStopped = True Or waitUpTo.AddMinutes(1) < Date.Now
-                                Thread.Sleep(500)
-                            Loop
+                                ' Polls every 500 ms, up to one minute after Process was called.
+                                Do Until IsStopped = True Or waitUpTo.AddMinutes(1) < Date.Now
+                                    Thread.Sleep(500)
+                                Loop
 
-                            If Not IsStopped Then
-                                Return False
-                            End If
+                                If Not IsStopped Then
+                                    Return False
+                                End If
+                            End SyncLock
 
                             Return True
                         End Function)
