@@ -40,7 +40,7 @@ Public Class PasswordBox
             pwd.ShowConfirmation = ShowConfirmation
             ' The result is built before the Using block disposes the form, so the password is
             ' read while the controls still exist.
-            If pwd.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            If pwd.ShowDialog() = System.Windows.Forms.DialogResult.OK AndAlso (Not pwd.ShowConfirmation OrElse String.Equals(pwd.Password, If(TypeOf pwd.txtPass2.EditValue Is String, CType(pwd.txtPass2.EditValue, String), String.Empty), StringComparison.Ordinal)) Then
                 Return New PasswordBoxResult(pwd.Password)
             Else
                 Return New PasswordBoxResult
