@@ -75,7 +75,7 @@ Public Class RDPClient7
             Controls.Remove(MSRDP)
             MSRDP.Dispose()
             MSRDP = Nothing
-            Return
+            Throw
         End Try
 
         MSRDP.ConnectingText = "Connecting to pricing tool server..."
