@@ -76,7 +76,7 @@ Public Class RDPClient8
             Controls.Remove(MSRDP)
             MSRDP.Dispose()
             MSRDP = Nothing
-            Return
+            Throw
         End Try
 
         MSRDP.ConnectingText = "Connecting to pricing tool server..."
@@ -179,9 +179,9 @@ Public Class RDPClient8
         Set(value As String)
             Dim myServer As String = String.Empty
             Dim myPort As Integer = 3389
-            If value.Contains(":") Then
+            If value.Contains(":") AndAlso value.IndexOf(":"c) = value.LastIndexOf(":"c) Then
                 myServer = value.Split(":"c)(0)
-                myPort = CInt(value.Split(":"c)(1))
+                If Not Integer.TryParse(value.Split(":"c)(1), myPort) Then myPort = 3389
             Else
                 myServer = value
             End If
