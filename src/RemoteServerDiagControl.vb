@@ -8,6 +8,7 @@ Public Class RemoteServerDiagControl
     Private fProxySettings As IProxySetting
     Private fSettings As IRemoteSiteSetting
     Private RemoteServerTester As RemoteServerTester
+    Private fErrorFont As System.Drawing.Font
 
     Public Sub New()
         InitializeComponent()
@@ -44,7 +45,8 @@ Public Class RemoteServerDiagControl
                     e.Appearance.ForeColor = System.Drawing.Color.FromArgb(CType(CType(51, Byte), Integer), CType(CType(153, Byte), Integer), CType(CType(0, Byte), Integer))
                 Case TestBase.eStatus.Error
                     e.Appearance.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer))
-                    e.Appearance.Font = New System.Drawing.Font(e.Appearance.Font, System.Drawing.FontStyle.Bold)
+                    If fErrorFont Is Nothing Then fErrorFont = New System.Drawing.Font(e.Appearance.Font, System.Drawing.FontStyle.Bold)
+                    e.Appearance.Font = fErrorFont
                 Case TestBase.eStatus.Skipped
                     e.Appearance.ForeColor = System.Drawing.Color.DarkGray
             End Select
