@@ -135,13 +135,13 @@ Namespace Resources
 
 #Region "Public Methods"
         ''' <summary>
-        ''' Key and Visible are ignored. OverlayImage must be set on this instance, because its
-        ''' Equals is called directly.
+        ''' Key and Visible are ignored. OverlayImage may be Nothing on either instance; two
+        ''' missing images compare as equal.
         ''' </summary>
         Public Overrides Function Equals(obj As Object) As Boolean
             If Not TypeOf obj Is SvgImageOverlayInfo Then Return False
             Dim info = CType(obj, SvgImageOverlayInfo)
-            Return Me.Alignment = info.Alignment And Me.Scale = info.Scale And Me.OverlayType = info.OverlayType And Me.OverlayImage.Equals(info.OverlayImage)
+            Return Me.Alignment = info.Alignment AndAlso Me.Scale = info.Scale AndAlso Me.OverlayType = info.OverlayType AndAlso Object.Equals(Me.OverlayImage, info.OverlayImage)
         End Function
 
         Public Overrides Function ToString() As String
