@@ -39,12 +39,13 @@ Public Class SplashManager(Of T As {New, System.Windows.Forms.Form})
         'Force close of the splash form from the UI thread 
         'Wait in a loop until the form thread completes (blocks the UI thread) 
         SyncLock InProgress
-            If SplashForm IsNot Nothing Then
+            Dim splash As T = SplashForm
+            If splash IsNot Nothing Then
                 'Wait for splash to show before closing 
-                If SplashForm.IsHandleCreated AndAlso Not SplashForm.IsDisposed And Not SplashForm.Disposing Then
+                If splash.IsHandleCreated AndAlso Not splash.IsDisposed And Not splash.Disposing Then
                     ' Close must run on the splash thread that owns the handle, so the call is
                     ' marshalled there.
-                    SplashForm.Invoke(Sub() SplashForm.Close())
+                    splash.Invoke(Sub() splash.Close())
                 End If
 
                 While SplashForm IsNot Nothing
