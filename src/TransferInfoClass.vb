@@ -47,7 +47,8 @@ Public Class TransferInfoClass
     Function GetFileSizeLabel() As String
         ' UploadFileData must be set before calling this, or Length throws. The <br> is markup, so
         ' show the text in an HTML-capable label.
-        Return $"{UploadFileData.Length.ToFileSizeDisplay}<br>(approx. {UploadFileData.Length.ToFileSizeDisplay} at DSL speeds @ 20Kb/s)"
+        Dim uploadTime As TimeSpan = TimeSpan.FromSeconds(Math.Ceiling(UploadFileData.Length / (20 * 1024.0)))
+        Return $"{UploadFileData.Length.ToFileSizeDisplay}<br>(approx. {uploadTime.ToString("c")} at DSL speeds @ 20Kb/s)"
     End Function
     Function QuoteTool() As QuoteTool
         ' Returns Nothing when DataObject is Nothing or another type.
