@@ -198,7 +198,8 @@ Public Class XtraInputBoxHelper
     Public Shared Function ShowLookup(Of T As BaseObject)(ByVal Title As String, ByVal Message As String, Optional ByVal startValue As Object = Nothing, Optional session As BelnorexSession = Nothing, Optional Criteria As CriteriaOperator = Nothing) As T
         ' When no session is passed, a new one is created here. The returned object then
         ' belongs to that session, not to any session the caller holds.
-        If session Is Nothing Then session = DataModule.CreateSession("ShowLookup")
+        Dim ownSession As Boolean = session Is Nothing
+        If ownSession Then session = DataModule.CreateSession("ShowLookup")
         Dim args = New XtraInputBoxArgs With {.Caption = Title, .Prompt = Message, .DefaultButtonIndex = 0, .AllowHtmlText = True}
         AddHandler args.Showing, Sub(o, a)
 
@@ -211,7 +212,11 @@ Public Class XtraInputBoxHelper
         Dim tmp = XtraInputBox.Show(args)
         ' The dialog result is used as a key and loaded through the session. A Nothing or
         ' empty result returns Nothing without a lookup.
-        If tmp Is Nothing OrElse String.IsNullOrEmpty(tmp) Then Return Nothing Else Return session.GetObjectByKey(Of T)(tmp)
+        If tmp Is Nothing OrElse String.IsNullOrEmpty(tmp) Then
+            If ownSession Then session.Dispose()
+            Return Nothing
+        End If
+        Return session.GetObjectByKey(Of T)(tmp)
     End Function
     Public Shared Function ShowLookupEnum(Of EnumType)(ByVal Title As String, ByVal Message As String, Optional ByVal startValue As Object = Nothing) As EnumListItem(Of EnumType)
         Dim args = New XtraInputBoxArgs With {.Caption = Title, .Prompt = Message, .DefaultButtonIndex = 0, .AllowHtmlText = True}
