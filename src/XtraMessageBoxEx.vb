@@ -496,9 +496,17 @@ Public Class XtraMessageBoxEx
                         ' as if that button had been clicked. The timer is stopped so no
                         ' further ticks follow, and the Return skips the caption update.
                         If elapsed >= seconds Then
-                            Dim btn As Control = getButton()
-                            xf.DialogResult = CType(btn, IButtonControl).DialogResult
                             timer.Stop()
+                            If Not xf.IsDisposed Then
+                                Try
+                                    xf.Invoke(
+                                        Sub()
+                                            Dim btn As Control = getButton()
+                                            xf.DialogResult = CType(btn, IButtonControl).DialogResult
+                                        End Sub)
+                                Catch ex As ObjectDisposedException
+                                End Try
+                            End If
                             Return
                         End If
                         updateText()
