@@ -197,7 +197,7 @@ Public Class frmBelnorexGridVendorServiceDPTResult
                                    Spire.License.LicenseProvider.SetLicenseKey("SPIRE-LICENSE-KEY-PLACEHOLDER")
                                    Using ConversionBook As New Spire.Xls.Workbook
                                        DptStreamConv = New IO.MemoryStream
-                                       ConversionBook.LoadFromStream(Me.DptStream, Spire.Xls.ExcelVersion.Version2007)
+                                       ConversionBook.LoadFromStream(Me.DptStream, Spire.Xls.ExcelVersion.Xlsb2010)
                                        ConversionBook.SaveToStream(DptStreamConv, Spire.Xls.FileFormat.Version2007)
                                        DptStreamConv.Flush()
                                        DptStreamConv.Seek(0, SeekOrigin.Begin)
@@ -207,6 +207,7 @@ Public Class frmBelnorexGridVendorServiceDPTResult
                                        If Me.CloseStreamOnFinish Then
                                            Me.DptStream.Close()
                                            Me.DptStream = DptStreamConv
+                                           Me.DptFileName = IO.Path.ChangeExtension(Me.DptFileName, ".xlsx")
                                        End If
                                    End Using
                                End Sub)
@@ -345,7 +346,7 @@ Public Class frmBelnorexGridVendorServiceDPTResult
                         Dim AddLine As Boolean = True
                         If vscAnnual IsNot Nothing Then
                             AddLine = False
-                        ElseIf Not String.IsNullOrEmpty(COAnnual) AndAlso COAnnual <> "nil" OrElse COAnnual <> "-" Then
+                        ElseIf Not String.IsNullOrEmpty(COAnnual) AndAlso COAnnual <> "nil" AndAlso COAnnual <> "-" Then
                             AddLine = False
                         End If
                         If vscOnce IsNot Nothing Then
@@ -477,7 +478,7 @@ Public Class frmBelnorexGridVendorServiceDPTResult
                         ' The "p1" format shows a fraction as a percentage, so 0.125 appears as
                         ' 12.5%.
                         If l.AnnualDiscount > 0 Then
-                            LastVs.Comment &= $" (retail discounted at {l.AnnualDiscount.ToString("p1")}"
+                            LastVs.Comment &= $" (retail discounted at {l.AnnualDiscount.ToString("p1")})"
                         End If
 
                         Sale.VendorServices.Add(LastVs)

@@ -6,6 +6,7 @@ Imports ExcelDataReader
 Namespace Spire.Xls
     Public Enum ExcelVersion
         Version2007
+        Xlsb2010
     End Enum
 
     Public Enum FileFormat
