@@ -61,7 +61,11 @@ Public Class frmInputBox
     End Sub
 
     Private Sub frmInputBox_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
-        txtInput.Focus()
+        If MultiLine Then
+            txtMemo.Focus()
+        Else
+            txtInput.Focus()
+        End If
     End Sub
 
     Private Sub lblMessage_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblMessage.Resize
