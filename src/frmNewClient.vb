@@ -35,7 +35,9 @@ Public Class frmNewClient
         pageDealer.ShowBusyOverlay(True)
 
         ' The dealer query runs off the UI thread while the overlay covers the page.
-        Dim options = Await Task.Run(Function()
+        Dim options As XPView
+        Try
+            options = Await Task.Run(Function()
                                          Dim xpView = New XPView(Session, GetType(Dealer))
                                          xpView.AddProperty(Dealer.Fields.TradingName.PropertyName).Sorting = DevExpress.Xpo.SortDirection.Ascending
 
@@ -44,7 +46,9 @@ Public Class frmNewClient
 
                                          Return xpView
                                      End Function)
-        pageDealer.HideBusyOverlay
+        Finally
+            pageDealer.HideBusyOverlay
+        End Try
         lstDealer.DisplayMember = Dealer.Fields.TradingName.PropertyName
         lstDealer.DataSource = options
         If options.Count = 1 Then lstDealer.SetItemChecked(0, True)
@@ -52,6 +56,7 @@ Public Class frmNewClient
         ' only if the user is still on the dealer page. With zero or several dealers the page
         ' stays and just gets its prompt back.
         If options.Count = 1 Then
+            pageDealer.Text = "Select dealer for new client"
             If BelnorexWizardControl1.SelectedPage Is pageDealer Then
                 BelnorexWizardControl1.SelectedPage = pageSearch
             End If
