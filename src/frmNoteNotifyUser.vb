@@ -115,11 +115,11 @@ Public Class frmNoteNotifyUser
                                                       New BinaryOperator(Objects.NoteNotification.Fields.CreatedBy, New OperandValue(Session.UserId), BinaryOperatorType.Equal)
                                                       }), False, False)
                 ' A missing session, a missing setting, or a setting of 0 all fall back to 3. For
-                ' example, with the default of 3, the send is downgraded only when more than 3
+                ' example, with the default of 3, the send is downgraded when 3 or more
                 ' urgent notifications already exist today.
                 Dim l_MaxCount As Integer = If(Session?.GetSetting.UrgentNoteRestrictionDailyLimit, 0)
                 If l_MaxCount = 0 Then l_MaxCount = 3
-                If l_UrgentNotCount > l_MaxCount Then
+                If l_UrgentNotCount >= l_MaxCount Then
                     Dim n As String = Environment.NewLine
                     XtraMessageBox.Show($"To help maintain the relevance of Urgent notes, users are limited to {l_MaxCount} a day.{n}{n}This note will be sent with normal priority.")
                     ' The send is not refused. Clearing the box makes the SendNotification call
