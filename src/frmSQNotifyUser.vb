@@ -113,8 +113,8 @@ Public Class frmSQNotifyUser
                     maxUrgentDaily = 3
                 End If
                 ' The count covers earlier notifications only. With a limit of 3, the downgrade
-                ' applies once 4 urgent notifications already exist today.
-                If count > maxUrgentDaily Then
+                ' applies once 3 urgent notifications already exist today.
+                If count >= maxUrgentDaily Then
                     Dim nl = Environment.NewLine
                     XtraMessageBox.Show($"To help maintain the relevance of Urgent notes, users are limited to {maxUrgentDaily} a day.{nl}{nl}This note will be sent with normal priority.")
                     ' This must happen before SendNotification, which reads chkPriority.Checked as
@@ -128,7 +128,11 @@ Public Class frmSQNotifyUser
             SQ.SendNotification(RecipientList, CStr(txtNote.EditValue), String.Empty, chkCreateNote.Checked, chkPriority.Checked, Nothing)
 
 
-            SQ.Save(True, False, False)
+            Try
+                SQ.Save(True, False, False)
+            Catch ex As Exception
+                XtraMessageBox.Show($"Message was sent, but could not be saved, {ex.Message}", "Save Failed", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            End Try
         Catch ex As Exception
             XtraMessageBox.Show($"Message was not sent, {ex.Message}", "Notification Failed", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
