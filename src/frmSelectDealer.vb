@@ -40,7 +40,7 @@ Public Class frmSelectDealer
         Using frm As New frmSelectDealer(Session)
             frm.Prepare(DealerSearch)
             If Not String.IsNullOrEmpty(DealerSearch) Then
-                frm.Search
+                frm.Search(True)
                 If frm.DealerView IsNot Nothing AndAlso frm.DealerView.Count = 1 Then
                     frm.SelectedDealerID = frm.DealerView(0)(Objects.Dealer.Fields.ID)
                     DealerId = frm.SelectedDealerID
@@ -116,9 +116,11 @@ Public Class frmSelectDealer
     ''' </summary>
     Private Sub frmSelectClient_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
         RealSize = Me.Size
-        Me.Size = Me.PreferredSize
-        Me.MinimumSize = Me.Size
-        Me.MaximumSize = Me.Size
+        If Not Searched Then
+            Me.Size = Me.PreferredSize
+            Me.MinimumSize = Me.Size
+            Me.MaximumSize = Me.Size
+        End If
     End Sub
 
     Private Sub frmSelectClient_Shown(sender As System.Object, e As System.EventArgs) Handles Me.Shown
@@ -184,6 +186,10 @@ Public Class frmSelectDealer
                 Me.DealerView = view
                 If ForceLoad = True Then
                     Dim cnt = view.Count
+                    IsSearching = False
+                    grdDealer.Visible = True
+                    pnlLoading.Visible = False
+                    btnSearch.Enabled = True
                 Else
                     Me.DealerView.LoadAsync(Sub(result As System.Collections.ICollection(), ex As Exception)
                                                 ' The load can finish after the dialog has closed;
@@ -291,8 +297,8 @@ Public Class frmSelectDealer
                     Me.Size = RealSize
                 End If
             End If
-            ' Swaps the grid for the loading panel and blocks new searches; the LoadAsync callback
-            ' in Search is what reverses this.
+            ' Swaps the grid for the loading panel and blocks new searches; Search reverses this
+            ' after a forced load or in the LoadAsync callback.
             If fDealerView IsNot Nothing Then
                 grdDealer.Visible = False
                 pnlLoading.Visible = True
