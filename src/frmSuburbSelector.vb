@@ -112,7 +112,9 @@ Public Class frmSuburbSelector
 
     Private Sub RepositoryItemButtonEdit1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles RepositoryItemButtonEdit1.KeyUp
 
-        Me.SelectCurrentSuburb()
+        If e.KeyCode = Keys.Enter Then
+            Me.SelectCurrentSuburb()
+        End If
 
     End Sub
 
