@@ -70,10 +70,12 @@ Public Class frmTBSPTFind
             End If
         Next
 
-        Dim aul = SecuritySystem.GetInfo(Sale.ISession.UserId, False)
-        ' When the user belongs to another dealer, that user's own vendor tools are added as well.
-        If Sale.ISession IsNot Nothing AndAlso Sale.Dealer.ID <> aul.DealerId Then
-            li.AddRange(Sale.ISession.Query(Of DealerVendor)().Where(Function(v) aul.DealerVendorIds.Contains(v.ID) AndAlso v.TBSPT IsNot Nothing).Select(Function(v) v.TBSPT))
+        If Sale.ISession IsNot Nothing Then
+            Dim aul = SecuritySystem.GetInfo(Sale.ISession.UserId, False)
+            ' When the user belongs to another dealer, that user's own vendor tools are added as well.
+            If Sale.Dealer.ID <> aul.DealerId Then
+                li.AddRange(Sale.ISession.Query(Of DealerVendor)().Where(Function(v) aul.DealerVendorIds.Contains(v.ID) AndAlso v.TBSPT IsNot Nothing).Select(Function(v) v.TBSPT).ToList().Distinct().Where(Function(t) Not li.Contains(t)).ToList())
+            End If
         End If
 
         luTools.Properties.DataSource = li
@@ -101,7 +103,8 @@ Public Class frmTBSPTFind
 
     Private Sub grdvClient_MasterRowGetChildList(sender As Object, e As DevExpress.XtraGrid.Views.Grid.MasterRowGetChildListEventArgs) Handles grdvClient.MasterRowGetChildList
         Using New WaitHelper
-            e.ChildList = TBSPTServer.GetOrders(CStr(luTBSPT.EditValue), CType(grdvClient.GetRow(e.RowHandle), Global.Belnorex.Tbspt.Client).ID, 0)
+            Dim link As EntityTBSPTLink = TryCast(luTBSPT.EditValue, EntityTBSPTLink)
+            e.ChildList = TBSPTServer.GetOrders(link.Tool.FolderLocation, CType(grdvClient.GetRow(e.RowHandle), Global.Belnorex.Tbspt.Client).ID, 0)
         End Using
     End Sub
 
@@ -131,11 +134,10 @@ Public Class frmTBSPTFind
                 Sale.TBSPTClientLink = CType(luTBSPT.GetSelectedDataRow(), EntityTBSPTLink)
                 Sale.TBSPTSite = site.ID
             End Using
+            DialogResult = DialogResult.OK
         Catch ex As Exception
             BmsErrorReport.Report(ex, "TBSPT Update Failed")
         End Try
-
-        DialogResult = DialogResult.OK
     End Sub
 
     ''' <summary>
