@@ -158,10 +158,10 @@ Public Class frmTBSPTLinks
 
         If String.IsNullOrEmpty(v) Then
             ToolsAvailableToUser.Filter = Nothing
-            lstAvailable.DataSource = ToolsAvailableToUser
+            lstAvailable.DataSource = ToolsAvailableToUser.Where(Function(o As QuoteTool) (Not _client.TBSPTLinks.Any(Function(l As EntityTBSPTLink) l.Tool.ID = o.ID))).ToList()
         Else
             ToolsAvailableToUser.Filter = New FunctionOperator(FunctionOperatorType.Contains, New CriteriaOperator() {QuoteTool.Fields.Title, New OperandValue(v)})
-            lstAvailable.DataSource = ToolsAvailableToUser
+            lstAvailable.DataSource = ToolsAvailableToUser.Where(Function(o As QuoteTool) (Not _client.TBSPTLinks.Any(Function(l As EntityTBSPTLink) l.Tool.ID = o.ID))).ToList()
         End If
     End Sub
 
