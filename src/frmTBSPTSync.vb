@@ -43,7 +43,7 @@ Partial Public Class frmTBSPTSync
 
         ' A splash is opened only when none is showing, and Finally closes only one this call
         ' opened.
-        Dim ShouldSplash = SplashScreenManager.Default IsNot Nothing AndAlso Not SplashScreenManager.Default.IsSplashFormVisible
+        Dim ShouldSplash = SplashScreenManager.Default Is Nothing OrElse Not SplashScreenManager.Default.IsSplashFormVisible
         If ShouldSplash Then
             SplashScreenManager.ShowForm(parentForm, GetType(frmWaitProgress), False, False, False)
             SplashScreenManager.Default.SetWaitFormDescription($"Obtain client from {link.Tool.Title} TBSPT")
@@ -105,21 +105,27 @@ Partial Public Class frmTBSPTSync
     Private Sub SimpleButton1_Click(sender As Object, e As EventArgs) Handles SimpleButton1.Click
 
         lciProgress.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
-        ' The chosen values must be applied to Client before UpdateClient sends it.
-        Me.Collection.UpdateValuesUsingFieldSelection()
+        Try
+            ' The chosen values must be applied to Client before UpdateClient sends it.
+            Me.Collection.UpdateValuesUsingFieldSelection()
 
-        Dim TbsptServer = DefaultFormHandler.Handler.GetTBSPTServer()
+            Dim TbsptServer = DefaultFormHandler.Handler.GetTBSPTServer()
 
-        Dim resultId = TbsptServer.UpdateClient(Link.Tool.FolderLocation, Client, 0)
+            Dim resultId = TbsptServer.UpdateClient(Link.Tool.FolderLocation, Client, 0)
 
-        ' UpdateClient may return a different ID, so the link is repointed to it.
-        If Not Link.CustomerId = resultId Then
-            Link.CustomerId = resultId
-        End If
+            ' UpdateClient may return a different ID, so the link is repointed to it.
+            If Not Link.CustomerId = resultId Then
+                Link.CustomerId = resultId
+            End If
 
-        lciProgress.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
+            lciProgress.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
 
-        Me.DialogResult = DialogResult.OK
+            Me.DialogResult = DialogResult.OK
+        Catch ex As Exception
+            Trace.WriteLine($"Error occurred in SimpleButton1_Click {ex.Message}")
+            lciProgress.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
+            Me.DialogResult = DialogResult.Cancel
+        End Try
     End Sub
 
     Private Sub SimpleButton2_Click(sender As Object, e As EventArgs) Handles SimpleButton2.Click
