@@ -388,11 +388,10 @@ Public Class frmUICustomisationManage
             If Not uiDef Is Nothing Then
                 Dim u As User = Session.GetCurrentUser
                 ' This is the current user's default for this screen key. At most one is looked
-                ' up, and it is deleted below only when it points to a view other than the one in
-                ' the editor.
+                ' up, and it is deleted below before the new default is added.
                 Dim userDef As UICustomisationDefault = u.UICustomisationDefaults.Where(Function(d) d.UICustomisation?.Key = Key).FirstOrDefault
 
-                If Not userDef Is Nothing AndAlso userDef.UICustomisation IsNot CType(luUserDefault.EditValue, UICustomisation) Then
+                If Not userDef Is Nothing Then
                     userDef.Delete(False)
                 End If
 
