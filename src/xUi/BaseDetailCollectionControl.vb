@@ -25,6 +25,10 @@ Public Class BaseDetailCollectionControl
         End Get
         Set(value As XPBaseCollection)
 
+            If Me.SessionLoadedHandled AndAlso Me.fCollection IsNot Nothing Then
+                RemoveHandler Me.fCollection.Session.ObjectsLoaded, AddressOf Me.SessionLoaded
+            End If
+            Me.SessionLoadedHandled = False
             Me.fCollection = value
 
             ' A new collection first triggers OnDatasourceChanging, then is bound. Clearing
@@ -99,10 +103,11 @@ Public Class BaseDetailCollectionControl
     Private Sub SessionLoaded(sender As Object, e As DevExpress.Xpo.ObjectsManipulationEventArgs)
         ' ObjectsLoaded can fire while loading continues. Only once loading has finished is the
         ' collection bound, the handler removed and the flag reset for later deferrals.
-        If Me.Collection.Session.IsObjectsLoading = False Then
-            Me.SetDatasource()
+        Dim loadingSession As DevExpress.Xpo.Session = DirectCast(sender, DevExpress.Xpo.Session)
+        If loadingSession.IsObjectsLoading = False Then
+            RemoveHandler loadingSession.ObjectsLoaded, AddressOf Me.SessionLoaded
             Me.SessionLoadedHandled = False
-            RemoveHandler Me.Collection.Session.ObjectsLoaded, AddressOf Me.SessionLoaded
+            If Me.Collection IsNot Nothing AndAlso Me.Collection.Session Is loadingSession Then Me.SetDatasource()
         End If
     End Sub
 
