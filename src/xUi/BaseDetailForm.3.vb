@@ -123,7 +123,7 @@ Partial Public Class BaseDetailForm
     Public Function AddViewButton(Of T As {DevExpress.XtraBars.BarItem, New})(Optional ByRef Item As T = Nothing) As BelnorexBarItem(Of T)
 
 
-        Dim i As New BelnorexBarItem(Of T)(New T)
+        Dim i As New BelnorexBarItem(Of T)(If(Item, New T))
         ' View buttons are always placed on the main bar, before the View menu.
         i.BarLink = basebarMain.InsertItem(basemnuView.Links(0), i)
 
