@@ -343,9 +343,9 @@ Partial Public Class BaseDetailForm : Inherits BaseForm
                         If TypeOf bindingValue Is User Then
                             Dim tipUser As User = bindingValue
                             Dim sp As New DevExpress.Utils.SuperToolTip
-                            sp.AllowHtmlText = DevExpress.Utils.DefaultBoolean.False
+                            sp.AllowHtmlText = DevExpress.Utils.DefaultBoolean.True
                             Dim Item As New DevExpress.Utils.ToolTipTitleItem With {
-                                .AllowHtmlText = DevExpress.Utils.DefaultBoolean.False
+                                .AllowHtmlText = DevExpress.Utils.DefaultBoolean.True
                             }
                             Item.Text = $"<b>{tipUser.Fullname}</b>{If(String.IsNullOrEmpty(tipUser.Position), String.Empty, $" <i>({tipUser.Position})</i>")}"
                             sp.Items.Add(Item)
@@ -357,7 +357,7 @@ Partial Public Class BaseDetailForm : Inherits BaseForm
                             sp.Items.Add(New DevExpress.Utils.ToolTipSeparatorItem)
 
                             Dim item3 As New DevExpress.Utils.ToolTipItem()
-                            item3.AllowHtmlText = DevExpress.Utils.DefaultBoolean.False
+                            item3.AllowHtmlText = DevExpress.Utils.DefaultBoolean.True
                             item3.Text = $"{If(String.IsNullOrEmpty(tipUser.Phone), String.Empty, $" <b>Phone:</b> {tipUser.Phone.ToPhoneDisplay} ")}{If(String.IsNullOrEmpty(tipUser.Mobile), String.Empty, $" <b>Mob:</b> {tipUser.Mobile.ToPhoneDisplay} ")}"
                             sp.Items.Add(item3)
                             e.Info = New DevExpress.Utils.ToolTipControlInfo()
@@ -396,15 +396,15 @@ Partial Public Class BaseDetailForm : Inherits BaseForm
                 Dim obj As BaseObject = TryCast(gridtoolTip.View.GetRow(objectInfo.RowHandle), BaseObject)
                 Try
                     For i = 0 To Members.Length - 1
-                        Dim member = Members(i).Replace("!key", String.Empty).Replace("!", String.Empty).Replace("!Key", String.Empty)
+                        Dim member = Members(i).Replace("!key", String.Empty).Replace("!Key", String.Empty).Replace("!", String.Empty)
                         obj = TryCast(obj.GetMemberValue(member), BaseObject)
                         If i = Members.Length - 2 Then
                             If TypeOf obj Is User Then
                                 Dim tipUser As User = obj
                                 Dim sp As New DevExpress.Utils.SuperToolTip
-                                sp.AllowHtmlText = DevExpress.Utils.DefaultBoolean.False
+                                sp.AllowHtmlText = DevExpress.Utils.DefaultBoolean.True
                                 Dim Item As New DevExpress.Utils.ToolTipTitleItem With {
-                            .AllowHtmlText = DevExpress.Utils.DefaultBoolean.False
+                            .AllowHtmlText = DevExpress.Utils.DefaultBoolean.True
                         }
                                 Item.Text = $"<b>{tipUser.Fullname}</b>{If(String.IsNullOrEmpty(tipUser.Position), String.Empty, $" <i>({tipUser.Position})</i>")}"
                                 sp.Items.Add(Item)
@@ -417,7 +417,7 @@ Partial Public Class BaseDetailForm : Inherits BaseForm
 
 
                                 Dim item3 As New DevExpress.Utils.ToolTipItem()
-                                item3.AllowHtmlText = DevExpress.Utils.DefaultBoolean.False
+                                item3.AllowHtmlText = DevExpress.Utils.DefaultBoolean.True
                                 item3.Text = $"{If(String.IsNullOrEmpty(tipUser.Phone), String.Empty, $" <b>Phone:</b> {tipUser.Phone.ToPhoneDisplay} ")}{If(String.IsNullOrEmpty(tipUser.Mobile), String.Empty, $" <b>Mob:</b> {tipUser.Mobile.ToPhoneDisplay} ")}"
                                 sp.Items.Add(item3)
                                 e.Info.HideHintOnMouseMove = False
