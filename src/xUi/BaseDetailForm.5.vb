@@ -394,6 +394,7 @@ Namespace xUi
                 ' The handlers are detached from the previous item before it is replaced, so its
                 ' events no longer reach this form.
                 If DetailItem IsNot Nothing Then
+                    RemoveHandler Session.LastModifiedOnUpdate, AddressOf InternalLastModifiedOn
                     RemoveHandler DetailItem.Changed, AddressOf InternalItemPropertyChanged
                     RemoveHandler DetailItem.Saved, AddressOf InternalItemSaved
                     baseErrorProvider.DataSource = Nothing
@@ -551,9 +552,9 @@ Namespace xUi
 
         Public Property LayoutControlTabGroup As TabbedControlGroup
             Get
-                ' Only direct child controls are searched. If none is found, the result stays
+                ' The layout control's items are searched. If none is found, the result stays
                 ' Nothing and the search repeats on the next read.
-                If fLayoutControlTabGroup Is Nothing Then fLayoutControlTabGroup = Controls.OfType(Of TabbedControlGroup).FirstOrDefault
+                If fLayoutControlTabGroup Is Nothing Then fLayoutControlTabGroup = LayoutControl?.Items.OfType(Of TabbedControlGroup).FirstOrDefault
                 Return fLayoutControlTabGroup
             End Get
             Set(value As TabbedControlGroup)
