@@ -60,6 +60,8 @@ Partial Public Class BaseDetailForm
             End If
 
         Catch ex As Exception
+            LoadingRecord = False
+            DevExpress.XtraEditors.XtraMessageBox.Show(Me, ex.Message, "Could not load the record", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Me.HideBusyOverlay()
         End Try
