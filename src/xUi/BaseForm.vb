@@ -127,6 +127,11 @@ Namespace xUi
                 Return _session
             End Get
             Set
+                If TypeOf _session Is UnitOfWork Then
+                    RemoveHandler CType(_session, UnitOfWork).BeforeBeginTransaction, AddressOf SessionTransactionChanged
+                    RemoveHandler CType(_session, UnitOfWork).AfterBeginTransaction, AddressOf SessionTransactionChanged
+                    RemoveHandler CType(_session, UnitOfWork).AfterCommitTransaction, AddressOf SessionTransactionChanged
+                End If
                 _session = value
                 OnSessionChanged()
             End Set
@@ -237,7 +242,7 @@ Namespace xUi
                 ' Errors from closing child forms are ignored so that the parent's close still
                 ' goes ahead.
                 Try
-                    For Each Frm As Form In ChildForms
+                    For Each Frm As Form In fChildForms.ToArray()
                         Frm.Close()
                     Next
                 Catch ex As Exception
