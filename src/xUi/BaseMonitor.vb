@@ -192,8 +192,8 @@ Public Class BaseMonitor
     ''' <param name="Item">The item to add</param>
     ''' <remarks></remarks>
     Public Function AddViewButton(Of T As {New, BarItem})(Optional ByRef Item As T = Nothing) As BelnorexBarItem(Of T)
-        ' The bar item is always a new instance of T placed before the View menu.
-        Dim out As New BelnorexBarItem(Of T)(Activator.CreateInstance(Of T))
+        ' The bar item is placed before the View menu.
+        Dim out As New BelnorexBarItem(Of T)(If(Item, Activator.CreateInstance(Of T)))
         out.BarLink = barMainBase.InsertItem(mnuView.Links(0), out)
         Return out
     End Function
@@ -296,6 +296,7 @@ Public Class BaseMonitor
                     Sub()
                         If t.Exception IsNot Nothing Then
                             DevExpress.XtraEditors.XtraMessageBox.Show("Error Occurred in load data")
+                            OnAfterLoadData()
                             Exit Sub
                         End If
                         HasLoadedData = True
@@ -654,12 +655,13 @@ Public Class BaseMonitor
 
     Private Sub GridView_CustomDrawEmptyForeground(sender As Object, e As CustomDrawEventArgs)
         Dim str As String = NoRecordsReturnedText
-        Dim fnt As New Font("Tahoma", 10, FontStyle.Bold)
-        ' The text is drawn 5px in from the empty-rows area, sized to the measured text.
-        Dim size As SizeF = e.Cache.CalcTextSize(str, fnt)
-        Dim viewInfo As GridViewInfo = CType(GridView.GetViewInfo(), GridViewInfo)
-        Dim r As RectangleF = New RectangleF(viewInfo.ViewRects.EmptyRows.Left + 5, viewInfo.ViewRects.EmptyRows.Top + 5, size.Width + 5, size.Height + 5)
-        e.Cache.DrawString(str, fnt, Brushes.Black, r)
+        Using fnt As New Font("Tahoma", 10, FontStyle.Bold)
+            ' The text is drawn 5px in from the empty-rows area, sized to the measured text.
+            Dim size As SizeF = e.Cache.CalcTextSize(str, fnt)
+            Dim viewInfo As GridViewInfo = CType(GridView.GetViewInfo(), GridViewInfo)
+            Dim r As RectangleF = New RectangleF(viewInfo.ViewRects.EmptyRows.Left + 5, viewInfo.ViewRects.EmptyRows.Top + 5, size.Width + 5, size.Height + 5)
+            e.Cache.DrawString(str, fnt, Brushes.Black, r)
+        End Using
     End Sub
 
     Private Sub GridView_CustomDrawRowIndicator(sender As Object, e As RowIndicatorCustomDrawEventArgs)
