@@ -58,8 +58,9 @@ Public Class BelnorexButtonEditPainter
             backColor = Color.White
         End If
 #Region "If you've got a color to fill the background with, do so using the . . ."
-        Dim myBrush As Brush = New SolidBrush(backColor)
-        info.Graphics.FillRectangle(myBrush, info.Bounds)
+        Using myBrush As Brush = New SolidBrush(backColor)
+            info.Graphics.FillRectangle(myBrush, info.Bounds)
+        End Using
 #End Region
         MyBase.DrawContent(info)
 
