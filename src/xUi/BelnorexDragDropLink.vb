@@ -33,7 +33,7 @@ Namespace xUi
             Dim result As Boolean
             ' A drop also requires the dragged item to pass IsDragAllowed, so both ends are
             ' checked on every call.
-            If IsDragAllowed(arg) AndAlso AllowedDragFromTypes.Contains(arg.ItemDroppedOnto.DataType) AndAlso arg.ItemDroppedOnto.ID > 0 Then
+            If IsDragAllowed(arg) AndAlso AllowedDragToTypes.Contains(arg.ItemDroppedOnto.DataType) AndAlso arg.ItemDroppedOnto.ID > 0 Then
                 result = True
             Else
                 result = False
