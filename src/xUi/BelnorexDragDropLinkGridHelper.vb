@@ -17,11 +17,11 @@ Public Class BelnorexDragDropLinkGridHelper
         Attach(gridControl)
     End Sub
     Public Sub Attach(grid As DevExpress.XtraGrid.GridControl)
-        ' Handlers go on the view focused at call time. Detach unhooks whatever view is focused
-        ' when it runs.
+        ' Handlers go on the view focused at call time. Detach unhooks that same view.
         Dim view As DevExpress.XtraGrid.Views.Base.BaseView = TryCast(grid.FocusedView, DevExpress.XtraGrid.Views.Grid.GridView)
         AddHandler view.MouseDown, AddressOf view_MouseDown
         AddHandler view.MouseMove, AddressOf view_MouseMove
+        fAttachedViews(grid) = view
 
         AddHandler grid.DragOver, AddressOf grid_DragOver
         AddHandler grid.DragDrop, AddressOf grid_DragDrop
@@ -32,9 +32,13 @@ Public Class BelnorexDragDropLinkGridHelper
     End Sub
 
     Public Sub Detach(grid As DevExpress.XtraGrid.GridControl)
-        Dim view As DevExpress.XtraGrid.Views.Base.BaseView = TryCast(grid.FocusedView, DevExpress.XtraGrid.Views.Grid.GridView)
+        Dim view As DevExpress.XtraGrid.Views.Base.BaseView = Nothing
+        If Not fAttachedViews.TryGetValue(grid, view) Then
+            view = TryCast(grid.FocusedView, DevExpress.XtraGrid.Views.Grid.GridView)
+        End If
         RemoveHandler view.MouseDown, AddressOf view_MouseDown
         RemoveHandler view.MouseMove, AddressOf view_MouseMove
+        fAttachedViews.Remove(grid)
 
         RemoveHandler grid.DragOver, AddressOf grid_DragOver
         RemoveHandler grid.DragDrop, AddressOf grid_DragDrop
@@ -150,9 +154,9 @@ Public Class BelnorexDragDropLinkGridHelper
             ' size and a press at (100,50), it spans 98-102 by 48-52.
             Dim dragRect As New Rectangle(New Point(CInt(downHitInfo.HitPoint.X - dragSize.Width / 2), CInt(downHitInfo.HitPoint.Y - dragSize.Height / 2)), dragSize)
             If Not dragRect.Contains(New Point(e.X, e.Y)) Then
-                ' The source is the row under the pointer when it leaves the rectangle. The target
+                ' The source is the row under the press point. The target
                 ' is filled in at drop.
-                Dim draggedPoint As BelnorexDragDropLinkInfo = GetDragDropInfo(grid, e.X, e.Y)
+                Dim draggedPoint As BelnorexDragDropLinkInfo = GetDragDropInfo(grid, downHitInfo.HitPoint)
                 Dim draggedArgs As New BelnorexDragDropLinkEventArgs(Me, draggedPoint, New BelnorexDragDropLinkInfo)
                 If BelnorexDragDropLinkController.IsDragAllowed(draggedArgs) Then
                     grid.DoDragDrop(draggedPoint, DragDropEffects.Link)
@@ -166,6 +170,7 @@ Public Class BelnorexDragDropLinkGridHelper
         End If
     End Sub
     Private fAttachedGrids As New List(Of DevExpress.XtraGrid.GridControl)
+    Private fAttachedViews As New Dictionary(Of DevExpress.XtraGrid.GridControl, DevExpress.XtraGrid.Views.Base.BaseView)
 
 End Class
 
