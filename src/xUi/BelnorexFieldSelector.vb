@@ -131,10 +131,10 @@ Public Class BelnorexFieldSelector
             Return fDataType
         End Get
         Set(ByVal value As Type)
+            Dim typeChanged As Boolean = fFields IsNot Nothing AndAlso value IsNot fDataType
             fDataType = value
-            ' Passing False means assigning a new type after the first build keeps the existing
-            ' fields.
-            RefreshFields(False)
+            ' Assigning a different type after the first build rebuilds the fields for that type.
+            RefreshFields(typeChanged)
         End Set
     End Property
 
