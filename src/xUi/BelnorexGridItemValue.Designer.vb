@@ -251,7 +251,7 @@ Partial Class BelnorexGridItemValue
         '
         Me.txtValueNumber.AutoHeight = False
         Me.txtValueNumber.Mask.BeepOnError = True
-        Me.txtValueNumber.Mask.EditMask = "\-*\d+\.?\d+"
+        Me.txtValueNumber.Mask.EditMask = "\-?\d+(\.\d+)?"
         Me.txtValueNumber.Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.RegEx
         Me.txtValueNumber.Name = "txtValueNumber"
         '
