@@ -259,7 +259,7 @@ Public Class BelnorexGridItemValue
             Case "Entity" : _itemType = Objects.ItemValue.ItemValueLinkTypeEnum.Entity
             Case "Supplier" : _itemType = Objects.ItemValue.ItemValueLinkTypeEnum.Supplier
             Case "Job" : _itemType = Objects.ItemValue.ItemValueLinkTypeEnum.Job
-            Case "TaskItemTemplate" : _itemType = CType(TaskCollection.RelatedObject, Objects.ItemValueTemplate).LinkType
+            Case "ItemValueTemplate" : _itemType = CType(TaskCollection.RelatedObject, Objects.ItemValueTemplate).LinkType
         End Select
     End Sub
 
