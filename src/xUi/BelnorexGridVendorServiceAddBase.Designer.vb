@@ -11,8 +11,9 @@ Partial Class BelnorexGridVendorServiceAddBase
             End If
 
             If disposing AndAlso Not CurrentDisplayForm Is Nothing Then
-                CurrentDisplayForm.Close()
-                CurrentDisplayForm.Dispose()
+                Dim displayForm As System.Windows.Forms.Form = CurrentDisplayForm
+                displayForm.Close()
+                displayForm.Dispose()
                 CurrentDisplayForm = Nothing
             End If
 
