@@ -45,7 +45,6 @@ Public Class BelnorexGridVendorServiceAddBase
 
         SetParentForm(parent)
         fVendorServices = VendorServices
-        fSession = currentSession.BeginNestedSession()
 
         ' An open dialog is only re-centred and brought forward; the service argument is not
         ' loaded into it.
@@ -55,6 +54,7 @@ Public Class BelnorexGridVendorServiceAddBase
             Exit Sub
         Else
             CurrentDisplayForm = New BaseForm()
+            fSession = currentSession.BeginNestedSession()
         End If
 
         CurrentDisplayForm.Controls.Add(Me)
@@ -69,7 +69,7 @@ Public Class BelnorexGridVendorServiceAddBase
         Me.Dock = DockStyle.Fill
 
         If VendorService IsNot Nothing Then
-            Me.CurrentService = VendorService
+            Me.CurrentService = fSession.GetNestedObject(Of VendorService)(VendorService)
             Me.baseErrorProvider.DataSource = Me.CurrentService
         Else
             SetupNewVendorService(False)
@@ -146,7 +146,7 @@ Public Class BelnorexGridVendorServiceAddBase
         ' CommitChanges.
         Me.CurrentService = New VendorService(CType(fSession, UnitOfWork))
         ' Sale is Nothing unless the collection is an association collection of a Sale.
-        CurrentService.Sale = Sale
+        If Sale IsNot Nothing Then CurrentService.Sale = fSession.GetNestedObject(Of Objects.Sale)(Sale)
         Me.baseErrorProvider.DataSource = Me.CurrentService
         OnNewVendorService()
     End Sub
@@ -194,6 +194,7 @@ Public Class BelnorexGridVendorServiceAddBase
         ' Discards uncommitted edits on every close, including Cancel and closing with the parent;
         ' saved changes were already committed.
         CType(fSession, BelnorexNestedSession).DropChanges()
+        fSession.Dispose()
     End Sub
 
     Private Sub BelnorexGridVendorServiceAddBase_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
