@@ -164,7 +164,7 @@ Partial Public Class BelnorexGridVendorServiceAddGeneric
                 ' changed lookup to the end of the list. An older filter is dropped if it would
                 ' empty the result. For example, with {luData1, luData3}, luData3 is applied
                 ' first; if adding luData1 then leaves 0 products, luData1 is cleared and removed.
-                ' Walking backwards also lets RemoveAt(i) run without skipping an entry.
+                ' Walking backwards also lets an entry be removed without skipping another.
                 For i As Integer = Me.filterChanges.Count - 1 To 0 Step - 1
                     Dim currentLookup As DevExpress.XtraEditors.LookUpEdit = Nothing
                     Dim criteriaProperty As DevExpress.Data.Filtering.OperandProperty = Nothing
@@ -206,7 +206,7 @@ Partial Public Class BelnorexGridVendorServiceAddGeneric
                         If Me.viewProducts.Count = 0 Then
                             Me.viewProducts.Filter = savedFilter
                             currentLookup.EditValue = Nothing
-                            filterChanges.RemoveAt(i)
+                            filterChanges.Remove(currentLookup.Name)
                         End If
 
                     End If
