@@ -145,7 +145,7 @@ Partial Class BelnorexGridVendorServiceAddMobility
         Me.txtDeviceRRP.Name = "txtDeviceRRP"
         Me.txtDeviceRRP.Properties.DisplayFormat.FormatString = "c2"
         Me.txtDeviceRRP.Properties.DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
-        Me.txtDeviceRRP.Properties.Mask.EditMask = "\d+(.\d{3})?"
+        Me.txtDeviceRRP.Properties.Mask.EditMask = "\d+(\.\d{1,2})?"
         Me.txtDeviceRRP.Properties.Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.RegEx
         Me.txtDeviceRRP.Properties.Mask.ShowPlaceHolders = False
         Me.txtDeviceRRP.Size = New System.Drawing.Size(296, 20)
@@ -159,7 +159,7 @@ Partial Class BelnorexGridVendorServiceAddMobility
         Me.txtDeviceCost.Properties.DisplayFormat.FormatString = "c2"
         Me.txtDeviceCost.Properties.DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
         Me.txtDeviceCost.Properties.Mask.BeepOnError = True
-        Me.txtDeviceCost.Properties.Mask.EditMask = "\d+(.\d{3})?"
+        Me.txtDeviceCost.Properties.Mask.EditMask = "\d+(\.\d{1,2})?"
         Me.txtDeviceCost.Properties.Mask.IgnoreMaskBlank = False
         Me.txtDeviceCost.Properties.Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.RegEx
         Me.txtDeviceCost.Properties.Mask.ShowPlaceHolders = False
