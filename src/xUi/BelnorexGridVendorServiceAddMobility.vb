@@ -237,9 +237,9 @@ Public Class BelnorexGridVendorServiceAddMobility
 		' Only a normal close, which is a pick rather than a cancel, can clear the plan and reload
 		' plans.
 		If e.CloseMode = PopupCloseMode.Normal Then
-			' AndAlso binds tighter than OrElse, so the ID comparison runs whenever the first pair
-			' is false, including when no family is selected.
-			If luPlanFamily.EditValue IsNot Nothing AndAlso CurrentService.Product?.Descriptor Is Nothing OrElse CurrentService.Product.Descriptor.ID <> luPlanFamily.EditValue Then
+			' The ID comparison runs only when a family is selected and the current plan has a
+			' descriptor.
+			If luPlanFamily.EditValue IsNot Nothing AndAlso (CurrentService.Product?.Descriptor Is Nothing OrElse CurrentService.Product.Descriptor.ID <> luPlanFamily.EditValue) Then
 				sluPlan.EditValue = Nothing
 				LoadPlansAsync.DoNotAwait
 			End If
