@@ -208,11 +208,11 @@ Public Class BelnorexGridVendorServiceAddSearch
     Async Function LoadProductsAsync() As Task
         sluProduct.Enabled = False
         UpdatingProducts = True
+        sluProduct.Properties.NullText = String.Empty
+        Await LoadProductsDataAsync()
         txtTitle.EditValue = Nothing
         txtBaseComm.EditValue = Nothing
         txtCommissionCode.EditValue = Nothing
-        sluProduct.Properties.NullText = String.Empty
-        Await LoadProductsDataAsync()
         UpdatingProducts = False
     End Function
 End Class
