@@ -42,10 +42,10 @@ Public Class BelnorexChat
             doc.CreateNewDocument(False)
             Dim t As DateTime = DateTime.Now, Bold As String = String.Empty
 
-            ' This decides alignment and timestamp. It matches messages addressed to this panel's
-            ' user, or any message addressed to this panel's group. Matching messages go right and
-            ' are stamped with the current time rather than msg.Sent.
-            Dim isLocalMessage = msg.ToUser = ToUser Or (msg.ToGroup <> Guid.Empty AndAlso msg.ToGroup = ToGroupId)
+            ' This decides alignment and timestamp. It matches messages sent by this panel's own
+            ' user. Matching messages go right and are stamped with the current time rather than
+            ' msg.Sent.
+            Dim isLocalMessage = msg.From = User
 
             If isLocalMessage Then
                 Bold = String.Format("{0:HH:mm:ss}", t)
@@ -114,7 +114,8 @@ Public Class BelnorexChat
             If bookmark IsNot Nothing Then
                 Dim start As DocumentPosition = bookmark.Range.Start
                 Dim length As Integer = doc.Document.Text.Length
-                txtMessages.Document.Replace(bookmark.Range, doc.Document.RtfText)
+                txtMessages.Document.Delete(bookmark.Range)
+                txtMessages.Document.InsertRtfText(start, doc.RtfText)
                 txtMessages.Document.Bookmarks.Remove(bookmark)
                 ' The old bookmark is removed and recreated at the same start, spanning the new
                 ' text length.

@@ -268,6 +268,15 @@ Namespace DevExpress.XtraRichEdit.API.Native
             Return New DocumentRange(position.Position, Length - before)
         End Function
 
+        Public Function InsertRtfText(position As DocumentPosition, rtf As String) As DocumentRange
+            Dim before = Length
+            fBox.Select(position.Position, 0)
+            fBox.SelectedRtf = rtf
+            Relayout()
+            Bookmarks.Shift(position.Position, Length - before)
+            Return New DocumentRange(position.Position, Length - before)
+        End Function
+
         ''' <summary>Replaces a range with text; text in RTF is inserted as formatted text.</summary>
         Public Sub Replace(range As DocumentRange, text As String)
             Dim before = Length
