@@ -51,6 +51,7 @@ Public Class ChatContainerTab
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+        AddHandler tabs.TabPages.CollectionChanged, Sub(s, e) If e.Action = System.ComponentModel.CollectionChangeAction.Add Then tabs_PageAdded(s, Nothing) Else tabs_PageRemoved(s, Nothing)
     End Sub
 #End Region
 

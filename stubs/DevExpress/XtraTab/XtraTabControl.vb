@@ -113,6 +113,8 @@ Namespace DevExpress.XtraTab
 
         Private ReadOnly fOwner As XtraTabControl
 
+        Public Event CollectionChanged As System.ComponentModel.CollectionChangeEventHandler
+
         Friend Sub New(owner As XtraTabControl)
             fOwner = owner
         End Sub
@@ -134,6 +136,7 @@ Namespace DevExpress.XtraTab
             MyBase.InsertItem(index, item)
             If item.Parent IsNot fOwner Then fOwner.Controls.Add(item)
             fOwner.LayoutPages()
+            RaiseEvent CollectionChanged(Me, New System.ComponentModel.CollectionChangeEventArgs(System.ComponentModel.CollectionChangeAction.Add, item))
         End Sub
 
         Protected Overrides Sub RemoveItem(index As Integer)
@@ -143,6 +146,7 @@ Namespace DevExpress.XtraTab
             fOwner.Controls.Remove(p)
             If wasSelected Then fOwner.SelectedTabPage = fOwner.VisiblePages().FirstOrDefault()
             fOwner.LayoutPages()
+            RaiseEvent CollectionChanged(Me, New System.ComponentModel.CollectionChangeEventArgs(System.ComponentModel.CollectionChangeAction.Remove, p))
         End Sub
 
         Protected Overrides Sub ClearItems()
@@ -151,6 +155,7 @@ Namespace DevExpress.XtraTab
             Next
             MyBase.ClearItems()
             fOwner.SelectedTabPage = Nothing
+            RaiseEvent CollectionChanged(Me, New System.ComponentModel.CollectionChangeEventArgs(System.ComponentModel.CollectionChangeAction.Refresh, Nothing))
         End Sub
     End Class
 
