@@ -146,7 +146,7 @@ Public Class GridCustomisationHelper
     ''' </summary>
     Public Sub Attach(DataType As Type, UIKey As String, GridView As GridView, Bar As Bar, CustomMenuItems As List(Of BarItem), Optional ParentForm As Form = Nothing)
         CreateToolbarButtons(Bar)
-        Attach(DataType, UIKey, GridView, mnuAddColumn?.Item, CustomMenuItems, mnuView?.Item)
+        Attach(DataType, UIKey, GridView, mnuAddColumn?.Item, CustomMenuItems, mnuView?.Item, ParentForm)
     End Sub
 
     ''' <summary>
@@ -207,6 +207,10 @@ Public Class GridCustomisationHelper
             AddHandler fAddColumnMenuButton.GetItemData,
                 Sub(menuSender, menuArgs)
                     fAddColumnMenuButton.ItemLinks.Clear()
+
+                    If CustomMenuItems IsNot Nothing AndAlso CustomMenuItems.Count > 0 Then
+                        fAddColumnMenuButton.AddItems(CustomMenuItems.ToArray)
+                    End If
 
                     'Add calculated field
                     Dim menuJoin As New BarButtonItem With {.Caption = "Calculated Field"}
@@ -585,6 +589,15 @@ Public Class GridCustomisationHelper
                 CustomMenuItems = Nothing
                 fCurrentUICustomisation = Nothing
                 fDefaultGridViewCustomisationInfo = Nothing
+                If fGridView IsNot Nothing Then
+                    RemoveHandler fGridView.PopupMenuShowing, AddressOf GridView_PopupMenuShowing
+                    RemoveHandler fGridView.LayoutUpgrade, AddressOf GridView_LayoutUpgrade
+                    RemoveHandler fGridView.ColumnPositionChanged, AddressOf GridView_ColumnPositionChanged
+                    RemoveHandler fGridView.ColumnWidthChanged, AddressOf GridView_ColumnWidthChanged
+                    RemoveHandler fGridView.EndGrouping, AddressOf GridView_EndGrouping
+                    RemoveHandler fGridView.EndSorting, AddressOf GridView_EndSorting
+                    RemoveHandler fGridView.ColumnFilterChanged, AddressOf GridView_ColumnFilterChanged
+                End If
                 fGridView = Nothing
                 fGridCheckSelection = Nothing
                 ' The set is cleared before the field is dropped. Any caller still holding the
@@ -672,10 +685,14 @@ Public Class GridCustomisationHelper
                 ElseIf result = DialogResult.Yes Then
                     fGridView.GridControl?.ShowBusyOverlay(True)
                     Dim dataSources As New List(Of BaseObject)
-                    ' GetSelectedRows returns an array, so the handles are fixed before the first
-                    ' delete.
+                    ' The rows are collected before the first delete, because deleting shifts the
+                    ' handles of the rows that remain.
                     For Each i As Integer In fGridView.GetSelectedRows
-                        TryCast(fGridView.GetRow(i), BaseObject)?.Delete(False)
+                        Dim rowObject = TryCast(fGridView.GetRow(i), BaseObject)
+                        If rowObject IsNot Nothing Then dataSources.Add(rowObject)
+                    Next
+                    For Each rowObject In dataSources
+                        rowObject.Delete(False)
                     Next
                     fGridView.GridControl?.HideBusyOverlay
                     Exit Sub
@@ -1063,7 +1080,8 @@ Public Class GridCustomisationHelper
     Private Sub RenameColumn(sender As Object, e As EventArgs)
         Dim menuItem As DXMenuItem = TryCast(sender, DXMenuItem)
         Dim GridColumn = CType(menuItem.Tag, GridColumn)
-        GridColumn.Caption = XtraInputBox.Show(fParentForm, "Enter new column name", "Rename Column", GridColumn.Caption)
+        Dim newCaption = XtraInputBox.Show(fParentForm, "Enter new column name", "Rename Column", GridColumn.Caption)
+        If newCaption IsNot Nothing Then GridColumn.Caption = newCaption
     End Sub
 
     Private Sub ViewDefault_ItemClick(sender As Object, e As ItemClickEventArgs)
