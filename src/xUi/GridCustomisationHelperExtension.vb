@@ -12,8 +12,11 @@ Partial Public Class GridCustomisationHelper
     ''' </summary>
     Public Async Sub ViewChange(sender As Object, e As ItemClickEventArgs)
         fGridView.GridControl?.ShowBusyOverlay(True)
-        CurrentUICustomisation = Await UICustomisationManager.Current.GetAsync(CInt(e.Item.Tag))
-        fGridView.GridControl?.HideBusyOverlay
+        Try
+            CurrentUICustomisation = Await UICustomisationManager.Current.GetAsync(CInt(e.Item.Tag))
+        Finally
+            fGridView.GridControl?.HideBusyOverlay
+        End Try
     End Sub
 
 #End Region
