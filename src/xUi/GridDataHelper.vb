@@ -79,6 +79,7 @@ Public Module GridDataHelper
                                 ' A session is created here only to look up the key property name
                                 ' of DataType.
                                 Dim keyFieldName As String = dataSession.This.GetClassInfo(DataType).KeyProperty.Name
+                                TryCast(dataSession, IDisposable)?.Dispose()
                                 Dim recordView As ViewRecord = CType(row, ViewRecord)
                                 ' This lookup relies on the key column being in the view, which
                                 ' LoadData always adds.
@@ -127,8 +128,6 @@ Public Module GridDataHelper
 
             'Get the existing column grid or use the grid view assigned.
             If GridView Is Nothing Then GridView = TryCast(GridControl.FocusedView, ColumnView)
-            ' Clearing here disposes the previous data source before a new view is built.
-            ClearGridData(GridControl)
 
             'Retrieve class info required to validate field names
             Dim classInfo As XPClassInfo = Session.This.GetClassInfo(DataType)
@@ -140,6 +139,9 @@ Public Module GridDataHelper
             ' The key is kept as a string, and the refreshed rows are matched by string comparison
             ' too.
             If row IsNot Nothing Then focusedKeyValue = CStr(row(keyFieldName))
+
+            ' Clearing here disposes the previous data source before a new view is built.
+            ClearGridData(GridControl)
 
             'Create the view.
             Dim columnKeyIncluded As Boolean
