@@ -31,7 +31,7 @@ Public Class RecentItemHandler
                 rootItem = DirectCast(HeaderItem, BarSubItem)
             Else
                 rootItem = TryCast(HeaderItem.Links(0).OwnerItem, BarSubItem)
-                Dim headerIndex = rootItem.ItemLinks.IndexOf(HeaderItem.Links(0))
+                Dim headerIndex = If(rootItem Is Nothing, -1, rootItem.ItemLinks.IndexOf(HeaderItem.Links(0)))
             End If
             If Not rootItem Is Nothing Then
                 ' The tag is the type name followed by the id, for example "<type>42" for id 42,
@@ -92,76 +92,82 @@ Public Class RecentItemHandler
         ' A call made while a load is in progress is ignored, not queued.
         If Not IsLoading Then
             IsLoading = True
-            ' Initialising the manager makes the header's links readable before Links(0) is used.
-            HeaderItem.Manager.ForceInitialize()
-            If Not HeaderItem.Manager.ShowScreenTipsInMenus Then
-                ' Without this, the Hint set on each button does not appear in menus.
-                HeaderItem.Manager.ShowScreenTipsInMenus = True
-            End If
-            Dim rootItem As BarSubItem = Nothing
-            Dim headerIndex As Integer = -1
-            Dim itemsSession = DataModule.CreateSession()
-            ' The rows are grouped by the linked record and each field is reduced with Max. This
-            ' gives one row per record, carrying its latest view time.
-            Dim activityNoteOperand As CriteriaOperator = New AggregateOperand(Nothing, UserActivity.Fields.ActivityNote, Aggregate.Max, Nothing)
-            Dim activityTypeOperand As CriteriaOperator = New AggregateOperand(Nothing, UserActivity.Fields.ActivityType, Aggregate.Max, Nothing)
-            Dim createdOnOperand As CriteriaOperator = New AggregateOperand(Nothing, UserActivity.Fields.CreatedOn, Aggregate.Max, Nothing)
-            Me.GetLinkProperty()
-            Dim GetListAction = Function()
-                                    Dim result As XPView = Nothing
-                                    Dim view = itemsSession.GetView(Of UserActivity)()
-                                    Try
-                                        view.AddProperty(
-                                            UserActivity.Fields.ActivityNote.PropertyName, activityNoteOperand)
-                                        view.AddProperty(
-                                            UserActivity.Fields.ActivityType.PropertyName, activityTypeOperand)
-                                        view.AddProperty(
-                                            UserActivity.Fields.CreatedOn.PropertyName, createdOnOperand).Sorting = SortDirection.Descending
-                                        view.AddProperty(Me.GetLinkProperty).Group = True
-                                        Dim newCriteria = CType(Me.GetLinkProperty > 0.ToOperandValue, CriteriaOperator)
-                                        newCriteria = newCriteria.AddWith(UserActivity.Fields.CreatedBy.ID = Me.Session.UserId)
-                                        newCriteria = newCriteria.AddWith(UserActivity.Fields.ActivityType = "View")
-                                        view.Criteria = newCriteria
-                                        view.TopReturnedRecords = 10
-                                        ' Reading Count loads the rows on the background thread
-                                        ' rather than on the UI thread.
-                                        Dim test = view.Count
-                                        result = view
-                                    Catch ex As Exception
-                                        result = view
-                                    End Try
-                                    Return result
-                                End Function
-            Dim xpview = Await Task.Run(Function() GetListAction())
-            HeaderItem.Visibility = BarItemVisibility.Always
-            If TypeOf HeaderItem Is BarSubItem Then
-                rootItem = DirectCast(HeaderItem, BarSubItem)
-            Else
-                rootItem = TryCast(HeaderItem.Links(0).OwnerItem, BarSubItem)
-                headerIndex = rootItem.ItemLinks.IndexOf(HeaderItem.Links(0))
-            End If
-            If Not rootItem Is Nothing Then
-                ' When the header is a sub item, all of its links are cleared. Otherwise only the
-                ' links after the header in its parent menu are cleared.
-                If If(headerIndex = -1, rootItem.ItemLinks.Count > 0, rootItem.ItemLinks.Count > headerIndex + 1) Then
-                    ' Walking backwards keeps the remaining indexes valid while RemoveAt runs.
-                    For index = rootItem.ItemLinks.Count - 1 To If(headerIndex = -1, 0, headerIndex + 1) Step -1
-                        Dim item = rootItem.ItemLinks(index).Item
-                        If item IsNot HeaderItem Then
-                            rootItem.ItemLinks.RemoveAt(index)
-                            item.Dispose()
-                            item = Nothing
-                        End If
-                    Next
+            Try
+                ' Initialising the manager makes the header's links readable before Links(0) is used.
+                HeaderItem.Manager.ForceInitialize()
+                If Not HeaderItem.Manager.ShowScreenTipsInMenus Then
+                    ' Without this, the Hint set on each button does not appear in menus.
+                    HeaderItem.Manager.ShowScreenTipsInMenus = True
                 End If
-                For Each xpviewRecord As ViewRecord In xpview
-                    ' Items are appended in query order, so the newest view comes first. The
-                    ' tooltip shows hour:minute, short weekday and day-month-year in local time.
-                    AddItem(xpviewRecord(UserActivity.Fields.ActivityNote.PropertyName), $"Opened {CType(xpviewRecord(UserActivity.Fields.CreatedOn.PropertyName), Date).ToLocalTime:HH:mm ddd dd-MMM-yy}", xpviewRecord(Me.GetLinkProperty))
-                Next
-                itemsSession.Dispose()
+                Dim rootItem As BarSubItem = Nothing
+                Dim headerIndex As Integer = -1
+                Dim itemsSession = DataModule.CreateSession()
+                Try
+                    ' The rows are grouped by the linked record and each field is reduced with Max. This
+                    ' gives one row per record, carrying its latest view time.
+                    Dim activityNoteOperand As CriteriaOperator = New AggregateOperand(Nothing, UserActivity.Fields.ActivityNote, Aggregate.Max, Nothing)
+                    Dim activityTypeOperand As CriteriaOperator = New AggregateOperand(Nothing, UserActivity.Fields.ActivityType, Aggregate.Max, Nothing)
+                    Dim createdOnOperand As CriteriaOperator = New AggregateOperand(Nothing, UserActivity.Fields.CreatedOn, Aggregate.Max, Nothing)
+                    Me.GetLinkProperty()
+                    Dim GetListAction = Function()
+                                            Dim result As XPView = Nothing
+                                            Dim view = itemsSession.GetView(Of UserActivity)()
+                                            Try
+                                                view.AddProperty(
+                                                    UserActivity.Fields.ActivityNote.PropertyName, activityNoteOperand)
+                                                view.AddProperty(
+                                                    UserActivity.Fields.ActivityType.PropertyName, activityTypeOperand)
+                                                view.AddProperty(
+                                                    UserActivity.Fields.CreatedOn.PropertyName, createdOnOperand).Sorting = SortDirection.Descending
+                                                view.AddProperty(Me.GetLinkProperty).Group = True
+                                                Dim newCriteria = CType(Me.GetLinkProperty > 0.ToOperandValue, CriteriaOperator)
+                                                newCriteria = newCriteria.AddWith(UserActivity.Fields.CreatedBy.ID = Me.Session.UserId)
+                                                newCriteria = newCriteria.AddWith(UserActivity.Fields.ActivityType = "View")
+                                                view.Criteria = newCriteria
+                                                view.TopReturnedRecords = 10
+                                                ' Reading Count loads the rows on the background thread
+                                                ' rather than on the UI thread.
+                                                Dim test = view.Count
+                                                result = view
+                                            Catch ex As Exception
+                                                Throw
+                                            End Try
+                                            Return result
+                                        End Function
+                    Dim xpview = Await Task.Run(Function() GetListAction())
+                    HeaderItem.Visibility = BarItemVisibility.Always
+                    If TypeOf HeaderItem Is BarSubItem Then
+                        rootItem = DirectCast(HeaderItem, BarSubItem)
+                    Else
+                        rootItem = TryCast(HeaderItem.Links(0).OwnerItem, BarSubItem)
+                        headerIndex = If(rootItem Is Nothing, -1, rootItem.ItemLinks.IndexOf(HeaderItem.Links(0)))
+                    End If
+                    If Not rootItem Is Nothing Then
+                        ' When the header is a sub item, all of its links are cleared. Otherwise only the
+                        ' links after the header in its parent menu are cleared.
+                        If If(headerIndex = -1, rootItem.ItemLinks.Count > 0, rootItem.ItemLinks.Count > headerIndex + 1) Then
+                            ' Walking backwards keeps the remaining indexes valid while RemoveAt runs.
+                            For index = rootItem.ItemLinks.Count - 1 To If(headerIndex = -1, 0, headerIndex + 1) Step -1
+                                Dim item = rootItem.ItemLinks(index).Item
+                                If item IsNot HeaderItem Then
+                                    rootItem.ItemLinks.RemoveAt(index)
+                                    item.Dispose()
+                                    item = Nothing
+                                End If
+                            Next
+                        End If
+                        For Each xpviewRecord As ViewRecord In xpview
+                            ' Items are appended in query order, so the newest view comes first. The
+                            ' tooltip shows hour:minute, short weekday and day-month-year in local time.
+                            AddItem(xpviewRecord(UserActivity.Fields.ActivityNote.PropertyName), $"Opened {CType(xpviewRecord(UserActivity.Fields.CreatedOn.PropertyName), Date).ToLocalTime:HH:mm ddd dd-MMM-yy}", xpviewRecord(Me.GetLinkProperty))
+                        Next
+                    End If
+                Finally
+                    itemsSession.Dispose()
+                End Try
+            Finally
                 IsLoading = False
-            End If
+            End Try
         End If
     End Function
 End Class
