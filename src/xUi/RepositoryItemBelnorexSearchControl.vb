@@ -47,6 +47,7 @@ Public Class RepositoryItemBelnorexSearchControl
             ' The item must be a RepositoryItemBelnorexSearchControl; DirectCast throws for any
             ' other type.
             Dim source As RepositoryItemBelnorexSearchControl = DirectCast(item, RepositoryItemBelnorexSearchControl)
+            fUsePhraseSearch = source.fUsePhraseSearch
         Catch ex As Exception
 
         Finally
