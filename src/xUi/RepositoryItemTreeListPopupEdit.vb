@@ -59,7 +59,7 @@ Public Class RepositoryItemTreeListPopupEdit
         ' and ParentID. GetNodeByValue matches the edit value against ID.
         fTreelist.KeyFieldName = "ID"
         fTreelist.ParentFieldName = "ParentID"
-        fTreelist.StateImageList = New ImageList
+        fTreelist.StateImageList = New ImageList(Me.components)
         ID = getID()
         ParentID = String.Empty
     End Sub
@@ -88,6 +88,12 @@ Public Class RepositoryItemTreeListPopupEdit
                 ' Links a copied repository item to the one it was copied from. Each instance gets
                 ' its own ID in the constructor.
                 Me.ParentID = source.ID
+                Me.AllowParentSelection = source.AllowParentSelection
+                Me.ShowCheckBoxes = source.ShowCheckBoxes
+                Me.DataSource = source.DataSource
+                If source.ImageChild IsNot Nothing Then Me.ImageChild = CType(source.ImageChild.Clone(), Image)
+                If source.ImageCollapsed IsNot Nothing Then Me.ImageCollapsed = CType(source.ImageCollapsed.Clone(), Image)
+                If source.ImageExpanded IsNot Nothing Then Me.ImageExpanded = CType(source.ImageExpanded.Clone(), Image)
             End If
         Finally
             Me.EndUpdate()
@@ -324,7 +330,7 @@ Public Class RepositoryItemTreeListPopupEdit
         If Not Me.fImageChild Is Nothing Then Me.fImageChild.Dispose()
         If Not Me.fImageCollapsed Is Nothing Then Me.fImageCollapsed.Dispose()
         If Not Me.fImageExpanded Is Nothing Then Me.fImageExpanded.Dispose()
-        If Not MyBase.Container Is Nothing Then MyBase.Container.Dispose()
+        If Not MyBase.Container Is Nothing Then MyBase.Container.Remove(Me)
         If Not Me.fTreelist Is Nothing Then Me.fTreelist.Dispose()
         If Not Me.colTitle Is Nothing Then Me.colTitle.Dispose()
         If Not Me.colOrder Is Nothing Then Me.colOrder.Dispose()
@@ -463,6 +469,7 @@ Public Class RepositoryItemTreeListPopupEdit
             If Not fTreelist.FocusedNode.HasChildren Then
                 Dim popup As TreeListPopupEdit = TryCast(fPopupContainer.OwnerEdit, TreeListPopupEdit)
                 If (popup IsNot Nothing) Then
+                    Me.SelectedNode = fTreelist.FocusedNode
                     popup.ClosePopup()
                 End If
                 Exit Sub
