@@ -23,7 +23,7 @@ Namespace xUi
 			' Keys values for letters and top-row digits equal their uppercase character codes, so
 			' a typed "a" starts the search as "A" whatever the Shift state.
 			Dim KeyChar As Char = ChrW(e.KeyCode)
-			If Char.IsLetterOrDigit(KeyChar) Then
+			If (e.KeyCode >= Keys.A AndAlso e.KeyCode <= Keys.Z) OrElse (e.KeyCode >= Keys.D0 AndAlso e.KeyCode <= Keys.D9) Then
 				MyBase.ShowPopup()
 				Me.Properties.StartIncrementalSearch(KeyChar.ToString())
 				e.Handled = True
