@@ -72,13 +72,13 @@ Public Class UICustomisationManager
     End Function
 
     Public Async Function CommitChangesAsync() As Task
-        ' This takes viewLock, not sessionLock, so a commit waits for any view load or cache clear
-        ' in progress.
-        Await viewLock.WaitAsync()
+        ' This takes sessionLock, so a commit waits for any other use of the shared Session in
+        ' progress.
+        Await sessionLock.WaitAsync()
         Try
             Session.CommitChanges()
         Finally
-            viewLock.Release()
+            sessionLock.Release()
         End Try
     End Function
 
