@@ -29,7 +29,7 @@ Public Class frmAlphaBlending : Inherits DevExpress.XtraEditors.XtraForm
     End Sub
 
     Public Sub SetBitmap(bitmap As Bitmap)
-        Me.SetBitmap(bitmap, CType((255 * Me.Opacity), Byte))
+        Me.SetBitmap(bitmap, Me.Opacity)
     End Sub
     Public Sub SetBitmap(bitmap As Bitmap, opacity As Byte)
         ' The timer can still tick while the form is closing, so no drawing is done once it is
@@ -56,7 +56,10 @@ Public Class frmAlphaBlending : Inherits DevExpress.XtraEditors.XtraForm
                 If (Me.DrawControls) Then
                     For Each ctl As Control In Me.Controls
                         If (ctl.Visible) Then
-                            ctl.BackColor = Color.Transparent
+                            Try
+                                ctl.BackColor = Color.Transparent
+                            Catch ex As ArgumentException
+                            End Try
                             ctl.DrawToBitmap(bitmapCopy, ctl.Bounds)
                         End If
                     Next
@@ -70,7 +73,7 @@ Public Class frmAlphaBlending : Inherits DevExpress.XtraEditors.XtraForm
                     ' The old object is selected back before DeleteObject, so the GDI bitmap is
                     ' not deleted while still selected in memDc.
                     oldBitmapHandle = Win32.SelectObject(memDc, bitmapHandle)
-                    Dim size As New Win32.Size(bitmap.Width, bitmap.Height)
+                    Dim size As New Win32.Size(bitmapCopy.Width, bitmapCopy.Height)
                     Dim pointSource As New Win32.Point(0, 0)
                     Dim topPos As New Win32.Point(Me.Left, Me.Top)
                     Dim alpha As New Win32.BLENDFUNCTION
