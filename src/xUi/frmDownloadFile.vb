@@ -144,7 +144,7 @@ Public Class frmDownloadFile
         ' Every progress report moves the cancel deadline to five seconds from now, so a download
         ' stops once five seconds pass with no report.
         Me.CancelToken.CancelAfter(TimeSpan.FromSeconds(5))
-        Me.UpdateProgress(totalBytesDownloaded, totalFileSize.Value)
+        Me.UpdateProgress(totalBytesDownloaded, totalFileSize.GetValueOrDefault())
         If Now.Subtract(Me.LastSpeedCheck).TotalMilliseconds > 2000 Then
             Me.LastSpeedCheck = Now
         End If
@@ -198,11 +198,15 @@ Public Class frmDownloadFile
         Me.DownloadAmountUpdate = 0
         ' This prefix also matches "https" addresses. Any other path is copied as a file.
         If RemoteFile.StartsWith("http") Then
-            Using s As New BelnorexHttpClient(Me.RemoteFile, Me.LocalFile, Me.CancelToken.Token)
-                AddHandler s.ProgressChanged, AddressOf ProgressChanged
-                Await s.StartDownload
-            End Using
-            Finish(DialogResult.OK)
+            Try
+                Using s As New BelnorexHttpClient(Me.RemoteFile, Me.LocalFile, Me.CancelToken.Token)
+                    AddHandler s.ProgressChanged, AddressOf ProgressChanged
+                    Await s.StartDownload
+                End Using
+                Finish(DialogResult.OK)
+            Catch ex As Exception
+                If pbCancel <> 1 Then Finish(DialogResult.Abort)
+            End Try
         Else
             CopyFile(Me.RemoteFile, Me.LocalFile)
         End If
