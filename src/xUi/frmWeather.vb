@@ -91,6 +91,7 @@ Public Class frmWeather
                             If String.IsNullOrEmpty(row.Trim) Then Continue For
                             Dim StartIndex = row.IndexOf("('") + 2
                             Dim EndIndex = row.LastIndexOf("');") - 1
+                            If StartIndex < 2 OrElse EndIndex < StartIndex - 1 Then Continue For
 
                             Dim cleaned = row.Substring(StartIndex, row.Length - StartIndex - (row.Length - EndIndex - 1))
                             If cleaned.TrimStart.StartsWith("<script", StringComparison.InvariantCultureIgnoreCase) OrElse cleaned.Contains("apple.com") Then Continue For
@@ -100,7 +101,7 @@ Public Class frmWeather
                     End If
                     html.AppendLine("</BODY>")
                     html.AppendLine("</HTML>")
-                    If Not Me.IsDisposed Or Me.Disposing Then
+                    If Not (Me.IsDisposed OrElse Me.Disposing) Then
                         Me.Invoke(
                         Sub()
                             Me.CreateWebControl(html.ToString)
