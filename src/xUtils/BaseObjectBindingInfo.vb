@@ -99,7 +99,7 @@ Public Class BaseObjectBindingInfo
         Next
 
         ' Without a LookupDisplay property, the type's DefaultProperty is used and shown in a
-        ' "Title" column at key 1.
+        ' "Title" column at key 1, or the next free key after it.
         If String.IsNullOrEmpty(fDisplayMember) Then
             Dim def As ComponentModel.DefaultPropertyAttribute = ListType.GetCustomAttributes(GetType(ComponentModel.DefaultPropertyAttribute), False).FirstOrDefault()
             If (def IsNot Nothing) Then
@@ -109,7 +109,12 @@ Public Class BaseObjectBindingInfo
                     Properties.Add(fDisplayMember)
                 End If
 
-                Columns.Add(1, NewColumn(fDisplayMember, "Title"))
+                Dim TitleIndex As Integer = 1
+                While Columns.ContainsKey(TitleIndex)
+                    TitleIndex += 1
+                End While
+
+                Columns.Add(TitleIndex, NewColumn(fDisplayMember, "Title"))
             End If
         End If
     End Sub
