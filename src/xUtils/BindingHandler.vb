@@ -128,6 +128,7 @@ Public Class BindingHandler
     Private Sub GridViewEditorShown(ByVal sender As Object, ByVal e As EventArgs)
         Dim v As ColumnView = TryCast(sender, ColumnView)
         If Not v Is Nothing Then
+            AddImmediatePostHandlers(CType(v.ActiveEditor, Control), False)
             AddImmediatePostHandlers(CType(v.ActiveEditor, Control), True)
         End If
     End Sub
