@@ -89,7 +89,9 @@ Public Class IconHelper
                             retval = New System.Drawing.Bitmap(alphaBitMap)
                         Else
                             ' give it a second chance
-                            retval = New System.Drawing.Bitmap(ico.ToBitmap())
+                            Using icoBitmap As Bitmap = ico.ToBitmap()
+                                retval = New System.Drawing.Bitmap(icoBitmap)
+                            End Using
                         End If
                     End Using
                 End If
