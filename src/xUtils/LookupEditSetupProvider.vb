@@ -133,17 +133,17 @@ Namespace xUtils
 
         <Extension>
         Public Sub SetupLookupEditAsync(Of T)(LookupEdit As LookUpEdit, Optional Criteria As DevExpress.Data.Filtering.CriteriaOperator = Nothing, Optional ShowInactive As Boolean = False, Optional ShowClear As Boolean = False, Optional BypassCache As Boolean = False, Optional ShowInfo As Boolean = False)
-            SetupLookupEditAsync(Of T)(LookupEdit.Properties, Criteria, ShowInactive, ShowClear, BypassCache, False)
+            SetupLookupEditAsync(Of T)(LookupEdit.Properties, Criteria, ShowInactive, ShowClear, BypassCache, ShowInfo)
         End Sub
 
         <Extension>
         Public Sub SetupLookupEditAsync(Of T)(LookupEdit As RepositoryItemLookUpEdit, Optional Criteria As DevExpress.Data.Filtering.CriteriaOperator = Nothing, Optional ShowInactive As Boolean = False, Optional ShowClear As Boolean = False, Optional BypassCache As Boolean = False, Optional ShowInfo As Boolean = False)
-            SetupLookupEditAsync(GetType(T), LookupEdit, Criteria, ShowInactive, ShowClear, BypassCache, False)
+            SetupLookupEditAsync(GetType(T), LookupEdit, Criteria, ShowInactive, ShowClear, BypassCache, ShowInfo)
         End Sub
 
         <Extension>
         Public Sub SetupLookupEditAsync(ListType As Type, LookupEdit As LookUpEdit, Criteria As DevExpress.Data.Filtering.CriteriaOperator, ShowInactive As Boolean, ShowClear As Boolean, Optional BypassCache As Boolean = False, Optional ShowInfo As Boolean = False)
-            SetupLookupEditAsync(ListType, LookupEdit.Properties, Criteria, ShowInactive, ShowClear, BypassCache, False)
+            SetupLookupEditAsync(ListType, LookupEdit.Properties, Criteria, ShowInactive, ShowClear, BypassCache, ShowInfo)
         End Sub
 
         <Extension>
