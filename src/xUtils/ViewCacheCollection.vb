@@ -44,32 +44,36 @@ Public Class ViewCacheCollection
     End Function
 
     Public Sub ReloadViews()
-        For Each Key In Keys.ToList()
-            Dim CacheItem = Me(Key)
-            ' Backdating every entry by two days puts it about 2880 minutes old, past the
-            ' 15-minute limit. Each view is reloaded on its next request instead of here.
-            CacheItem.Created = Now.AddDays(-2)
-            ' ViewCacheItem is a Structure, so Me(Key) returned a copy; without writing it back
-            ' the new date would be lost.
-            Me(Key) = CacheItem
-        Next
+        SyncLock Me
+            For Each Key In Keys.ToList()
+                Dim CacheItem = Me(Key)
+                ' Backdating every entry by two days puts it about 2880 minutes old, past the
+                ' 15-minute limit. Each view is reloaded on its next request instead of here.
+                CacheItem.Created = Now.AddDays(-2)
+                ' ViewCacheItem is a Structure, so Me(Key) returned a copy; without writing it back
+                ' the new date would be lost.
+                Me(Key) = CacheItem
+            Next
+        End SyncLock
     End Sub
 
     Private Function FindCacheView(Key As String) As XPView
-        If ContainsKey(Key) Then
-            Dim Item = Me(Key)
-            ' Strictly older than 15 minutes: stored at 10:00, it is still served at 10:15 and
-            ' reloaded at 10:16.
-            If Now.Subtract(Item.Created).TotalMinutes > 15 Then
-                'Expired: remove the entry to force a reload of the data
-                Remove(Key)
-                Return Nothing
+        SyncLock Me
+            If ContainsKey(Key) Then
+                Dim Item = Me(Key)
+                ' Strictly older than 15 minutes: stored at 10:00, it is still served at 10:15 and
+                ' reloaded at 10:16.
+                If Now.Subtract(Item.Created).TotalMinutes > 15 Then
+                    'Expired: remove the entry to force a reload of the data
+                    Remove(Key)
+                    Return Nothing
+                Else
+                    Return Me(Key).View
+                End If
             Else
-                Return Me(Key).View
+                Return Nothing
             End If
-        Else
-            Return Nothing
-        End If
+        End SyncLock
     End Function
 
     Private Function [Get](DataType As Type, Properties As String(), Optional SortProperties As SortProperty() = Nothing, Optional criteria As CriteriaOperator = Nothing, Optional ShowInactive As Boolean = False, Optional BypassCache As Boolean = False) As XPView
@@ -160,20 +164,22 @@ Public Class ViewCacheCollection
         ' semaphore instance.
         SyncLock TypeLocks
             If TypeLocks.ContainsKey(Key) = False Then TypeLocks.Add(Key, New SemaphoreSlim(1, 1))
+            Return TypeLocks(Key)
         End SyncLock
-        Return TypeLocks(Key)
     End Function
 
     Private Sub [Set](View As XPView, Key As String)
         Try
-            If ContainsKey(Key) = False Then
-                ' A new entry takes Created = Now, which starts its 15-minute lifetime.
-                Add(Key, New ViewCacheItem(View, Key))
-            Else
-                'Update
-                Dim Item = Me(Key)
-                Item.View = View
-            End If
+            SyncLock Me
+                If ContainsKey(Key) = False Then
+                    ' A new entry takes Created = Now, which starts its 15-minute lifetime.
+                    Add(Key, New ViewCacheItem(View, Key))
+                Else
+                    'Update
+                    Dim Item = Me(Key)
+                    Item.View = View
+                End If
+            End SyncLock
 
         Catch ex As Exception
         End Try
