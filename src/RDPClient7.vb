@@ -178,9 +178,9 @@ Public Class RDPClient7
         Set(value As String)
             Dim myServer As String = String.Empty
             Dim myPort As Integer = 3389
-            If value.Contains(":") Then
+            If value.Contains(":") AndAlso value.IndexOf(":"c) = value.LastIndexOf(":"c) Then
                 myServer = value.Split(":"c)(0)
-                myPort = CInt(value.Split(":"c)(1))
+                If Not Integer.TryParse(value.Split(":"c)(1), myPort) Then myPort = 3389
             Else
                 myServer = value
             End If
