@@ -128,17 +128,21 @@ Public Class frmNoteNotifyUser
                 End If
             End If
 
-            ' Sending comes before saving the note. If either step throws, the catch keeps the
-            ' dialog open and DialogResult stays unset.
+            ' Sending comes before saving the note. If the send throws, the catch keeps the
+            ' dialog open and DialogResult stays unset; a failed save after a send is only reported.
             note.SendNotification(RecipientList, CStr(txtNote.EditValue), String.Empty, False, chkPriority.Checked, Nothing)
-            note.Save(True, False, False)
+            Try
+                note.Save(True, False, False)
+            Catch ex As Exception
+                XtraMessageBox.Show($"Message was sent, but could not be saved, {ex.Message}", "Save Failed", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            End Try
         Catch ex As Exception
             XtraMessageBox.Show($"Message was not sent, {ex.Message}", "Notification Failed", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
             Exit Sub
         End Try
 
-        ' The dialog closes with OK only after both the send and the save succeed.
+        ' The dialog closes with OK once the send succeeds, even if the save failed.
         Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
