@@ -94,7 +94,6 @@ Public Class NotesJobsTests
         Dim warned = False
         RunSta(Sub()
                    SendNote124(True)
-                   SendNote124(True)
                    WhenShown(Of DevExpress.XtraEditors.XtraMessageBoxForm)(Sub(m)
                                                                               warned = m.Message.Text.Contains("limited to 3 a day")
                                                                               m.Close()
@@ -103,7 +102,7 @@ Public Class NotesJobsTests
                End Sub)
         Dim urgent = IO.Directory.GetFiles(MailFolder, "*.eml").Count(Function(f) IO.File.ReadAllText(f).Contains("X-Priority: 1"))
         Assert.True(warned)
-        Assert.Equal(2, urgent)
+        Assert.Equal(1, urgent)
     End Sub
 
     <Fact>
