@@ -40,6 +40,35 @@ Namespace Jobs.Issue11
         End Sub
 
         <Fact>
+        Public Sub AKeyOtherThanEnterOnTheRowsSelectButtonLeavesThePickerOpen()
+            RunUi(Sub()
+                      Using s = DataModule.CreateSession()
+                          Dim client As New Entity(s) With {.TradingName = "Test Client", .Street = "5 Peat St"}
+                          Dim address As New BelnorexAddress With {.Dock = DockStyle.Top}
+                          Dim f As New Form With {.Size = New Size(600, 300)}
+                          f.Controls.Add(address)
+                          f.Show()
+                          address.BindObject(client, Entity.Fields.Street, Entity.Fields.Street2, Entity.Fields.Suburb, Entity.Fields.State, Entity.Fields.PostCode, Entity.Fields.Country)
+                          WaitFor(Function() FindControl(Of TextEdit)(address, "txtAddress1").Text = "5 Peat St")
+                          WhenShown(Of frmSuburbSelector)(Sub(dlg)
+                                                              FindControl(Of TextEdit)(dlg, "SuburbEdit").EditValue = "horns"
+                                                              FindControl(Of SimpleButton)(dlg, "SimpleButton1").PerformClick()
+                                                              Dim view = DirectCast(FindControl(Of GridControl)(dlg, "SuburbGrid").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+                                                              view.FocusedRowHandle = 0
+                                                              view.FocusedColumn = view.Columns.Single(Function(c) c.Name = "colAction")
+                                                              view.ShowEditor()
+                                                              view.ActiveEditor.GetType.GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(view.ActiveEditor, {New KeyEventArgs(Keys.Tab)})
+                                                              If dlg.DialogResult = DialogResult.None Then FindControl(Of SimpleButton)(dlg, "SimpleButton2").PerformClick()
+                                                          End Sub)
+                          Dim buttons = FindControl(Of ButtonEdit)(address, "btnAction")
+                          buttons.PerformClick(buttons.Properties.Buttons(1))
+                          Assert.NotEqual("Hornsby", client.Suburb)
+                          f.Dispose()
+                      End Using
+                  End Sub)
+        End Sub
+
+        <Fact>
         Public Sub TheMapButtonsHandTheClientAndARouteFromTheUsersDealerToTheMap()
             RunUi(Sub()
                       Dim map As New MapController
