@@ -63,4 +63,18 @@ Public Class WidgetTests
                    CloseAll()
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub J75_EnterOnALeadSourcePicksIt()
+        RunSta(Sub()
+                   Dim grid = OpenInterestPage()
+                   Dim source = FindControl(Of TreeListPopupEdit)(grid, "tlLeadSource")
+                   source.ShowPopup()
+                   Dim tree = FindControl(Of DevExpress.XtraTreeList.TreeList)(source.Properties.PopupControl, "fTreelist")
+                   tree.FocusedNode = tree.FindNodeByKeyID(62)
+                   Invoke(tree, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                   Assert.Equal("Website", grid.InterestLevelCollection(0).LeadSource.Title)
+                   CloseAll()
+               End Sub)
+    End Sub
 End Class
