@@ -39,6 +39,30 @@ Public Class AttachmentJobTests
     End Sub
 
     <Fact>
+    Public Sub J58_AnHttpFileSentWithoutItsLengthIsFetched()
+        RunSta(Sub()
+                   Dim data = New Byte(300000) {}
+                   Call New Random(4).NextBytes(data)
+                   Dim port = New Random().Next(20000, 40000)
+                   Using listener As New System.Net.HttpListener
+                       listener.Prefixes.Add($"http://127.0.0.1:{port}/")
+                       listener.Start()
+                       listener.BeginGetContext(Sub(ar)
+                                                    Dim ctx = listener.EndGetContext(ar)
+                                                    ctx.Response.SendChunked = True
+                                                    ctx.Response.OutputStream.Write(data, 0, data.Length)
+                                                    ctx.Response.Close()
+                                                End Sub, Nothing)
+                       Dim local = Path.Combine(Folder, "update.bin")
+                       Using dlg As New frmDownloadFile($"http://127.0.0.1:{port}/update.bin", local)
+                           Assert.Equal(DialogResult.OK, dlg.ShowDialog())
+                       End Using
+                       Assert.Equal(data, File.ReadAllBytes(local))
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AnUnsavedRecordRefusesAttachments()
         RunSta(Sub()
                    Using s = DataModule.CreateSession(), host As New Form
