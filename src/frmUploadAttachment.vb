@@ -166,6 +166,8 @@ Partial Public Class frmUploadAttachment
                     Environment.NewLine, Environment.NewLine, Environment.NewLine, Environment.NewLine,
                     Environment.NewLine, Environment.NewLine), "Cannot access file", MessageBoxButtons.OK,
                 MessageBoxIcon.Exclamation)
+        Else
+            XtraMessageBox.Show(ex.Message)
         End If
     End Sub
 
