@@ -57,6 +57,22 @@ Public Class Issue16Tests
     End Sub
 
     <Fact>
+    Public Sub J62_ACustomRangeTakesInTheWholeOfItsEndDay()
+        ' Job 116 is called on 8 Dec 2026 at 9:00; the range ends that day.
+        DataModule.SignIn("admin")
+        RunSta(Sub()
+                   Using monitor As New frmJobMonitor, s = DataModule.CreateSession()
+                       Dim filter = FindControl(Of BelnorexFilterDate)(monitor, "FilterDate")
+                       filter.SetDateFilter(BelnorexFilterDate.FilterDateType.Custom)
+                       FindControl(Of DevExpress.XtraEditors.DateEdit)(filter, "dteStartDate").EditValue = New Date(2026, 12, 1)
+                       FindControl(Of DevExpress.XtraEditors.DateEdit)(filter, "dteEndDate").EditValue = New Date(2026, 12, 8)
+                       Dim jobs As New DevExpress.Xpo.XPCollection(Of Job)(s, monitor.GetCriteria().Value)
+                       Assert.Contains(116, jobs.Select(Function(j) j.ID))
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub J60_ASharedViewIsWrittenByItsOwnerSuperUsersAndWriteSharesOnly()
         Using s = DataModule.CreateSession()
             Dim view = s.GetObjectByKey(Of UICustomisation)(129)
