@@ -79,6 +79,28 @@ Public Class AttachmentRulesTests
     End Sub
 
     <Fact>
+    Public Sub DeletingAnAttachmentNeverOpenedHereRemovesItsStoredFile()
+        Dim info As AttachmentFileInfo = Nothing
+        Using s = DataModule.CreateSession()
+            info = s.GetObjectByKey(Of Attachment)(123).ToFileInfo
+        End Using
+        Server.WriteBlock(info.GetRelativePath, 0, New Byte(99) {}, 100)
+        Assert.False(File.Exists(Paths.DataPathsModule.GetLocalFilePath(info)))
+        RunSta(Sub()
+                   Using s = DataModule.CreateSession(), host As New Form
+                       Dim grid As New BelnorexGridAttachment With {.Dock = DockStyle.Fill}
+                       host.Controls.Add(grid)
+                       host.Show()
+                       grid.DetailItem = s.GetObjectByKey(Of Sale)(73)
+                       WhenShown(Of XtraMessageBoxForm)(Sub(m) m.DialogResult = DialogResult.Yes)
+                       Dim item As New DevExpress.Utils.Menu.DXMenuItem("Delete") With {.Tag = 0}
+                       GetType(BelnorexGridAttachment).GetMethod("DeleteRow_ItemClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {item, EventArgs.Empty})
+                   End Using
+               End Sub)
+        Assert.Throws(Of FileNotFoundException)(Function() Server.GetFileSize(info.GetRelativePath))
+    End Sub
+
+    <Fact>
     Public Sub AClientsAttachmentsTabSaysClientsDoNotTakeAttachments()
         RunSta(Sub()
                    Using s = DataModule.CreateSession(), host As New Form
