@@ -214,10 +214,10 @@ Partial Public Class BelnorexGridNoteList
             Dim vi = TryCast(gvNote.GetViewInfo(), GridViewInfo)
             If vi IsNot Nothing Then
                 For i As Integer = gvNote.TopRowIndex To gvNote.RowCount - 1
-                    Dim ri As GridRowInfo = vi.GetGridRowInfo(i)
+                    Dim ri As GridRowInfo = vi.GetGridRowInfo(gvNote.GetVisibleRowHandle(i))
                     If (ri Is Nothing) Then Exit For
                     ' The separator goes below the preview text, not below the row's own bounds.
-                    Dim y As Integer = ri.Bounds.Bottom + vi.CalcRowPreviewHeight(i)
+                    Dim y As Integer = ri.Bounds.Bottom + vi.CalcRowPreviewHeight(ri.RowHandle)
                     If Not ((y > vi.ViewRects.Rows.Bottom) Or (y < vi.ViewRects.Rows.Top)) Then
                         e.Cache.FillRectangle(e.Cache.GetSolidBrush(backc), New Rectangle(ri.Bounds.X, y, vi.ViewRects.ColumnTotalWidth + vi.ViewRects.MinIndicatorWidth, 2))
                     End If
