@@ -288,11 +288,11 @@ Public Class BelnorexGridVendorServiceQualification
         ' rows.
         For i As Integer = BelnorexGrid1.GridView.TopRowIndex To BelnorexGrid1.GridView.RowCount - 1
 
-            Dim ri As GridRowInfo = gvi.GetGridRowInfo(i)
+            Dim ri As GridRowInfo = gvi.GetGridRowInfo(BelnorexGrid1.GridView.GetVisibleRowHandle(i))
             If ri Is Nothing Then Exit For
             ' The line sits under the preview, not the cell row. For example, a row bottom of 40
             ' plus an 18-pixel preview puts the line at y = 58.
-            Dim R As Integer = ri.Bounds.Bottom + gvi.CalcRowPreviewHeight(i)
+            Dim R As Integer = ri.Bounds.Bottom + gvi.CalcRowPreviewHeight(ri.RowHandle)
             ' Lines that would fall outside the rows area are skipped, so nothing is drawn over
             ' the headers or below the last row.
             If R > gvi.ViewRects.Rows.Bottom Or R < gvi.ViewRects.Rows.Top Then Continue For
