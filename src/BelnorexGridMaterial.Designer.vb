@@ -322,7 +322,7 @@ Partial Class BelnorexGridMaterial
         'rtxtSalePrice
         '
         Me.rtxtSalePrice.AutoHeight = False
-        Me.rtxtSalePrice.Mask.EditMask = "\d+.\d+"
+        Me.rtxtSalePrice.Mask.EditMask = "\d+(\.\d+)?"
         Me.rtxtSalePrice.Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.RegEx
         Me.rtxtSalePrice.Name = "rtxtSalePrice"
         '
