@@ -59,6 +59,18 @@ Public Class VendorServiceTests
     End Sub
 
     <Fact>
+    Public Sub J25_ANewSaleWithNoClientYetShowsItsServicesPage()
+        RunSta(Sub()
+                   Dim f = DirectCast(Handler.OpenDetailForm(Of Sale)(), BaseDetailForm)
+                   WaitFor(Function() f.DetailItem IsNot Nothing)
+                   Dim grid = ShowServices(f)
+                   WaitFor(Function() grid.VendorServiceCollection IsNot Nothing)
+                   Assert.Empty(grid.VendorServiceCollection)
+                   CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub J27_ChangeProductPicksFromTheCatalogueFilteredByText()
         RunSta(Sub()
                    Dim f As BaseDetailForm = Nothing
