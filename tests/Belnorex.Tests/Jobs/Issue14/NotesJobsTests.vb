@@ -170,6 +170,28 @@ Public Class NotesJobsTests
     End Sub
 
     <Fact>
+    Public Sub J52_AUserTickedUnderADealerLeavesTheDealersGroupPartlyTicked()
+        CommunicationModule.CurrentBmsClient.Disconnect()
+        DataModule.SignIn("admin")
+        CommunicationModule.Connect(DataModule.CurrentUserId, "admin", "Alex Admin")
+        GetType(EntityDataInfo).GetField("fCache", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Nothing)
+        RunSta(Sub()
+                   Handler.OpenMonitor(Of Note)()
+                   Dim monitor = Find(Of BelnorexGridNoteMonitor)(Handler.OpenForms.OfType(Of BaseMonitor).Single())
+                   Dim tree = Find(Of DevExpress.XtraTreeList.TreeList)(Find(Of BelnorexEntityTreeList)(monitor))
+                   Dim user As DevExpress.XtraTreeList.Nodes.TreeListNode = Nothing
+                   WaitFor(Function()
+                               user = AllNodes(tree.Nodes).FirstOrDefault(Function(n) TypeOf tree.GetDataRecordByNode(n) Is EntityFilterItemUser AndAlso DirectCast(tree.GetDataRecordByNode(n), EntityFilterItem).ID = 25 AndAlso TypeOf tree.GetDataRecordByNode(n.ParentNode) Is EntityFilterItemDealer AndAlso n.ParentNode.ParentNode IsNot Nothing)
+                               Return user IsNot Nothing
+                           End Function)
+                   GetType(DevExpress.XtraTreeList.TreeList).GetMethod("ToggleCheck", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tree, {user})
+                   Assert.Equal(CheckState.Indeterminate, user.ParentNode.CheckState)
+                   Assert.Equal(CheckState.Indeterminate, user.ParentNode.ParentNode.CheckState)
+                   CloseAll(Handler)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub J53_TheNewNoteDialogOffersUsersForTheReminderAndClosesWithSave()
         RunSta(Sub()
                    Using f As New xUi.frmNewNote("Call back")
