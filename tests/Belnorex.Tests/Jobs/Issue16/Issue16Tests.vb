@@ -173,7 +173,8 @@ Public Class Issue16Tests
     Public Sub J67_TheRegisteredLinkActionAllowsAndRefusesDropsByType()
         BelnorexDragDropLinkActionVendorCommissionInvoiceItem.Register()
         Dim info = Function(t As Type, id As Integer) New BelnorexDragDropLinkInfo With {.DataType = t, .ID = id}
-        Assert.True(BelnorexDragDropLinkController.IsDropAllowed(New BelnorexDragDropLinkEventArgs(info(GetType(VendorService), 1), info(GetType(Sale), 2))))
+        Assert.True(BelnorexDragDropLinkController.IsDropAllowed(New BelnorexDragDropLinkEventArgs(info(GetType(VendorService), 1), info(GetType(VendorServiceCommission), 2))))
+        Assert.False(BelnorexDragDropLinkController.IsDropAllowed(New BelnorexDragDropLinkEventArgs(info(GetType(VendorService), 1), info(GetType(Sale), 2))))
         Assert.False(BelnorexDragDropLinkController.IsDropAllowed(New BelnorexDragDropLinkEventArgs(info(GetType(VendorService), 1), info(GetType(Entity), 2))))
         Assert.False(BelnorexDragDropLinkController.IsDragAllowed(New BelnorexDragDropLinkEventArgs(info(GetType(Sale), 0), Nothing)))
         BelnorexDragDropLinkController.Actions.Remove(BelnorexDragDropLinkActionVendorCommissionInvoiceItem.Instance)
