@@ -113,6 +113,24 @@ Public Class SaleJobsTests
     End Sub
 
     <Fact>
+    Public Sub J26_AFixedServiceIsStoredWhenItsButtonWasPressedAgainWhileThePanelWasOpen()
+        RunSta(Sub()
+                  Dim f = OpenDetail(Of Sale)(74)
+                  Dim grid = ShowServices(f)
+                  Dim panel = OpenAddPanel(Of xUi.BelnorexGridVendorServiceAddGeneric)(grid, "BarButtonItem6")
+                  Member(Of DevExpress.XtraBars.BarItem)(grid, "BarButtonItem6").PerformClick()
+                  Member(Of BaseEdit)(panel, "sluProduct").EditValue = 79
+                  Member(Of BaseEdit)(panel, "optOrderType").EditValue = "New"
+                  Member(Of SimpleButton)(panel, "basebtnSaveAndClose").PerformClick()
+                  Assert.True(f.Save())
+                  Using s = DataModule.CreateSession()
+                      Assert.Equal(2, s.GetObjectByKey(Of Sale)(74).VendorServices.Count)
+                  End Using
+                  CloseAll()
+              End Sub)
+    End Sub
+
+    <Fact>
     Public Sub J28_DptLinesMatchByCommissionCodeEffectiveDatesAndAlias()
         RunSta(Sub()
                   Dim f = OpenDetail(Of Sale)(73)
