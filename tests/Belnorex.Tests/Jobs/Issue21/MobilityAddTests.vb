@@ -36,4 +36,19 @@ Public Class MobilityAddTests
                    CloseAll()
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub J26_TheFamilyListClosedWithNoFamilyChosenLeavesThePlanEmpty()
+        RunSta(Sub()
+                   Dim f = OpenDetail(Of Sale)(73)
+                   Dim panel = OpenAddPanel(Of BelnorexGridVendorServiceAddMobility)(ShowServices(f), "BarButtonItem8")
+                   Dim family = Member(Of LookUpEdit)(panel, "luPlanFamily")
+                   WaitFor(Function() Rows(family) = 1)
+                   family.ShowPopup()
+                   family.ClosePopup()
+                   Assert.Null(family.EditValue)
+                   Assert.Null(Member(Of SearchLookUpEdit)(panel, "sluPlan").EditValue)
+                   CloseAll()
+               End Sub)
+    End Sub
 End Class
