@@ -307,7 +307,7 @@ Partial Class BelnorexGridMaterial
         'rtxtMarkup
         '
         Me.rtxtMarkup.AutoHeight = False
-        Me.rtxtMarkup.Mask.EditMask = "\d+.\d+"
+        Me.rtxtMarkup.Mask.EditMask = "\d+(\.\d+)?"
         Me.rtxtMarkup.Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.RegEx
         Me.rtxtMarkup.Name = "rtxtMarkup"
         '
