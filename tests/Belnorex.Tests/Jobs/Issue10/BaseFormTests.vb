@@ -135,6 +135,23 @@ Public Class BaseFormTests
     End Sub
 
     <Fact>
+    Public Sub ClosingASaleClosesEachOfItsOpenChildForms()
+        SignIn("admin")
+        Dim leftOpen As Integer = -1
+        RunSta(Sub()
+                   Dim sale = DirectCast(Handler.OpenDetailForm(Of Sale)(73), BaseDetailForm)
+                   Pump(10, Function() sale.DetailItem IsNot Nothing)
+                   Dim children = {Handler.OpenNestedDetailForm(sale.Session.GetObjectByKey(Of CallPlan)(96), sale), Handler.OpenNestedDetailForm(sale.Session.GetObjectByKey(Of MobileContract)(104), sale)}
+                   Pump(10, Function() children.All(Function(c) DirectCast(c, BaseDetailForm).DetailItem IsNot Nothing))
+                   sale.Close()
+                   Pump(0.5)
+                   leftOpen = children.Count(Function(c) Not c.IsDisposed AndAlso c.Visible)
+                   CloseAll()
+               End Sub)
+        Assert.Equal(0, leftOpen)
+    End Sub
+
+    <Fact>
     Public Sub AMonitorWithARunningTaskRefusesToCloseUntilItEnds()
         SignIn("admin")
         Dim message As String = Nothing
