@@ -113,6 +113,28 @@ Public Class PricingToolTests
     End Sub
 
     <Fact>
+    Public Sub J38_SearchingTheToolsOffersNoToolTheClientIsLinkedToAlready()
+        Dim offered = -1
+        RunSta(Sub()
+                   Dim f = OpenDetail(Of Entity)(42)
+                   WhenShown(Of frmTBSPTLinks)(Sub(d)
+                                                   Try
+                                                       Click(d, "Add")
+                                                       Click(d, "Next >")
+                                                       Member(Of TextEdit)(d, "TextEdit1").EditValue = "Telstra"
+                                                       offered = Member(Of ListBoxControl)(d, "lstAvailable").ItemCount
+                                                   Finally
+                                                       d.Close()
+                                                   End Try
+                                               End Sub)
+                   Dim edit = FindControl(Of TBSPTLinkEdit)(f, "xUi.TBSPTLinkEdit")
+                   edit.PerformClick(edit.Properties.Buttons.Cast(Of Controls.EditorButton).Single(Function(b) b.Caption = "View TBSPT Links"))
+                   CloseAll(Handler)
+               End Sub)
+        Assert.Equal(0, offered)
+    End Sub
+
+    <Fact>
     Public Sub J39_TheToolsValueKeptInTheSyncIsSavedToTheClient()
         RunSta(Sub()
                    Dim f = OpenDetail(Of Entity)(42)
