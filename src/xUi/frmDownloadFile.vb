@@ -108,11 +108,10 @@ Public Class frmDownloadFile
     End Sub
 
     Private Function CopyProgress(ByVal TotalFileSize As Long, ByVal TotalBytesTransferred As Long, ByVal StreamSize As Long, ByVal StreamBytesTransferred As Long, ByVal dwStreamNumber As Integer, ByVal dwCallbackReason As Integer, ByVal hSourceFile As Integer, ByVal hDestinationFile As Integer, ByVal lpData As Integer) As Integer
-        ' 1 is PROGRESS_CANCEL, returned while Cancel's flag is set and before the closed form is touched.
-        If pbCancel = 1 Then Return 1
+        ' PROGRESS_CANCEL is returned while Cancel's flag is set and before the closed form is touched.
+        If pbCancel = 1 Then Return CopyProgressResult.PROGRESS_CANCEL
         UpdateProgress(TotalBytesTransferred, TotalFileSize)
-        ' 0 is PROGRESS_CONTINUE.
-        Return 0
+        Return CopyProgressResult.PROGRESS_CONTINUE
     End Function
 
     Private Function CopyProgressHandler(ByVal total As Long,
@@ -131,9 +130,9 @@ Public Class frmDownloadFile
             Finish(DialogResult.OK)
         End If
         If pbCancel = 1 Then
-            Return 1
+            Return CopyProgressResult.PROGRESS_CANCEL
         Else
-            Return 0
+            Return CopyProgressResult.PROGRESS_CONTINUE
         End If
     End Function
 
