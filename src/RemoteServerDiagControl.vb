@@ -40,11 +40,11 @@ Public Class RemoteServerDiagControl
         If Not lTest Is Nothing Then
             Select Case lTest.Status
                 Case TestBase.eStatus.Warning, TestBase.eStatus.WarningChecking
-                    e.Appearance.ForeColor = System.Drawing.Color.FromArgb(CType(CType(34, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(204, Byte), Integer))
+                    e.Appearance.ForeColor = System.Drawing.Color.FromArgb(34, 0, 204)
                 Case TestBase.eStatus.Success, TestBase.eStatus.SuccessChecking
-                    e.Appearance.ForeColor = System.Drawing.Color.FromArgb(CType(CType(51, Byte), Integer), CType(CType(153, Byte), Integer), CType(CType(0, Byte), Integer))
+                    e.Appearance.ForeColor = System.Drawing.Color.FromArgb(51, 153, 0)
                 Case TestBase.eStatus.Error
-                    e.Appearance.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer))
+                    e.Appearance.ForeColor = System.Drawing.Color.FromArgb(255, 0, 0)
                     If fErrorFont Is Nothing Then fErrorFont = New System.Drawing.Font(e.Appearance.Font, System.Drawing.FontStyle.Bold)
                     e.Appearance.Font = fErrorFont
                 Case TestBase.eStatus.Skipped
