@@ -192,7 +192,7 @@ Public Class BelnorexClientSelect
         Me.txtTradingNameToSearch.Focus()
 
     End Sub
-    Private Sub frmSelectClient_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub BelnorexClientSelect_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' 500 wide keeps the panel at or below 600, so the narrow tile layout applies at start.
         Me.Size = New System.Drawing.Size(500, 400)
         ' The grid is made editable so the Select button cell can be pressed. Every other column

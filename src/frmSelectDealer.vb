@@ -106,7 +106,7 @@ Public Class frmSelectDealer
     ''' <summary>
     ''' LastSize is shared, so the next dialog opens at the size this one closed at.
     ''' </summary>
-    Private Sub frmSelectClient_FormClosed(sender As System.Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmSelectDealer_FormClosed(sender As System.Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         LastSize = Me.Size
     End Sub
 
@@ -114,7 +114,7 @@ Public Class frmSelectDealer
     ''' The form first opens shrunk to its preferred size with min and max locked, so only the
     ''' search panel shows. The designer size is kept in RealSize for the first search to restore.
     ''' </summary>
-    Private Sub frmSelectClient_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
+    Private Sub frmSelectDealer_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
         RealSize = Me.Size
         If Not Searched Then
             Me.Size = Me.PreferredSize
@@ -123,7 +123,7 @@ Public Class frmSelectDealer
         End If
     End Sub
 
-    Private Sub frmSelectClient_Shown(sender As System.Object, e As System.EventArgs) Handles Me.Shown
+    Private Sub frmSelectDealer_Shown(sender As System.Object, e As System.EventArgs) Handles Me.Shown
         txtTradingNameToSearch.Focus()
     End Sub
 

@@ -213,14 +213,14 @@ Public Class frmSelectPart
 
   End Sub
 
-  Private Sub frmPartSearch_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+  Private Sub frmSelectPart_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
     Dim Source As XPView = DirectCast(grdPart.DataSource, XPView)
     ' The grid is detached before its view is disposed so it never reads a disposed view.
     grdPart.DataSource = Nothing
     If Source IsNot Nothing Then Source.Dispose()
   End Sub
 
-  Private Sub frmPartSearch_Load(sender As Object, e As EventArgs) Handles Me.Load
+  Private Sub frmSelectPart_Load(sender As Object, e As EventArgs) Handles Me.Load
     If Me.DesignMode Then Exit Sub
     With chkSearchBy.Properties.Items
       .Add(1, "Code")
@@ -245,7 +245,7 @@ Public Class frmSelectPart
     txtSearch.Focus()
   End Sub
 
-  Private Sub frmPartSearch_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+  Private Sub frmSelectPart_Shown(sender As Object, e As EventArgs) Handles Me.Shown
     If Me.DesignMode Then Exit Sub
 
     txtSearch.Focus()

@@ -231,7 +231,7 @@ Partial Public Class frmUploadAttachment
         Return result
     End Function
 
-    Private Sub frmAttachmentUpload_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub frmUploadAttachment_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         DragDropProcess = New Belnorex.xUtils.DragDropHelper.DragDropProcess(Me.pnlSelect)
         ' OpenFileDialog splits patterns only on semicolons. This value replaces the designer
         ' filter.

@@ -190,7 +190,7 @@ Public Class frmDownloadFile
         End If
     End Sub
 
-    Private Async Sub frmUpdateBMS_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Async Sub frmDownloadFile_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         ' Speed sampling starts from when the form is shown.
         Me.DownloadStart = Now
         Me.DownloadAmount = 0

@@ -123,7 +123,7 @@ Public Class frmSelectCallplan
     End Sub
 
 
-    Private Sub frmSelectCallPlanProduct_FormClosing(sender As Object, e As FormClosingEventArgs) _
+    Private Sub frmSelectCallplan_FormClosing(sender As Object, e As FormClosingEventArgs) _
         Handles Me.FormClosing
         ' ShowDialog only hides this shared form. Manual keeps it where the user left it instead
         ' of centering it again.
@@ -136,7 +136,7 @@ Public Class frmSelectCallplan
     End Sub
 
 
-    Private Sub frmSelectCallPlanProduct_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub frmSelectCallplan_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         LoadData()
     End Sub
 
