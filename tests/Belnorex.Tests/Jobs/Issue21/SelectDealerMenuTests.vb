@@ -5,7 +5,7 @@ Imports DevExpress.XtraGrid.Views.Grid
 Namespace Jobs.Issue21
 
     ''' <summary>J23: Tools > Select Dealer, the dealer double-clicked shown in the dealer display.</summary>
-    Public Class SelectDealerTests
+    Public Class SelectDealerMenuTests
         Inherits JobTestBase
 
         <Fact>
