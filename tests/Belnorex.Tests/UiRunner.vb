@@ -137,10 +137,10 @@ Public Module UiRunner
     ''' <summary>The DPT workbook shipped for these tests, found from the build folder up to the source tree.</summary>
     Public Function DptWorkbook() As String
         Dim d = New IO.DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until IO.File.Exists(IO.Path.Combine(d.FullName, "tests", "Belnorex.Tests", "Jobs", "Issue12", "DPT.xlsx"))
+        Do Until IO.File.Exists(IO.Path.Combine(d.FullName, "tests", "Belnorex.Tests", "Jobs", "DPT.xlsx"))
             d = d.Parent
         Loop
-        Return IO.Path.Combine(d.FullName, "tests", "Belnorex.Tests", "Jobs", "Issue12", "DPT.xlsx")
+        Return IO.Path.Combine(d.FullName, "tests", "Belnorex.Tests", "Jobs", "DPT.xlsx")
     End Function
 
 End Module
