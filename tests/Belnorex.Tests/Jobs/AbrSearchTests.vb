@@ -5,7 +5,7 @@ Imports DevExpress.XtraGrid
 Imports DevExpress.XtraGrid.Views.Grid
 Imports DevExpress.XtraGrid.Views.Layout
 
-Namespace Jobs.Issue11
+Namespace Jobs
 
     ''' <summary>J16: the business register look-up, opened with four fields as the main window's "ABR Lookup" opens it.</summary>
     Public Class AbrSearchTests

@@ -3,7 +3,7 @@ Imports Belnorex.Data.Objects
 Imports DevExpress.XtraEditors
 Imports DevExpress.XtraGrid
 
-Namespace Jobs.Issue11
+Namespace Jobs
 
     ''' <summary>J13/J14: a client's street address, bound as the client form binds it, with the suburb picker.</summary>
     Public Class AddressTests

@@ -2,7 +2,7 @@ Imports System.Runtime.InteropServices
 Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
 
-Namespace Jobs.Issue28
+Namespace Jobs
 
     ''' <summary>Issue 28 item 1: a form closed after one of its bar menus was left with Escape does not end the program's message loop.</summary>
     Public Class BarMenuTests

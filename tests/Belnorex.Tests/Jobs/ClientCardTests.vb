@@ -4,7 +4,7 @@ Imports Belnorex.xUi
 Imports DevExpress.XtraEditors
 Imports DevExpress.XtraGrid
 
-Namespace Jobs.Issue11
+Namespace Jobs
 
     ''' <summary>J12: the client card a sale's form binds to its client.</summary>
     Public Class ClientCardTests

@@ -3,7 +3,7 @@ Imports Belnorex.Data.Objects
 Imports DevExpress.Xpo
 Imports DevExpress.XtraEditors
 
-Namespace Jobs.Issue11
+Namespace Jobs
 
     ''' <summary>J11: a client's site edited in the flyout inside a nested unit of work, as the vendor service grid edits it.</summary>
     Public Class ClientFlyoutTests

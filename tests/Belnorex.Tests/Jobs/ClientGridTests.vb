@@ -4,7 +4,7 @@ Imports DevExpress.XtraEditors
 Imports DevExpress.XtraGrid
 Imports DevExpress.XtraGrid.Views.Base
 
-Namespace Jobs.Issue11
+Namespace Jobs
 
     ''' <summary>J17-J22: the client's collections, each control given its part of client 42 as the client form gives it.</summary>
     Public Class ClientGridTests

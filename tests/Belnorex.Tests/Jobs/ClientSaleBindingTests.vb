@@ -4,7 +4,7 @@ Imports Belnorex.xUi
 Imports DevExpress.XtraEditors
 Imports DevExpress.XtraGrid
 
-Namespace Jobs.Issue21
+Namespace Jobs
 
     ''' <summary>J12: another client picked on a sale's client card, and the sale saved.</summary>
     Public Class ClientSaleBindingTests

@@ -4,7 +4,7 @@ Imports DevExpress.XtraEditors
 Imports DevExpress.XtraGrid
 Imports DevExpress.XtraGrid.Views.Grid
 
-Namespace Jobs.Issue11
+Namespace Jobs
 
     ''' <summary>J10: the client search dialog as a client card's "change client" opens it.</summary>
     Public Class ClientSearchTests

@@ -3,7 +3,7 @@ Imports Belnorex.xUi
 Imports DevExpress.XtraGrid
 Imports DevExpress.XtraGrid.Views.Grid
 
-Namespace Jobs.Issue11
+Namespace Jobs
 
     ''' <summary>J18 and J20 on the client form the program opens.</summary>
     Public Class ContactRemoteAccessTests

@@ -2,7 +2,7 @@ Imports Belnorex.Actions
 Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
 
-Namespace Jobs.Issue21
+Namespace Jobs
 
     ''' <summary>The header of the client, sale and job forms, and the title of a new sale once saved.</summary>
     Public Class DetailHeaderTests

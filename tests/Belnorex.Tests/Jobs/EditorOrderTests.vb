@@ -3,7 +3,7 @@ Imports Belnorex.xUi
 Imports DevExpress.XtraEditors
 Imports DevExpress.XtraLayout
 
-Namespace Jobs.Issue25
+Namespace Jobs
 
     ''' <summary>Issue 25 item 3: a bound editor's new value reaches its object before the program's EditValueChanged handlers read it.</summary>
     Public Class EditorOrderTests

@@ -3,7 +3,7 @@ Imports Belnorex.xUi
 Imports DevExpress.XtraEditors
 Imports DevExpress.XtraGrid.Views.Grid
 
-Namespace Jobs.Issue25
+Namespace Jobs
 
     ''' <summary>Issue 25 items 4 and 5: the sale's site flyout over the status tick, and note threads expanded lower first.</summary>
     Public Class FlyoutAndThreadTests

@@ -3,7 +3,7 @@ Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
 Imports DevExpress.XtraEditors
 
-Namespace Jobs.Issue11
+Namespace Jobs
 
     ''' <summary>J22: "Create new lead sale" on a client's interest level.</summary>
     Public Class InterestLeadTests

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Belnorex.xUi
 
-Namespace Jobs.Issue25
+Namespace Jobs
 
     ''' <summary>J58: Tools > Download a File given a path copies the file (kernel32 CopyFileEx through the dllmap).</summary>
     Public Class LocalCopyTests

@@ -4,7 +4,7 @@ Imports Belnorex.xUi
 Imports DevExpress.XtraEditors
 Imports DevExpress.XtraWizard
 
-Namespace Jobs.Issue11
+Namespace Jobs
 
     ''' <summary>J09: the new client wizard, opened as the main window's "New Client" opens it.</summary>
     Public Class NewClientTests

@@ -3,7 +3,7 @@ Imports Belnorex.Data
 Imports Belnorex.Data.Objects
 Imports DevExpress.Xpo
 
-Namespace Jobs.Issue21
+Namespace Jobs
 
     ''' <summary>J50: BMS users picked in a note's e-mail dialog become its recipients.</summary>
     Public Class NoteMailUserTests

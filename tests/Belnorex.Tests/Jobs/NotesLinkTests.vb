@@ -2,7 +2,7 @@ Imports Belnorex.Data
 Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
 
-Namespace Jobs.Issue21
+Namespace Jobs
 
     ''' <summary>J49: a note added on a client's and on a job's Notes page, saved and found again.</summary>
     Public Class NotesLinkTests

@@ -1,6 +1,6 @@
 Imports DevExpress.XtraEditors
 
-Namespace Jobs.Issue21
+Namespace Jobs
 
     ''' <summary>J70: Tools > Pricing Tool Remote Desktop asks for the server's password and hands it to the RDP client.</summary>
     Public Class RemoteDesktopPasswordTests

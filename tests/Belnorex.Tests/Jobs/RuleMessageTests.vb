@@ -1,7 +1,7 @@
 Imports Belnorex.xUi
 Imports DevExpress.XtraEditors
 
-Namespace Jobs.Issue25
+Namespace Jobs
 
     ''' <summary>J09: a broken rule of the new client shows its message beside the field it names.</summary>
     Public Class RuleMessageTests

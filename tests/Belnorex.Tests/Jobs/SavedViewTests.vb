@@ -3,7 +3,7 @@ Imports Belnorex.Data
 Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
 
-Namespace Jobs.Issue25
+Namespace Jobs
 
     ''' <summary>J60: saved views in the Sales monitor's View menu.</summary>
     Public Class SavedViewTests

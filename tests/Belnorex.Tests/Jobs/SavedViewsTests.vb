@@ -1,6 +1,6 @@
 Imports Belnorex.xUi
 
-Namespace Jobs.Issue21
+Namespace Jobs
 
     ''' <summary>Tools > Saved Views from the main window's menu.</summary>
     Public Class SavedViewsTests

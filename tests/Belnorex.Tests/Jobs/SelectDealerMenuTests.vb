@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports DevExpress.XtraEditors
 Imports DevExpress.XtraGrid.Views.Grid
 
-Namespace Jobs.Issue21
+Namespace Jobs
 
     ''' <summary>J23: Tools > Select Dealer, the dealer double-clicked shown in the dealer display.</summary>
     Public Class SelectDealerMenuTests

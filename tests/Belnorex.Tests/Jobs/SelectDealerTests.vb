@@ -3,7 +3,7 @@ Imports DevExpress.XtraEditors
 Imports DevExpress.XtraGrid
 Imports DevExpress.XtraGrid.Views.Grid
 
-Namespace Jobs.Issue11
+Namespace Jobs
 
     ''' <summary>J23: the dealer picker.</summary>
     Public Class SelectDealerTests

@@ -2,7 +2,7 @@ Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
 Imports DevExpress.XtraEditors
 
-Namespace Jobs.Issue28
+Namespace Jobs
 
     ''' <summary>Issue 28 item 2: the Fixed/Direct panel saves the Order Ref and Is Submitted typed into it.</summary>
     Public Class ServicePanelTests

@@ -2,7 +2,7 @@ Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
 Imports DevExpress.XtraEditors
 
-Namespace Jobs.Issue20
+Namespace Jobs
 
     ''' <summary>Issue 20 items 6, 7 and 10: a new client interest, the fixed service's product popup, the sales monitor's chart.</summary>
     Public Class StoreAndPopupTests

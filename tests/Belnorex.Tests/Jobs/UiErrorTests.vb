@@ -2,7 +2,7 @@ Imports System.Threading
 Imports Belnorex.Communication
 Imports Belnorex.Data
 
-Namespace Jobs.Issue21
+Namespace Jobs
 
     ''' <summary>An exception escaping a UI event, with the program started as Sub Main starts it.</summary>
     Public Class UiErrorTests
