@@ -8,7 +8,7 @@ Imports DevExpress.XtraGrid
 Imports DevExpress.XtraGrid.Views.Base
 
 ''' <summary>Jobs J43-J48: materials, parts, purchase orders, actions, expenses and custom values, through the program's own forms.</summary>
-Public Class Issue13Tests
+Public Class MaterialsAndCostsTests
     Inherits JobTestBase
 
     ''' <summary>Answers the next message box with the given button and returns its text.</summary>

@@ -5,7 +5,7 @@ Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
 
 ''' <summary>Issue 16: views, filters, recent items and drag-drop links on the seed data.</summary>
-Public Class Issue16Tests
+Public Class ViewsFiltersAndLinksTests
     Inherits DataTestBase
 
     <Fact>
