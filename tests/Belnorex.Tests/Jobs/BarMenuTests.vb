@@ -4,7 +4,7 @@ Imports Belnorex.xUi
 
 Namespace Jobs
 
-    ''' <summary>Issue 28 item 1: a form closed after one of its bar menus was left with Escape does not end the program's message loop.</summary>
+    ''' <summary>A form closed after one of its bar menus was left with Escape does not end the program's message loop.</summary>
     Public Class BarMenuTests
         Inherits JobTestBase
 

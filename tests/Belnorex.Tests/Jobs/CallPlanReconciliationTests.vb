@@ -3,7 +3,7 @@ Imports Belnorex.Data.Objects
 Imports DevExpress.Utils.Menu
 Imports DevExpress.XtraGrid.Views.Grid
 
-''' <summary>Issue 21 item 6: a call-plan reconciliation started, finished and paid from the grid's row menu.</summary>
+''' <summary>A call-plan reconciliation started, finished and paid from the grid's row menu.</summary>
 Public Class CallPlanReconciliationTests
     Inherits JobTestBase
 

@@ -2,7 +2,7 @@ Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
 Imports DevExpress.XtraEditors
 
-''' <summary>Issue 25 items 1 and 2: a service added to a sale gets one vendor commission with its dealer share.</summary>
+''' <summary>A service added to a sale gets one vendor commission with its dealer share.</summary>
 Public Class CommissionTests
     Inherits JobTestBase
 

@@ -5,7 +5,7 @@ Imports DevExpress.XtraLayout
 
 Namespace Jobs
 
-    ''' <summary>Issue 25 item 3: a bound editor's new value reaches its object before the program's EditValueChanged handlers read it.</summary>
+    ''' <summary>A bound editor's new value reaches its object before the program's EditValueChanged handlers read it.</summary>
     Public Class EditorOrderTests
         Inherits JobTestBase
 

@@ -7,7 +7,7 @@ Imports DevExpress.XtraGrid.Views.Grid
 
 Namespace Jobs
 
-    ''' <summary>Issue 20 items 5, 8 and 9: check cells go through their editor, text that does not parse is not handed on, a filtered list keeps its names.</summary>
+    ''' <summary>Check cells go through their editor, text that does not parse is not handed on, a filtered list keeps its names.</summary>
     Public Class EditorRulesTests
         Inherits JobTestBase
 

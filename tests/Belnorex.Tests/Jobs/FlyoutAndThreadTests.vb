@@ -5,7 +5,7 @@ Imports DevExpress.XtraGrid.Views.Grid
 
 Namespace Jobs
 
-    ''' <summary>Issue 25 items 4 and 5: the sale's site flyout over the status tick, and note threads expanded lower first.</summary>
+    ''' <summary>The sale's site flyout over the status tick, and note threads expanded lower first.</summary>
     Public Class FlyoutAndThreadTests
         Inherits JobTestBase
 

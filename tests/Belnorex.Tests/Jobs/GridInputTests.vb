@@ -1,7 +1,7 @@
 Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
 
-''' <summary>Issue 20 items 1-4: clicks, keys and view changes in the program's grids as a user makes them.</summary>
+''' <summary>Clicks, keys and view changes in the program's grids as a user makes them.</summary>
 Public Class GridInputTests
     Inherits JobTestBase
 

@@ -2,7 +2,7 @@ Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
 Imports DevExpress.XtraEditors
 
-''' <summary>Issue 21 item 8: a number typed in a sale's item values.</summary>
+''' <summary>A number typed in a sale's item values.</summary>
 Public Class ItemValueTests
     Inherits JobTestBase
 

@@ -2,7 +2,7 @@ Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
 Imports DevExpress.XtraEditors
 
-''' <summary>Issue 21 item 17: the Mobile Service add panel.</summary>
+''' <summary>The Mobile Service add panel.</summary>
 Public Class MobilityAddTests
     Inherits JobTestBase
 

@@ -1,7 +1,7 @@
 Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
 
-''' <summary>Issue 21 item 9: a monitor's Main > Close.</summary>
+''' <summary>A monitor's Main > Close.</summary>
 Public Class MonitorCloseTests
     Inherits JobTestBase
 

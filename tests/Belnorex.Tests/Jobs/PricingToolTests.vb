@@ -6,7 +6,7 @@ Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
 Imports DevExpress.XtraEditors
 
-''' <summary>Issue 12: the pricing tool (TBSPT) reached from the client and sale forms, against a copy of the pricing-tool server's data file.</summary>
+''' <summary>The pricing tool (TBSPT) reached from the client and sale forms, against a copy of the pricing-tool server's data file.</summary>
 Public Class PricingToolTests
     Inherits DataTestBase
 

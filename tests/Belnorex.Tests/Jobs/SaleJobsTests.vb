@@ -5,7 +5,7 @@ Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
 Imports DevExpress.XtraEditors
 
-''' <summary>Issue 12: sales, vendor services, products, call plans and the pricing tool, opened through the program's form handler on the seed data.</summary>
+''' <summary>Sales, vendor services, products, call plans and the pricing tool, opened through the program's form handler on the seed data.</summary>
 Public Class SaleJobsTests
     Inherits JobTestBase
 

@@ -4,7 +4,7 @@ Imports DevExpress.XtraEditors
 
 Namespace Jobs
 
-    ''' <summary>Issue 28 item 2: the Fixed/Direct panel saves the Order Ref and Is Submitted typed into it.</summary>
+    ''' <summary>The Fixed/Direct panel saves the Order Ref and Is Submitted typed into it.</summary>
     Public Class ServicePanelTests
         Inherits JobTestBase
 

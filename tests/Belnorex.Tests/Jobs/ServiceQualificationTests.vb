@@ -1,7 +1,7 @@
 Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
 
-''' <summary>Issue 21 item 7: Add Service Qualification on a sale.</summary>
+''' <summary>Add Service Qualification on a sale.</summary>
 Public Class ServiceQualificationTests
     Inherits JobTestBase
 

@@ -5,7 +5,7 @@ Imports Belnorex.Diag
 Imports Belnorex.xUi
 Imports DevExpress.XtraEditors
 
-''' <summary>Issue 12: the pricing-tool desktop, the remote-site test and the quote tools, opened from the main window's menu on the seed data.</summary>
+''' <summary>The pricing-tool desktop, the remote-site test and the quote tools, opened from the main window's menu on the seed data.</summary>
 Public Class ShellToolsTests
     Inherits DataTestBase
 

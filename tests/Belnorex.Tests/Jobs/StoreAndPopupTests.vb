@@ -4,7 +4,7 @@ Imports DevExpress.XtraEditors
 
 Namespace Jobs
 
-    ''' <summary>Issue 20 items 6, 7 and 10: a new client interest, the fixed service's product popup, the sales monitor's chart.</summary>
+    ''' <summary>A new client interest, the fixed service's product popup, the sales monitor's chart.</summary>
     Public Class StoreAndPopupTests
         Inherits JobTestBase
 

@@ -4,7 +4,7 @@ Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
 Imports DevExpress.XtraEditors
 
-''' <summary>Issue 12: a sale's vendor services, product picker, DPT import, commissions, mobile contracts, payments and fees, opened through the program's form handler.</summary>
+''' <summary>A sale's vendor services, product picker, DPT import, commissions, mobile contracts, payments and fees, opened through the program's form handler.</summary>
 Public Class VendorServiceTests
     Inherits JobTestBase
 

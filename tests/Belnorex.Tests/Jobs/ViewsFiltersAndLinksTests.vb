@@ -4,7 +4,7 @@ Imports Belnorex.Data
 Imports Belnorex.Data.Objects
 Imports Belnorex.xUi
 
-''' <summary>Issue 16: views, filters, recent items and drag-drop links on the seed data.</summary>
+''' <summary>Views, filters, recent items and drag-drop links on the seed data.</summary>
 Public Class ViewsFiltersAndLinksTests
     Inherits DataTestBase
 
