@@ -1,7 +1,7 @@
 Imports Belnorex.Extensions
 
 ''' <summary>The rules of the program's own helpers.</summary>
-Public Class OwnRulesTests
+Public Class HelperRulesTests
 
     <Fact>
     Public Sub IdsMatchAcrossTypesAndText()
