@@ -11,7 +11,6 @@ Imports DevExpress.XtraGrid.Views.Base
 Public Class MaterialsAndCostsTests
     Inherits JobTestBase
 
-    ''' <summary>Answers the next message box with the given button and returns its text.</summary>
     ''' <summary>Answers each message box that shows, in turn, with the next of the given buttons, and keeps their texts.</summary>
     Private Shared Function AnswerEach(ParamArray results As DialogResult()) As List(Of String)
         Dim seen As New List(Of String)
