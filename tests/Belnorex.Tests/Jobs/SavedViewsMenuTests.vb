@@ -3,7 +3,7 @@ Imports Belnorex.xUi
 Namespace Jobs
 
     ''' <summary>Tools > Saved Views from the main window's menu.</summary>
-    Public Class SavedViewsTests
+    Public Class SavedViewsMenuTests
         Inherits JobTestBase
 
         <Fact>
