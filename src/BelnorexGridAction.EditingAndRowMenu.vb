@@ -24,7 +24,7 @@ Partial Class BelnorexGridAction
     ''' <summary>Data rows offer Delete while the grid can be edited.</summary>
     Private Sub grdvGridAction_PopupMenuShowing(sender As Object, e As PopupMenuShowingEventArgs)
         If IsReadOnly OrElse e.MenuType <> GridMenuType.Row OrElse Not e.HitInfo.InRow OrElse Not grdvAction.IsDataRow(e.HitInfo.RowHandle) Then Return
-        Dim item As New DXMenuItem("Delete", AddressOf DeleteMaterialRow_ItemClick, Resources.Images.Delete16)
+        Dim item As New DXMenuItem("Delete", AddressOf DeleteActionRow_ItemClick, Resources.Images.Delete16)
         e.Menu.Items(e.Menu.Items.Add(item)).Tag = e.HitInfo.RowHandle
     End Sub
 

@@ -50,7 +50,7 @@ Public Class BelnorexGridAction
         End If
     End Sub
 
-    Private Sub DeleteMaterialRow_ItemClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub DeleteActionRow_ItemClick(ByVal sender As Object, ByVal e As EventArgs)
         Dim DxMenuItem As DevExpress.Utils.Menu.DXMenuItem = TryCast(sender, DevExpress.Utils.Menu.DXMenuItem)
         ' Tag is read as a row handle of grdvAction. Anything that is not numeric is ignored.
         If DxMenuItem IsNot Nothing AndAlso (DxMenuItem.Tag IsNot Nothing And IsNumeric(DxMenuItem.Tag)) Then

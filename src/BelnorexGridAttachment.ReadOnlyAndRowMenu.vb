@@ -11,7 +11,7 @@ Partial Class BelnorexGridAttachment
     End Sub
 
     ''' <summary>Attachment rows offer Delete while the list can be edited.</summary>
-    Private Sub grdvCallplan_PopupMenuShowing(sender As Object, e As PopupMenuShowingEventArgs)
+    Private Sub gvAttachment_PopupMenuShowing(sender As Object, e As PopupMenuShowingEventArgs)
         If IsReadOnly OrElse e.MenuType <> GridMenuType.Row OrElse Not e.HitInfo.InRow OrElse Not gvAttachment.IsDataRow(e.HitInfo.RowHandle) Then Return
         Dim item As New DXMenuItem("Delete", AddressOf DeleteRow_ItemClick, Resources.Images.Delete16)
         e.Menu.Items(e.Menu.Items.Add(item)).Tag = e.HitInfo.RowHandle

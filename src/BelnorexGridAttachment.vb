@@ -89,7 +89,7 @@ End Property
 
         ' Add any initialization after the InitializeComponent() call.
         AddHandler ReadOnlyChanged, AddressOf ReadOnly_Changed
-        AddHandler gvAttachment.PopupMenuShowing, AddressOf grdvCallplan_PopupMenuShowing
+        AddHandler gvAttachment.PopupMenuShowing, AddressOf gvAttachment_PopupMenuShowing
     End Sub
 
     Private Sub BelnorexGridAttachment_VisibleChanged(sender As System.Object, e As System.EventArgs) Handles MyBase.VisibleChanged

@@ -27,7 +27,7 @@ Public Class BelnorexGridCallPlan
 
     Public Sub New()
         InitializeComponent()
-        AddHandler Load, AddressOf GridAgreement_Load
+        AddHandler Load, AddressOf BelnorexGridCallPlan_Load
     End Sub
 
     Public Sub SetupColumns()

@@ -41,7 +41,7 @@ Public Class BelnorexGridExpense
         End If
     End Sub
 
-    Private Sub DeleteMaterialRow_ItemClick(sender As Object, e As EventArgs)
+    Private Sub DeleteExpenseRow_ItemClick(sender As Object, e As EventArgs)
         ' The menu item is added even when the grid is read-only, so deletion is blocked here
         ' instead.
         If IsReadOnly Then Exit Sub
@@ -59,7 +59,7 @@ Public Class BelnorexGridExpense
     Private Sub grdvMaterial_PopupMenuShowing(sender As Object, e As PopupMenuShowingEventArgs) Handles grdvExpense.PopupMenuShowing
         ' Only real data rows get Delete, so the new-item row and group rows never offer it.
         If e.MenuType = GridMenuType.Row AndAlso e.HitInfo.InRow AndAlso grdvExpense.IsDataRow(e.HitInfo.RowHandle) Then
-            Dim index = e.Menu.Items.Add(New DXMenuItem("Delete", AddressOf DeleteMaterialRow_ItemClick, Images.Delete16))
+            Dim index = e.Menu.Items.Add(New DXMenuItem("Delete", AddressOf DeleteExpenseRow_ItemClick, Images.Delete16))
             ' The row handle goes into Tag so the click handler knows which row to delete.
             e.Menu.Items(index).Tag = e.HitInfo.RowHandle
         End If

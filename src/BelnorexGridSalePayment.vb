@@ -64,7 +64,7 @@ Public Class BelnorexGridSalePayment
 
     End Sub
 
-    Private Sub grdvCallplan_PopupMenuShowing(sender As Object, e As DevExpress.XtraGrid.Views.Grid.PopupMenuShowingEventArgs) Handles gvPayment.PopupMenuShowing
+    Private Sub gvPayment_PopupMenuShowing(sender As Object, e As DevExpress.XtraGrid.Views.Grid.PopupMenuShowingEventArgs) Handles gvPayment.PopupMenuShowing
         Dim ro As Boolean = IsReadOnly
         If Not ro AndAlso e.MenuType = GridMenuType.Row AndAlso e.HitInfo.InRow AndAlso gvPayment.IsDataRow(e.HitInfo.RowHandle) Then e.Menu.Items.Add(New DevExpress.Utils.Menu.DXMenuItem("Delete", AddressOf DeleteRow_ItemClick, Resources.Images.Delete16) With {.Tag = e.HitInfo.RowHandle})
     End Sub

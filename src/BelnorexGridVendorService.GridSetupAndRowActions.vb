@@ -283,7 +283,7 @@ Partial Public Class BelnorexGridVendorService
 
 #Region "Mouse Click Belnorex Grid"
 
-	Private Sub grdCallplan_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles gcService.MouseDoubleClick
+	Private Sub gcService_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles gcService.MouseDoubleClick
 		If e.Button = MouseButtons.Left Then
 			Dim gridView As GridView = DirectCast(gcService.FocusedView, GridView)
 			Dim hInfo As GridHitInfo = gridView.CalcHitInfo(e.Location)
@@ -299,7 +299,7 @@ Partial Public Class BelnorexGridVendorService
 
 #Region "Master Context Menu"
 
-	Private Sub grdvCallplan_PopupMenuShowing(sender As Object, e As PopupMenuShowingEventArgs) Handles gvServiceBand.PopupMenuShowing
+	Private Sub gvServiceBand_PopupMenuShowing(sender As Object, e As PopupMenuShowingEventArgs) Handles gvServiceBand.PopupMenuShowing
 		' The row menu appears only when the control is editable, the band view is the main view,
 		' and the click is on a data row. Group rows are excluded.
 		If Not Me.IsReadOnly AndAlso gcService.MainView Is gvServiceBand AndAlso e.MenuType = GridMenuType.Row AndAlso e.HitInfo.InRow AndAlso gvServiceBand.IsDataRow(e.HitInfo.RowHandle) Then
@@ -342,7 +342,7 @@ Partial Public Class BelnorexGridVendorService
 
 #Region "Grid Editor"
 
-	Private Sub GridAgreement_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+	Private Sub BelnorexGridVendorService_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 		If Not DesignMode Then
 			SplitContainerControl1.PanelVisibility = SplitPanelVisibility.Panel2
 			Using ms = New MemoryStream()
