@@ -134,7 +134,7 @@ Partial Public Class BelnorexGridVendorService
         If Me.DesignMode Then Return
         ' The colour is the header colour of the active skin, passed through TranslateColor so it
         ' follows the skin's palette.
-        Dim ccc As Color = GridSkins.GetSkin(Me.LookAndFeel.ActiveLookAndFeel).TranslateColor(GridSkins.GetSkin(Me.LookAndFeel.ActiveLookAndFeel)(GridSkins.SkinHeader).Color.BackColor)
+        Dim headerColor As Color = GridSkins.GetSkin(Me.LookAndFeel.ActiveLookAndFeel).TranslateColor(GridSkins.GetSkin(Me.LookAndFeel.ActiveLookAndFeel)(GridSkins.SkinHeader).Color.BackColor)
         Dim viewInfo As GridViewInfo = TryCast(Me.gvServiceBand.GetViewInfo(), GridViewInfo)
         If viewInfo Is Nothing Then Return
 
@@ -153,7 +153,7 @@ Partial Public Class BelnorexGridVendorService
             ' Draws a 4-pixel strip along the bottom edge of the row. Its width is the column area
             ' plus the row indicator. For example, a row whose bottom is at 120 gets a strip from
             ' y=116 to y=119.
-            e.Cache.FillRectangle(e.Cache.GetSolidBrush(ccc), New Rectangle(row.Bounds.X, row.Bounds.Bottom - 4, viewInfo.ViewRects.ColumnTotalWidth + viewInfo.ViewRects.MinIndicatorWidth, 4))
+            e.Cache.FillRectangle(e.Cache.GetSolidBrush(headerColor), New Rectangle(row.Bounds.X, row.Bounds.Bottom - 4, viewInfo.ViewRects.ColumnTotalWidth + viewInfo.ViewRects.MinIndicatorWidth, 4))
         Next
     End Sub
 

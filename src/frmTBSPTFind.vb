@@ -71,10 +71,10 @@ Public Class frmTBSPTFind
         Next
 
         If Sale.ISession IsNot Nothing Then
-            Dim aul = SecuritySystem.GetInfo(Sale.ISession.UserId, False)
+            Dim userInfo = SecuritySystem.GetInfo(Sale.ISession.UserId, False)
             ' When the user belongs to another dealer, that user's own vendor tools are added as well.
-            If Sale.Dealer.ID <> aul.DealerId Then
-                li.AddRange(Sale.ISession.Query(Of DealerVendor)().Where(Function(v) aul.DealerVendorIds.Contains(v.ID) AndAlso v.TBSPT IsNot Nothing).Select(Function(v) v.TBSPT).ToList().Distinct().Where(Function(t) Not li.Contains(t)).ToList())
+            If Sale.Dealer.ID <> userInfo.DealerId Then
+                li.AddRange(Sale.ISession.Query(Of DealerVendor)().Where(Function(v) userInfo.DealerVendorIds.Contains(v.ID) AndAlso v.TBSPT IsNot Nothing).Select(Function(v) v.TBSPT).ToList().Distinct().Where(Function(t) Not li.Contains(t)).ToList())
             End If
         End If
 

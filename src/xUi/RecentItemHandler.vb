@@ -127,7 +127,7 @@ Public Class RecentItemHandler
                                                 view.TopReturnedRecords = 10
                                                 ' Reading Count loads the rows on the background thread
                                                 ' rather than on the UI thread.
-                                                Dim test = view.Count
+                                                Dim loadedCount = view.Count
                                                 result = view
                                             Catch ex As Exception
                                                 Throw
