@@ -31,7 +31,7 @@ Partial Class frmSelectCallplan
         Me.btnSelectGrid = New DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit()
         Me.gcTitle = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.gcDescription = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.gcCompanyGP = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.gcRevenue = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.gcRepGP = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.gcTrailing = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.gcObsolete = New DevExpress.XtraGrid.Columns.GridColumn()
@@ -69,7 +69,7 @@ Partial Class frmSelectCallplan
         '
         'grdvSelectCallPlan
         '
-        Me.grdvSelectCallPlan.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.gcSelectButton, Me.gcTitle, Me.gcDescription, Me.gcCompanyGP, Me.gcRepGP, Me.gcTrailing, Me.gcObsolete, Me.gcPlanName, Me.gcPlanType, Me.gcPlanPeriod, Me.gcID})
+        Me.grdvSelectCallPlan.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.gcSelectButton, Me.gcTitle, Me.gcDescription, Me.gcRevenue, Me.gcRepGP, Me.gcTrailing, Me.gcObsolete, Me.gcPlanName, Me.gcPlanType, Me.gcPlanPeriod, Me.gcID})
         Me.grdvSelectCallPlan.CustomizationFormBounds = New System.Drawing.Rectangle(608, 356, 216, 183)
         Me.grdvSelectCallPlan.GridControl = Me.grdSelectCallPlan
         Me.grdvSelectCallPlan.Name = "grdvSelectCallPlan"
@@ -126,20 +126,20 @@ Partial Class frmSelectCallplan
         Me.gcDescription.VisibleIndex = 5
         Me.gcDescription.Width = 211
         '
-        'gcCompanyGP
+        'gcRevenue
         '
-        Me.gcCompanyGP.Caption = "Revenue"
-        Me.gcCompanyGP.CustomizationCaption = "Revenue"
-        Me.gcCompanyGP.DisplayFormat.FormatString = "c2"
-        Me.gcCompanyGP.DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
-        Me.gcCompanyGP.FieldName = "GrossMargin"
-        Me.gcCompanyGP.Name = "gcCompanyGP"
-        Me.gcCompanyGP.OptionsColumn.AllowEdit = False
-        Me.gcCompanyGP.OptionsColumn.AllowShowHide = False
-        Me.gcCompanyGP.OptionsColumn.AllowSize = False
-        Me.gcCompanyGP.Visible = True
-        Me.gcCompanyGP.VisibleIndex = 6
-        Me.gcCompanyGP.Width = 76
+        Me.gcRevenue.Caption = "Revenue"
+        Me.gcRevenue.CustomizationCaption = "Revenue"
+        Me.gcRevenue.DisplayFormat.FormatString = "c2"
+        Me.gcRevenue.DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
+        Me.gcRevenue.FieldName = "GrossMargin"
+        Me.gcRevenue.Name = "gcRevenue"
+        Me.gcRevenue.OptionsColumn.AllowEdit = False
+        Me.gcRevenue.OptionsColumn.AllowShowHide = False
+        Me.gcRevenue.OptionsColumn.AllowSize = False
+        Me.gcRevenue.Visible = True
+        Me.gcRevenue.VisibleIndex = 6
+        Me.gcRevenue.Width = 76
         '
         'gcRepGP
         '
@@ -292,7 +292,7 @@ Partial Class frmSelectCallplan
     Friend WithEvents btnResetFilters As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents gcTitle As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents gcDescription As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents gcCompanyGP As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents gcRevenue As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents gcTrailing As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents gcObsolete As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents gcPlanName As DevExpress.XtraGrid.Columns.GridColumn

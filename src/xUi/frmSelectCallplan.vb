@@ -107,7 +107,7 @@ Public Class frmSelectCallplan
 
     Private Sub frmSelectCallPlan_Load(sender As Object, e As EventArgs) Handles Me.Load
         grdSelectCallPlan.ForceInitialize()
-        gcCompanyGP.Bind(CallPlanProduct.Fields.TotalRevenue, BindType.Normal)
+        gcRevenue.Bind(CallPlanProduct.Fields.TotalRevenue, BindType.Normal)
         gcRepGP.Bind(CallPlanProduct.Fields.RepGrossProfit, BindType.Normal)
 
         gcDescription.Bind(CallPlanProduct.Fields.Description, BindType.Normal)
