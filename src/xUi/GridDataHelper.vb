@@ -79,7 +79,7 @@ Public Module GridDataHelper
                                 ' A session is created here only to look up the key property name
                                 ' of DataType.
                                 Dim keyFieldName As String = dataSession.This.GetClassInfo(DataType).KeyProperty.Name
-                                TryCast(dataSession, IDisposable)?.Dispose()
+                                dataSession.Dispose()
                                 Dim recordView As ViewRecord = CType(row, ViewRecord)
                                 ' This lookup relies on the key column being in the view, which
                                 ' LoadData always adds.
