@@ -268,31 +268,32 @@ Namespace DevExpress.XtraRichEdit.API.Native
             Return New DocumentRange(position.Position, Length - before)
         End Function
 
+        ''' <summary>Inserts formatted text; Mono misplaces RTF pasted before other text, so the text after the position is taken off and put back after it.</summary>
         Public Function InsertRtfText(position As DocumentPosition, rtf As String) As DocumentRange
-            Dim before = Length
-            fBox.Select(position.Position, 0)
-            fBox.SelectedRtf = rtf
+            Dim before = Length, aligns = Alignments()
+            Dim line = fBox.Text.Substring(0, position.Position).Count(Function(c) c = ChrW(10))
+            fBox.Select(position.Position, Length - position.Position)
+            Dim tail = fBox.SelectedRtf, tailLength = Length - position.Position
+            fBox.SelectedText = String.Empty
+            Dim range = AppendRtfText(rtf)
+            Dim inserted = ReadAlignments(rtf), expected = Length + tailLength
+            fBox.Select(Length, 0)
+            If tailLength > 0 Then fBox.SelectedRtf = tail
+            If Length > expected Then
+                fBox.Select(expected, Length - expected)
+                fBox.SelectedText = String.Empty
+            End If
             Relayout()
+            ApplyAlignments(0, aligns.Take(line).Concat(inserted).Concat(aligns.Skip(line)).ToList())
             Bookmarks.Shift(position.Position, Length - before)
-            Return New DocumentRange(position.Position, Length - before)
+            Return range
         End Function
 
-        ''' <summary>Replaces a range with text; text in RTF is inserted as formatted text.</summary>
+        ''' <summary>Replaces a range with plain text.</summary>
         Public Sub Replace(range As DocumentRange, text As String)
             Dim before = Length
-            Dim endsParagraph = GetText(range).EndsWith(vbLf)
             fBox.Select(range.Start.Position, range.Length)
-            If text IsNot Nothing AndAlso text.StartsWith("{\rtf") Then
-                fBox.SelectedRtf = text
-                Dim after = range.Start.Position + Length - (before - range.Length)
-                If endsParagraph AndAlso (after = 0 OrElse fBox.Text(after - 1) <> vbLf) Then
-                    fBox.Select(after, 0)
-                    fBox.SelectedText = vbLf
-                End If
-                Relayout()
-            Else
-                fBox.SelectedText = FromDocumentText(text)
-            End If
+            fBox.SelectedText = FromDocumentText(text)
             Bookmarks.Shift(range.End.Position, Length - before)
         End Sub
 
