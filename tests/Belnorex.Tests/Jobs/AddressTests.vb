@@ -57,7 +57,7 @@ Namespace Jobs
                                                               view.FocusedRowHandle = 0
                                                               view.FocusedColumn = view.Columns.Single(Function(c) c.Name = "colAction")
                                                               view.ShowEditor()
-                                                              view.ActiveEditor.GetType.GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(view.ActiveEditor, {New KeyEventArgs(Keys.Tab)})
+                                                              Invoke(view.ActiveEditor, "OnKeyUp", New KeyEventArgs(Keys.Tab))
                                                               If dlg.DialogResult = DialogResult.None Then FindControl(Of SimpleButton)(dlg, "SimpleButton2").PerformClick()
                                                           End Sub)
                           Dim buttons = FindControl(Of ButtonEdit)(address, "btnAction")

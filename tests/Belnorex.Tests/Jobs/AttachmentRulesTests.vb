@@ -49,16 +49,18 @@ Public Class AttachmentRulesTests
         Assert.False(Directory.Exists(Path.Combine(Folder, "files", "Sale", "73")))
     End Sub
 
-    <Fact>
-    Public Sub DeletingAnOpenedAttachmentRemovesItsStoredFileAndTheRecord()
-        Dim info As AttachmentFileInfo = Nothing
+    ''' <summary>Attachment 123's file info, its file stored on the file server.</summary>
+    Private Function StoreAttachment123() As AttachmentFileInfo
+        Dim info As AttachmentFileInfo
         Using s = DataModule.CreateSession()
             info = s.GetObjectByKey(Of Attachment)(123).ToFileInfo
         End Using
         Server.WriteBlock(info.GetRelativePath, 0, New Byte(99) {}, 100)
-        ' Opened before on this machine: its copy is in the local cache.
-        Dim local = Paths.DataPathsModule.GetLocalFilePath(info)
-        File.WriteAllBytes(local, New Byte(99) {})
+        Return info
+    End Function
+
+    ''' <summary>Deletes the first row of sale 73's attachments through the row menu's Delete item, answering Yes.</summary>
+    Private Shared Sub DeleteSale73FirstAttachment()
         RunSta(Sub()
                    Using s = DataModule.CreateSession(), host As New Form
                        Dim grid As New BelnorexGridAttachment With {.Dock = DockStyle.Fill}
@@ -68,9 +70,18 @@ Public Class AttachmentRulesTests
                        WhenShown(Of XtraMessageBoxForm)(Sub(m) m.DialogResult = DialogResult.Yes)
                        ' The row menu's Delete item, as the grid's context menu offers it for the row.
                        Dim item As New DevExpress.Utils.Menu.DXMenuItem("Delete") With {.Tag = 0}
-                       GetType(BelnorexGridAttachment).GetMethod("DeleteRow_ItemClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {item, EventArgs.Empty})
+                       Invoke(grid, "DeleteRow_ItemClick", item, EventArgs.Empty)
                    End Using
                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DeletingAnOpenedAttachmentRemovesItsStoredFileAndTheRecord()
+        Dim info = StoreAttachment123()
+        ' Opened before on this machine: its copy is in the local cache.
+        Dim local = Paths.DataPathsModule.GetLocalFilePath(info)
+        File.WriteAllBytes(local, New Byte(99) {})
+        DeleteSale73FirstAttachment()
         Assert.False(File.Exists(local))
         Assert.Throws(Of FileNotFoundException)(Function() Server.GetFileSize(info.GetRelativePath))
         Using s = DataModule.CreateSession()
@@ -80,23 +91,9 @@ Public Class AttachmentRulesTests
 
     <Fact>
     Public Sub DeletingAnAttachmentNeverOpenedHereRemovesItsStoredFile()
-        Dim info As AttachmentFileInfo = Nothing
-        Using s = DataModule.CreateSession()
-            info = s.GetObjectByKey(Of Attachment)(123).ToFileInfo
-        End Using
-        Server.WriteBlock(info.GetRelativePath, 0, New Byte(99) {}, 100)
+        Dim info = StoreAttachment123()
         Assert.False(File.Exists(Paths.DataPathsModule.GetLocalFilePath(info)))
-        RunSta(Sub()
-                   Using s = DataModule.CreateSession(), host As New Form
-                       Dim grid As New BelnorexGridAttachment With {.Dock = DockStyle.Fill}
-                       host.Controls.Add(grid)
-                       host.Show()
-                       grid.DetailItem = s.GetObjectByKey(Of Sale)(73)
-                       WhenShown(Of XtraMessageBoxForm)(Sub(m) m.DialogResult = DialogResult.Yes)
-                       Dim item As New DevExpress.Utils.Menu.DXMenuItem("Delete") With {.Tag = 0}
-                       GetType(BelnorexGridAttachment).GetMethod("DeleteRow_ItemClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {item, EventArgs.Empty})
-                   End Using
-               End Sub)
+        DeleteSale73FirstAttachment()
         Assert.Throws(Of FileNotFoundException)(Function() Server.GetFileSize(info.GetRelativePath))
     End Sub
 
