@@ -148,8 +148,8 @@ Public Class frmSelectDealer
     End Sub
 
     ''' <summary>
-    ''' IsSearching is set by the DealerView setter and cleared only when the async load finishes,
-    ''' so Enter or a click during a load does nothing.
+    ''' IsSearching is set by the DealerView setter and cleared only when the load finishes, so
+    ''' Enter or a click during a load does nothing.
     ''' </summary>
     Private Sub Search(Optional ByVal ForceLoad As Boolean = False)
         If IsSearching Then Return
@@ -186,10 +186,7 @@ Public Class frmSelectDealer
                 Me.DealerView = view
                 If ForceLoad = True Then
                     Dim cnt = view.Count
-                    IsSearching = False
-                    grdDealer.Visible = True
-                    pnlLoading.Visible = False
-                    btnSearch.Enabled = True
+                    EndSearching()
                 Else
                     Me.DealerView.LoadAsync(Sub(result As System.Collections.ICollection(), ex As Exception)
                                                 ' The load can finish after the dialog has closed;
@@ -197,10 +194,7 @@ Public Class frmSelectDealer
                                                 If Me.Disposing Or Me.IsDisposed Then
                                                     Return
                                                 End If
-                                                IsSearching = False
-                                                grdDealer.Visible = True
-                                                pnlLoading.Visible = False
-                                                btnSearch.Enabled = True
+                                                EndSearching()
                                                 If ex IsNot Nothing Then
                                                     XtraMessageBox.Show(String.Format("An error occurred while loading data: {0}", ex.Message))
                                                 Else
@@ -279,6 +273,14 @@ Public Class frmSelectDealer
     ''' 0,0 maximum for no limit. It then restores the size the last dialog closed at, or the
     ''' designer size.
     ''' </summary>
+    ''' <summary>Shows the grid again in place of the loading panel and lets a new search start.</summary>
+    Private Sub EndSearching()
+        IsSearching = False
+        grdDealer.Visible = True
+        pnlLoading.Visible = False
+        btnSearch.Enabled = True
+    End Sub
+
     Public Property DealerView As XPView
         Get
             Return fDealerView
@@ -297,8 +299,8 @@ Public Class frmSelectDealer
                     Me.Size = RealSize
                 End If
             End If
-            ' Swaps the grid for the loading panel and blocks new searches; Search reverses this
-            ' after a forced load or in the LoadAsync callback.
+            ' Swaps the grid for the loading panel and blocks new searches; EndSearching reverses
+            ' this once the load finishes.
             If fDealerView IsNot Nothing Then
                 grdDealer.Visible = False
                 pnlLoading.Visible = True
