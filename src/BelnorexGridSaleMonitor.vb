@@ -38,10 +38,10 @@ Public Class BelnorexGridSaleMonitor
             _clientID = value
             If ClientID > 0 Then
                 ' A positive ClientID narrows Criteria to sales where this client is either the
-                ' client or the client to bill. The two conditions are joined with Or, so each
-                ' setter call adds to the existing Criteria rather than replacing it.
-                Criteria = Criteria.AddWith(New BinaryOperator(Belnorex.Data.Objects.Sale.Fields.Client.ID, New OperandValue(ClientID), BinaryOperatorType.Equal), GroupOperatorType.Or)
-                Criteria = Criteria.AddWith(New BinaryOperator(Belnorex.Data.Objects.Sale.Fields.ClientToBill, New OperandValue(ClientID), BinaryOperatorType.Equal), GroupOperatorType.Or)
+                ' client or the client to bill. The two conditions are joined with Or, and the pair
+                ' is joined to the existing Criteria with And.
+                Criteria = Criteria.AddWith(New GroupOperator(GroupOperatorType.Or, New BinaryOperator(Belnorex.Data.Objects.Sale.Fields.Client.ID, New OperandValue(ClientID), BinaryOperatorType.Equal),
+                                                              New BinaryOperator(Belnorex.Data.Objects.Sale.Fields.ClientToBill, New OperandValue(ClientID), BinaryOperatorType.Equal)))
                 barMenu.Visible = True
                 barStatus.Visible = True
                 colClient.Visible = False

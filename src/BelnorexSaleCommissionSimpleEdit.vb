@@ -99,7 +99,7 @@ Public Class BelnorexSaleCommissionSimpleEdit
                 txtQuantity.Bind(fCollection, .Quantity, BindType.Normal, Nothing)
                 txtBaseSaleCommission.Bind(fCollection, .BaseSaleCommission, BindType.Normal, Nothing)
                 txtMultiplier.Bind(fCollection, .Multiplier, BindType.Normal, Nothing)
-                txtAmountExpected.Bind(fCollection, .AmountSubmitted, BindType.Normal, Nothing)
+                txtAmountExpected.Bind(fCollection, .Amount, BindType.Normal, Nothing)
                 dteExpected.Bind(fCollection, .DateExpected, BindType.Normal, Nothing)
 
             End With

@@ -86,17 +86,16 @@ Partial Public Class frmUploadAttachment
 
     ''' <summary>
     ''' Normalises fFilename before it reaches the editors. A base name of 95 characters or more is
-    ''' cut to 95; a shorter one loses one more dotted part. For example, "report.tar.gz" becomes
-    ''' "report.gz". Each call drops another part, and the second constructor calls this twice.
+    ''' cut to 95; a shorter one is kept whole, so "report.tar.gz" stays "report.tar.gz".
     ''' </summary>
     Private Sub CheckUI(Optional [override] As Boolean = False)
         If Not String.IsNullOrEmpty(fFilename) Then
             Dim baseName As String = Path.GetFileNameWithoutExtension(fFilename)
             Dim extension As String = Path.GetExtension(fFilename)
             If (baseName.Length < 95) Then
-                baseName = Path.GetFileNameWithoutExtension(baseName)
+                baseName = Path.GetFileNameWithoutExtension(fFilename)
             Else
-                baseName = Path.GetFileNameWithoutExtension(baseName).Substring(0, 95)
+                baseName = Path.GetFileNameWithoutExtension(fFilename).Substring(0, 95)
             End If
             fFilename = baseName & extension
         End If
@@ -351,9 +350,9 @@ Partial Public Class frmUploadAttachment
         If SelectFileDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
 
             Try
-                ' FileMode.Open without an access argument opens for read and write. A read-only
-                ' file then fails with an exception that is reported rather than shown.
-                FileStream = New IO.FileStream(SelectFileDialog.FileName, FileMode.Open)
+                ' The file is opened for reading only, so a read-only file, or one open read-only
+                ' elsewhere, can be uploaded.
+                FileStream = New IO.FileStream(SelectFileDialog.FileName, FileMode.Open, FileAccess.Read)
             Catch ex As Exception
                 If TypeOf ex Is IO.IOException AndAlso ex.Message.ToLower.StartsWith("the process cannot access the file") Then
                     XtraMessageBox.Show(
@@ -389,7 +388,7 @@ Partial Public Class frmUploadAttachment
             Me.Height = SizeFromClientSize(pnlContent.Size).Height
             Me.Show()
         ElseIf transfer.State = FileTransferBase.FileTransferState.xFailedTransfer Then
-            XtraMessageBox.Show($"Transfer failed: {fileTransfer.Transfer.TransferException.Message}")
+            XtraMessageBox.Show($"Transfer failed: {transfer.TransferException.Message}")
             Me.DialogResult = DialogResult.Cancel
             Me.Dispose()
         ElseIf transfer.State = FileTransferBase.FileTransferState.xuploadStarted Then

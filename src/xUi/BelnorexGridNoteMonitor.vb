@@ -239,19 +239,19 @@ Public Class BelnorexGridNoteMonitor
             Dim imgIdx As Integer = -1
             Select Case nr.LinkType
                 Case NoteType.Dealer
-                    imgIdx = 3
+                    imgIdx = 1
                 Case NoteType.Client
                     imgIdx = 0
                 Case NoteType.Sale
                     imgIdx = 2
                 Case NoteType.Service
-                    imgIdx = 4
+                    imgIdx = 3
                 Case NoteType.User
-                    imgIdx = 1
+                    imgIdx = 4
                 Case NoteType.Project
-                    imgIdx = 5
-                Case NoteType.Task
                     imgIdx = 6
+                Case NoteType.Task
+                    imgIdx = 7
             End Select
             ' Each note type gets one editor, built on first use and reused for every later cell.
             ' Types without a case keep the column's default editor.
@@ -343,16 +343,17 @@ Public Class BelnorexGridNoteMonitor
     Private ReadOnly Property fLoadViewData As XPView
         Get
             ' This runs inside Task.Run, off the UI thread. The criteria use ReminderUntil and the
-            ' UserID picked in the tree.
-            Dim l As New XPView(ISession.This, GetType(Note), "", User.GetReminderCriteria(ReminderUntil, New OperandValue(Me.UserID)))
-            For Each prop In ReminderHelper.GetViewProperties()
-                l.AddProperty(prop)
-            Next
-            Me.CallbackGridView.PreviewFieldName = Note.Fields.Notes.PropertyName
-            ' Reading Count makes XPO load the rows here, on the worker thread, instead of on
-            ' first access from the grid.
-            Dim c As Integer = l.Count
-            Return l
+            ' UserID picked in the tree. One worker at a time uses the session.
+            SyncLock ISession
+                Dim l As New XPView(ISession.This, GetType(Note), "", User.GetReminderCriteria(ReminderUntil, New OperandValue(Me.UserID)))
+                For Each prop In ReminderHelper.GetViewProperties()
+                    l.AddProperty(prop)
+                Next
+                ' Reading Count makes XPO load the rows here, on the worker thread, instead of on
+                ' first access from the grid.
+                Dim c As Integer = l.Count
+                Return l
+            End SyncLock
         End Get
     End Property
 
@@ -360,7 +361,10 @@ Public Class BelnorexGridNoteMonitor
         Get
             ' This counts for the session's own user, not the UserID picked in the tree. So
             ' ReminderCountChanged always reports the signed-in user's count.
-            Dim o As Object = Me.ISession.Evaluate(Of Note)(New AggregateOperand(CStr(Nothing), CStr(Nothing), DevExpress.Data.Filtering.Aggregate.Count, Nothing), User.GetReminderCriteria(Me.ReminderUntil, Me.ISession.UserId), False, False)
+            Dim o As Object
+            SyncLock ISession
+                o = Me.ISession.Evaluate(Of Note)(New AggregateOperand(CStr(Nothing), CStr(Nothing), DevExpress.Data.Filtering.Aggregate.Count, Nothing), User.GetReminderCriteria(Me.ReminderUntil, Me.ISession.UserId), False, False)
+            End SyncLock
             ' A null or non-Integer result is reported as 0.
             If o IsNot Nothing AndAlso TypeOf (o) Is Integer Then
                 Return CType(o, Integer)
@@ -370,6 +374,7 @@ Public Class BelnorexGridNoteMonitor
         End Get
     End Property
 
+    Private fLoadCount As Integer
     Private Async Function LoadCallbacks() As Task
         Using Waiter As New WaitHelper
 
@@ -388,7 +393,13 @@ Public Class BelnorexGridNoteMonitor
                 If ISession Is Nothing Then
                     Exit Function
                 End If
-                Me.ReminderDataView = Await Task.Run(Function() fLoadViewData)
+                Me.CallbackGridView.PreviewFieldName = Note.Fields.Notes.PropertyName
+                ' Only the latest load shows its rows; an earlier one that ends later is dropped.
+                fLoadCount += 1
+                Dim thisLoad = fLoadCount
+                Dim loaded = Await Task.Run(Function() fLoadViewData)
+                If thisLoad <> fLoadCount Then loaded.Dispose() : Exit Function
+                Me.ReminderDataView = loaded
 
                 If theData > 0 Then
                     ' The match is found by list index, then converted to a row handle. The grid's

@@ -147,6 +147,11 @@ Public Class NotesJobsTests
         CommunicationModule.Connect(DataModule.CurrentUserId, "admin", "Alex Admin")
         ' The shared user and dealer cache posts to the UI thread that first asked for it: here, this test's thread.
         GetType(EntityDataInfo).GetField("fCache", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Nothing)
+        ' A second due reminder of the same user, on a note of their dealer.
+        Using s = DataModule.CreateSession()
+            Call New Note(s) With {.LinkType = NotePageType.Dealer, .LinkID = 19, .NoteTitle = "Dealer review", .ReminderFor = s.GetObjectByKey(Of User)(25), .ReminderDue = Date.Today}.Save()
+            s.CommitChanges()
+        End Using
         RunSta(Sub()
                    Handler.OpenMonitor(Of Note)()
                    Dim form = Handler.OpenForms.OfType(Of BaseMonitor).Single()
@@ -160,8 +165,12 @@ Public Class NotesJobsTests
                                Return mine IsNot Nothing
                            End Function)
                    tree.FocusedNode = mine
-                   WaitFor(Function() monitor.ReminderDataView IsNot Nothing AndAlso monitor.ReminderDataView.Count = 1 AndAlso count = 0)
-                   ReminderUiHelper.OpenReminder(Handler, monitor.ReminderDataView(0), monitor)
+                   Dim view = DirectCast(Member(Of DevExpress.XtraGrid.GridControl)(monitor, "gcReminder").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+                   WaitFor(Function() monitor.ReminderDataView IsNot Nothing AndAlso view.RowCount = 2 AndAlso count = 0)
+                   ' The dealer's note shows the dealer icon, the second image the monitor adds on load.
+                   Dim dealerRow = Enumerable.Range(0, view.RowCount).Single(Function(i) CStr(DirectCast(view.GetRow(i), DevExpress.Xpo.ViewRecord)("NoteTitle")) = "Dealer review")
+                   Assert.Equal(1, DirectCast(view.GetRowCellEditor(dealerRow, Member(Of DevExpress.XtraGrid.Columns.GridColumn)(monitor, "colSimpleFile")), xUi.RepositoryItemImageTextEdit).ImageIndex)
+                   ReminderUiHelper.OpenReminder(Handler, monitor.ReminderDataView.Cast(Of DevExpress.Xpo.ViewRecord).Single(Function(r) CInt(r("ID")) = 124), monitor)
                    Dim sale = Handler.OpenForms.OfType(Of frmSale).Single()
                    WaitFor(Function() DirectCast(sale, IDetailForm).DetailItem IsNot Nothing)
                    Assert.Equal(73, DirectCast(sale, BaseDetailForm).DetailKey)

@@ -103,4 +103,38 @@ Public Class UploadTests
         Assert.StartsWith("Ensure you have entered a valid file", message)
         Assert.Single(list)
     End Sub
+
+    <Fact>
+    Public Sub AFileNameKeepsItsInnerDotsAndALongOneIsCutTo95()
+        Dim dotted = Upload("site.survey.v2.txt", New Byte(10) {}, "Survey v2")
+        Assert.Contains(dotted, Function(a) a.FileLocation = "Sale/73/site.survey.v2.txt")
+        Dim longName = "a.b" & New String("c"c, 97)
+        Dim cut = Upload(longName & ".txt", New Byte(10) {}, "Long name")
+        Assert.Contains(cut, Function(a) a.FileLocation = $"Sale/73/{longName.Substring(0, 95)}.txt")
+    End Sub
+
+    <Fact>
+    Public Sub AFileOpenReadOnlyElsewhereCanBeBrowsedTo()
+        Dim file = Path.Combine(Folder, "minutes.txt")
+        IO.File.WriteAllBytes(file, New Byte(10) {})
+        RunSta(Sub()
+                   Using other As New FileStream(file, FileMode.Open, FileAccess.Read, FileShare.Read), s = DataModule.CreateSession(), host As New Form
+                       host.Show()
+                       Dim d As New frmUploadAttachment(Server, New XPCollection(Of Attachment)(s), AttachmentType.Sale, 73, host)
+                       d.Show(host)
+                       ' Mono's open-file dialog: the file name is typed into its name box and Open is pressed.
+                       Dim browse = Member(Of OpenFileDialog)(d, "SelectFileDialog")
+                       Dim timer As New Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
+                       AddHandler timer.Tick, Sub()
+                                                  If Not Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType.Name = "DialogForm" AndAlso f.Visible) Then Return
+                                                  timer.Dispose()
+                                                  GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(browse).Text = file
+                                                  DirectCast(GetType(FileDialog).GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(browse), Button).PerformClick()
+                                              End Sub
+                       FindControl(Of SimpleButton)(d, "btnBrowse").PerformClick()
+                       Assert.Equal("minutes", FindControl(Of BaseEdit)(d, "txtFilename").EditValue)
+                       d.Dispose()
+                   End Using
+               End Sub)
+    End Sub
 End Class

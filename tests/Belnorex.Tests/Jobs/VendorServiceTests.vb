@@ -140,19 +140,23 @@ Public Class VendorServiceTests
         RunSta(Sub()
                    Dim f As BaseDetailForm = Nothing
                    Dim grid = OpenSalePage(Of BelnorexGridVendorService)(73, "Services", "BelnorexGridVendorService", f)
-                   Dim vs = grid.VendorServiceCollection.Single
+                   Dim vs = grid.VendorServiceCollection.Single, expected As Object = Nothing
                    Dim timer As New Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
                    AddHandler timer.Tick, Sub()
                                               Dim edit = Descendants(Of BelnorexSaleCommissionSimpleEdit).FirstOrDefault(Function(x) x.Visible)
                                               If edit Is Nothing Then Return
                                               timer.Dispose()
+                                              edit.SaleCommission.BaseSaleCommission = 40D
                                               Member(Of BaseEdit)(edit, "txtMultiplier").EditValue = 0.5D
+                                              expected = Member(Of BaseEdit)(edit, "txtAmountExpected").EditValue
                                               edit.FindForm.DialogResult = DialogResult.OK
                                           End Sub
                    Invoke(grid, "ShowSaleCommissionForm", vs, vs.Product, SaleCommissionType.Standard)
                    Dim shares = vs.Commissions.Single.SaleCommissions
                    Assert.Equal(2, shares.Count)
                    Assert.Contains(shares, Function(s) s.Multiplier = 0.5D)
+                   ' Amount Expected shows base x multiplier x quantity (40 x 0.5 x 2).
+                   Assert.Equal(40D, CDec(expected))
                    CloseAll()
                End Sub)
     End Sub
