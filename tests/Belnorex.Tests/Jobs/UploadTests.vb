@@ -128,8 +128,8 @@ Public Class UploadTests
                        AddHandler timer.Tick, Sub()
                                                   If Not Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType.Name = "DialogForm" AndAlso f.Visible) Then Return
                                                   timer.Dispose()
-                                                  GetType(FileDialog).GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(browse).Text = file
-                                                  DirectCast(GetType(FileDialog).GetField("openSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(browse), Button).PerformClick()
+                                                  Member(Of ComboBox)(browse, "fileNameComboBox").Text = file
+                                                  Member(Of Button)(browse, "openSaveButton").PerformClick()
                                               End Sub
                        FindControl(Of SimpleButton)(d, "btnBrowse").PerformClick()
                        Assert.Equal("minutes", FindControl(Of BaseEdit)(d, "txtFilename").EditValue)
